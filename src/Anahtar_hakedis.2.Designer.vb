@@ -1,0 +1,54 @@
+Partial Class Anahtar_hakedis
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Private WithEvents toolStrip1 As System.Windows.Forms.ToolStrip
+    Private WithEvents Toolkaydet As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolbul As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolgerial As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolilerigit As System.Windows.Forms.ToolStripButton
+    Private WithEvents toolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolonizleme As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolyazdir As System.Windows.Forms.ToolStripButton
+    Private WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolyardim As System.Windows.Forms.ToolStripButton
+    Private WithEvents menuStrip1 As System.Windows.Forms.MenuStrip
+    Private WithEvents DosyaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KaydetMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YazdirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents BulMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AnaSayfaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents DuzenMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KesMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KopyalaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ExeldenYapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents SilMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents SatirKopyalaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HepsiniSecMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AraclarMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents OtamatikKayMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents GorunumMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YaziTipleriMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YaziRengiMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YardimMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HakkindaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents panel1 As System.Windows.Forms.Panel
+    Private WithEvents comboBox2 As System.Windows.Forms.ComboBox
+    Private WithEvents label2 As System.Windows.Forms.Label
+    Private WithEvents comboBox1 As System.Windows.Forms.ComboBox
+    Private WithEvents label1 As System.Windows.Forms.Label
+    Private WithEvents Tefrisliste As System.Windows.Forms.Button
+    Private WithEvents Tefrispursantaj As System.Windows.Forms.Button
+    Private WithEvents Elektrikliste As System.Windows.Forms.Button
+    Private WithEvents Elektrikpursantaj As System.Windows.Forms.Button
+    Private WithEvents Insaatliste As System.Windows.Forms.Button
+    Private WithEvents Tesisatliste As System.Windows.Forms.Button
+End Class

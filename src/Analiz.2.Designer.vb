@@ -1,0 +1,57 @@
+Partial Class Analiz
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents TextBox1 As TextBox
+    Private WithEvents menuStrip1 As MenuStrip
+    Private WithEvents DosyaMenu As ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As ToolStripMenuItem
+    Private WithEvents YazdirMenu As ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As ToolStripMenuItem
+    Private WithEvents AnasayfaMenu As ToolStripMenuItem
+    Private WithEvents DuzenMenu As ToolStripMenuItem
+    Private WithEvents KopyalaMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents HepsinisecMenu As ToolStripMenuItem
+    Private WithEvents GorunumMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents YazitipleriMenu As ToolStripMenuItem
+    Private WithEvents YazirengiMenu As ToolStripMenuItem
+    Private WithEvents YardimMenu As ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As ToolStripMenuItem
+    Private WithEvents HakkindaMenu As ToolStripMenuItem
+    Private WithEvents contextMenuStrip1 As ContextMenuStrip
+    Private WithEvents Menukopyala As ToolStripMenuItem
+    Private WithEvents toolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menuhepsinisec As ToolStripMenuItem
+    Private WithEvents Veribank As Button
+    Private WithEvents panel1 As Panel
+    Private WithEvents Tefris_icmal As Button
+    Private WithEvents Tefris As Button
+    Private WithEvents Elektrik_icmal As Button
+    Private WithEvents Elektrik As Button
+    Private WithEvents Insaat_icmal As Button
+    Private WithEvents Tesisat_icmal As Button
+    Private WithEvents Tesisat As Button
+    Private WithEvents Insaat As Button
+    Private WithEvents Calisma_Kitap As Button
+    Private WithEvents Ana_Sayfa As Button
+    Friend WithEvents AxMSFlexGrid1 As AxMSFlexGridLib.AxMSFlexGrid
+    Private WithEvents toolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolonizleme As ToolStripButton
+    Private WithEvents Toolyazdir As ToolStripButton
+    Private WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolyardim As ToolStripButton
+    Private WithEvents toolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents toolStrip1 As ToolStrip
+    Friend WithEvents FontDialog1 As FontDialog
+    Friend WithEvents ColorDialog1 As ColorDialog
+    Friend WithEvents AxMSFlexGrid2 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents TextBox2 As TextBox
+    Friend WithEvents AxMSFlexGrid3 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents AxMSFlexGrid4 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Cikbutton As Button
+End Class

@@ -1,0 +1,53 @@
+Partial Class Artan_imalat
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents textBox1 As System.Windows.Forms.TextBox
+    Private WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Private WithEvents Toolkaydet As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolbul As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolgerial As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolilerigit As System.Windows.Forms.ToolStripButton
+    Private WithEvents toolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolonizleme As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolyazdir As System.Windows.Forms.ToolStripButton
+    Private WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolyardim As System.Windows.Forms.ToolStripButton
+    Private WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Private WithEvents DosyaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KaydetMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YazdirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents BulMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AnaSayfaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AraclarMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents OtamatikKaydetmeAcikMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents YGPozindirTOMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents GorunumMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YaziTipleriMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YaziRengiMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YardimMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HakkindaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents Menukes As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menukopyala As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuyapistir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Label2 As System.Windows.Forms.Label
+    Private WithEvents Panel2 As System.Windows.Forms.Panel
+    Private WithEvents Piyasafiyat_tutanagi As System.Windows.Forms.Button
+    Private WithEvents Gerekce_Raporu As System.Windows.Forms.Button
+    Private WithEvents Fiyat_tutanagi As System.Windows.Forms.Button
+    Private WithEvents Ekimalat_oluru As System.Windows.Forms.Button
+    Private WithEvents Birimfiyat_artis As System.Windows.Forms.Button
+    Private WithEvents Artanimalat_tablo As System.Windows.Forms.Button
+    Private WithEvents Anahtartes_artis As System.Windows.Forms.Button
+    Private WithEvents Calisma_Kitap As System.Windows.Forms.Button
+    Private WithEvents Ana_Sayfa As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Veriaktartamam As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,54 @@
+Partial Class Birimfiy_teklifhakedis
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents textBox1 As System.Windows.Forms.TextBox
+    Private WithEvents menuStrip1 As System.Windows.Forms.MenuStrip
+    Private WithEvents dosyaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents kaydetMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents yazdirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents bulMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents anaSayfaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents duzenMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents kesMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents kopyalaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents yapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents exeldenYapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents silMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents satirSilMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents tekSatirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents tumBosSatirlarMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents satirEkleMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents tekSatirekleMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents satirekle10Menu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents satirekle20Menu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents satırKopyalaToolStripMenuItem As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents satirKopyalaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents hepsiniSecMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents araclarMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents OtamatikKAcikMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents hatalariDuzeltMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents gorunumMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents yaziTipleriMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents yaziRengiMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents yardimMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents hakkindaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents panel1 As System.Windows.Forms.Panel
+    Private WithEvents Ihzaraat As System.Windows.Forms.Button
+    Private WithEvents Demirmetraj As System.Windows.Forms.Button
+    Private WithEvents label6 As System.Windows.Forms.Label
+    Private WithEvents Tefrismetrajicmali As System.Windows.Forms.Button
+    Private WithEvents Tefrisyesildefter As System.Windows.Forms.Button
+    Private WithEvents Tefrismetrajform As System.Windows.Forms.Button
+    Private WithEvents Tefrismetraj As System.Windows.Forms.Button
+    Private WithEvents label5 As System.Windows.Forms.Label
+    Private WithEvents Elektrikmetrajicmali As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,51 @@
+Partial Class Birimfiy_teklifhakedis
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents Elektrikmetrajformu As System.Windows.Forms.Button
+    Private WithEvents Elektrikyesildefter As System.Windows.Forms.Button
+    Private WithEvents Elektrikmetraj As System.Windows.Forms.Button
+    Private WithEvents label4 As System.Windows.Forms.Label
+    Private WithEvents label3 As System.Windows.Forms.Label
+    Private WithEvents label2 As System.Windows.Forms.Label
+    Private WithEvents label1 As System.Windows.Forms.Label
+    Private WithEvents Tesisatmetrajicmali As System.Windows.Forms.Button
+    Private WithEvents tesisatmetrajformu As System.Windows.Forms.Button
+    Private WithEvents Tesisatyesildefter As System.Windows.Forms.Button
+    Private WithEvents Tesisatmetraj As System.Windows.Forms.Button
+    Private WithEvents Insaatyesildefter As System.Windows.Forms.Button
+    Private WithEvents Insaatmetrajformu As System.Windows.Forms.Button
+    Private WithEvents Insaat_metraj As System.Windows.Forms.Button
+    Private WithEvents calis_kitap As System.Windows.Forms.Button
+    Private WithEvents Ana_sayfaam As System.Windows.Forms.Button
+    Private WithEvents contextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents Menukes As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menukopyala As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuyapistir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuexeldenyapistir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menusatirsil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuteksatirsil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menutumbosatir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusatirekle As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuteksatirekle As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusatirekle10 As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusatirekle20 As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menusatirkopyala As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuhepsinisec As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ComboBox3 As System.Windows.Forms.ComboBox
+    Friend WithEvents AxMSFlexGrid1 As AxMSFlexGridLib.AxMSFlexGrid
+    Private WithEvents Nakliyeler As System.Windows.Forms.Button
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents AxMSFlexGrid2 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents AxMSFlexGrid3 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Private WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Private WithEvents Toolkaydet As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolbul As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolgerial As System.Windows.Forms.ToolStripButton
+End Class

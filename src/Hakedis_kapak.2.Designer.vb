@@ -1,0 +1,52 @@
+Partial Class Hakedis_kapak
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents textBox1 As System.Windows.Forms.TextBox
+    Private WithEvents toolStrip1 As System.Windows.Forms.ToolStrip
+    Private WithEvents Toolkaydet As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolgerial As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolilerigit As System.Windows.Forms.ToolStripButton
+    Private WithEvents toolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolonizleme As System.Windows.Forms.ToolStripButton
+    Private WithEvents Toolyazdir As System.Windows.Forms.ToolStripButton
+    Private WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolyardim As System.Windows.Forms.ToolStripButton
+    Private WithEvents menuStrip1 As System.Windows.Forms.MenuStrip
+    Private WithEvents DosyaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KaydetMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YazdirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AnaSayfaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents DuzenMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KesMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KopyalaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents SilMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents HepsinisecMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AraclarMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents OtamatikKaydetmeMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents GorunumMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YaziTipleriMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ZeminRengiMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YardimMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HakkindaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents panel1 As System.Windows.Forms.Panel
+    Private WithEvents Birim_Malfiyfark As System.Windows.Forms.Button
+    Private WithEvents Birim_Hakapak As System.Windows.Forms.Button
+    Private WithEvents Birim_hakicsayfa As System.Windows.Forms.Button
+    Private WithEvents Calis_Kitap As System.Windows.Forms.Button
+    Private WithEvents Ana_Sayfam As System.Windows.Forms.Button
+    Private WithEvents contextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents Menukes As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menukopyala As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuyapistir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menuhepsinisec As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,53 @@
+Partial Class Icmal
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents TextBox1 As TextBox
+    Private WithEvents ToolStrip1 As ToolStrip
+    Private WithEvents Toolkaydet As ToolStripButton
+    Private WithEvents Toolgerial As ToolStripButton
+    Private WithEvents Toolilerigit As ToolStripButton
+    Private WithEvents toolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolonizleme As ToolStripButton
+    Private WithEvents Toolyazdir As ToolStripButton
+    Private WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolyardim As ToolStripButton
+    Private WithEvents toolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Toolsayfageri As ToolStripButton
+    Private WithEvents Toolsayfaileri As ToolStripButton
+    Private WithEvents MenuStrip1 As MenuStrip
+    Private WithEvents DosyaMenu As ToolStripMenuItem
+    Private WithEvents KaydetMenu As ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As ToolStripMenuItem
+    Private WithEvents YazdirMenu As ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As ToolStripMenuItem
+    Private WithEvents AnaSayfaMenu As ToolStripMenuItem
+    Private WithEvents DuzenMenu As ToolStripMenuItem
+    Private WithEvents KesMenu As ToolStripMenuItem
+    Private WithEvents KopyalaMenu As ToolStripMenuItem
+    Private WithEvents YapistirMenu As ToolStripMenuItem
+    Private WithEvents ExelYapistirMenu As ToolStripMenuItem
+    Private WithEvents SilMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents SatirKopyalaMenu As ToolStripMenuItem
+    Private WithEvents HepsiniSecMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents YuzdeleMenu As ToolStripMenuItem
+    Private WithEvents AraclarMenu As ToolStripMenuItem
+    Private WithEvents OtamatikKaydetmeMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents GorunumMenu As ToolStripMenuItem
+    Private WithEvents YaziTipleriMenu As ToolStripMenuItem
+    Private WithEvents YaziRengiMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents MTGizleMenu As ToolStripMenuItem
+    Private WithEvents KTGizleMenu As ToolStripMenuItem
+    Private WithEvents YardimMenu As ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As ToolStripMenuItem
+    Private WithEvents HakkindaMenu As ToolStripMenuItem
+    Private WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Private WithEvents Menukes As ToolStripMenuItem
+    Private WithEvents Menukopyala As ToolStripMenuItem
+    Private WithEvents Menuyapistir As ToolStripMenuItem
+    Private WithEvents Menuexelyapis As ToolStripMenuItem
+End Class

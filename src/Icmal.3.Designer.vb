@@ -1,0 +1,51 @@
+Partial Class Icmal
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents Menusil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menusatirkopyala As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuhepsinisec As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents MenuYuzdele As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents label2 As System.Windows.Forms.Label
+    Private WithEvents label1 As System.Windows.Forms.Label
+    Private WithEvents panel3 As System.Windows.Forms.Panel
+    Private WithEvents Siralianaliztab As System.Windows.Forms.Button
+    Private WithEvents Bosanalizformat As System.Windows.Forms.Button
+    Private WithEvents Siraliiskalem As System.Windows.Forms.Button
+    Private WithEvents Siralianalizlis As System.Windows.Forms.Button
+    Private WithEvents label6 As System.Windows.Forms.Label
+    Private WithEvents panel2 As System.Windows.Forms.Panel
+    Private WithEvents Tefrisisprog As System.Windows.Forms.Button
+    Private WithEvents Insaatisprog As System.Windows.Forms.Button
+    Private WithEvents Tesisatisprog As System.Windows.Forms.Button
+    Private WithEvents Elektrikisprog As System.Windows.Forms.Button
+    Private WithEvents panel1 As System.Windows.Forms.Panel
+    Private WithEvents Yerteslimi As System.Windows.Forms.Button
+    Private WithEvents Ozeltekniksart As System.Windows.Forms.Button
+    Private WithEvents Geneltekniksart As System.Windows.Forms.Button
+    Private WithEvents Icmalsayfa As System.Windows.Forms.Button
+    Private WithEvents Calismakitap As System.Windows.Forms.Button
+    Private WithEvents Anasayfa As System.Windows.Forms.Button
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents MonthCalendar1 As System.Windows.Forms.MonthCalendar
+    Friend WithEvents AxMSFlexGrid1 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox12 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox13 As System.Windows.Forms.TextBox
+    Friend WithEvents AxMSFlexGrid3 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents AxMSFlexGrid2 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents AxMSFlexGrid4 As AxMSFlexGridLib.AxMSFlexGrid
+    Private WithEvents Yazi_editor As System.Windows.Forms.Button
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Combo As System.Windows.Forms.ComboBox
+    Friend WithEvents Veriaktartamam As System.Windows.Forms.Button
+    Friend WithEvents Veriaktariptal As System.Windows.Forms.Button
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+End Class

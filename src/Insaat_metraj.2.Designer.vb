@@ -1,0 +1,52 @@
+Partial Class Insaat_metraj
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents label1 As Label
+    Private WithEvents Calismakitap As Button
+    Private WithEvents Anasayfa As Button
+    Private WithEvents TextBox1 As TextBox
+    Private WithEvents panel2 As Panel
+    Private WithEvents Verial As Button
+    Private WithEvents Veribank As Button
+    Private WithEvents panel1 As Panel
+    Private WithEvents Mukayeseli As Button
+    Private WithEvents Ekmetraj2 As Button
+    Private WithEvents Ekmetraj1 As Button
+    Private WithEvents Metrajform As Button
+    Private WithEvents Demirmetraj As Button
+    Private WithEvents Mahal3 As Button
+    Private WithEvents Tarifler As Button
+    Private WithEvents Mahal2 As Button
+    Private WithEvents Mahal1 As Button
+    Private WithEvents Pursantaj As Button
+    Private WithEvents Metrajicmalbir As Button
+    Private WithEvents Metrajicmali As Button
+    Private WithEvents Metraj As Button
+    Private WithEvents Toolkaydet As ToolStripButton
+    Private WithEvents Toolbul As ToolStripButton
+    Private WithEvents Toolgerial As ToolStripButton
+    Private WithEvents Toolilerigit As ToolStripButton
+    Private WithEvents toolStripSeparator7 As ToolStripSeparator
+    Private WithEvents Toolonizleme As ToolStripButton
+    Private WithEvents Toolyazdir As ToolStripButton
+    Private WithEvents toolStripSeparator As ToolStripSeparator
+    Private WithEvents Toolpozekle As ToolStripButton
+    Private WithEvents Toolyardim As ToolStripButton
+    Private WithEvents toolStripSeparator8 As ToolStripSeparator
+    Private WithEvents Toolsayfageri As ToolStripButton
+    Private WithEvents Toolsayfaileri As ToolStripButton
+    Private WithEvents MenuStrip1 As MenuStrip
+    Private WithEvents DosyaMenu As ToolStripMenuItem
+    Private WithEvents KaydetMenu As ToolStripMenuItem
+    Private WithEvents VerileriAktarMenu As ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As ToolStripMenuItem
+    Private WithEvents YazdirMenu As ToolStripMenuItem
+    Private WithEvents BulMenu As ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As ToolStripMenuItem
+    Private WithEvents AnaSayfaMenu As ToolStripMenuItem
+    Private WithEvents DuzenMenu As ToolStripMenuItem
+    Private WithEvents KesMenu As ToolStripMenuItem
+    Private WithEvents KopyalaMenu As ToolStripMenuItem
+    Private WithEvents YapistirMenu As ToolStripMenuItem
+End Class

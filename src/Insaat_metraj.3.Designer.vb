@@ -1,0 +1,53 @@
+Partial Class Insaat_metraj
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents ExelYapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents SilMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents SatirSilMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents TekSatirsilMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents TumBosSatirlarMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents SatirEkleMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents TekSatirekleMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Satirekle10Menu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Satirekle100Menu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents satırKopyalaToolStripMenuItem As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents SatirKopyalaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HepsiniSecMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents PozEkleMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents AraclarMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents OtamatikKaydetmeMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents VarsayilanBFKSecMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents HatalariDuzeltMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents PozlariSiralaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents PursantajOranMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents GeneleOranMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents GruplaraOranMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents GorunumMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents PozNGizleMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents GenPursantajGizMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents GenelOrangizMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents PozOranlarigizMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents YaziTipleriMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YardimMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HakkindaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Private WithEvents Menukes As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menukopyala As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuyapistir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuexelyapis As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menusatirsil As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuteksatir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menutumbossatir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menusatirekle As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuekleteksatir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuekle10satir As System.Windows.Forms.ToolStripMenuItem
+End Class

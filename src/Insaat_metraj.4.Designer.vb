@@ -1,0 +1,51 @@
+Partial Class Insaat_metraj
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents Menuekle100satir As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menusatirkopyala As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Menuhepsinisec As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents Menupozekle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents CheckBox11 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox10 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Combo As System.Windows.Forms.ComboBox
+    Friend WithEvents Veriaktartamam As System.Windows.Forms.Button
+    Friend WithEvents Veriaktariptal As System.Windows.Forms.Button
+    Friend WithEvents CheckBox12 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents AxMSFlexGrid1 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents AxMSFlexGrid2 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Cikbutton As System.Windows.Forms.Button
+    Friend WithEvents Degisbutton As System.Windows.Forms.Button
+    Friend WithEvents Bulbutton As System.Windows.Forms.Button
+    Friend WithEvents Ayricheck As System.Windows.Forms.CheckBox
+    Friend WithEvents Degistext As System.Windows.Forms.TextBox
+    Friend WithEvents Bultext As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents YaziRengiMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents TextBox2 As Windows.Forms.TextBox
+    Friend WithEvents Panel5 As Windows.Forms.Panel
+    Friend WithEvents AxMSFlexGrid3 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents Goturubedelmenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Birimfiyatteklifmenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ComboBox4 As Windows.Forms.ComboBox
+End Class

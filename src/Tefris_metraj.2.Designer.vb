@@ -1,0 +1,53 @@
+Partial Class Tefris_metraj
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents textBox1 As TextBox
+    Private WithEvents ToolStrip1 As ToolStrip
+    Private WithEvents toolkaydet As ToolStripButton
+    Private WithEvents toolbul As ToolStripButton
+    Private WithEvents toolgerial As ToolStripButton
+    Private WithEvents toolilerigit As ToolStripButton
+    Private WithEvents toolStripSeparator7 As ToolStripSeparator
+    Private WithEvents toolonizleme As ToolStripButton
+    Private WithEvents toolyazdir As ToolStripButton
+    Private WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents toolpozekle As ToolStripButton
+    Private WithEvents toolyardim As ToolStripButton
+    Private WithEvents toolStripSeparator8 As ToolStripSeparator
+    Private WithEvents toolsayfageri As ToolStripButton
+    Private WithEvents toolsayfaileri As ToolStripButton
+    Private WithEvents MenuStrip1 As MenuStrip
+    Private WithEvents DosyaMenu As ToolStripMenuItem
+    Private WithEvents KaydetMenu As ToolStripMenuItem
+    Private WithEvents VerileriAktarMenu As ToolStripMenuItem
+    Private WithEvents OnizlemeMenu As ToolStripMenuItem
+    Private WithEvents YazdirMenu As ToolStripMenuItem
+    Private WithEvents BulMenu As ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As ToolStripSeparator
+    Private WithEvents CalismaKitaplariMenu As ToolStripMenuItem
+    Private WithEvents AnaSayfaMenu As ToolStripMenuItem
+    Private WithEvents DuzenMenu As ToolStripMenuItem
+    Private WithEvents KesMenu As ToolStripMenuItem
+    Private WithEvents KopyalaMenu As ToolStripMenuItem
+    Private WithEvents YapistirMenu As ToolStripMenuItem
+    Private WithEvents ExelYapistirMenu As ToolStripMenuItem
+    Private WithEvents SilMenu As ToolStripMenuItem
+    Private WithEvents toolStripMenuItem2 As ToolStripSeparator
+    Private WithEvents SatirSilMenu As ToolStripMenuItem
+    Private WithEvents TekSatirsilMenu As ToolStripMenuItem
+    Private WithEvents TumBosSatirlarMenu As ToolStripMenuItem
+    Private WithEvents SatirEkleMenu As ToolStripMenuItem
+    Private WithEvents TekSatirekleMenu As ToolStripMenuItem
+    Private WithEvents Satirekle10Menu As ToolStripMenuItem
+    Private WithEvents Satirekle100Menu As ToolStripMenuItem
+    Private WithEvents satırKopyalaToolStripMenuItem As ToolStripSeparator
+    Private WithEvents SatirKopyalaMenu As ToolStripMenuItem
+    Private WithEvents HepsiniSecMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator6 As ToolStripSeparator
+    Private WithEvents PozEkleMenu As ToolStripMenuItem
+    Private WithEvents AraclarMenu As ToolStripMenuItem
+    Private WithEvents OtamatikKaydetmeMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator3 As ToolStripSeparator
+    Private WithEvents VarsayilanBFKSecMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator2 As ToolStripSeparator
+End Class

@@ -1,0 +1,50 @@
+Partial Class Tesisat_metraj
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents Metraj As System.Windows.Forms.Button
+    Private WithEvents Calismakitap As System.Windows.Forms.Button
+    Private WithEvents Anasayfa As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Veriaktartamam As System.Windows.Forms.Button
+    Friend WithEvents Veriaktariptal As System.Windows.Forms.Button
+    Friend WithEvents CheckBox12 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Combo As System.Windows.Forms.ComboBox
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents AxMSFlexGrid1 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents AxMSFlexGrid2 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Cikbutton As System.Windows.Forms.Button
+    Friend WithEvents Degisbutton As System.Windows.Forms.Button
+    Friend WithEvents Bulbutton As System.Windows.Forms.Button
+    Friend WithEvents Ayricheck As System.Windows.Forms.CheckBox
+    Friend WithEvents Degistext As System.Windows.Forms.TextBox
+    Friend WithEvents Bultext As System.Windows.Forms.TextBox
+    Friend WithEvents YaziRengiMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents AxMSFlexGrid3 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents Goturubedelmenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Birimfiyatteklifmenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ComboBox4 As System.Windows.Forms.ComboBox
+    Friend WithEvents Profileklemenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ComboBox3 As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class Veri_bankasi
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Private WithEvents DuzenMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KesMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents KopyalaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents ExelyapistirMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents SilMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents toolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents GerialMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents IlerigitMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HepsinisecMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents GorunumMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YaziTipleriMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YaziRengiMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents YardimMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents HakkındaMenu As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents Cik As System.Windows.Forms.Button
+    Private WithEvents Veribank_gonder As System.Windows.Forms.Button
+    Private WithEvents panel2 As System.Windows.Forms.Panel
+    Private WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Private WithEvents Ara_kelime As System.Windows.Forms.Button
+    Private WithEvents Tarifte_ara As System.Windows.Forms.Button
+    Private WithEvents Poz_ara As System.Windows.Forms.Button
+    Private WithEvents panel1 As System.Windows.Forms.Panel
+    Private WithEvents Guncelle_poz As System.Windows.Forms.Button
+    Private WithEvents Poz_gir As System.Windows.Forms.Button
+    Private WithEvents Poz_analiz As System.Windows.Forms.Button
+    Private WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Private WithEvents label2 As System.Windows.Forms.Label
+    Private WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Private WithEvents label1 As System.Windows.Forms.Label
+    Friend WithEvents AxMSFlexGrid1 As AxMSFlexGridLib.AxMSFlexGrid
+    Private WithEvents Label3 As System.Windows.Forms.Label
+    Private WithEvents ComboBox3 As System.Windows.Forms.ComboBox
+    Private WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents AxMSFlexGrid2 As AxMSFlexGridLib.AxMSFlexGrid
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents DosyaMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SecilipozsilMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Private WithEvents Button2 As System.Windows.Forms.Button
+    Private WithEvents Button3 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,55 @@
+Partial Class Yazi_editoru
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents ToolStrip1 As ToolStrip
+    Private WithEvents Toolkaydet As ToolStripButton
+    Private WithEvents Toolyazdir As ToolStripButton
+    Private WithEvents toolStripSeparator As ToolStripSeparator
+    Private WithEvents Toolkes As ToolStripButton
+    Private WithEvents Toolkopyala As ToolStripButton
+    Private WithEvents Toolyapistir As ToolStripButton
+    Private WithEvents Toolsil As ToolStripButton
+    Private WithEvents toolStripSeparator7 As ToolStripSeparator
+    Private WithEvents Toolkalin As ToolStripButton
+    Private WithEvents Toolitalic As ToolStripButton
+    Private WithEvents Toolalticizili As ToolStripButton
+    Private WithEvents Toolsatirbasi As ToolStripButton
+    Private WithEvents toolStripSeparator2 As ToolStripSeparator
+    Private WithEvents Toolbuyukharf As ToolStripButton
+    Private WithEvents Toolkucuk As ToolStripButton
+    Private WithEvents toolStripSeparator5 As ToolStripSeparator
+    Private WithEvents Toolbul As ToolStripButton
+    Private WithEvents Toolgerial As ToolStripButton
+    Private WithEvents Toolilerigit As ToolStripButton
+    Private WithEvents MenuStrip1 As MenuStrip
+    Private WithEvents DosyaMenu As ToolStripMenuItem
+    Private WithEvents KaydetMenu As ToolStripMenuItem
+    Private WithEvents YazdirMenu As ToolStripMenuItem
+    Private WithEvents BulMenu As ToolStripMenuItem
+    Private WithEvents toolStripMenuItem1 As ToolStripSeparator
+    Private WithEvents CikisMenu As ToolStripMenuItem
+    Private WithEvents DuzenMenu As ToolStripMenuItem
+    Private WithEvents KesMenu As ToolStripMenuItem
+    Private WithEvents KopyalaMenu As ToolStripMenuItem
+    Private WithEvents YapistirMenu As ToolStripMenuItem
+    Private WithEvents SilMenu As ToolStripMenuItem
+    Private WithEvents toolStripSeparator13 As ToolStripSeparator
+    Private WithEvents HepsinisecMenu As ToolStripMenuItem
+    Private WithEvents GorunumMenu As ToolStripMenuItem
+    Private WithEvents YardimMenu As ToolStripMenuItem
+    Private WithEvents IcindekilerMenu As ToolStripMenuItem
+    Private WithEvents HakkindaMenu As ToolStripMenuItem
+    Private WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Private WithEvents Menukes As ToolStripMenuItem
+    Private WithEvents Menukopyala As ToolStripMenuItem
+    Private WithEvents Menuyapistir As ToolStripMenuItem
+    Private WithEvents Menusil As ToolStripMenuItem
+    Private WithEvents toolStripSeparator10 As ToolStripSeparator
+    Private WithEvents Menuhepsinisec As ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As ToolStripStatusLabel
+    Friend WithEvents AcMenu As ToolStripMenuItem
+    Private WithEvents Toolac As ToolStripButton
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+End Class
