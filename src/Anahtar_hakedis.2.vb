@@ -22,14 +22,6 @@ Partial Public Class Anahtar_hakedis
     Private WithEvents Insaatyesildefter As Button
     Private WithEvents Label3 As Label
 
-    Private Property TextBox1 As System.Windows.Forms.TextBox
-    Private Property toolStrip1 As System.Windows.Forms.ToolStrip
-    Private Property DosyaMenu As System.Windows.Forms.ToolStripMenuItem
-    Private Property DuzenMenu As System.Windows.Forms.ToolStripMenuItem
-    Private Property AraclarMenu As System.Windows.Forms.ToolStripMenuItem
-    Private Property GorunumMenu As System.Windows.Forms.ToolStripMenuItem
-    Private Property comboBox2 As System.Windows.Forms.ComboBox
-    Private Property comboBox1 As System.Windows.Forms.ComboBox
 
     Private Sub Anahtar_hakedis_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Every failing statement below is skipped without any report and loading continues, so a

@@ -118,6 +118,13 @@ Partial Public Class Artan_imalat
         BulMenu_Click(sender, e)
     End Sub
 
+    Private Sub BulMenu_Click(sender As Object, e As EventArgs) Handles BulMenu.Click
+        ' The pages without a search turn BulMenu off; the toolbar's Bul comes here too.
+        If BulMenu.Enabled = False Then Exit Sub
+        Panel5.Visible = True
+        Bultext.Focus()
+    End Sub
+
 
     Private Sub Toolgerial_Click(sender As Object, e As EventArgs) Handles Toolgerial.Click
 

@@ -9,9 +9,6 @@ Imports MSFlexGridLib
 Partial Public Class Birimfiy_teklifhakedis
     Inherits System.Windows.Forms.Form
 
-    Private rownok(), rownokson() As Integer, kze As Integer, ilksozbed As Double, sonsozbed As Double,
-                     hakno As Byte, mukno As Byte, mukayeselimi As Boolean, birmiki As Boolean
-
     Private Sub Elektrikmetraj_Click(sender As Object, e As EventArgs) Handles Elektrikmetraj.Click
         ' The open sheet is saved before anything is cleared. In KULLANICI mode a failed
         ' connection exits here, before any grid changes.

@@ -1,7 +1,6 @@
 Imports System.Management
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports System.String
 Imports System.Data.SQLite
 
 Partial Public Class Birimfiy_teklifhakedis

@@ -16,7 +16,7 @@ Partial Public Class Calisma_kitaplari
     ''' End stops the whole process at once, so no form's closing events run and nothing pending
     ''' here is saved.
     ''' </summary>
-    Private Sub Cikis_Click(sender As Object, e As EventArgs)
+    Private Sub Cikis_Click(sender As Object, e As EventArgs) Handles Cikis.Click
         End
     End Sub
 
@@ -24,7 +24,7 @@ Partial Public Class Calisma_kitaplari
     ''' Closes this form and the year picker before showing the main menu, so neither is left open
     ''' behind it.
     ''' </summary>
-    Private Sub Anasayfa_Click(sender As Object, e As EventArgs)
+    Private Sub Anasayfa_Click(sender As Object, e As EventArgs) Handles Anasayfa.Click
         Me.Close()
         Yil_secimi.Close()
         Galrotia.Show()
@@ -84,7 +84,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Yeniisac_Click(sender As Object, e As EventArgs)
+    Private Sub Yeniisac_Click(sender As Object, e As EventArgs) Handles Yeniisac.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         ' While Yedekcik is visible, job actions are refused and Yedekcik is highlighted until
@@ -101,7 +101,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Isismidegis_Click(sender As Object, e As EventArgs)
+    Private Sub Isismidegis_Click(sender As Object, e As EventArgs) Handles Isismidegis.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         If Yedekcik.Visible = True Then
@@ -131,7 +131,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Isisil_Click(sender As Object, e As EventArgs)
+    Private Sub Isisil_Click(sender As Object, e As EventArgs) Handles Isisil.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         If Yedekcik.Visible = True Then
@@ -159,7 +159,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Isesifregir_Click(sender As Object, e As EventArgs)
+    Private Sub Isesifregir_Click(sender As Object, e As EventArgs) Handles Isesifregir.Click
         Try
             panel4.BackColor = Color.LightSteelBlue
             If Yedekcik.Visible = True Then
@@ -214,7 +214,7 @@ Partial Public Class Calisma_kitaplari
         End Try
     End Sub
 
-    Private Sub Isinsifrekaldir_Click(sender As Object, e As EventArgs)
+    Private Sub Isinsifrekaldir_Click(sender As Object, e As EventArgs) Handles Isinsifrekaldir.Click
         Try
             panel4.BackColor = Color.LightSteelBlue
             If Yedekcik.Visible = True Then
@@ -265,7 +265,7 @@ Partial Public Class Calisma_kitaplari
         End Try
     End Sub
 
-    Private Sub Isinsifredegis_Click(sender As Object, e As EventArgs)
+    Private Sub Isinsifredegis_Click(sender As Object, e As EventArgs) Handles Isinsifredegis.Click
         Try
             panel4.BackColor = Color.LightSteelBlue
             If Yedekcik.Visible = True Then
@@ -314,7 +314,7 @@ Partial Public Class Calisma_kitaplari
         End Try
     End Sub
 
-    Private Sub Yilsecimi_Click(sender As Object, e As EventArgs)
+    Private Sub Yilsecimi_Click(sender As Object, e As EventArgs) Handles Yilsecimi.Click
         On Error Resume Next
         Panel8.BackColor = Color.LightSteelBlue
         panel4.BackColor = Color.LightSteelBlue

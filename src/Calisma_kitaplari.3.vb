@@ -7,7 +7,7 @@ Partial Public Class Calisma_kitaplari
     Private WithEvents Isdosyayedekle As Button
     Private WithEvents Kabullerac As Button
 
-    Private Sub Insaatisleri_Click(sender As Object, e As EventArgs)
+    Private Sub Insaatisleri_Click(sender As Object, e As EventArgs) Handles Insaatisleri.Click
         ' With On Error Resume Next, any failing statement is skipped and the next one runs, so an
         ' error while closing or showing a form shows no message.
         On Error Resume Next
@@ -54,7 +54,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Tesisatisleri_Click(sender As Object, e As EventArgs)
+    Private Sub Tesisatisleri_Click(sender As Object, e As EventArgs) Handles Tesisatisleri.Click
         On Error Resume Next
         If Yedekcik.Visible Then
             Yedekcik.BackColor = Color.DarkCyan
@@ -86,7 +86,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Elektrikisleri_Click(sender As Object, e As EventArgs)
+    Private Sub Elektrikisleri_Click(sender As Object, e As EventArgs) Handles Elektrikisleri.Click
         On Error Resume Next
 
         If Yedekcik.Visible Then
@@ -121,7 +121,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Tefrisisleri_Click(sender As Object, e As EventArgs)
+    Private Sub Tefrisisleri_Click(sender As Object, e As EventArgs) Handles Tefrisisleri.Click
         On Error Resume Next
 
         If Yedekcik.Visible Then
@@ -153,7 +153,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Malzemeiscilik_Click(sender As Object, e As EventArgs)
+    Private Sub Malzemeiscilik_Click(sender As Object, e As EventArgs) Handles Malzemeiscilik.Click
         On Error Resume Next
         ' Resetting panel4 clears a blue comparison-mode highlight left by an earlier click on a
         ' quantity-sheet button.
@@ -185,7 +185,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Icmalsay_Click(sender As Object, e As EventArgs)
+    Private Sub Icmalsay_Click(sender As Object, e As EventArgs) Handles Icmalsay.Click
         On Error Resume Next
 
         panel4.BackColor = Color.LightSteelBlue
@@ -215,7 +215,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Artanimalat_Click(sender As Object, e As EventArgs)
+    Private Sub Artanimalat_Click(sender As Object, e As EventArgs) Handles Artanimalat.Click
         On Error Resume Next
 
         panel4.BackColor = Color.LightSteelBlue
@@ -244,7 +244,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Anahtarhakedis_Click(sender As Object, e As EventArgs)
+    Private Sub Anahtarhakedis_Click(sender As Object, e As EventArgs) Handles Anahtarhakedis.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
 
@@ -273,7 +273,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Teklifhakedis_Click(sender As Object, e As EventArgs)
+    Private Sub Teklifhakedis_Click(sender As Object, e As EventArgs) Handles Teklifhakedis.Click
         On Error Resume Next
 
         panel4.BackColor = Color.LightSteelBlue
@@ -302,7 +302,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Hakedissayfa_Click(sender As Object, e As EventArgs)
+    Private Sub Hakedissayfa_Click(sender As Object, e As EventArgs) Handles Hakedissayfa.Click
         On Error Resume Next
 
         panel4.BackColor = Color.LightSteelBlue
@@ -332,7 +332,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Kabullerac_Click(sender As Object, e As EventArgs)
+    Private Sub Kabullerac_Click(sender As Object, e As EventArgs) Handles Kabullerac.Click
         On Error Resume Next
 
         panel4.BackColor = Color.LightSteelBlue
@@ -371,7 +371,7 @@ Partial Public Class Calisma_kitaplari
         Veri_bankasi.WindowState = FormWindowState.Normal
     End Sub
 
-    Private Sub Yazieditim_Click(sender As Object, e As EventArgs)
+    Private Sub Yazieditim_Click(sender As Object, e As EventArgs) Handles Yazieditim.Click
         On Error Resume Next
         If Yedekcik.Visible Then
             Yedekcik.BackColor = Color.DarkCyan
@@ -405,7 +405,7 @@ Partial Public Class Calisma_kitaplari
             End If
         End If
     End Sub
-    Private Sub Combo1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub Combo1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo1.SelectedIndexChanged
         On Error Resume Next
         ' Setting Combo1.SelectedIndex to -1 further down raises this event again; this check
         ' makes that second call return at once.

@@ -49,7 +49,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Combo1_Click(sender As Object, e As EventArgs)
+    Private Sub Combo1_Click(sender As Object, e As EventArgs) Handles Combo1.Click
         Panel8.BackColor = Color.LightSteelBlue
         panel4.BackColor = Color.LightSteelBlue
         Panel10.BackColor = Color.LightSteelBlue
@@ -61,7 +61,7 @@ Partial Public Class Calisma_kitaplari
         Panel10.BackColor = Color.LightSteelBlue
     End Sub
 
-    Private Sub Isdosyayedekle_Click(sender As Object, e As EventArgs)
+    Private Sub Isdosyayedekle_Click(sender As Object, e As EventArgs) Handles Isdosyayedekle.Click
         Try
             panel4.BackColor = Color.LightSteelBlue
             If Combo2.Text <> "" Then
@@ -100,7 +100,7 @@ Partial Public Class Calisma_kitaplari
         End Try
     End Sub
 
-    Private Sub Yedekledigimisler_Click(sender As Object, e As EventArgs)
+    Private Sub Yedekledigimisler_Click(sender As Object, e As EventArgs) Handles Yedekledigimisler.Click
         Try
             Yedekcik.BackColor = Color.White
             panel4.BackColor = Color.LightSteelBlue
@@ -128,7 +128,7 @@ Partial Public Class Calisma_kitaplari
         End Try
     End Sub
 
-    Private Sub Isiyukle_Click(sender As Object, e As EventArgs)
+    Private Sub Isiyukle_Click(sender As Object, e As EventArgs) Handles Isiyukle.Click
         Try
             Yedekcik.BackColor = Color.White
             If Combo2.Text <> "" Then
@@ -161,7 +161,7 @@ Partial Public Class Calisma_kitaplari
         End Try
     End Sub
 
-    Private Sub Yedekisisil_Click(sender As Object, e As EventArgs)
+    Private Sub Yedekisisil_Click(sender As Object, e As EventArgs) Handles Yedekisisil.Click
         Try
             Yedekcik.BackColor = Color.White
             If Combo2.Text <> "" Then
@@ -191,7 +191,7 @@ Partial Public Class Calisma_kitaplari
         End Try
     End Sub
 
-    Private Sub Yedekcik_Click(sender As Object, e As EventArgs)
+    Private Sub Yedekcik_Click(sender As Object, e As EventArgs) Handles Yedekcik.Click
         On Error Resume Next
         Combo2.Items.Clear()
         Isiyukle.Visible = False : Yedekisisil.Visible = False : Yedekcik.Visible = False : Isdosyayedekle.Visible = True
@@ -219,7 +219,7 @@ Partial Public Class Calisma_kitaplari
         End With
     End Sub
 
-    Private Sub Insaatmukayeseli_Click(sender As Object, e As EventArgs)
+    Private Sub Insaatmukayeseli_Click(sender As Object, e As EventArgs) Handles Insaatmukayeseli.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         ' The comparison pages open only after leaving the backup list.
@@ -273,7 +273,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Tesisatmukayeseli_Click(sender As Object, e As EventArgs)
+    Private Sub Tesisatmukayeseli_Click(sender As Object, e As EventArgs) Handles Tesisatmukayeseli.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         If Yedekcik.Visible = True Then Yedekcik.BackColor = Color.DarkCyan : MsgBox("YEDEKLEMEDEN ÇIKMANIZ LAZIM.") : Exit Sub

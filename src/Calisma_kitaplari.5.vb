@@ -11,7 +11,7 @@ Partial Public Class Calisma_kitaplari
 #End Region
 #Region "MUKAYESELİ SAYFASI"
 
-    Private Sub Elektrikmukayeseli_Click(sender As Object, e As EventArgs)
+    Private Sub Elektrikmukayeseli_Click(sender As Object, e As EventArgs) Handles Elektrikmukayeseli.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         ' While the backup panel is visible, all three buttons refuse to act.
@@ -83,7 +83,7 @@ Partial Public Class Calisma_kitaplari
     ''' <summary>
     ''' This follows the same rules as Elektrikmukayeseli_Click but opens Tefris_metraj.
     ''' </summary>
-    Private Sub Tefrismukayeseli_Click(sender As Object, e As EventArgs)
+    Private Sub Tefrismukayeseli_Click(sender As Object, e As EventArgs) Handles Tefrismukayeseli.Click
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         If Yedekcik.Visible Then
@@ -142,7 +142,7 @@ Partial Public Class Calisma_kitaplari
         End If
     End Sub
 
-    Private Sub Insmuksifir_Click(sender As Object, e As EventArgs)
+    Private Sub Insmuksifir_Click(sender As Object, e As EventArgs) Handles Insmuksifir.Click
         Dim g As Boolean
         Dim onaylandi As Boolean
         On Error Resume Next

@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class Calisma_kitaplari
     Inherits System.Windows.Forms.Form
 
-    Private Sub Tekmuksifir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Tekmuksifir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tekmuksifir.Click
         Dim g As Boolean
         ' Every failing statement is skipped and the next one runs, including file deletes, opens
         ' and the rename below.
@@ -126,7 +126,7 @@ Sifirla:
     ''' Same steps as Tekmuksifir_Click for the electrical comparison data. Gorsifirla() must return
     ''' 3 or 7, and records 20, 30 and 35 take the place of 19, 29 and 34.
     ''' </summary>
-    Private Sub Elekmuksifir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Elekmuksifir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Elekmuksifir.Click
         Dim g As Boolean
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue

@@ -9,7 +9,7 @@ Partial Public Class Calisma_kitaplari
 
 #Region " TEKNİK AVAN "
 
-    Private Sub Tefrismuksifir_Click(sender As Object, e As EventArgs)
+    Private Sub Tefrismuksifir_Click(sender As Object, e As EventArgs) Handles Tefrismuksifir.Click
         Dim sifirlama As Boolean
 
 

@@ -87,7 +87,7 @@ Partial Public Class Calisma_kitaplari
 
     End Function
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
         Galrotia_yardim.Show()
         Galrotia_yardim.Ekranacik()

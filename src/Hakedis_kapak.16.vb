@@ -124,8 +124,8 @@ Partial Public Class Hakedis_kapak
                 ' Takes the longest run of trailing characters that IsNumeric accepts as the rate.
                 ' For example, "abc 18" gives " 18", so ara2 = 18. A lone trailing comma does not
                 ' stop the scan, and text with no trailing number leaves the rate at 0.
-                Do While (IsNumeric(Right(Trim(.TextMatrix(8, 2)), durum))) Or yazi1 = ","
-                    yazi1 = Right(Trim(.TextMatrix(8, 2)), durum)
+                Do While (IsNumeric(Strings.Right(Trim(.TextMatrix(8, 2)), durum))) Or yazi1 = ","
+                    yazi1 = Strings.Right(Trim(.TextMatrix(8, 2)), durum)
                     durum = durum + 1
                 Loop
                 If IsNumeric(yazi1) Then
@@ -142,8 +142,8 @@ Partial Public Class Hakedis_kapak
             durum = 1
             yazi1 = ""
             If Len(Trim(.TextMatrix(11, 2))) > 0 Then
-                Do While (IsNumeric(Right(Trim(.TextMatrix(11, 2)), durum))) Or yazi1 = ","
-                    yazi1 = Right(Trim(.TextMatrix(11, 2)), durum)
+                Do While (IsNumeric(Strings.Right(Trim(.TextMatrix(11, 2)), durum))) Or yazi1 = ","
+                    yazi1 = Strings.Right(Trim(.TextMatrix(11, 2)), durum)
                     durum = durum + 1
                 Loop
                 If IsNumeric(yazi1) Then
@@ -154,8 +154,8 @@ Partial Public Class Hakedis_kapak
             durum = 1
             yazi1 = ""
             If Len(Trim(.TextMatrix(12, 2))) > 0 Then
-                Do While (IsNumeric(Right(Trim(.TextMatrix(12, 2)), durum))) Or yazi1 = ","
-                    yazi1 = Right(Trim(.TextMatrix(12, 2)), durum)
+                Do While (IsNumeric(Strings.Right(Trim(.TextMatrix(12, 2)), durum))) Or yazi1 = ","
+                    yazi1 = Strings.Right(Trim(.TextMatrix(12, 2)), durum)
                     durum = durum + 1
                 Loop
                 If IsNumeric(yazi1) Then
@@ -166,8 +166,8 @@ Partial Public Class Hakedis_kapak
             durum = 1
             yazi1 = ""
             If Len(Trim(.TextMatrix(13, 2))) > 0 Then
-                Do While (IsNumeric(Right(Trim(.TextMatrix(13, 2)), durum))) Or yazi1 = ","
-                    yazi1 = Right(Trim(.TextMatrix(13, 2)), durum)
+                Do While (IsNumeric(Strings.Right(Trim(.TextMatrix(13, 2)), durum))) Or yazi1 = ","
+                    yazi1 = Strings.Right(Trim(.TextMatrix(13, 2)), durum)
                     durum = durum + 1
                 Loop
                 If IsNumeric(yazi1) Then

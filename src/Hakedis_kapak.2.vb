@@ -1,12 +1,6 @@
 Partial Public Class Hakedis_kapak
     Inherits System.Windows.Forms.Form
 
-    Private Property textBox1 As System.Windows.Forms.TextBox
-    Private Property toolStrip1 As System.Windows.Forms.ToolStrip
-    Private Property DosyaMenu As System.Windows.Forms.ToolStripMenuItem
-    Private Property DuzenMenu As System.Windows.Forms.ToolStripMenuItem
-    Private Property AraclarMenu As System.Windows.Forms.ToolStripMenuItem
-    Private Property GorunumMenu As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents Birim_Hakarkasayfa As Button
     Private WithEvents comboBox1 As ComboBox
     Private WithEvents comboBox2 As ComboBox

@@ -957,6 +957,8 @@ Partial Class Veri_bankasi
         Me.Panel3.PerformLayout()
         Me.ContextMenuStrip1.ResumeLayout(False)
         CType(Me.AxMSFlexGrid3, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.AxMSFlexGrid3.Cols = 11
+        Me.AxMSFlexGrid3.Rows = 70
         CType(Me.AxMSFlexGrid2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.AxMSFlexGrid1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

@@ -5,14 +5,6 @@ Partial Public Class Yazi_editoru
     Inherits System.Windows.Forms.Form
 
 #Region "TOOLBAR FILANIN KONTROLU "
-    ''' <summary>
-    ''' Rich edit message for paragraph formatting: WM_USER (1024) + 71 = 1095.
-    ''' </summary>
-    Const EM_SETPARAFORMAT As Integer = 1095
-
-    <System.Runtime.InteropServices.DllImport("user32", EntryPoint:="SendMessage", SetLastError:=True, CharSet:=System.Runtime.InteropServices.CharSet.Auto)>
-    Private Shared Function SendMessage(ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    End Function
     Private Sub VarsayılansayfaMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VarsayılansayfaMenu.Click
         On Error Resume Next
         ' Reports, and the title held in sFilekaydet, are never stored as templates.

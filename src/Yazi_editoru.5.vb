@@ -4,7 +4,6 @@ Imports galrotia.Sifre_reg
 Partial Public Class Yazi_editoru
     Inherits System.Windows.Forms.Form
 
-    Private Property ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
 
     ''' <summary>
     ''' The menu is placed at the screen cursor position, since MousePosition is in screen

@@ -521,6 +521,8 @@ Partial Class Veribank_analiz
         Me.menuStrip1.PerformLayout()
         Me.contextMenuStrip1.ResumeLayout(False)
         CType(Me.AxMSFlexGrid1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.AxMSFlexGrid1.Cols = 11
+        Me.AxMSFlexGrid1.Rows = 70
         CType(Me.AxMSFlexGrid2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
