@@ -60,6 +60,9 @@ Module Flexyazdir
         End If
         Dim ad As String = ynform.Name
         Dim metraj As Boolean = (ad = "Insaat_metraj" Or ad = "Tesisat_metraj" Or ad = "Elektrik_metraj" Or ad = "Tefris_metraj")
+        ' The scratch grid is also the forms' paste grid, so its size is given back at the end.
+        Dim eskisatir As Integer = scratch.Rows, eskisutun As Integer = scratch.Cols
+        Dim eskisabitsatir As Integer = scratch.FixedRows, eskisabitsutun As Integer = scratch.FixedCols
 
         With scratch
             .Clear()
@@ -219,6 +222,10 @@ Module Flexyazdir
             Next
             ilk = False
         Loop
+        scratch.Rows = eskisatir
+        scratch.Cols = eskisutun
+        scratch.FixedRows = eskisabitsatir
+        scratch.FixedCols = eskisabitsutun
         Return liste
     End Function
 
@@ -304,11 +311,19 @@ Module Flexyazdir
         Dim bm As Bitmap = sayfalar(siradaki)
         Dim sayfaboy As Single = 1080
         If Sifre_reg.dikeymi = False Then sayfaboy = 774
+        ' PaperSize is given upright, so it is turned for landscape here (Mono's PageBounds stays
+        ' upright in landscape).
+        Dim en As Single = e.PageSettings.PaperSize.Width
+        Dim boy As Single = e.PageSettings.PaperSize.Height
+        If e.PageSettings.Landscape Then
+            en = e.PageSettings.PaperSize.Height
+            boy = e.PageSettings.PaperSize.Width
+        End If
         Dim olcek As Single = 100.0! / 96.0!
-        olcek = Math.Min(olcek, (e.PageBounds.Width - 2 * e.PageSettings.HardMarginX) / bm.Width)
-        olcek = Math.Min(olcek, (e.PageBounds.Height - 2 * e.PageSettings.HardMarginY) / sayfaboy)
-        Dim x As Single = (e.PageBounds.Width - bm.Width * olcek) / 2 - e.PageSettings.HardMarginX
-        Dim y As Single = (e.PageBounds.Height - sayfaboy * olcek) / 2 - e.PageSettings.HardMarginY
+        olcek = Math.Min(olcek, (en - 2 * e.PageSettings.HardMarginX) / bm.Width)
+        olcek = Math.Min(olcek, (boy - 2 * e.PageSettings.HardMarginY) / sayfaboy)
+        Dim x As Single = (en - bm.Width * olcek) / 2 - e.PageSettings.HardMarginX
+        Dim y As Single = (boy - sayfaboy * olcek) / 2 - e.PageSettings.HardMarginY
         e.Graphics.DrawImage(bm, x, y, bm.Width * olcek, bm.Height * olcek)
         siradaki += 1
         e.HasMorePages = siradaki < sayfalar.Count
