@@ -39,6 +39,17 @@ Public Module Ortak
         If hata IsNot Nothing Then Throw New Exception(hata.Message, hata)
     End Sub
 
+    Private basladi As Boolean
+
+    ' The program's start as a user meets it, once: the login form loads (data bank, its date, the
+    ' serial), the first user registers and the main menu opens; the menu is then hidden.
+    Public Sub Basla()
+        If basladi Then Return
+        GirisTestleri.IlkKullanici("şükrü", "ığdır")
+        Global.galrotia.My.MyProject.Forms.Galrotia.Hide()
+        basladi = True
+    End Sub
+
     ' Lets the UI thread handle what is waiting (shown forms, their Load and Activated events).
     Public Sub Bekle(Optional ms As Integer = 300)
         Dim son = Date.Now.AddMilliseconds(ms)
