@@ -204,6 +204,7 @@ Partial Public Class Anahtar_hakedis
                         If mukayeselimi = False Then : FilePut(24, hakno, kayitno)
                         ElseIf mukayeselimi = True And mukno = 0 Then : FilePut(24, hakno, kayitno)
                         ElseIf mukayeselimi = True And mukno > 0 And Val(comboBox1.Text) = mukno Then : FilePut(24, hakno, kayitno)
+                        Else : FilePut(24, Karsilasma, kayitno)
                         End If
                     Else : FilePut(24, Karsilasma, kayitno)
                     End If

@@ -348,11 +348,13 @@ Bulundu:
         Bultext.Focus()
     End Sub
     Private Sub CalismaKitaplariMenu_Click(sender As Object, e As EventArgs) Handles CalismaKitaplariMenu.Click
+        Sonkaydet()
         Me.Close()
         Calisma_kitaplari.Show()
         Calisma_kitaplari.Klasorsecim()
     End Sub
     Private Sub AnasayfaMenu_Click(sender As Object, e As EventArgs) Handles AnasayfaMenu.Click
+        Sonkaydet()
         Me.Close()
         Calisma_kitaplari.Close()
         Galrotia.Show()

@@ -31,23 +31,16 @@ Partial Public Class Analiz
                 Veribank_analiz.Show()
                 Veribank_analiz.BringToFront()
                 analizmi = True
-                ' Saving is disabled once the current year is more than three years past yilad.
-                ' Three years past still allows saving; four years past disables it.
-                If yilad + 3 < Date.Now.Year Then
-                    Veribank_analiz.Analiz_Kaydet.Enabled = False
-                    Veribank_analiz.AnakaydetMenu.Enabled = False
-                End If
                 ' The disabled detail button picks the work type. The chain checks construction,
                 ' plumbing, electrical and furnishing in that order, and the first disabled one
                 ' wins.
                 If Insaat.Enabled = 0 Then
-                    ' A "Y.A" row takes its date index from column 1 of rows above it. The loop
-                    ' runs upward and overwrites on every numeric cell, so the index ends up as
-                    ' the numeric value closest to row 1. If no row holds a number, it stays 0.
+                    ' A "Y.A" row takes the date index of its item: the number in column 1 of the
+                    ' nearest row above that has one. If no row holds a number, it stays 0.
                     If .get_TextMatrix(.Row, 1) = "Y.A" Then
                         For satir = .Row To 1 Step -1
                             If IsNumeric(.get_TextMatrix(satir, 1)) Then
-                                sutun = Val(.get_TextMatrix(satir, 1))
+                                sutun = Val(.get_TextMatrix(satir, 1)) : Exit For
                             End If
                         Next
                     Else
@@ -117,7 +110,7 @@ Partial Public Class Analiz
                     If .get_TextMatrix(.Row, 1) = "Y.A" Then
                         For satir = .Row To 1 Step -1
                             If IsNumeric(.get_TextMatrix(satir, 1)) Then
-                                sutun = Val(.get_TextMatrix(satir, 1))
+                                sutun = Val(.get_TextMatrix(satir, 1)) : Exit For
                             End If
                         Next
                     Else
@@ -166,7 +159,7 @@ Partial Public Class Analiz
                     If .get_TextMatrix(.Row, 1) = "Y.A" Then
                         For satir = .Row To 1 Step -1
                             If IsNumeric(.get_TextMatrix(satir, 1)) Then
-                                sutun = Val(.get_TextMatrix(satir, 1))
+                                sutun = Val(.get_TextMatrix(satir, 1)) : Exit For
                             End If
                         Next
                     Else
@@ -211,7 +204,7 @@ Partial Public Class Analiz
                     If .get_TextMatrix(.Row, 1) = "Y.A" Then
                         For satir = .Row To 1 Step -1
                             If IsNumeric(.get_TextMatrix(satir, 1)) Then
-                                sutun = Val(.get_TextMatrix(satir, 1))
+                                sutun = Val(.get_TextMatrix(satir, 1)) : Exit For
                             End If
                         Next
                     Else
@@ -250,6 +243,13 @@ Partial Public Class Analiz
                         veriadi = "Veribankasitefris"
                         Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2).ToString, .get_TextMatrix(.Row, 3).ToString, .get_TextMatrix(.Row, 4).ToString, .get_TextMatrix(.Row, 6).ToString, " ", yenitarih(sutun), "25"})
                     End If
+                End If
+                ' Saving is disabled once the current year is more than three years past yilad.
+                ' Three years past still allows saving; four years past disables it. This comes
+                ' after Aktar, which turns saving on for each item it loads.
+                If yilad + 3 < Date.Now.Year Then
+                    Veribank_analiz.Analiz_Kaydet.Enabled = False
+                    Veribank_analiz.AnakaydetMenu.Enabled = False
                 End If
 
             Catch ex As Exception

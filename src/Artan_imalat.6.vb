@@ -119,10 +119,12 @@ Partial Public Class Artan_imalat
     End Sub
 
     Private Sub BulMenu_Click(sender As Object, e As EventArgs) Handles BulMenu.Click
-        ' The pages without a search turn BulMenu off; the toolbar's Bul comes here too.
-        If BulMenu.Enabled = False Then Exit Sub
-        Panel5.Visible = True
-        Bultext.Focus()
+        ' The search works on the two work tables and the two minutes, the pages on which
+        ' MenuStrip1_Click leaves BulMenu on; the toolbar's Bul comes here too.
+        If Artanimalat_tablo.Enabled = False Or Artanimalatfiyatteklif.Enabled = False Or Fiyat_tutanagi.Enabled = False Or Piyasafiyat_tutanagi.Enabled = False Then
+            Panel5.Visible = True
+            Bultext.Focus()
+        End If
     End Sub
 
 

@@ -99,6 +99,8 @@ Partial Public Class Birimfiy_teklifhakedis
                             FilePut(24, yer, kayitno)
                         ElseIf mukayeselimi = True And mukno > 0 And Val(comboBox1.Text) = mukno Then
                             FilePut(24, yer, kayitno)
+                        Else
+                            FilePut(24, Karsilasma, kayitno)
                         End If
 
                     Else

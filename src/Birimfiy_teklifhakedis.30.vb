@@ -276,6 +276,14 @@ Partial Public Class Birimfiy_teklifhakedis
             Dim a2 As Integer
             ikialtgun2 = .Rows - 1
             For a2 = 1 To ikialtgun2
+                ' Clears an earlier totals row so only the new one at sonsatir+1 keeps the label. It
+                ' is cleared before the amounts are worked out, so an item written on that row keeps
+                ' its own amounts.
+                If Trim(.TextMatrix(a2, 7)) = "Toplam=" Then
+                    .TextMatrix(a2, 7) = ""
+                    .TextMatrix(a2, 8) = ""
+                    .TextMatrix(a2, 9) = ""
+                End If
                 If IsNumeric(.TextMatrix(a2, 6)) And IsNumeric(.TextMatrix(a2, 5)) Then
                     .TextMatrix(a2, 8) = (.TextMatrix(a2, 6) * .TextMatrix(a2, 5)).ToString("###,###,##0.##")
                     toplamik += .TextMatrix(a2, 8)
@@ -290,14 +298,6 @@ Partial Public Class Birimfiy_teklifhakedis
                 End If
                 If Trim(.TextMatrix(a2, 1)) <> "" Or Trim(.TextMatrix(a2, 2)) <> "" Then
                     sonsatir = a2
-                End If
-                ' Clears an earlier totals row so only the new one at sonsatir+1 keeps the label.
-                ' Its amounts were already looked at this pass, but the label is not numeric, so
-                ' column 9 was not summed.
-                If Trim(.TextMatrix(a2, 7)) = "Toplam=" Then
-                    .TextMatrix(a2, 7) = ""
-                    .TextMatrix(a2, 8) = ""
-                    .TextMatrix(a2, 9) = ""
                 End If
             Next
 

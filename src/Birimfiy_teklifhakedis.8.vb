@@ -209,6 +209,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 AxMSFlexGrid1.TextMatrix(sira, 7) = AxMSFlexGrid1.TextMatrix(sira, 6)
                 AxMSFlexGrid1.TextMatrix(sira, 9) = AxMSFlexGrid1.TextMatrix(sira, 8)
             Next
+            Ihzaratkalemleriiki()
         Else
             ' Otherwise the previous period's file goes only into AxMSFlexGrid3, and
             ' Ihzaratkalemleri works from there.

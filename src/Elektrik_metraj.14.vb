@@ -263,8 +263,8 @@ Partial Public Class Elektrik_metraj
         My.Settings.oransec2 = True
         My.Settings.Save()
         For k As Integer = 1 To AxMSFlexGrid4.Rows - 1
-            ' Same calculation, but the share is taken against sem(0) instead of tem.
-            AxMSFlexGrid1.TextMatrix(k, 5) = (AxMSFlexGrid4.TextMatrix(k, 7) / sem(0) * 100)
+            ' Same calculation, but the share is taken against sem(2) instead of tem.
+            AxMSFlexGrid1.TextMatrix(k, 5) = (AxMSFlexGrid4.TextMatrix(k, 7) / sem(2) * 100)
             If k = yuzdesat Then Exit For
         Next
     End Sub
@@ -357,6 +357,8 @@ cık:
             FileClose(24)
             Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
             Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             ' If any row already reads "Götürü Bedel", the relabel is skipped. The file has
             ' already been rewritten by this point.
             For kze = 1 To AxMSFlexGrid1.Rows - 1 Step 1
@@ -397,6 +399,8 @@ cık:
             FileClose(24)
             Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
             Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             ' If any row already reads "Birim Fiyat Teklif", the relabel is skipped.
             For kze = 1 To AxMSFlexGrid1.Rows - 1 Step 1
                 If AxMSFlexGrid1.TextMatrix(kze, 8) = "Birim Fiyat Teklif" Then Exit Sub

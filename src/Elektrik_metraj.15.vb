@@ -98,11 +98,11 @@ Partial Public Class Elektrik_metraj
                 ' is used as the total row.
                 .TextMatrix(yuzdesat, 3) = "                               GENEL TOPLAM="
                 If GruplaraOranMenu.Checked = True Then
-                    ' The percentage is taken against sem(0) for the per-trade table and against
+                    ' The percentage is taken against sem(2) for the per-trade table and against
                     ' tem for the overall one. For example, 40,000 / 160,000 * 100 = 25. If CDbl
                     ' fails on empty or non-numeric text, On Error Resume Next skips this
                     ' assignment and the cell keeps its old text.
-                    .TextMatrix(yuzdesat, 5) = CDbl(AxMSFlexGrid4.TextMatrix(yuzdesat, 7)) / sem(0) * 100
+                    .TextMatrix(yuzdesat, 5) = CDbl(AxMSFlexGrid4.TextMatrix(yuzdesat, 7)) / sem(2) * 100
                 Else
                     If GeneleOranMenu.Checked = True Then
                         .TextMatrix(yuzdesat, 5) = CDbl(AxMSFlexGrid4.TextMatrix(yuzdesat, 7)) / tem * 100

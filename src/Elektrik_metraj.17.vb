@@ -408,7 +408,7 @@ Partial Public Class Elektrik_metraj
         If e.KeyCode = Windows.Forms.Keys.Up Then AxMSFlexGrid1.Focus()
 
     End Sub
-    Private Sub Degisbutton_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Degisbutton.KeyPress
+    Private Sub Degistext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Degistext.KeyPress
         On Error Resume Next
         If e.KeyChar = Chr(10) Then e.KeyChar = Chr(0)          'ALt-Gr ile satýrda yazmaya engel olmak için 
         If e.KeyChar = Chr(22) Then e.KeyChar = Chr(0)

@@ -1670,6 +1670,9 @@ Module Fonksiyonlar
             ' the target selection and become the span for later pastes.
             For r1 = 1 To .Rows - 1
                 For c1 As Byte = 1 To .Cols - 1
+                    ' A spreadsheet row ends in CR LF, so an empty first cell of the next row holds
+                    ' the lone LF; it is emptied, or the row would read as a heading.
+                    If .TextMatrix(r1, c1) = vbLf Then .TextMatrix(r1, c1) = ""
                     If Trim(.TextMatrix(r1, c1)) <> "" And .TextMatrix(r1, c1) <> vbLf And .TextMatrix(r1, c1) <> vbLf And .TextMatrix(r1, c1) <> vbCr Then
                         rw2 = r1
                         If cl2 < c1 Then cl2 = c1

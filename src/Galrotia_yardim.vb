@@ -27,7 +27,7 @@ Public Class Galrotia_yardim
                 RichTextBox1.Focus()
                 Exit Sub
             Else
-                RichTextBox1.SelectionStart = RichTextBox1.Find(yazi, say, uzunluk, RichTextBoxFinds.None)
+                RichTextBox1.Select(RichTextBox1.Find(yazi, say, uzunluk, RichTextBoxFinds.None), Len(yazi))
             End If
         Else
             If Not RichTextBox1.Find(Bultext.Text, say, uzunluk, RichTextBoxFinds.None) > 0 Then
@@ -35,7 +35,7 @@ Public Class Galrotia_yardim
                 RichTextBox1.Focus()
                 Exit Sub
             Else
-                RichTextBox1.SelectionStart = RichTextBox1.Find(Bultext.Text, say, uzunluk, RichTextBoxFinds.None)
+                RichTextBox1.Select(RichTextBox1.Find(Bultext.Text, say, uzunluk, RichTextBoxFinds.None), Len(Bultext.Text))
             End If
         End If
 

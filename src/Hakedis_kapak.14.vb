@@ -42,21 +42,21 @@ Partial Public Class Hakedis_kapak
             Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Birimfiyat_Hakediş_özet", 10, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, True)
         ElseIf Gotur_Hakicsayfa.Enabled = False Then
             Fonksiyonlar.yz1 = 21
-            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Götürü_Hakediş_içsayfa", 5, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
+            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox3.Text & "_Götürü_Hakediş_içsayfa", 5, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
         ElseIf Gotur_hakkapak.Enabled = False Then
             Fonksiyonlar.yz1 = 28
-            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Götürü_Hakediş_kapak", 4, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
+            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox3.Text & "_Götürü_Hakediş_kapak", 4, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
         ElseIf Gotur_Malzmfiyfark.Enabled = False Then
             Fonksiyonlar.yz1 = 21
-            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Götürü_Hakediş_fiyatfarkı", 4, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
+            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox3.Text & "_Götürü_Hakediş_fiyatfarkı", 4, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
         ElseIf Gotur_hakarkakap.Enabled = False Then
             Fonksiyonlar.yz1 = 25
-            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Götürü_Hakediş_arkasayfa", 3, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
+            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox3.Text & "_Götürü_Hakediş_arkasayfa", 3, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, False)
         ElseIf Gotur_kesinhesap.Enabled = False Then
             Fonksiyonlar.yz1 = 20
-            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Götürü_Hakediş_hesapfişi", 5, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, True)
+            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox3.Text & "_Götürü_Hakediş_hesapfişi", 5, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, True)
         ElseIf Gotur_hakozet.Enabled = False Then
-            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Götürü_Hakediş_özet", 10, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, True)
+            Girissifre.Worda_Cevir(TextBox1.Text, ComboBox3.Text & "_Götürü_Hakediş_özet", 10, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, True)
         ElseIf Kumulatifkesinhesap.Enabled = False Then
             Fonksiyonlar.yz1 = 20
             Girissifre.Worda_Cevir(TextBox1.Text, ComboBox1.Text & "_Hakediş_kümülatif_hesapfişi", 5, Fonksiyonlar.yz1, AxMSFlexGrid1, Me, True)

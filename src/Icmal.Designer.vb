@@ -1375,6 +1375,10 @@ Partial Class Icmal
         CType(Me.AxMSFlexGrid3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.AxMSFlexGrid2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.AxMSFlexGrid4, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.AxMSFlexGrid4.Cols = 96
+        Me.AxMSFlexGrid4.Rows = 4
+        Me.AxMSFlexGrid4.FixedRows = 0
+        Me.AxMSFlexGrid4.FixedCols = 0
         Me.Panel4.ResumeLayout(False)
         Me.Panel4.PerformLayout()
         Me.Panel5.ResumeLayout(False)

@@ -35,6 +35,8 @@ Partial Public Class Insaat_metraj
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" &
                      DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             ' If any row already reads "Götürü Bedel", the grid is left as it is. Otherwise every
             ' non-blank cell in column 8 is relabelled.
             For i As Integer = 1 To AxMSFlexGrid1.Rows - 1
@@ -81,6 +83,8 @@ sonraki1:
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" &
                      DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             ' If any row already reads "Birim Fiyat Teklif", the grid is left as it is. Otherwise
             ' every non-blank cell in column 8 is relabelled.
             For i As Integer = 1 To AxMSFlexGrid1.Rows - 1

@@ -456,12 +456,12 @@ Public Class Kabuller
             If bagyokdevam = False Then Exit Function
         End If
         Try
-            ' The password file is looked up under the DosyaAdlari year with the selected node's
-            ' folder name. Combo.Text is not used here.
-            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & TreeView1.SelectedNode.Text & "\" & "inselktes.met") <> "" Then
+            ' The password file is the target job's: the year chosen in Combo, the selected node's
+            ' folder name.
+            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & TreeView1.SelectedNode.Text & "\" & "inselktes.met") <> "" Then
 
                 ' File number 32 is fixed. It is read as random-access records of 1500 bytes.
-                FileOpen(32, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & TreeView1.SelectedNode.Text & "\" & "inselktes.met", OpenMode.Random, OpenAccess.Read, , 1500)
+                FileOpen(32, galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & TreeView1.SelectedNode.Text & "\" & "inselktes.met", OpenMode.Random, OpenAccess.Read, , 1500)
             Else
                 MsgBox("Dosya içeriği bozulmuş olabilir!", MsgBoxStyle.Critical, "Hata")
                 Gorduzelt = False : Exit Function

@@ -90,6 +90,9 @@ Public Class On_izleme_grid
         With AxMSFlexGrid1
             .Clear()
             .Cols = colson
+            ' Room for the page's rows, as Onizileri and Onizgeri give it; .Rows = ynirow below
+            ' cuts it to the rows copied.
+            .Rows = 60
 
             ' A 118-column grid always gets two fixed rows, whatever the source has.
             If .Cols = 118 Then
@@ -473,12 +476,13 @@ Public Class On_izleme_grid
             Dim cizgivar As Byte
 
             ' Finds the first character on the second line of the heading. GetLineFromCharIndex
-            ' counts wrapped lines too, so the split depends on the box width. Example: "ABC" +
+            ' counts wrapped lines too, so the split depends on the box width; it is taken from
+            ' the first character's line, as Mono counts lines from 1. Example: "ABC" +
             ' CrLf + "DE" gives sayfa1 = 5; the first line takes 4 characters and the second
             ' starts at 5. With a single line the loop ends with sayfa1 at Len + 1, so the first
             ' selection takes the whole text and the second DrawString is skipped.
             For sayfa1 = 0 To ii
-                cizgivar = yenitext.GetLineFromCharIndex(sayfa1)
+                cizgivar = yenitext.GetLineFromCharIndex(sayfa1) - yenitext.GetLineFromCharIndex(0)
                 If cizgivar = 1 Then
                     Exit For
                 End If
@@ -982,7 +986,7 @@ Public Class On_izleme_grid
                 Dim cizgivar As Byte
 
                 For sayfa1 = 0 To ii
-                    cizgivar = yntext.GetLineFromCharIndex(sayfa1)
+                    cizgivar = yntext.GetLineFromCharIndex(sayfa1) - yntext.GetLineFromCharIndex(0)
                     If cizgivar = 1 Then
                         Exit For
                     End If
@@ -1330,7 +1334,7 @@ Public Class On_izleme_grid
             Dim cizgivar As Byte
 
             For sayfa1 = 0 To ii
-                cizgivar = yntext.GetLineFromCharIndex(sayfa1)
+                cizgivar = yntext.GetLineFromCharIndex(sayfa1) - yntext.GetLineFromCharIndex(0)
                 If cizgivar = 1 Then
                     Exit For
                 End If

@@ -250,8 +250,8 @@ Partial Public Class Tefris_metraj
         My.Settings.oransec2 = True
         My.Settings.Save()
         For j As Integer = 1 To AxMSFlexGrid4.Rows - 1
-            ' Same as the general rate, except the divisor is sem(0) instead of tem.
-            AxMSFlexGrid1.TextMatrix(j, 5) = (AxMSFlexGrid4.TextMatrix(j, 7) / sem(0) * 100)
+            ' Same as the general rate, except the divisor is sem(3) instead of tem.
+            AxMSFlexGrid1.TextMatrix(j, 5) = (AxMSFlexGrid4.TextMatrix(j, 7) / sem(3) * 100)
             If j = yuzdesat Then Exit For
         Next
     End Sub
@@ -335,6 +335,8 @@ Partial Public Class Tefris_metraj
             ' target name already exists.
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             For i As Integer = 1 To AxMSFlexGrid1.Rows - 1
                 ' If any row already carries the label, the grid is taken to be in this mode
                 ' already and is left alone.
@@ -373,6 +375,8 @@ Partial Public Class Tefris_metraj
 
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             For i As Integer = 1 To AxMSFlexGrid1.Rows - 1
                 If AxMSFlexGrid1.TextMatrix(i, 8) = "Birim Fiyat Teklif" Then Exit Sub
             Next

@@ -121,7 +121,7 @@ sonraki2:
                     ' The column 7 text is converted to a number implicitly. A non-numeric or
                     ' empty value raises an error that Resume Next skips, leaving the cell
                     ' unchanged. Example: 250000 / 1000000 * 100 gives 25.
-                    .TextMatrix(yuzdesat, 5) = AxMSFlexGrid4.TextMatrix(yuzdesat, 7) / sem(0) * 100
+                    .TextMatrix(yuzdesat, 5) = AxMSFlexGrid4.TextMatrix(yuzdesat, 7) / sem(3) * 100
 
                 ElseIf GeneleOranMenu.Checked = True Then
                     .TextMatrix(yuzdesat, 5) = AxMSFlexGrid4.TextMatrix(yuzdesat, 7) / tem * 100

@@ -206,8 +206,8 @@ Partial Public Class Tesisat_metraj
             ' description. The next slot takes the column 11 value. For example, the first
             ' numbered row fills records 1 to 3, its column 11 value goes in record 4, and the
             ' next numbered row starts at 5.
-            FileOpen(11, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya, OpenMode.Random, OpenAccess.ReadWrite, 1500)
-            FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", OpenMode.Random, OpenAccess.ReadWrite, 1500)
+            FileOpen(11, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
+            FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             For kze = 1 To .Rows - 1
                 Dim msd$
                 If Trim(.get_TextMatrix(kze, 1)) <> "" Then
@@ -267,8 +267,8 @@ Partial Public Class Tesisat_metraj
                 Dim tp As Double
                 ' icsonins.met holds 50 records of 200 bytes. Only the total slots are rewritten;
                 ' every other record is copied unchanged.
-                FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, 200)
-                FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, 200)
+                FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
+                FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 kayitno = 1
                 Do
                     Karsilasma = " "

@@ -282,9 +282,9 @@ Partial Public Class Tesisat_metraj
         My.Settings.oransec2 = True
         My.Settings.Save()
         For i = 1 To AxMSFlexGrid4.Rows - 1
-            ' Same as the overall share, but the divisor is sem(0). For example, 2500 / 5000 * 100
+            ' Same as the overall share, but the divisor is sem(1). For example, 2500 / 5000 * 100
             ' gives 50.
-            AxMSFlexGrid1.TextMatrix(i, 5) = (AxMSFlexGrid4.TextMatrix(i, 7) / sem(0)) * 100
+            AxMSFlexGrid1.TextMatrix(i, 5) = (AxMSFlexGrid4.TextMatrix(i, 7) / sem(1)) * 100
             If i = yuzdesat Then
                 Exit For
             End If
@@ -386,6 +386,8 @@ Partial Public Class Tesisat_metraj
             FileClose(24)
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             ' If any row already carries the label, the grid is treated as already converted and
             ' nothing is relabelled.
             For i = 1 To AxMSFlexGrid1.Rows - 1
@@ -433,6 +435,8 @@ Partial Public Class Tesisat_metraj
             FileClose(24)
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            ' Column 8 holds the method only on the summary page; other pages keep their own values.
+            If Metrajicmali.Enabled Then Exit Sub
             ' If any row already carries the label, the grid is treated as already converted and
             ' nothing is relabelled.
             For i = 1 To AxMSFlexGrid1.Rows - 1

@@ -116,10 +116,10 @@ Partial Public Class Tesisat_metraj
             ' set yuzdesat first.
             nesne.TextMatrix(yuzdesat, 3) = "                               GENEL TOPLAM="
             If GruplaraOranMenu.Checked Then
-                ' In per-trade mode the total is divided by sem(0), and in general mode by tem.
+                ' In per-trade mode the total is divided by sem(1), and in general mode by tem.
                 ' For example, 40000 over 200000 times 100 gives 20. An empty cell makes CDbl
                 ' fail, the line is skipped, and column 5 keeps its old text.
-                nesne.TextMatrix(yuzdesat, 5) = "" & (CDbl(AxMSFlexGrid4.TextMatrix(yuzdesat, 7)) / sem(0)) * 100
+                nesne.TextMatrix(yuzdesat, 5) = "" & (CDbl(AxMSFlexGrid4.TextMatrix(yuzdesat, 7)) / sem(1)) * 100
             ElseIf GeneleOranMenu.Checked Then
                 nesne.TextMatrix(yuzdesat, 5) = "" & (CDbl(AxMSFlexGrid4.TextMatrix(yuzdesat, 7)) / tem) * 100
             End If

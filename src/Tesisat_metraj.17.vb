@@ -21,7 +21,7 @@ Partial Public Class Tesisat_metraj
 
                 If bilgisayar_sec = "KULLANICI" Then
                     Agbag()
-                    If bagyokdevam = True Then Exit Sub
+                    If bagyokdevam = False Then Exit Sub
                 End If
                 ' From here on, any failing statement is skipped and the next one runs. A layout,
                 ' file or grid error gives no message and can leave the grid half-filled.

@@ -45,11 +45,11 @@ Partial Public Class Veri_bankasi
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate.Parameters.Clear()
                             cmdupdate.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
-                            ' Column 6 is rounded to 2 decimals after conversion to Single, so
-                            ' "12.3456" is written as 12.35. A non-numeric cell writes 0 into
-                            ' every matching analysis row.
-                            If IsNumeric(.get_TextMatrix(i, 6)) Then
-                                cmdupdate.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 6)), 2))
+                            ' Column 5, the book's unit price, is rounded to 2 decimals after
+                            ' conversion to Single, so "12.3456" is written as 12.35. A non-numeric
+                            ' cell writes 0 into every matching analysis row.
+                            If IsNumeric(.get_TextMatrix(i, 5)) Then
+                                cmdupdate.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
                                 cmdupdate.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", 0)
                             End If
@@ -71,8 +71,8 @@ Partial Public Class Veri_bankasi
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate2.Parameters.Clear()
                             cmdupdate2.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
-                            If IsNumeric(.get_TextMatrix(i, 6)) Then
-                                cmdupdate2.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 6)), 2))
+                            If IsNumeric(.get_TextMatrix(i, 5)) Then
+                                cmdupdate2.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
                                 cmdupdate2.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", 0)
                             End If
@@ -94,8 +94,8 @@ Partial Public Class Veri_bankasi
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate3.Parameters.Clear()
                             cmdupdate3.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
-                            If IsNumeric(.get_TextMatrix(i, 6)) Then
-                                cmdupdate3.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 6)), 2))
+                            If IsNumeric(.get_TextMatrix(i, 5)) Then
+                                cmdupdate3.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
                                 cmdupdate3.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", 0)
                             End If
@@ -115,8 +115,8 @@ Partial Public Class Veri_bankasi
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate4.Parameters.Clear()
                             cmdupdate4.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
-                            If IsNumeric(.get_TextMatrix(i, 6)) Then
-                                cmdupdate4.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 6)), 2))
+                            If IsNumeric(.get_TextMatrix(i, 5)) Then
+                                cmdupdate4.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
                                 cmdupdate4.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", 0)
                             End If
@@ -136,8 +136,8 @@ Partial Public Class Veri_bankasi
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate5.Parameters.Clear()
                             cmdupdate5.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
-                            If IsNumeric(.get_TextMatrix(i, 6)) Then
-                                cmdupdate5.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 6)), 2))
+                            If IsNumeric(.get_TextMatrix(i, 5)) Then
+                                cmdupdate5.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
                                 cmdupdate5.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", 0)
                             End If
@@ -147,8 +147,6 @@ Partial Public Class Veri_bankasi
                         Form1.ProgressBar1.Value = toplamsatir
                     Next
                     transaction5.Commit()
-                    ' Column 6 of the grid goes to Rayic_Birim_Fiyat1 here, while the save handler
-                    ' stores the same column in Rayic_Birim_Fiyati.
                     Me.Refresh()
                 End With
 

@@ -200,7 +200,7 @@ Partial Public Class Veri_bankasi
         Catch
             MsgBox("Bağlantı Sağlanamadı.!")
         Finally
-            baglanti11.Close()
+            If Button1.Text = "ANA BİLGİSAYAR VERİLERİ" Then baglanti11.Close()
             baglanti.Close()
         End Try
 

@@ -153,9 +153,11 @@ Partial Public Class Veri_bankasi
                     ' later breakdown failure leaves the item row in place.
                     KayitEkle_Transaction.Commit()
                     If gelen1 <> "" Then
-                        ' Breakdown rows are written on this side only when Aktar11 returns 1 and
-                        ' Aktar22 returns 0. No existing rows in gelen1 are deleted first.
-                        If Aktar11(gelen1, Trim(.TextMatrix(.Row, 2).ToString)) = 1 And Aktar22(Trim(.TextMatrix(.Row, 2).ToString)) = 0 Then
+                        ' Breakdown rows are written on this side only when Aktar22 returns 0 and
+                        ' Aktar11 returns 1. Both fill AxMSFlexGrid3, so the local check runs first
+                        ' and the main computer's rows are left there to copy. No existing rows in
+                        ' gelen1 are deleted first.
+                        If Aktar22(Trim(.TextMatrix(.Row, 2).ToString)) = 0 AndAlso Aktar11(gelen1, Trim(.TextMatrix(.Row, 2).ToString)) = 1 Then
                             ds.Clear()
                             ' The connection is reopened here if it has closed since the item
                             ' insert.
@@ -194,17 +196,17 @@ Partial Public Class Veri_bankasi
                                         KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyati", 0)
                                     End If
                                     If IsNumeric(AxMSFlexGrid3.TextMatrix(I, 8)) Then
-                                        KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 6)), 2))
+                                        KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 8)), 2))
                                     Else
                                         KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", 0)
                                     End If
                                     If IsNumeric(AxMSFlexGrid3.TextMatrix(I, 9)) Then
-                                        KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat2", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 6)), 2))
+                                        KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat2", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 9)), 2))
                                     Else
                                         KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat2", 0)
                                     End If
                                     If IsNumeric(AxMSFlexGrid3.TextMatrix(I, 10)) Then
-                                        KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat3", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 6)), 2))
+                                        KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat3", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 10)), 2))
                                     Else
                                         KayitEkle2.Parameters.AddWithValue("@Rayic_Birim_Fiyat3", 0)
                                     End If
@@ -330,6 +332,9 @@ Partial Public Class Veri_bankasi
                                 rayic_sil.ExecuteNonQuery()
                                 Refresh()
                             End If
+                            ' Aktar11 filled AxMSFlexGrid3 with the main computer's rows, so the local
+                            ' ones are loaded again to be sent.
+                            Aktar22(Trim(.TextMatrix(.Row, 2).ToString))
 
                             ' baglanti11 is reopened here if it has closed, before the breakdown
                             ' inserts run.
@@ -362,17 +367,17 @@ Partial Public Class Veri_bankasi
                                         KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyati", 0)
                                     End If
                                     If IsNumeric(AxMSFlexGrid3.TextMatrix(I, 8)) Then
-                                        KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 6)), 2))
+                                        KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 8)), 2))
                                     Else
                                         KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", 0)
                                     End If
                                     If IsNumeric(AxMSFlexGrid3.TextMatrix(I, 9)) Then
-                                        KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat2", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 6)), 2))
+                                        KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat2", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 9)), 2))
                                     Else
                                         KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat2", 0)
                                     End If
                                     If IsNumeric(AxMSFlexGrid3.TextMatrix(I, 10)) Then
-                                        KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat3", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 6)), 2))
+                                        KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat3", Math.Round(CSng(AxMSFlexGrid3.TextMatrix(I, 10)), 2))
                                     Else
                                         KayitEkle22.Parameters.AddWithValue("@Rayic_Birim_Fiyat3", 0)
                                     End If

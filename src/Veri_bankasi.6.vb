@@ -328,6 +328,13 @@ Partial Public Class Veri_bankasi
                     If baglanti.State = ConnectionState.Closed Then baglanti.Open()
                     ds.Clear()
                     For i As Integer = rowsel1 To row2
+                        ' After a search with no book chosen the rows come from both tables of
+                        ' the pair, so each row's table follows the branch and its book number (an
+                        ' odd number means the "2" table), as in Guncelle_poz.
+                        If ComboBox2.Text = "" Then
+                            veriadi = Choose(ComboBox1.SelectedIndex + 1, "Veribankasiinsaat", "Veribankasitesisat", "Veribankasielektrik", "Veribankasitefris", "Veribankasiprofil") & If(ComboBox1.SelectedIndex < 3 And Val(AxMSFlexGrid1.TextMatrix(i, 0)) Mod 2 <> 0, "2", "")
+                            sorgu_kitaplar = Choose(ComboBox1.SelectedIndex + 1, If(veriadi = "Veribankasiinsaat", "Analizler", "Analizler2"), "Analizlertesisat", "Analizlerelektrik", "Analizlertefris", "")
+                        End If
                         ' Column 0 is a hidden column holding the book's shelf order. The item is
                         ' deleted only from that book.
                         ekletx = "DELETE FROM " & veriadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi" & " AND Poz_No=@Poz_No"

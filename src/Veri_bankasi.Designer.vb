@@ -960,6 +960,8 @@ Partial Class Veri_bankasi
         Me.AxMSFlexGrid3.Cols = 11
         Me.AxMSFlexGrid3.Rows = 70
         CType(Me.AxMSFlexGrid2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.AxMSFlexGrid2.Cols = 11
+        Me.AxMSFlexGrid2.Rows = 30000
         CType(Me.AxMSFlexGrid1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

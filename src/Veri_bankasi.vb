@@ -49,9 +49,18 @@ Partial Public Class Veri_bankasi
     ''' <summary>
     ''' The folder in Sifre_reg.galrotiadosyayolu is used without a trailing separator, because
     ''' one is added before the file name. The ACE OLEDB 12.0 provider must be installed with
-    ''' the same bitness as the running process, or opening this connection fails.
+    ''' the same bitness as the running process, or opening this connection fails. The
+    ''' connection is made on its first use: under Mono OleDb is not implemented and making an
+    ''' OleDbConnection throws, which would stop the form from opening.
     ''' </summary>
-    Private ReadOnly baglanti11 As New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Sifre_reg.galrotiadosyayolu & "\Veriana.accdb")
+    Private ReadOnly baglanti11yolu As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Sifre_reg.galrotiadosyayolu & "\Veriana.accdb"
+    Private baglanti11yeni As OleDbConnection
+    Private ReadOnly Property baglanti11 As OleDbConnection
+        Get
+            If baglanti11yeni Is Nothing Then baglanti11yeni = New OleDbConnection(baglanti11yolu)
+            Return baglanti11yeni
+        End Get
+    End Property
 
     ''' <summary>
     ''' The adapters, the dataset and both tables are ReadOnly, so every query on this form

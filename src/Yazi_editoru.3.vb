@@ -29,7 +29,9 @@ Partial Public Class Yazi_editoru
             ' Cancel leaves FileName empty and the open stops here. The old text has already been
             ' cleared, so the editor stays empty and gray.
             If Len(.FileName) = 0 Then Exit Sub
-            sFilekaydet = .FileName
+            ' Mono's dialog puts "/" before the file name; the title and the save below take the
+            ' name after the last "\".
+            sFilekaydet = .FileName.Replace("/", "\")
         End With
         RtfText.LoadFile(sFilekaydet, RichTextBoxStreamType.RichText)
         yaziyukle = RtfText.Text

@@ -104,7 +104,7 @@ Partial Class Yazi_editoru
         Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
         Me.printprew = New System.Windows.Forms.PrintPreviewDialog()
         Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
-        Me.RtfText = New System.Windows.Forms.RichTextBox()
+        Me.RtfText = New Rtfkutusu()
         Me.PageSetupDialog1 = New System.Windows.Forms.PageSetupDialog()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.PrintDialog1 = New System.Windows.Forms.PrintDialog()

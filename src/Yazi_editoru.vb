@@ -34,7 +34,7 @@ Partial Public Class Yazi_editoru
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Yasla As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents RtfText As System.Windows.Forms.RichTextBox
+    Friend WithEvents RtfText As Rtfkutusu
     Friend WithEvents ToolSola As System.Windows.Forms.ToolStripButton
     Friend WithEvents Toolortala As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolSagayasla As System.Windows.Forms.ToolStripButton
@@ -100,6 +100,28 @@ Partial Public Class Yazi_editoru
     ''' compile-time type check applies to them.
     ''' </summary>
     Dim objword, objdocument As Object
+
+    ''' <summary>
+    ''' The editor's text box. Mono's RichTextBox writes a letter above U+00FF as \' and its code in
+    ''' hex (ı as \'131), which no RTF reader takes back, so ı ş ğ İ Ş Ğ were lost on save and in
+    ''' the Word export; here they are written as \uN? instead, which both read.
+    ''' </summary>
+    Friend Class Rtfkutusu
+        Inherits System.Windows.Forms.RichTextBox
+
+        Public Shadows Property Rtf As String
+            Get
+                Return System.Text.RegularExpressions.Regex.Replace(MyBase.Rtf, "\\'([1-7][0-9A-F]{2})", Function(m) "\u" & Convert.ToInt32(m.Groups(1).Value, 16) & "?")
+            End Get
+            Set(value As String)
+                MyBase.Rtf = value
+            End Set
+        End Property
+
+        Public Shadows Sub SaveFile(path As String, fileType As System.Windows.Forms.RichTextBoxStreamType)
+            System.IO.File.WriteAllText(path, Rtf)
+        End Sub
+    End Class
 
     ''' <summary>
     ''' InitializeComponent must run first, because the control fields above stay Nothing until it

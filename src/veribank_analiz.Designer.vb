@@ -524,6 +524,8 @@ Partial Class Veribank_analiz
         Me.AxMSFlexGrid1.Cols = 11
         Me.AxMSFlexGrid1.Rows = 70
         CType(Me.AxMSFlexGrid2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.AxMSFlexGrid2.Cols = 11
+        Me.AxMSFlexGrid2.Rows = 70
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

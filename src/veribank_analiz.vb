@@ -198,15 +198,19 @@ Public Class Veribank_analiz
                     veri50.set_TextMatrix(1, 5, Birim_Fiyat.Text)
                     ' With tesisatmi the list has a montaj column at 6, which pushes the
                     ' description, year and profit share one column to the right.
+                    ' The new row's key (Poz_Idana) goes in the last column, as for a loaded row,
+                    ' so that Guncelle_poz finds it.
                     If tesisatmi = True Then
                         veri50.set_TextMatrix(1, 6, Montaj_Fiyat.Text)
                         veri50.set_TextMatrix(1, 7, Tarif.Text)
                         veri50.set_TextMatrix(1, 8, Fiyat_Yili.Text)
                         veri50.set_TextMatrix(1, 9, Kar_Yuz.Text)
+                        veri50.set_TextMatrix(1, 10, baglanti.LastInsertRowId)
                     Else
                         veri50.set_TextMatrix(1, 6, Tarif.Text)
                         veri50.set_TextMatrix(1, 7, Fiyat_Yili.Text)
                         veri50.set_TextMatrix(1, 8, Kar_Yuz.Text)
+                        veri50.set_TextMatrix(1, 9, baglanti.LastInsertRowId)
                     End If
                 ElseIf yenipozmi = False Then
                     ' analizrow is the list row this item was opened from.
@@ -637,6 +641,8 @@ Public Class Veribank_analiz
         Dim veribankadi As String = ""
         Dim sayac5 As Integer
         Dim sayac6 As Integer
+        Analiz_Kaydet.Enabled = True
+        AnakaydetMenu.Enabled = True
         Try
             If baglanti.State = ConnectionState.Closed Then
                 baglanti.Open()
@@ -713,8 +719,8 @@ Public Class Veribank_analiz
                             .set_TextMatrix(sayac5, 10, myrow1("Rayic_Birim_Fiyat2"))
                         End If
                         ' A price year more than three below sonyilsecim (four or more, for whole
-                        ' years) shows every price as 0 and turns off both save controls. Nothing
-                        ' in this form turns them back on.
+                        ' years) shows every price as 0 and turns off both save controls, until
+                        ' the next item is loaded.
                         If sonyilsecim - 3 > Val(Fiyat_Yili.Text) Then
                             .set_TextMatrix(sayac5, 6, "0")
                             .set_TextMatrix(sayac5, 8, "0")

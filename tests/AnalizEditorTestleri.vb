@@ -1,0 +1,408 @@
+Imports galrotia
+
+' The workbook's price analysis Analiz (the job's quantities expanded through the data bank's
+' analyses), the print preview On_izleme_grid and the text editor Yazi_editoru.
+Public Class AnalizEditorTestleri
+
+    ' An item and its analysis put in the data bank as the user does: Veri_bankasi, the branch, the
+    ' book (added first when missing), "Yeni Poz Gir", the item's boxes and analysis rows (Rayiç no,
+    ' name, quantity, unit, price, then the other years' prices), Veribank_analiz's save.
+    Private Shared Sub PozGir(dal As String, kitap As String, pozNo As String, fiyat As String, yil As Integer, ParamArray rayicler()() As String)
+        With Global.galrotia.My.MyProject.Forms
+            .Veri_bankasi.Show()
+            Bekle()
+            Dim dallar = DirectCast(Uye(.Veri_bankasi, "ComboBox1"), ComboBox)
+            Dim kitaplar = DirectCast(Uye(.Veri_bankasi, "ComboBox2"), ComboBox)
+            dallar.SelectedIndex = dallar.FindStringExact(dal)
+            If kitaplar.FindStringExact(kitap) < 0 Then
+                Tikla(.Veri_bankasi, "YeniKitapEkleMenuItem")
+                Yaz(.Veri_bankasi, "TextBox3", kitap)
+                Tikla(.Veri_bankasi, "Button2")
+                dallar.SelectedIndex = dallar.FindStringExact(dal)
+            End If
+            kitaplar.SelectedIndex = kitaplar.FindStringExact(kitap)
+            Tikla(.Veri_bankasi, "Poz_gir")
+            Yaz(.Veribank_analiz, "Poz__No", pozNo)
+            Yaz(.Veribank_analiz, "Poz_Adi", pozNo & " imalatı")
+            Yaz(.Veribank_analiz, "Olcu", "m3")
+            Yaz(.Veribank_analiz, "Birim_Fiyat", fiyat)
+            Yaz(.Veribank_analiz, "Fiyat_Yili", yil.ToString)
+            Yaz(.Veribank_analiz, "Kar_Yuz", "0")
+            Dim sutunlar = {2, 3, 4, 5, 6, 8, 9, 10}
+            For i = 0 To rayicler.Length - 1
+                For j = 0 To rayicler(i).Length - 1
+                    .Veribank_analiz.AxMSFlexGrid1.set_TextMatrix(i + 1, sutunlar(j), rayicler(i)(j))
+                Next
+            Next
+            Mesajlar.Clear()
+            Tikla(.Veribank_analiz, "Analiz_Kaydet")
+            Assert.Contains(pozNo & " Pozu Kaydedildi", Mesajlar)
+            .Veribank_analiz.Close()
+            .Veri_bankasi.Close()
+        End With
+    End Sub
+
+    ' The job's quantities as the metraj forms' cost sheet saves them (pur*.met): the sheet from
+    ' row 1, column 0 on, as its Clip, through Yazi_Sayi, written with Write. Each item: number,
+    ' quantity, unit price.
+    Private Shared Sub Metraj(dosya As String, ParamArray pozlar()() As String)
+        Dim satirlar As New List(Of String)
+        For i = 0 To pozlar.Length - 1
+            satirlar.Add(vbTab & (i + 1) & vbTab & pozlar(i)(0) & vbTab & pozlar(i)(0) & " imalatı" & vbTab & pozlar(i)(1) & vbTab & "m3" & vbTab & pozlar(i)(2) & vbTab & vbTab & "Yaklaşık Maliyet")
+        Next
+        FileOpen(9, IsKlasoru() & "\" & dosya, OpenMode.Output)
+        Write(9, Sifre_reg.Yazi_Sayi(String.Join(vbCr, satirlar)))
+        FileClose(9)
+    End Sub
+
+    Private Shared Function IsKlasoru() As String
+        Return Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi
+    End Function
+
+    ' Cells 1 to son of a grid row, joined with "|".
+    Private Shared Function Satir(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, Optional son As Integer = 8) As String
+        Dim hucreler As New List(Of String)
+        For c = 1 To son
+            hucreler.Add(g.get_TextMatrix(r, c))
+        Next
+        Return String.Join("|", hucreler)
+    End Function
+
+    ' The program's modal dialogs, answered: an InputBox (a plain Form with a TextBox) with girdi,
+    ' Yazi_editoru's open dialog (Mono's FileDialog: its name box, then Open) with dosya, and the
+    ' print dialog with OK.
+    Private Shared girdi, dosya As String
+    Private Shared WithEvents saat As Timer
+    Private Shared Sub Pencereler()
+        If saat Is Nothing Then saat = New Timer With {.Interval = 100}
+        saat.Start()
+    End Sub
+    Private Shared Sub saat_Tick(sender As Object, e As EventArgs) Handles saat.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If girdi IsNot Nothing AndAlso f.GetType() Is GetType(Form) AndAlso f.Visible Then
+                f.Controls.OfType(Of TextBox)().First().Text = girdi
+                girdi = Nothing
+                f.DialogResult = DialogResult.OK
+            ElseIf f.GetType().Name = "DialogForm" AndAlso f.Text = "Print" Then
+                DirectCast(f.AcceptButton, Button).PerformClick()
+            End If
+        Next
+        If dosya Is Nothing Then Return
+        Dim alan = Function(ad As String) GetType(FileDialog).GetField(ad, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Uye(Global.galrotia.My.MyProject.Forms.Yazi_editoru, "OpenFileDialog1"))
+        Dim kutu = DirectCast(alan("fileNameComboBox"), ComboBox)
+        If kutu Is Nothing OrElse Not kutu.Visible Then Return
+        kutu.Text = dosya
+        dosya = Nothing
+        DirectCast(alan("openSaveButton"), Button).PerformClick()
+    End Sub
+
+    ' Closes what a failed test may have left open, so that the next starts from the workbook.
+    Private Shared Sub Temizle()
+        Cevap = DialogResult.No
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If TypeOf f Is Analiz OrElse TypeOf f Is On_izleme_grid OrElse TypeOf f Is Veribank_analiz OrElse TypeOf f Is Yazi_editoru OrElse TypeOf f Is Kabuller Then f.Close()
+        Next
+        Cevap = DialogResult.Yes
+    End Sub
+
+    Private Shared Function Kutu(form As Form, ad As String) As String
+        Return DirectCast(Uye(form, ad), Control).Text
+    End Function
+
+    <Fact>
+    Public Sub Analiz_pozlari_analizleriyle_acar_ve_listeyi_cikarken_kaydeder()
+        Calistir(Sub()
+                     Basla()
+                     Temizle()
+                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
+                     Dim a = "Z" & n & ".1", b = "Z" & n & ".2", cim = "Y" & n & ".1", kum = "Y" & n & ".2"
+                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "analiz " & n)
+                     ' A in the book of the odd number 1 (the "2" tables), B in a book of the year; B
+                     ' holds A, which has its own analysis.
+                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "160", Date.Now.Year, {cim, "Çimento", "0,5", "ton", "200"}, {kum, "Kum", "1,2", "m3", "50"})
+                     PozGir("İNŞAAT İŞLERİ", Date.Now.Year & " ANALİZ KİTABI", b, "520", Date.Now.Year, {cim, "Çimento", "1", "ton", "200"}, {a, a & " imalatı", "2", "m3", "160"})
+                     Metraj("purins.met", {a, "10", "160"}, {b, "3", "520"})
+                     Dim digerleri = {({"TESİSAT İŞLERİ", "purtes.met", "Tesisat"}), ({"ELEKTRİK İŞLERİ", "purelk.met", "Elektrik"}), ({"TEFRİŞ-PEYZAJ İŞLERİ", "purris.met", "Tefris"})}
+                     For Each d In digerleri
+                         PozGir(d(0), "ÖZEL POZLARINIZ", "X" & n & d(2), "50", Date.Now.Year, {"W" & n, "Boru", "2", "m", "25"})
+                         Metraj(d(1), {"X" & n & d(2), "4", "50"})
+                     Next
+                     With Global.galrotia.My.MyProject.Forms
+                         Tikla(.Calisma_kitaplari, "Malzemeiscilik")
+                         Tikla(.Analiz, "Insaat")
+                         Dim g = .Analiz.AxMSFlexGrid1
+                         Assert.Equal("1|" & a & "|" & a & " imalatı|m3|10||||Analize Git", Satir(g, 1, 9))
+                         Assert.Equal("|" & cim & "|Çimento|ton|0,5|200|5|1.000", Satir(g, 2))
+                         Assert.Equal("|" & kum & "|Kum|m3|1,2|50|12|600", Satir(g, 3))
+                         Assert.Equal("||||||Poz Toplamı=|1.600", Satir(g, 4))
+                         Assert.Equal("2|" & b & "|" & b & " imalatı|m3|3||||Analize Git", Satir(g, 5, 9))
+                         Assert.Equal("|" & cim & "|Çimento|ton|1|200|3|600", Satir(g, 6))
+                         Assert.Equal("Y.A|" & a & "|" & a & " imalatı|m3|2|160|6||Analize Git", Satir(g, 7, 9))
+                         Assert.Equal("|" & cim & "|Çimento|ton|0,5|200|3|600", Satir(g, 8))
+                         Assert.Equal("|" & kum & "|Kum|m3|1,2|50|7,2|360", Satir(g, 9))
+                         Assert.Equal("||||||Poz Toplamı=|1.560", Satir(g, 10))
+                         For Each d In digerleri
+                             Tikla(.Analiz, d(2))
+                             Assert.Equal("|W" & n & "|Boru|m|2|25|8|200", Satir(g, 2))
+                             Assert.Equal("||||||Poz Toplamı=|200", Satir(g, 3))
+                         Next
+
+                         ' "Analize Git" opens the item with its analysis in Veribank_analiz.
+                         Tikla(.Analiz, "Insaat")
+                         g.Row = 5 : g.Col = 9
+                         Cagir(g, "OnDoubleClick", EventArgs.Empty)
+                         Assert.True(.Veribank_analiz.Visible)
+                         Assert.Equal("VERİ BANKASI ANALİZ /" & Date.Now.Year & " ANALİZ KİTABI", .Veribank_analiz.Text)
+                         Assert.Equal(b, Kutu(.Veribank_analiz, "Poz__No"))
+                         Assert.Equal(a, .Veribank_analiz.AxMSFlexGrid1.get_TextMatrix(2, 2))
+                         .Veribank_analiz.Close()
+
+                         ' Find, copy, Excel.
+                         Tikla(.Analiz, "BulMenu")
+                         Yaz(.Analiz, "Bultext", "Kum")
+                         Tikla(.Analiz, "Bulbutton")
+                         Assert.Equal(3, g.Row)
+                         g.Row = 2 : g.Col = 2 : g.RowSel = 3 : g.ColSel = 3
+                         Tikla(.Analiz, "KopyalaMenu")
+                         Assert.Equal(cim & vbTab & "Çimento" & vbCr & kum & vbTab & "Kum", Clipboard.GetText())
+                         Mesajlar.Clear()
+                         Tikla(.Analiz, "WordBelgesineDonMenu")
+                         Assert.Contains("'Belgeler'in içindeki: analiz " & n & " Klasörü içine kaydedildi.", Mesajlar)
+                         Dim excel = IO.File.ReadAllLines(IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "analiz " & n, "inşaat_analizi.xlsx"))
+                         Assert.Contains(vbTab & kum & vbTab & "Kum" & vbTab & "m3" & vbTab & "1,2" & vbTab & "50" & vbTab & "7,2" & vbTab & "360", excel)
+
+                         ' The list: the analyses' inputs by Rayiç no, quantities and amounts summed.
+                         Tikla(.Analiz, "Insaat_icmal")
+                         Assert.Equal("1|" & cim & "|Çimento|ton|200|11|2.200", Satir(g, 1, 7))
+                         Assert.Equal("2|" & kum & "|Kum|m3|50|19,2|960", Satir(g, 2, 7))
+                         Assert.Equal(3, g.Rows)
+                         ' Leaving (Dosya > Çalışma Kitapları) saves it to analizins.met.
+                         Tikla(.Analiz, "CalismaKitaplariMenu")
+                         Assert.True(.Calisma_kitaplari.Visible)
+                         Dim kayit As String = ""
+                         FileOpen(9, IsKlasoru() & "\analizins.met", OpenMode.Input)
+                         Input(9, kayit)
+                         FileClose(9)
+                         Assert.Equal("1" & vbTab & cim & vbTab & "Çimento" & vbTab & "ton" & vbTab & "200" & vbTab & "11" & vbTab & "2.200" & vbCr & "2" & vbTab & kum & vbTab & "Kum" & vbTab & "m3" & vbTab & "50" & vbTab & "19,2" & vbTab & "960", kayit)
+                         .Calisma_kitaplari.Hide()
+                     End With
+                 End Sub)
+    End Sub
+
+    ' The price column: an item's analysis prices are kept one a year, in the column
+    ' (year - Veri_tarihi) Mod 4; the year is that of the data bank's item with the job's number and
+    ' price, else the job's year. A job over three years old shows no prices and can't save an
+    ' analysis.
+    <Fact>
+    Public Sub Fiyat_sutunu_pozun_yilindan_secilir_uc_yildan_eski_iste_fiyat_sifirdir()
+        Calistir(Sub()
+                     Basla()
+                     Temizle()
+                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
+                     Dim a = "Z" & n & ".1", b = "Z" & n & ".2", r = "Y" & n & ".1"
+                     Dim yil = Date.Now.Year
+                     ' The price kept for year y is 100 + 10 * its column.
+                     Dim fiyat = Function(y As Integer) (100 + 10 * ((y - Sifre_reg.Veri_tarihi) Mod 4)).ToString
+                     BaslangicTestleri.IsAc(CStr(yil - 1), "fiyat " & n)
+                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "70", yil, {r, "Demir", "0,5", "kg", fiyat(yil), fiyat(yil + 1), fiyat(yil + 2), fiyat(yil + 3)})
+                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", b, "140", yil, {a, a & " imalatı", "2", "m3", "70"})
+                     ' A at a price the data bank doesn't have: the job's year. B at its price: B's year.
+                     Metraj("purins.met", {a, "10", "99"}, {b, "1", "140"})
+                     With Global.galrotia.My.MyProject.Forms
+                         Tikla(.Calisma_kitaplari, "Malzemeiscilik")
+                         Tikla(.Analiz, "Insaat")
+                         Dim g = .Analiz.AxMSFlexGrid1
+                         Assert.Equal(fiyat(yil - 1), g.get_TextMatrix(2, 6))
+                         Assert.Equal("Y.A", g.get_TextMatrix(5, 1))
+                         Assert.Equal(fiyat(yil), g.get_TextMatrix(6, 6))
+                         ' "Analize Git" on B's A takes B's year and finds A in the "2" table.
+                         g.Row = 5 : g.Col = 9
+                         Cagir(g, "OnDoubleClick", EventArgs.Empty)
+                         Assert.Equal(a, Kutu(.Veribank_analiz, "Poz__No"))
+                         Assert.Equal(yil.ToString, Kutu(.Veribank_analiz, "Fiyat_Yili"))
+                         Assert.Equal("VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ", .Veribank_analiz.Text)
+                         Assert.True(.Veribank_analiz.Analiz_Kaydet.Enabled)
+                         .Veribank_analiz.Close()
+                         Tikla(.Analiz, "Calisma_Kitap")
+
+                         BaslangicTestleri.IsAc(CStr(yil - 4), "eski " & n)
+                         Metraj("purins.met", {a, "10", "70"})
+                         Tikla(.Calisma_kitaplari, "Malzemeiscilik")
+                         Tikla(.Analiz, "Insaat")
+                         g = .Analiz.AxMSFlexGrid1
+                         Assert.Equal("|" & r & "|Demir|kg|0,5|0|5|0", Satir(g, 2))
+                         Assert.Equal("||||||Poz Toplamı=|0", Satir(g, 3))
+                         g.Row = 1 : g.Col = 9
+                         Cagir(g, "OnDoubleClick", EventArgs.Empty)
+                         Assert.Equal(a, Kutu(.Veribank_analiz, "Poz__No"))
+                         Assert.False(.Veribank_analiz.Analiz_Kaydet.Enabled)
+                         .Veribank_analiz.Close()
+                         Tikla(.Analiz, "Calisma_Kitap")
+                         .Calisma_kitaplari.Hide()
+                     End With
+                 End Sub)
+    End Sub
+
+    ' The preview of a table page: Analiz's "Önizleme" builds page 1, the arrows go forward and
+    ' back, "Yazdır" prints through the form's Onizyazdir, closing gives the form back (Onizcik).
+    <Fact>
+    Public Sub Onizleme_sayfalari_ileri_geri_gosterir_yazdirir_ve_kapaninca_formu_birakir()
+        Calistir(Sub()
+                     Basla()
+                     Temizle()
+                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
+                     Dim a = "Z" & n & ".1"
+                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "önizleme " & n)
+                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "60", Date.Now.Year, {"Y" & n & ".1", "Çimento", "0,1", "ton", "200"}, {"Y" & n & ".2", "Kum", "0,8", "m3", "50"})
+                     Dim pozlar As New List(Of String())
+                     For i = 1 To 12
+                         pozlar.Add({a, i.ToString, "60"})
+                     Next
+                     Metraj("purins.met", pozlar.ToArray())
+                     With Global.galrotia.My.MyProject.Forms
+                         Tikla(.Calisma_kitaplari, "Malzemeiscilik")
+                         Tikla(.Analiz, "Insaat")
+                         Dim g = .Analiz.AxMSFlexGrid1
+                         Tikla(.Analiz, "OnizlemeMenu")
+                         Dim o = .On_izleme_grid
+                         Assert.True(o.Visible)
+                         Assert.Equal("1", o.TBox1.Text)
+                         Assert.NotNull(o.Pic.Image)
+                         Dim ilk = o.AxMSFlexGrid1.Rows - 1
+                         Assert.InRange(ilk, 20, 47)
+                         For r = 1 To ilk
+                             Assert.Equal(Satir(g, r), Satir(o.AxMSFlexGrid1, r))
+                         Next
+                         ' The heading's rule under it is drawn on the page.
+                         Assert.Equal(System.Drawing.Color.Black.ToArgb(), DirectCast(o.Pic.Image, System.Drawing.Bitmap).GetPixel(100, 32).ToArgb())
+                         Tikla(o, "ToolStripsayfaileri")
+                         Assert.Equal(System.Drawing.Color.Black.ToArgb(), DirectCast(o.Pic.Image, System.Drawing.Bitmap).GetPixel(100, 32).ToArgb())
+                         Assert.Equal("2", o.TBox1.Text)
+                         Assert.Equal(g.get_TextMatrix(0, 3), o.AxMSFlexGrid1.get_TextMatrix(0, 3))
+                         Assert.Equal(Satir(g, ilk + 1), Satir(o.AxMSFlexGrid1, 1))
+                         Assert.Equal(Satir(g, 48), Satir(o.AxMSFlexGrid1, 48 - ilk))
+                         Tikla(o, "ToolStripsayfageri")
+                         Assert.Equal("1", o.TBox1.Text)
+                         Assert.Equal(Satir(g, 1), Satir(o.AxMSFlexGrid1, 1))
+                         Mesajlar.Clear()
+                         Pencereler()
+                         Tikla(o, "ToolStripyazdir")
+                         Assert.Empty(Mesajlar)
+                         Assert.False(.Analiz.Enabled)
+                         Tikla(o, "ToolStripcik")
+                         Assert.True(.Analiz.Enabled)
+                         Tikla(.Analiz, "Calisma_Kitap")
+                         .Calisma_kitaplari.Hide()
+                     End With
+                 End Sub)
+    End Sub
+
+    ' A document by its title (Kabuller's buttons): the job's copy if saved, else the template under
+    ' Galrotia Veriler\SARTNAMELER; saving writes the job's copy, Turkish letters kept, and "Word'e
+    ' aktar" gives the same text.
+    <Fact>
+    Public Sub Yazi_editoru_belgeyi_isin_kopyasindan_yoksa_sablondan_acar_ve_kaydeder()
+        Calistir(Sub()
+                     Basla()
+                     Temizle()
+                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
+                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "yazı " & n)
+                     With Global.galrotia.My.MyProject.Forms
+                         Tikla(.Calisma_kitaplari, "Kabullerac")
+                         Tikla(.Kabuller, "Gecicikabul")
+                         Dim y = .Yazi_editoru
+                         Assert.Equal("GEÇİCİ KABUL", y.Text)
+                         Assert.StartsWith("GEÇİCİ KABUL", y.RtfText.Text)
+                         y.RtfText.SelectionStart = 0
+                         y.RtfText.SelectedText = "Iğdır şantiyesi, Ş.Ğ.İ "
+                         Tikla(y, "KaydetMenu")
+                         Assert.True(IO.File.Exists(IsKlasoru() & "\GECİCİ_KABUL.rtf"))
+                         Mesajlar.Clear()
+                         Tikla(y, "CikisMenu")
+                         Assert.Empty(Mesajlar)
+                         Assert.True(DirectCast(Uye(.Kabuller, "Gecicikabul"), Button).Enabled)
+                         Tikla(.Kabuller, "Gecicikabul")
+                         y = .Yazi_editoru
+                         Assert.StartsWith("Iğdır şantiyesi, Ş.Ğ.İ GEÇİCİ KABUL", y.RtfText.Text)
+                         Tikla(y, "WordBelgesineDonMenu")
+                         Assert.Contains("'Belgeler'in içindeki: yazı " & n & " Klasörü içine kaydedildi.", Mesajlar)
+                         Dim word = IO.File.ReadAllText(IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "yazı " & n, "GEÇİCİ KABUL.docx"))
+                         Assert.StartsWith("Iğdır şantiyesi, Ş.Ğ.İ GEÇİCİ KABUL", word)
+                         ' A change not saved is asked about on closing.
+                         y.RtfText.AppendText("ek")
+                         Cevap = DialogResult.No
+                         Mesajlar.Clear()
+                         Tikla(y, "CikisMenu")
+                         Cevap = DialogResult.Yes
+                         Assert.Equal({"Yazınızı Kaydetmek İstiyormusunuz?"}, Mesajlar.ToArray())
+                         .Kabuller.Close()
+                         .Calisma_kitaplari.Hide()
+                     End With
+                 End Sub)
+    End Sub
+
+    ' The editor's other paths: a document made the default template, a new RAPOR saved under the
+    ' name asked for, find and replace, any .rtf opened through the dialog, a document deleted.
+    <Fact>
+    Public Sub Yazi_editoru_sablon_yapar_rapor_kaydeder_bulup_degistirir_acar_ve_siler()
+        Calistir(Sub()
+                     Basla()
+                     Temizle()
+                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
+                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "rapor " & n)
+                     Dim sablon = IO.Path.Combine(Application.StartupPath, "Galrotia Veriler", "SARTNAMELER", "BASİT_KABUL.rtf")
+                     Dim eski = IO.File.ReadAllBytes(sablon)
+                     Pencereler()
+                     With Global.galrotia.My.MyProject.Forms
+                         Try
+                             Tikla(.Calisma_kitaplari, "Kabullerac")
+                             Tikla(.Kabuller, "Basitkabultutanak")
+                             Dim y = .Yazi_editoru
+                             y.RtfText.SelectionStart = 0
+                             y.RtfText.SelectedText = "Örnek " & n & " "
+                             Tikla(y, "VarsayılansayfaMenu")
+                             Assert.Contains("Örnek " & n & " ", DosyaMetni(sablon))
+                         Finally
+                             IO.File.WriteAllBytes(sablon, eski)
+                         End Try
+                         Dim y2 = .Yazi_editoru
+                         Tikla(y2, "YeniMenu")
+                         Assert.Equal("RAPOR", y2.Text)
+                         y2.RtfText.Text = "Rapor: şükrü çınar ile şükrü ağa"
+                         Tikla(y2, "BulMenu")
+                         Yaz(y2, "Bultext", "şükrü")
+                         Tikla(y2, "Bulbutton")
+                         Assert.Equal(7, y2.RtfText.SelectionStart)
+                         Yaz(y2, "Degistext", "Ömer")
+                         Tikla(y2, "Degisbutton")
+                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
+                         girdi = "Ağaç raporu"
+                         Tikla(y2, "KaydetMenu")
+                         Dim rapor = IsKlasoru() & "\Ağaç raporu.rtf"
+                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", DosyaMetni(rapor))
+                         Tikla(y2, "YeniMenu")
+                         dosya = "Ağaç raporu.rtf"
+                         Tikla(y2, "AcMenu")
+                         Assert.Equal("Ağaç raporu.rtf", y2.Text)
+                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
+                         y2.RtfText.AppendText(" ığ")
+                         Tikla(y2, "KaydetMenu")
+                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa ığ", DosyaMetni(rapor))
+                         Tikla(y2, "DosyasilMenu")
+                         Assert.False(IO.File.Exists(rapor))
+                         Assert.Equal("", y2.Text)
+                         y2.Close()
+                         .Kabuller.Close()
+                         .Calisma_kitaplari.Hide()
+                     End With
+                 End Sub)
+    End Sub
+
+    ' The text of an .rtf file as a RichTextBox reads it.
+    Private Shared Function DosyaMetni(yol As String) As String
+        Using kutu As New RichTextBox
+            kutu.LoadFile(yol, RichTextBoxStreamType.RichText)
+            Return kutu.Text
+        End Using
+    End Function
+End Class
