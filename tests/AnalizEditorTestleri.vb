@@ -372,6 +372,7 @@ Public Class AnalizEditorTestleri
                          Tikla(y2, "BulMenu")
                          Yaz(y2, "Bultext", "şükrü")
                          Tikla(y2, "Bulbutton")
+                         IO.File.AppendAllText("/tmp/h8log.txt", "[" & y2.RtfText.Text & "] " & y2.RtfText.SelectionStart & "," & y2.RtfText.SelectionLength & " ilkara=" & CStr(Uye(y2, "ilkara")) & " find=" & y2.RtfText.Find("şükrü", 1, y2.RtfText.TextLength, RichTextBoxFinds.None) & vbLf)
                          Assert.Equal(7, y2.RtfText.SelectionStart)
                          Yaz(y2, "Degistext", "Ömer")
                          Tikla(y2, "Degisbutton")
@@ -395,6 +396,28 @@ Public Class AnalizEditorTestleri
                          .Kabuller.Close()
                          .Calisma_kitaplari.Hide()
                      End With
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub KesifF()
+        Calistir(Sub()
+                     Dim f As New Form
+                     Dim r As New RichTextBox
+                     f.Controls.Add(r) : f.Show()
+                     r.Text = "Rapor: şükrü çınar ile şükrü ağa"
+                     Dim l = ""
+                     l &= r.Find("şükrü", 1, r.TextLength, RichTextBoxFinds.None) & "," & r.SelectionStart & "," & r.SelectionLength & ";"
+                     l &= r.Find(" şükrü ", 1, r.TextLength, RichTextBoxFinds.None) & "," & r.SelectionStart & "," & r.SelectionLength & ";"
+                     l &= r.Find("şükrü", 0, r.TextLength, RichTextBoxFinds.None) & ";"
+                     l &= r.Find("şükrü", 10, r.TextLength, RichTextBoxFinds.None) & ";"
+                     l &= r.Find("Rapor", 0, r.TextLength, RichTextBoxFinds.None) & ";"
+                     l &= r.Find("çınar", 0, r.TextLength, RichTextBoxFinds.None) & ";"
+                     r.Text = "abc def abc"
+                     l &= r.Find("def", 0, r.TextLength, RichTextBoxFinds.None) & ";"
+                     l &= r.Find("abc", 1, r.TextLength, RichTextBoxFinds.None) & ";"
+                     IO.File.AppendAllText("/tmp/h8log.txt", l & vbLf)
+                     f.Close()
                  End Sub)
     End Sub
 

@@ -337,6 +337,9 @@ Public Class HakedisTestleri
                      File.Copy(Dosya("purins.met"), Dosya("purinsmuk.met"))
                      Dim f = GoturuIlkHakedis()
                      f.Close()
+                     ' in a comparison job the contract price is the second one (record 32) and the
+                     ' payment the comparison starts at is kept in record 10
+                     Assert.Equal(120000, CDbl(Kayit(32)))
                      Assert.Equal({"1", "1"}, {Kayit(6), Kayit(10)})
                      f = Ac("Anahtarhakedis")
                      DirectCast(Uye(f, "comboBox1"), ComboBox).SelectedItem = "2"
