@@ -92,7 +92,7 @@ Partial Public Class Icmal
     Private Sub MonthCalendar1_DateSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateSelected
         On Error Resume Next
         ' Setting this text fires TextBox3_TextChanged, which stores the start date as record 39
-        ' and, with a duration, the end date as record 41.
+        ' and, with a duration, the duration and end date as records 40 and 41.
         TextBox3.Text = MonthCalendar1.SelectionStart.Date
         AxMSFlexGrid1.TextMatrix(1, 3) = TextBox3.Text
         If Val(TextBox12.Text) > 0 Then
@@ -117,7 +117,7 @@ Partial Public Class Icmal
             isbaslama = TextBox3.Text
 
             ' Same copy-and-replace as in TextBox12_TextChanged, with record 39 replaced by the
-            ' start date and record 41 by the end date it gives with the duration.
+            ' start date and, when a duration is set, records 40 and 41 by it and the end date.
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
             kayitno = 1
@@ -126,6 +126,9 @@ Partial Public Class Icmal
                 If EOF(23) = False Then FileGet(23, Karsilasma, kayitno)
                 If kayitno = 39 Then
                     FilePut(24, TextBox3.Text, kayitno)
+                ElseIf kayitno = 40 And Val(TextBox12.Text) > 0 Then
+                    issure = TextBox12.Text
+                    FilePut(24, issure, kayitno)
                 ElseIf kayitno = 41 And Val(TextBox12.Text) > 0 Then
                     isbitim = DateAdd("d", Val(TextBox12.Text) - 1, Convert.ToDateTime(TextBox3.Text))
                     FilePut(24, isbitim, kayitno)

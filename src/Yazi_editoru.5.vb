@@ -230,9 +230,10 @@ Partial Public Class Yazi_editoru
         ' matches as a separate word between spaces.
         yazi = " " & Trim(Bultext.Text) & " "
 
+        ' The match is selected here too, as Mono's Find leaves the selection as it was.
         If Ayricheck.Checked = True Then
             If RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None) > 0 Then
-                RtfText.SelectionStart = RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None)
+                RtfText.Select(RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None), yazi.Length)
             Else
                 ' When nothing more is found, the start resets, so the next click wraps back to
                 ' the top of the text.
@@ -243,7 +244,7 @@ Partial Public Class Yazi_editoru
             End If
         Else
             If RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None) > 0 Then
-                RtfText.SelectionStart = RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None)
+                RtfText.Select(RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None), Bultext.Text.Length)
             Else
                 ilkara = 1
                 RtfText.SelectionLength = 0
@@ -280,18 +281,19 @@ Partial Public Class Yazi_editoru
             ilkara = 1
         End If
         yazi = " " & Trim(Bultext.Text) & " "
-        ' Matches are replaced one at a time until Find returns no further match.
+        ' Matches are replaced one at a time until Find returns no further match. Each match is
+        ' selected here, as Mono's Find leaves the selection as it was.
         Do
             If Ayricheck.Checked = True Then
                 sonuc = RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None)
                 If sonuc > 0 Then
-                    RtfText.SelectionStart = RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None)
+                    RtfText.Select(RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None), yazi.Length)
                     RtfText.SelectedText = RtfText.SelectedText.Replace(yazi, replace)
                 End If
             Else
                 sonuc = RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None)
                 If sonuc > 0 Then
-                    RtfText.SelectionStart = RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None)
+                    RtfText.Select(RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None), Bultext.Text.Length)
                     RtfText.SelectedText = RtfText.SelectedText.Replace(Bultext.Text, Degistext.Text)
                 End If
             End If

@@ -371,9 +371,14 @@ Public Class AnalizEditorTestleri
                          y2.RtfText.Text = "Rapor: şükrü çınar ile şükrü ağa"
                          Tikla(y2, "BulMenu")
                          Yaz(y2, "Bultext", "şükrü")
+                         ' A whole word (the box ticked): the word with its spaces, then the next.
                          Tikla(y2, "Bulbutton")
-                         IO.File.AppendAllText("/tmp/h8log.txt", "[" & y2.RtfText.Text & "] " & y2.RtfText.SelectionStart & "," & y2.RtfText.SelectionLength & " ilkara=" & CStr(Uye(y2, "ilkara")) & " find=" & y2.RtfText.Find("şükrü", 1, y2.RtfText.TextLength, RichTextBoxFinds.None) & vbLf)
-                         Assert.Equal(7, y2.RtfText.SelectionStart)
+                         Assert.Equal(" şükrü ", y2.RtfText.SelectedText)
+                         Assert.Equal(6, y2.RtfText.SelectionStart)
+                         Tikla(y2, "Bulbutton")
+                         Assert.Equal(22, y2.RtfText.SelectionStart)
+                         Tikla(y2, "Bulbutton")
+                         Assert.Equal("", y2.RtfText.SelectedText)
                          Yaz(y2, "Degistext", "Ömer")
                          Tikla(y2, "Degisbutton")
                          Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
@@ -399,33 +404,11 @@ Public Class AnalizEditorTestleri
                  End Sub)
     End Sub
 
-    <Fact>
-    Public Sub KesifF()
-        Calistir(Sub()
-                     Dim f As New Form
-                     Dim r As New RichTextBox
-                     f.Controls.Add(r) : f.Show()
-                     r.Text = "Rapor: şükrü çınar ile şükrü ağa"
-                     Dim l = ""
-                     l &= r.Find("şükrü", 1, r.TextLength, RichTextBoxFinds.None) & "," & r.SelectionStart & "," & r.SelectionLength & ";"
-                     l &= r.Find(" şükrü ", 1, r.TextLength, RichTextBoxFinds.None) & "," & r.SelectionStart & "," & r.SelectionLength & ";"
-                     l &= r.Find("şükrü", 0, r.TextLength, RichTextBoxFinds.None) & ";"
-                     l &= r.Find("şükrü", 10, r.TextLength, RichTextBoxFinds.None) & ";"
-                     l &= r.Find("Rapor", 0, r.TextLength, RichTextBoxFinds.None) & ";"
-                     l &= r.Find("çınar", 0, r.TextLength, RichTextBoxFinds.None) & ";"
-                     r.Text = "abc def abc"
-                     l &= r.Find("def", 0, r.TextLength, RichTextBoxFinds.None) & ";"
-                     l &= r.Find("abc", 1, r.TextLength, RichTextBoxFinds.None) & ";"
-                     IO.File.AppendAllText("/tmp/h8log.txt", l & vbLf)
-                     f.Close()
-                 End Sub)
-    End Sub
-
     ' The text of an .rtf file as a RichTextBox reads it.
     Private Shared Function DosyaMetni(yol As String) As String
         Using kutu As New RichTextBox
             kutu.LoadFile(yol, RichTextBoxStreamType.RichText)
-            Return kutu.Text
+            Return kutu.Text.TrimEnd()
         End Using
     End Function
 End Class

@@ -77,19 +77,10 @@ Public Class InsaatMetrajTestleri
         Return Sifre_reg.Sayi_Yazi(Kayit("icsonins.met", no))
     End Function
 
-    ' Answers the program's next InputBox (a plain modal Form with a TextBox) with this text.
+    ' Answers the program's next InputBox through the start tests' answerer, the one that answers
+    ' them all in this process (it cancels those it has no text for).
     Private Shared Sub Yanitla(metin As String)
-        Dim saat As New Timer With {.Interval = 50}
-        AddHandler saat.Tick, Sub()
-                                  For Each k As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                      If k.GetType() Is GetType(Form) AndAlso k.Visible AndAlso k.Controls.OfType(Of TextBox)().Any() Then
-                                          k.Controls.OfType(Of TextBox)().First().Text = metin
-                                          k.DialogResult = DialogResult.OK
-                                          saat.Stop()
-                                      End If
-                                  Next
-                              End Sub
-        saat.Start()
+        Cagir(GetType(BaslangicTestleri), "Gir", New Object() {New String() {metin}})
     End Sub
 
     ' Two items on the Metraj page: Kazı 2 x 3 = 6 and Beton 5 x 2 = 10.
