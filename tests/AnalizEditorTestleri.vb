@@ -68,7 +68,8 @@ Public Class AnalizEditorTestleri
         Return String.Join("|", hucreler)
     End Function
 
-    ' The program's modal dialogs, answered: an InputBox (a plain Form with a TextBox) with girdi,
+    ' The program's modal dialogs, answered: an InputBox (a plain Form with a TextBox) with girdi
+    ' (cancelled when there is none),
     ' Yazi_editoru's open dialog (Mono's FileDialog: its name box, then Open) with dosya, and the
     ' print dialog with OK.
     Private Shared girdi, dosya As String
@@ -79,7 +80,8 @@ Public Class AnalizEditorTestleri
     End Sub
     Private Shared Sub saat_Tick(sender As Object, e As EventArgs) Handles saat.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If girdi IsNot Nothing AndAlso f.GetType() Is GetType(Form) AndAlso f.Visible Then
+            If f.GetType() Is GetType(Form) AndAlso f.Visible Then
+                If girdi Is Nothing Then f.DialogResult = DialogResult.Cancel : Continue For
                 f.Controls.OfType(Of TextBox)().First().Text = girdi
                 girdi = Nothing
                 f.DialogResult = DialogResult.OK
@@ -386,14 +388,20 @@ Public Class AnalizEditorTestleri
                          Tikla(y2, "KaydetMenu")
                          Dim rapor = IsKlasoru() & "\Ağaç raporu.rtf"
                          Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", DosyaMetni(rapor))
+                         ' The new RAPOR's template text counts as unsaved: Aç asks to save it first.
                          Tikla(y2, "YeniMenu")
                          dosya = "Ağaç raporu.rtf"
+                         Cevap = DialogResult.No
+                         Mesajlar.Clear()
                          Tikla(y2, "AcMenu")
+                         Cevap = DialogResult.Yes
+                         Assert.Equal({"Yazınızı Kaydetmek İstiyormusunuz?"}, Mesajlar.ToArray())
                          Assert.Equal("Ağaç raporu.rtf", y2.Text)
-                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
-                         y2.RtfText.AppendText(" ığ")
+                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text.TrimEnd())
+                         y2.RtfText.SelectionStart = 0
+                         y2.RtfText.SelectedText = "Işığında "
                          Tikla(y2, "KaydetMenu")
-                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa ığ", DosyaMetni(rapor))
+                         Assert.Equal("Işığında Rapor: Ömer çınar ile Ömer ağa", DosyaMetni(rapor))
                          Tikla(y2, "DosyasilMenu")
                          Assert.False(IO.File.Exists(rapor))
                          Assert.Equal("", y2.Text)

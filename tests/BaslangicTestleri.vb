@@ -45,27 +45,25 @@ Public Class BaslangicTestleri
     Private Shared ReadOnly Girdiler As New Queue(Of String)
     Private Shared girdiSaati As Timer
 
-    ' Answers the program's next InputBoxes (a plain modal Form with a TextBox) with these texts;
-    ' one with none left is cancelled.
+    ' Answers the program's next InputBoxes (a plain modal Form with a TextBox) with these texts,
+    ' then leaves the InputBoxes of other tests alone.
     Private Shared Sub Gir(ParamArray yanitlar() As String)
         Girdiler.Clear()
         For Each y In yanitlar
             Girdiler.Enqueue(y)
         Next
-        If girdiSaati IsNot Nothing Then Return
-        girdiSaati = New Timer With {.Interval = 50}
-        AddHandler girdiSaati.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                            If f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox)().Any() Then
-                                                If Girdiler.Count > 0 Then
+        If girdiSaati Is Nothing Then
+            girdiSaati = New Timer With {.Interval = 50}
+            AddHandler girdiSaati.Tick, Sub()
+                                            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                If Girdiler.Count > 0 AndAlso f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox)().Any() Then
                                                     f.Controls.OfType(Of TextBox)().First().Text = Girdiler.Dequeue()
                                                     f.DialogResult = DialogResult.OK
-                                                Else
-                                                    f.DialogResult = DialogResult.Cancel
                                                 End If
-                                            End If
-                                        Next
-                                    End Sub
+                                            Next
+                                            If Girdiler.Count = 0 Then girdiSaati.Stop()
+                                        End Sub
+        End If
         girdiSaati.Start()
     End Sub
 
@@ -464,7 +462,8 @@ Public Class BaslangicTestleri
                  End Sub)
     End Sub
 
-    ' The options are kept in the registry and read back when the main menu loads.
+    ' The options are kept in the registry and read back when the main menu loads. The registry
+    ' outlives the run, so the values found are typed back at the end.
     <Fact>
     Public Sub Secenekler_kaydedilir_ve_ana_menu_acilirken_okunur()
         Calistir(Sub()
@@ -473,30 +472,34 @@ Public Class BaslangicTestleri
                          .Galrotia.Show()
                          Tikla(.Galrotia, "Secenekler")
                          Dim s = .Seceneklert
-                         Dim eski = {Sifre_reg.kdv.ToString(), Sifre_reg.bkat.ToString(), Sifre_reg.damgav.ToString(), Sifre_reg.kdvtev.ToString()}
-                         Assert.Equal(eski(1), DirectCast(Uye(s, "Bkatsayi"), TextBox).Text)
-                         Yaz(s, "Kdvorani", "20") : Yaz(s, "Bkatsayi", "0,85")
-                         Tikla(s, "Kaydet1")
                          Dim sekmeler As TabControl = Uye(s, "TabControl1")
-                         sekmeler.SelectedIndex = 1
-                         Yaz(s, "Damgavergi", "0,5") : Yaz(s, "Kdvtevkifat", "yüzde")
-                         Mesajlar.Clear()
-                         Tikla(s, "Kaydet2")
-                         Assert.Equal({"Rakam girmelisiniz."}, Mesajlar.ToArray())
-                         Sifre_reg.kdv = 0 : Sifre_reg.bkat = 0 : Sifre_reg.damgav = 0
-                         .Galrotia.Close()
-                         .Galrotia.Show()
-                         Bekle()
-                         Assert.Equal({20.0F, 0.85F, 0.5F}, {Sifre_reg.kdv, Sifre_reg.bkat, Sifre_reg.damgav})
-                         Assert.Equal(Convert.ToSingle(eski(3)), Sifre_reg.kdvtev)
-                         s.Show()
-                         Yaz(s, "Damgavergi", eski(2)) : Yaz(s, "Kdvtevkifat", eski(3))
-                         Tikla(s, "Kaydet2")
-                         sekmeler.SelectedIndex = 0
-                         Yaz(s, "Kdvorani", eski(0)) : Yaz(s, "Bkatsayi", eski(1))
-                         Tikla(s, "Kaydet1")
-                         Tikla(s, "Cik")
-                         .Galrotia.Hide()
+                         Dim eski = {Sifre_reg.kdv.ToString(), Sifre_reg.bkat.ToString(), Sifre_reg.damgav.ToString(), Sifre_reg.kdvtev.ToString()}
+                         Try
+                             Assert.Equal(eski(1), DirectCast(Uye(s, "Bkatsayi"), TextBox).Text)
+                             Yaz(s, "Kdvorani", "20") : Yaz(s, "Bkatsayi", "0,85")
+                             Tikla(s, "Kaydet1")
+                             sekmeler.SelectedIndex = 1
+                             Yaz(s, "Damgavergi", "0,5") : Yaz(s, "Kdvtevkifat", "yüzde")
+                             Mesajlar.Clear()
+                             Tikla(s, "Kaydet2")
+                             Assert.Equal({"Rakam girmelisiniz."}, Mesajlar.ToArray())
+                             Sifre_reg.kdv = 0 : Sifre_reg.bkat = 0 : Sifre_reg.damgav = 0
+                             .Galrotia.Close()
+                             .Galrotia.Show()
+                             Bekle()
+                             Assert.Equal({20.0F, 0.85F, 0.5F}, {Sifre_reg.kdv, Sifre_reg.bkat, Sifre_reg.damgav})
+                             Assert.Equal(Convert.ToSingle(eski(3)), Sifre_reg.kdvtev)
+                         Finally
+                             s.Show()
+                             sekmeler.SelectedIndex = 1
+                             Yaz(s, "Damgavergi", eski(2)) : Yaz(s, "Kdvtevkifat", eski(3))
+                             Tikla(s, "Kaydet2")
+                             sekmeler.SelectedIndex = 0
+                             Yaz(s, "Kdvorani", eski(0)) : Yaz(s, "Bkatsayi", eski(1))
+                             Tikla(s, "Kaydet1")
+                             Tikla(s, "Cik")
+                             .Galrotia.Hide()
+                         End Try
                      End With
                  End Sub)
     End Sub
@@ -655,6 +658,7 @@ Public Class BaslangicTestleri
                          Assert.Equal(0L, oku("SELECT COUNT(*) FROM VeriBankasiKitaplari WHERE Kitaplar = 'G" & ad & "'"))
                      End Using
                      System.Data.SQLite.SQLiteConnection.ClearAllPools()
+                     File.Delete(kitapDosyasi)
                      Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
                  End Sub)
     End Sub
