@@ -104,7 +104,8 @@ Partial Public Class Yazi_editoru
     ''' <summary>
     ''' The editor's text box. Mono's RichTextBox writes a letter above U+00FF as \' and its code in
     ''' hex (ı as \'131), which no RTF reader takes back, so ı ş ğ İ Ş Ğ were lost on save and in
-    ''' the Word export; here they are written as \uN? instead, which both read.
+    ''' the Word export. Here its three-digit codes (U+0100 to U+07FF; a two-digit one never starts
+    ''' with 1 to 7) are written as \uN? instead, which both read.
     ''' </summary>
     Friend Class Rtfkutusu
         Inherits System.Windows.Forms.RichTextBox

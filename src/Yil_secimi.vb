@@ -25,10 +25,8 @@ Public Class Yil_secimi
         Sifre_reg.yilad = CInt(Combo1.Text)
         ' Nothing else makes a year's folder, so the first visit to a year makes it, inside an
         ' existing "Galrotia Dosyalar" only.
-        If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\", FileAttribute.Directory) <> "" Then
-            If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari, FileAttribute.Directory) = "" Then
-                MkDir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari)
-            End If
+        If IO.Directory.Exists(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar") Then
+            IO.Directory.CreateDirectory(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari)
         End If
         Me.Close()
         Calisma_kitaplari.Klasorici()

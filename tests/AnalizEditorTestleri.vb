@@ -68,24 +68,19 @@ Public Class AnalizEditorTestleri
         Return String.Join("|", hucreler)
     End Function
 
-    ' The program's modal dialogs, answered: an InputBox (a plain Form with a TextBox) with girdi
-    ' (cancelled when there is none),
-    ' Yazi_editoru's open dialog (Mono's FileDialog: its name box, then Open) with dosya, and the
-    ' print dialog with OK.
-    Private Shared girdi, dosya As String
-    Private Shared WithEvents saat As Timer
-    Private Shared Sub Pencereler()
-        If saat Is Nothing Then saat = New Timer With {.Interval = 100}
-        saat.Start()
-    End Sub
+    ' The program's modal dialogs, answered while the clock runs: the next InputBox (a plain Form
+    ' with a TextBox) with girdi, Yazi_editoru's open dialog (Mono's FileDialog: its name box, then
+    ' Open) with dosya, the print dialog with OK when yazdir is set.
+    Private Shared girdi, dosya As String, yazdir As Boolean
+    Private Shared WithEvents saat As New Timer With {.Interval = 100}
     Private Shared Sub saat_Tick(sender As Object, e As EventArgs) Handles saat.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType() Is GetType(Form) AndAlso f.Visible Then
-                If girdi Is Nothing Then f.DialogResult = DialogResult.Cancel : Continue For
+            If girdi IsNot Nothing AndAlso f.GetType() Is GetType(Form) AndAlso f.Visible Then
                 f.Controls.OfType(Of TextBox)().First().Text = girdi
                 girdi = Nothing
                 f.DialogResult = DialogResult.OK
-            ElseIf f.GetType().Name = "DialogForm" AndAlso f.Text = "Print" Then
+            ElseIf yazdir AndAlso f.GetType().Name = "DialogForm" AndAlso f.Text = "Print" Then
+                yazdir = False
                 DirectCast(f.AcceptButton, Button).PerformClick()
             End If
         Next
@@ -287,8 +282,11 @@ Public Class AnalizEditorTestleri
                          Assert.Equal("1", o.TBox1.Text)
                          Assert.Equal(Satir(g, 1), Satir(o.AxMSFlexGrid1, 1))
                          Mesajlar.Clear()
-                         Pencereler()
+                         yazdir = True
+                         saat.Start()
                          Tikla(o, "ToolStripyazdir")
+                         saat.Stop()
+                         Assert.False(yazdir)
                          Assert.Empty(Mesajlar)
                          Assert.False(.Analiz.Enabled)
                          Tikla(o, "ToolStripcik")
@@ -317,6 +315,9 @@ Public Class AnalizEditorTestleri
                          Assert.StartsWith("GEÇİCİ KABUL", y.RtfText.Text)
                          y.RtfText.SelectionStart = 0
                          y.RtfText.SelectedText = "Iğdır şantiyesi, Ş.Ğ.İ "
+                         ' The template's heading is bold; "Kalın" takes it off the new words.
+                         y.RtfText.Select(0, 5)
+                         Tikla(y, "Toolkalin")
                          Tikla(y, "KaydetMenu")
                          Assert.True(IO.File.Exists(IsKlasoru() & "\GECİCİ_KABUL.rtf"))
                          Mesajlar.Clear()
@@ -326,6 +327,10 @@ Public Class AnalizEditorTestleri
                          Tikla(.Kabuller, "Gecicikabul")
                          y = .Yazi_editoru
                          Assert.StartsWith("Iğdır şantiyesi, Ş.Ğ.İ GEÇİCİ KABUL", y.RtfText.Text)
+                         y.RtfText.Select(0, 5)
+                         Assert.False(y.RtfText.SelectionFont.Bold)
+                         y.RtfText.Select(24, 5)
+                         Assert.True(y.RtfText.SelectionFont.Bold)
                          Tikla(y, "WordBelgesineDonMenu")
                          Assert.Contains("'Belgeler'in içindeki: yazı " & n & " Klasörü içine kaydedildi.", Mesajlar)
                          Dim word = IO.File.ReadAllText(IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "yazı " & n, "GEÇİCİ KABUL.docx"))
@@ -354,7 +359,6 @@ Public Class AnalizEditorTestleri
                      BaslangicTestleri.IsAc(CStr(Date.Now.Year), "rapor " & n)
                      Dim sablon = IO.Path.Combine(Application.StartupPath, "Galrotia Veriler", "SARTNAMELER", "BASİT_KABUL.rtf")
                      Dim eski = IO.File.ReadAllBytes(sablon)
-                     Pencereler()
                      With Global.galrotia.My.MyProject.Forms
                          Try
                              Tikla(.Calisma_kitaplari, "Kabullerac")
@@ -385,6 +389,7 @@ Public Class AnalizEditorTestleri
                          Tikla(y2, "Degisbutton")
                          Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
                          girdi = "Ağaç raporu"
+                         saat.Start()
                          Tikla(y2, "KaydetMenu")
                          Dim rapor = IsKlasoru() & "\Ağaç raporu.rtf"
                          Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", DosyaMetni(rapor))
@@ -394,6 +399,7 @@ Public Class AnalizEditorTestleri
                          Cevap = DialogResult.No
                          Mesajlar.Clear()
                          Tikla(y2, "AcMenu")
+                         saat.Stop()
                          Cevap = DialogResult.Yes
                          Assert.Equal({"Yazınızı Kaydetmek İstiyormusunuz?"}, Mesajlar.ToArray())
                          Assert.Equal("Ağaç raporu.rtf", y2.Text)
