@@ -23,9 +23,9 @@ Partial Public Class Artan_imalat
         AxMSFlexGrid1.Font = TextBox5.Font
         ' The add order fixes the image indexes: 0 is TL, 1 is dollar and 2 is euro.
         ' Girissifre.simgesay in Anahtartes_artis_Click relies on these indexes.
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "\TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "\Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "\Eurosimge.gif"))
+        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
+        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
+        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
         Dim OKUnESNE As String = ""
         ' The counter starts at 0 because the loop increments it before each FileGet, and
         ' random-access record numbers start at 1.
