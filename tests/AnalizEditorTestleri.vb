@@ -5,9 +5,9 @@ Imports galrotia
 Public Class AnalizEditorTestleri
 
     ' An item and its analysis put in the data bank as the user does: Veri_bankasi, the branch, the
-    ' book (added first when missing), "Yeni Poz Gir", the item's boxes and analysis rows (Rayiç no,
-    ' name, quantity, unit, price, then the other years' prices), Veribank_analiz's save.
-    Private Shared Sub PozGir(dal As String, kitap As String, pozNo As String, fiyat As String, yil As Integer, ParamArray rayicler()() As String)
+    ' book (added first when missing), then "Yeni Poz Gir" (Ortak.PozGir) with the item named
+    ' "<number> imalatı".
+    Private Shared Sub BankayaPoz(dal As String, kitap As String, pozNo As String, fiyat As String, yil As Integer, ParamArray rayicler()() As String)
         With Global.galrotia.My.MyProject.Forms
             .Veri_bankasi.Show()
             Bekle()
@@ -21,23 +21,10 @@ Public Class AnalizEditorTestleri
                 dallar.SelectedIndex = dallar.FindStringExact(dal)
             End If
             kitaplar.SelectedIndex = kitaplar.FindStringExact(kitap)
-            Tikla(.Veri_bankasi, "Poz_gir")
-            Yaz(.Veribank_analiz, "Poz__No", pozNo)
-            Yaz(.Veribank_analiz, "Poz_Adi", pozNo & " imalatı")
-            Yaz(.Veribank_analiz, "Olcu", "m3")
-            Yaz(.Veribank_analiz, "Birim_Fiyat", fiyat)
-            Yaz(.Veribank_analiz, "Fiyat_Yili", yil.ToString)
-            Yaz(.Veribank_analiz, "Kar_Yuz", "0")
-            Dim sutunlar = {2, 3, 4, 5, 6, 8, 9, 10}
-            For i = 0 To rayicler.Length - 1
-                For j = 0 To rayicler(i).Length - 1
-                    .Veribank_analiz.AxMSFlexGrid1.set_TextMatrix(i + 1, sutunlar(j), rayicler(i)(j))
-                Next
-            Next
             Mesajlar.Clear()
-            Tikla(.Veribank_analiz, "Analiz_Kaydet")
+            Dim a = PozGir(.Veri_bankasi, pozNo, pozNo & " imalatı", fiyat, yil.ToString, "0", rayicler)
             Assert.Contains(pozNo & " Pozu Kaydedildi", Mesajlar)
-            .Veribank_analiz.Close()
+            a.Close()
             .Veri_bankasi.Close()
         End With
     End Sub
@@ -45,19 +32,15 @@ Public Class AnalizEditorTestleri
     ' The job's quantities as the metraj forms' cost sheet saves them (pur*.met): the sheet from
     ' row 1, column 0 on, as its Clip, through Yazi_Sayi, written with Write. Each item: number,
     ' quantity, unit price.
-    Private Shared Sub Metraj(dosya As String, ParamArray pozlar()() As String)
+    Private Shared Sub Metraj(ad As String, ParamArray pozlar()() As String)
         Dim satirlar As New List(Of String)
         For i = 0 To pozlar.Length - 1
             satirlar.Add(vbTab & (i + 1) & vbTab & pozlar(i)(0) & vbTab & pozlar(i)(0) & " imalatı" & vbTab & pozlar(i)(1) & vbTab & "m3" & vbTab & pozlar(i)(2) & vbTab & vbTab & "Yaklaşık Maliyet")
         Next
-        FileOpen(9, IsKlasoru() & "\" & dosya, OpenMode.Output)
+        FileOpen(9, Dosya(ad), OpenMode.Output)
         Write(9, Sifre_reg.Yazi_Sayi(String.Join(vbCr, satirlar)))
         FileClose(9)
     End Sub
-
-    Private Shared Function IsKlasoru() As String
-        Return Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi
-    End Function
 
     ' Cells 1 to son of a grid row, joined with "|".
     Private Shared Function Satir(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer, Optional son As Integer = 8) As String
@@ -68,39 +51,19 @@ Public Class AnalizEditorTestleri
         Return String.Join("|", hucreler)
     End Function
 
-    ' The program's modal dialogs, answered while the clock runs: the next InputBox (a plain Form
-    ' with a TextBox) with girdi, Yazi_editoru's open dialog (Mono's FileDialog: its name box, then
-    ' Open) with dosya, the print dialog with OK when yazdir is set.
-    Private Shared girdi, dosya As String, yazdir As Boolean
-    Private Shared WithEvents saat As New Timer With {.Interval = 100}
-    Private Shared Sub saat_Tick(sender As Object, e As EventArgs) Handles saat.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If girdi IsNot Nothing AndAlso f.GetType() Is GetType(Form) AndAlso f.Visible Then
-                f.Controls.OfType(Of TextBox)().First().Text = girdi
-                girdi = Nothing
-                f.DialogResult = DialogResult.OK
-            ElseIf yazdir AndAlso f.GetType().Name = "DialogForm" AndAlso f.Text = "Print" Then
-                yazdir = False
-                DirectCast(f.AcceptButton, Button).PerformClick()
-            End If
-        Next
-        If dosya Is Nothing Then Return
-        Dim alan = Function(ad As String) GetType(FileDialog).GetField(ad, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Uye(Global.galrotia.My.MyProject.Forms.Yazi_editoru, "OpenFileDialog1"))
-        Dim kutu = DirectCast(alan("fileNameComboBox"), ComboBox)
-        If kutu Is Nothing OrElse Not kutu.Visible Then Return
-        kutu.Text = dosya
-        dosya = Nothing
-        DirectCast(alan("openSaveButton"), Button).PerformClick()
-    End Sub
-
-    ' Closes what a failed test may have left open, so that the next starts from the workbook.
-    Private Shared Sub Temizle()
+    ' Each test's start: what a failed test may have left open is closed, so that it starts from
+    ' the workbook, with a new job of the year (by default this one) named ad and a number; the
+    ' number is returned, to make the test's other names unique.
+    Private Shared Function YeniIs(ad As String, Optional yil As Integer = 0) As String
         Cevap = DialogResult.No
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf f Is Analiz OrElse TypeOf f Is On_izleme_grid OrElse TypeOf f Is Veribank_analiz OrElse TypeOf f Is Yazi_editoru OrElse TypeOf f Is Kabuller Then f.Close()
         Next
         Cevap = DialogResult.Yes
-    End Sub
+        Dim n = (Date.Now.Ticks Mod 100000000).ToString
+        BaslangicTestleri.IsAc(CStr(If(yil = 0, Date.Now.Year, yil)), ad & n)
+        Return n
+    End Function
 
     Private Shared Function Kutu(form As Form, ad As String) As String
         Return DirectCast(Uye(form, ad), Control).Text
@@ -109,19 +72,16 @@ Public Class AnalizEditorTestleri
     <Fact>
     Public Sub Analiz_pozlari_analizleriyle_acar_ve_listeyi_cikarken_kaydeder()
         Calistir(Sub()
-                     Basla()
-                     Temizle()
-                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
+                     Dim n = YeniIs("analiz ")
                      Dim a = "Z" & n & ".1", b = "Z" & n & ".2", cim = "Y" & n & ".1", kum = "Y" & n & ".2"
-                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "analiz " & n)
                      ' A in the book of the odd number 1 (the "2" tables), B in a book of the year; B
                      ' holds A, which has its own analysis.
-                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "160", Date.Now.Year, {cim, "Çimento", "0,5", "ton", "200"}, {kum, "Kum", "1,2", "m3", "50"})
-                     PozGir("İNŞAAT İŞLERİ", Date.Now.Year & " ANALİZ KİTABI", b, "520", Date.Now.Year, {cim, "Çimento", "1", "ton", "200"}, {a, a & " imalatı", "2", "m3", "160"})
+                     BankayaPoz("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "160", Date.Now.Year, {cim, "Çimento", "0,5", "ton", "200"}, {kum, "Kum", "1,2", "m3", "50"})
+                     BankayaPoz("İNŞAAT İŞLERİ", Date.Now.Year & " ANALİZ KİTABI", b, "520", Date.Now.Year, {cim, "Çimento", "1", "ton", "200"}, {a, a & " imalatı", "2", "m3", "160"})
                      Metraj("purins.met", {a, "10", "160"}, {b, "3", "520"})
                      Dim digerleri = {({"TESİSAT İŞLERİ", "purtes.met", "Tesisat"}), ({"ELEKTRİK İŞLERİ", "purelk.met", "Elektrik"}), ({"TEFRİŞ-PEYZAJ İŞLERİ", "purris.met", "Tefris"})}
                      For Each d In digerleri
-                         PozGir(d(0), "ÖZEL POZLARINIZ", "X" & n & d(2), "50", Date.Now.Year, {"W" & n, "Boru", "2", "m", "25"})
+                         BankayaPoz(d(0), "ÖZEL POZLARINIZ", "X" & n & d(2), "50", Date.Now.Year, {"W" & n, "Boru", "2", "m", "25"})
                          Metraj(d(1), {"X" & n & d(2), "4", "50"})
                      Next
                      With Global.galrotia.My.MyProject.Forms
@@ -165,7 +125,7 @@ Public Class AnalizEditorTestleri
                          Mesajlar.Clear()
                          Tikla(.Analiz, "WordBelgesineDonMenu")
                          Assert.Contains("'Belgeler'in içindeki: analiz " & n & " Klasörü içine kaydedildi.", Mesajlar)
-                         Dim excel = IO.File.ReadAllLines(IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "analiz " & n, "inşaat_analizi.xlsx"))
+                         Dim excel = IO.File.ReadAllLines(Belge("inşaat_analizi.xlsx"))
                          Assert.Contains(vbTab & kum & vbTab & "Kum" & vbTab & "m3" & vbTab & "1,2" & vbTab & "50" & vbTab & "7,2" & vbTab & "360", excel)
 
                          ' The list: the analyses' inputs by Rayiç no, quantities and amounts summed.
@@ -177,7 +137,7 @@ Public Class AnalizEditorTestleri
                          Tikla(.Analiz, "CalismaKitaplariMenu")
                          Assert.True(.Calisma_kitaplari.Visible)
                          Dim kayit As String = ""
-                         FileOpen(9, IsKlasoru() & "\analizins.met", OpenMode.Input)
+                         FileOpen(9, Dosya("analizins.met"), OpenMode.Input)
                          Input(9, kayit)
                          FileClose(9)
                          Assert.Equal("1" & vbTab & cim & vbTab & "Çimento" & vbTab & "ton" & vbTab & "200" & vbTab & "11" & vbTab & "2.200" & vbCr & "2" & vbTab & kum & vbTab & "Kum" & vbTab & "m3" & vbTab & "50" & vbTab & "19,2" & vbTab & "960", kayit)
@@ -193,16 +153,13 @@ Public Class AnalizEditorTestleri
     <Fact>
     Public Sub Fiyat_sutunu_pozun_yilindan_secilir_uc_yildan_eski_iste_fiyat_sifirdir()
         Calistir(Sub()
-                     Basla()
-                     Temizle()
-                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
-                     Dim a = "Z" & n & ".1", b = "Z" & n & ".2", r = "Y" & n & ".1"
                      Dim yil = Date.Now.Year
+                     Dim n = YeniIs("fiyat ", yil - 1)
+                     Dim a = "Z" & n & ".1", b = "Z" & n & ".2", r = "Y" & n & ".1"
                      ' The price kept for year y is 100 + 10 * its column.
                      Dim fiyat = Function(y As Integer) (100 + 10 * ((y - Sifre_reg.Veri_tarihi) Mod 4)).ToString
-                     BaslangicTestleri.IsAc(CStr(yil - 1), "fiyat " & n)
-                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "70", yil, {r, "Demir", "0,5", "kg", fiyat(yil), fiyat(yil + 1), fiyat(yil + 2), fiyat(yil + 3)})
-                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", b, "140", yil, {a, a & " imalatı", "2", "m3", "70"})
+                     BankayaPoz("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "70", yil, {r, "Demir", "0,5", "kg", fiyat(yil), fiyat(yil + 1), fiyat(yil + 2), fiyat(yil + 3)})
+                     BankayaPoz("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", b, "140", yil, {a, a & " imalatı", "2", "m3", "70"})
                      ' A at a price the data bank doesn't have: the job's year. B at its price: B's year.
                      Metraj("purins.met", {a, "10", "99"}, {b, "1", "140"})
                      With Global.galrotia.My.MyProject.Forms
@@ -245,12 +202,9 @@ Public Class AnalizEditorTestleri
     <Fact>
     Public Sub Onizleme_sayfalari_ileri_geri_gosterir_yazdirir_ve_kapaninca_formu_birakir()
         Calistir(Sub()
-                     Basla()
-                     Temizle()
-                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
+                     Dim n = YeniIs("önizleme ")
                      Dim a = "Z" & n & ".1"
-                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "önizleme " & n)
-                     PozGir("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "60", Date.Now.Year, {"Y" & n & ".1", "Çimento", "0,1", "ton", "200"}, {"Y" & n & ".2", "Kum", "0,8", "m3", "50"})
+                     BankayaPoz("İNŞAAT İŞLERİ", "ÖZEL POZLARINIZ", a, "60", Date.Now.Year, {"Y" & n & ".1", "Çimento", "0,1", "ton", "200"}, {"Y" & n & ".2", "Kum", "0,8", "m3", "50"})
                      Dim pozlar As New List(Of String())
                      For i = 1 To 12
                          pozlar.Add({a, i.ToString, "60"})
@@ -282,11 +236,9 @@ Public Class AnalizEditorTestleri
                          Assert.Equal("1", o.TBox1.Text)
                          Assert.Equal(Satir(g, 1), Satir(o.AxMSFlexGrid1, 1))
                          Mesajlar.Clear()
-                         yazdir = True
-                         saat.Start()
+                         Diyaloglar.Clear()
                          Tikla(o, "ToolStripyazdir")
-                         saat.Stop()
-                         Assert.False(yazdir)
+                         Assert.Contains("Print", Diyaloglar)
                          Assert.Empty(Mesajlar)
                          Assert.False(.Analiz.Enabled)
                          Tikla(o, "ToolStripcik")
@@ -303,10 +255,7 @@ Public Class AnalizEditorTestleri
     <Fact>
     Public Sub Yazi_editoru_belgeyi_isin_kopyasindan_yoksa_sablondan_acar_ve_kaydeder()
         Calistir(Sub()
-                     Basla()
-                     Temizle()
-                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
-                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "yazı " & n)
+                     Dim n = YeniIs("yazı ")
                      With Global.galrotia.My.MyProject.Forms
                          Tikla(.Calisma_kitaplari, "Kabullerac")
                          Tikla(.Kabuller, "Gecicikabul")
@@ -319,7 +268,7 @@ Public Class AnalizEditorTestleri
                          y.RtfText.Select(0, 5)
                          Tikla(y, "Toolkalin")
                          Tikla(y, "KaydetMenu")
-                         Assert.True(IO.File.Exists(IsKlasoru() & "\GECİCİ_KABUL.rtf"))
+                         Assert.True(IO.File.Exists(Dosya("GECİCİ_KABUL.rtf")))
                          Mesajlar.Clear()
                          Tikla(y, "CikisMenu")
                          Assert.Empty(Mesajlar)
@@ -333,7 +282,7 @@ Public Class AnalizEditorTestleri
                          Assert.True(y.RtfText.SelectionFont.Bold)
                          Tikla(y, "WordBelgesineDonMenu")
                          Assert.Contains("'Belgeler'in içindeki: yazı " & n & " Klasörü içine kaydedildi.", Mesajlar)
-                         Dim word = IO.File.ReadAllText(IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "yazı " & n, "GEÇİCİ KABUL.docx"))
+                         Dim word = IO.File.ReadAllText(Belge("GEÇİCİ KABUL.docx"))
                          Assert.StartsWith("Iğdır şantiyesi, Ş.Ğ.İ GEÇİCİ KABUL", word)
                          ' A change not saved is asked about on closing.
                          y.RtfText.AppendText("ek")
@@ -353,10 +302,7 @@ Public Class AnalizEditorTestleri
     <Fact>
     Public Sub Yazi_editoru_sablon_yapar_rapor_kaydeder_bulup_degistirir_acar_ve_siler()
         Calistir(Sub()
-                     Basla()
-                     Temizle()
-                     Dim n = (Date.Now.Ticks Mod 100000000).ToString
-                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "rapor " & n)
+                     Dim n = YeniIs("rapor ")
                      Dim sablon = IO.Path.Combine(Application.StartupPath, "Galrotia Veriler", "SARTNAMELER", "BASİT_KABUL.rtf")
                      Dim eski = IO.File.ReadAllBytes(sablon)
                      With Global.galrotia.My.MyProject.Forms
@@ -388,18 +334,16 @@ Public Class AnalizEditorTestleri
                          Yaz(y2, "Degistext", "Ömer")
                          Tikla(y2, "Degisbutton")
                          Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
-                         girdi = "Ağaç raporu"
-                         saat.Start()
+                         Yanitla("Ağaç raporu")
                          Tikla(y2, "KaydetMenu")
-                         Dim rapor = IsKlasoru() & "\Ağaç raporu.rtf"
+                         Dim rapor = Dosya("Ağaç raporu.rtf")
                          Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", DosyaMetni(rapor))
                          ' The new RAPOR's template text counts as unsaved: Aç asks to save it first.
                          Tikla(y2, "YeniMenu")
-                         dosya = "Ağaç raporu.rtf"
+                         Yanitla("Ağaç raporu.rtf")
                          Cevap = DialogResult.No
                          Mesajlar.Clear()
                          Tikla(y2, "AcMenu")
-                         saat.Stop()
                          Cevap = DialogResult.Yes
                          Assert.Equal({"Yazınızı Kaydetmek İstiyormusunuz?"}, Mesajlar.ToArray())
                          Assert.Equal("Ağaç raporu.rtf", y2.Text)

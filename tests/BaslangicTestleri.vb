@@ -42,35 +42,6 @@ Public Class BaslangicTestleri
     ' Names unique to this run, so that jobs left by an earlier run in the same folder don't meet
     ' these.
     Private Shared ReadOnly Ek As String = Date.Now.ToString("HHmmss")
-    Private Shared ReadOnly Girdiler As New Queue(Of String)
-    Private Shared girdiSaati As Timer
-
-    ' Answers the program's next InputBoxes (a plain modal Form with a TextBox) with these texts,
-    ' then leaves the InputBoxes of other tests alone.
-    Private Shared Sub Gir(ParamArray yanitlar() As String)
-        Girdiler.Clear()
-        For Each y In yanitlar
-            Girdiler.Enqueue(y)
-        Next
-        If girdiSaati Is Nothing Then
-            girdiSaati = New Timer With {.Interval = 50}
-            AddHandler girdiSaati.Tick, Sub()
-                                            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                If Girdiler.Count > 0 AndAlso f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox)().Any() Then
-                                                    f.Controls.OfType(Of TextBox)().First().Text = Girdiler.Dequeue()
-                                                    f.DialogResult = DialogResult.OK
-                                                End If
-                                            Next
-                                            If Girdiler.Count = 0 Then girdiSaati.Stop()
-                                        End Sub
-        End If
-        girdiSaati.Start()
-    End Sub
-
-    Private Shared Function IsKlasoru(yil As String, isadi As String) As String
-        Return Path.Combine(Application.StartupPath, "Galrotia Veriler", "Galrotia Dosyalar", yil, isadi)
-    End Function
-
     <Fact>
     Public Sub Yil_secilir_yeni_is_acilir_ve_secilir()
         Calistir(Sub()
@@ -102,7 +73,7 @@ Public Class BaslangicTestleri
                      IsAc("2024", ad)
                      With Global.galrotia.My.MyProject.Forms
                          Dim k = .Calisma_kitaplari
-                         Gir("çğ1")
+                         Yanitla("çğ1")
                          Tikla(k, "Isesifregir")
                          Sec(ad)
                          Assert.True(Uye(k, "Sifrevarmi"))
@@ -110,17 +81,17 @@ Public Class BaslangicTestleri
                          Mesajlar.Clear()
                          Tikla(k, "Isesifregir")
                          Assert.Contains("ZATEN İŞİN ŞİFRESİ VAR.", Mesajlar)
-                         Gir("çğ1", "b2")
+                         Yanitla("çğ1", "b2")
                          Tikla(k, "Isinsifredegis")
                          Sec(ad)
                          Assert.Equal("b2", Uye(k, "sifrekaydi"))
                          Mesajlar.Clear()
-                         Gir("yanlış")
+                         Yanitla("yanlış")
                          Tikla(k, "Isinsifrekaldir")
                          Assert.Contains("Yanlış Şifre Girdiniz!", Mesajlar)
                          Sec(ad)
                          Assert.Equal("b2", Uye(k, "sifrekaydi"))
-                         Gir("b2")
+                         Yanitla("b2")
                          Tikla(k, "Isinsifrekaldir")
                          Sec(ad)
                          Assert.False(Uye(k, "Sifrevarmi"))
@@ -142,16 +113,16 @@ Public Class BaslangicTestleri
                          Dim ad = "Kabul işi " & Ek
                          Tikla(.Calisma_kitaplari, "Yeniisac")
                          Yaz(.Isin_adi, "TextBox1", ad)
-                         Gir("k9")
+                         Yanitla("k9")
                          Tikla(.Isin_adi, "Button1")
                          Assert.Equal(ad, Sifre_reg.isinadi)
                          Assert.True(Uye(.Calisma_kitaplari, "Sifrevarmi"))
                          Mesajlar.Clear()
-                         Gir("k8")
+                         Yanitla("k8")
                          Tikla(.Calisma_kitaplari, "Kabullerac")
                          Assert.Contains("Yanlış Şifre Girdiniz!", Mesajlar)
                          Assert.False(.Kabuller.Visible)
-                         Gir("k9")
+                         Yanitla("k9")
                          Tikla(.Calisma_kitaplari, "Kabullerac")
                          Assert.True(.Kabuller.Visible)
                          Assert.Equal(ad, DirectCast(Uye(.Kabuller, "textBox1"), TextBox).Text)
@@ -281,14 +252,7 @@ Public Class BaslangicTestleri
                      Assert.False(File.Exists(Path.Combine(klasor, "insmuk.met")))
                      Assert.False(File.Exists(Path.Combine(klasor, "purinsmuk.met")))
                      Assert.True(File.Exists(Path.Combine(klasor, "ins.met")))
-                     Dim kayit(50) As String
-                     FileOpen(41, Path.Combine(klasor, "icsonins.met"), OpenMode.Random, OpenAccess.Read, , 200)
-                     For r = 1 To 50
-                         kayit(r) = ""
-                         FileGet(41, kayit(r), r)
-                     Next
-                     FileClose(41)
-                     Assert.Equal({" ", " ", "0", "0", "0", "0", "k9", "k19", " "}, {kayit(10), kayit(16), kayit(18), kayit(28), kayit(32), kayit(33), kayit(9), kayit(19), kayit(50)})
+                     Assert.Equal({" ", " ", "0", "0", "0", "0", "k9", "k19", " "}, {Kayit(10), Kayit(16), Kayit(18), Kayit(28), Kayit(32), Kayit(33), Kayit(9), Kayit(19), Kayit(50)})
                  End Sub)
     End Sub
 
@@ -332,7 +296,7 @@ Public Class BaslangicTestleri
         Calistir(Sub()
                      Dim hedef = "Hedef iş " & Ek, kaynak = "Kaynak iş " & Ek
                      IsAc("2024", hedef)
-                     Gir("h7")
+                     Yanitla("h7")
                      Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Isesifregir")
                      IsAc("2023", kaynak)
                      File.WriteAllText(Path.Combine(IsKlasoru("2023", kaynak), "GECİCİ_KABUL.rtf"), "{\rtf1 geçici kabul}")
@@ -346,18 +310,15 @@ Public Class BaslangicTestleri
                          .Yazi_editoru.Hide()
                          kb.WindowState = FormWindowState.Normal
                          Tikla(kb, "VerileriaktarMenu")
-                         Dim yillar As ComboBox = Uye(kb, "Combo")
-                         yillar.SelectedIndex = yillar.FindStringExact("2024")
-                         Dim agac As TreeView = Uye(kb, "TreeView1")
-                         agac.SelectedNode = agac.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = hedef)
+                         HedefIsSec(kb, hedef, "2024")
                          DirectCast(Uye(kb, "CheckBox2"), CheckBox).Checked = True
                          Mesajlar.Clear()
-                         Gir("h8")
+                         Yanitla("h8")
                          Tikla(kb, "Veriaktartamam")
                          Assert.Equal({"Yanlış Şifre Girdiniz!"}, Mesajlar.ToArray())
                          Dim kopya = Path.Combine(IsKlasoru("2024", hedef), "GECİCİ_KABUL.rtf")
                          Assert.False(File.Exists(kopya))
-                         Gir("h7")
+                         Yanitla("h7")
                          Tikla(kb, "Veriaktartamam")
                          Assert.Contains("SEÇTİĞİNİZ VERİLER AKTARILMIŞTIR", Mesajlar)
                          Assert.Equal("{\rtf1 geçici kabul}", File.ReadAllText(kopya))

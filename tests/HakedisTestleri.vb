@@ -6,32 +6,6 @@ Public Class HakedisTestleri
 
     Private Shared ReadOnly Ek As String = Date.Now.ToString("HHmmss")
 
-    Private Shared Function Izgara(f As Object) As AxMSFlexGridLib.AxMSFlexGrid
-        Return DirectCast(Uye(f, "AxMSFlexGrid1"), AxMSFlexGridLib.AxMSFlexGrid)
-    End Function
-
-    Private Shared Function Dosya(ad As String) As String
-        Return Path.Combine(Sifre_reg.galrotiadosyayolu, "Galrotia Dosyalar", Sifre_reg.DosyaAdlari, Sifre_reg.isinadi, ad)
-    End Function
-
-    ' A record of the job's icsonins.met, as the forms read it.
-    Private Shared Function Kayit(no As Integer) As String
-        Dim n = FreeFile(), okunan As String = ""
-        FileOpen(n, Dosya("icsonins.met"), OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-        FileGet(n, okunan, no)
-        FileClose(n)
-        Return okunan
-    End Function
-
-    ' The user double-clicks a cell, types into the editor and moves to another row.
-    Private Shared Sub Gir(f As Object, satir As Integer, sutun As Integer, metin As String)
-        Dim g = Izgara(f)
-        g.Row = satir : g.Col = sutun
-        Cagir(f, "AxMSFlexGrid1_DblClick", g, EventArgs.Empty)
-        Yaz(f, "TextBox5", metin)
-        g.Row = If(satir = 1, 2, 1)
-    End Sub
-
     Private Shared Sub Doldur(g As AxMSFlexGridLib.AxMSFlexGrid, satirlar As String()())
         g.Clear()
         For i = 0 To satirlar.Length - 1
@@ -104,10 +78,6 @@ Public Class HakedisTestleri
         DirectCast(Uye(f, "metrajiylabir"), CheckBox).Checked = True
         Tikla(f, "Kaydet_birfiy")
         Return f
-    End Function
-
-    Private Shared Function Belge(ad As String) As String
-        Return Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, Sifre_reg.isinadi, ad)
     End Function
 
     <Fact>
@@ -236,7 +206,7 @@ Public Class HakedisTestleri
                      Dim k = Ac("Hakedissayfa")
                      Tikla(k, "Gotur_Hakicsayfa")
                      Tikla(k, "Gotur_hakarkakap")
-                     Assert.Equal("84.000", Izgara(k).TextMatrix(4, 3))
+                     Assert.Equal("84.000", H(k, 4, 3))
                      k.Close()
                      f = Ac("Anahtarhakedis")
                      DirectCast(Uye(f, "comboBox1"), ComboBox).SelectedItem = "2"

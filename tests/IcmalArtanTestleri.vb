@@ -5,74 +5,43 @@ Imports galrotia
 ' quantity surveys' totals and pages, are written in the formats the surveys save them in.
 Public Class IcmalArtanTestleri
 
-    Private Shared Function Klasor() As String
-        Return Path.Combine(Application.StartupPath, "Galrotia Veriler", "Galrotia Dosyalar", Sifre_reg.DosyaAdlari, Sifre_reg.isinadi)
-    End Function
-
     Private Shared Function Y(metin As String) As String
         Return Sifre_reg.Yazi_Sayi(metin)
     End Function
 
     ' icsonins.met: 200-byte random records, given as pairs of record number and text.
     Private Shared Sub Kayitlar(ParamArray k() As Object)
-        FileOpen(150, Path.Combine(Klasor(), "icsonins.met"), OpenMode.Random, OpenAccess.ReadWrite, , 200)
+        FileOpen(150, Dosya("icsonins.met"), OpenMode.Random, OpenAccess.ReadWrite, , 200)
         For i = 0 To k.Length - 1 Step 2
             FilePut(150, CStr(k(i + 1)), CInt(k(i)))
         Next
         FileClose(150)
     End Sub
 
-    Private Shared Function Kayit(no As Integer) As String
-        Dim s As String = ""
-        FileOpen(150, Path.Combine(Klasor(), "icsonins.met"), OpenMode.Random, OpenAccess.Read, , 200)
-        FileGet(150, s, no)
-        FileClose(150)
-        Return s
-    End Function
-
     ' A grid page: one quoted string of the grid's Clip (cells by tab, rows by CR), the cost pages
     ' (pur*.met) through Yazi_Sayi.
     Private Shared Sub Sayfa(ad As String, sayili As Boolean, ParamArray satirlar()() As String)
         Dim clip = String.Join(vbCr, satirlar.Select(Function(s) String.Join(vbTab, s)))
-        FileOpen(151, Path.Combine(Klasor(), ad), OpenMode.Output)
+        FileOpen(151, Dosya(ad), OpenMode.Output)
         Write(151, If(sayili, Y(clip), clip))
         FileClose(151)
     End Sub
 
     Private Shared Function Oku(ad As String) As String
         Dim s As String = ""
-        FileOpen(151, Path.Combine(Klasor(), ad), OpenMode.Input)
+        FileOpen(151, Dosya(ad), OpenMode.Input)
         Do Until EOF(151) : Input(151, s) : Loop
         FileClose(151)
         Return s
     End Function
 
-    Private Shared Function Belge(ad As String) As String
-        Return File.ReadAllText(Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, Sifre_reg.isinadi, ad))
-    End Function
-
-    Private Shared Function Izgara(f As Object) As AxMSFlexGridLib.AxMSFlexGrid
-        Return Uye(f, "AxMSFlexGrid1")
-    End Function
-
     Private Shared Function Sutun(f As Object, c As Integer, ParamArray satirlar() As Integer) As String()
-        Return satirlar.Select(Function(r) Izgara(f).TextMatrix(r, c)).ToArray()
+        Return satirlar.Select(Function(r) H(f, r, c)).ToArray()
     End Function
 
     Private Shared Function Satir(f As Object, r As Integer, c1 As Integer, c2 As Integer) As String()
-        Return Enumerable.Range(c1, c2 - c1 + 1).Select(Function(c) Izgara(f).TextMatrix(r, c)).ToArray()
+        Return Enumerable.Range(c1, c2 - c1 + 1).Select(Function(c) H(f, r, c)).ToArray()
     End Function
-
-    ' Types into a cell as a user does: a double-click opens the cell editor, the text is typed
-    ' and the move to the next cell leaves it.
-    Private Shared Sub Hucre(f As Object, r As Integer, c As Integer, metin As String)
-        Dim g = Izgara(f)
-        g.Row = r
-        g.Col = c
-        Cagir(g, "OnDoubleClick", EventArgs.Empty)
-        Yaz(f, "TextBox5", metin)
-        g.Col = If(c + 1 < g.Cols, c + 1, c - 1)
-    End Sub
 
     ' A new job of this year whose building survey saved three lump-sum items, and the four
     ' branches' totals: records 1/3/5/7 lump sum, 9/11/13/15 unit price, 22-25 offer.
@@ -113,14 +82,14 @@ Public Class IcmalArtanTestleri
                      Dim f = IcmalAc("I1")
                      Tikla(f, "Icmalsayfa")
                      Assert.Equal({"51.000", "2.000", "3.000", "4.000", "60.000"}, Sutun(f, 3, 2, 3, 4, 5, 7))
-                     Hucre(f, 10, 2, "Ali Veli")
+                     Gir(f, 10, 2, "Ali Veli")
                      Tikla(f, "Birfiytekicmal")
                      Assert.Equal({"100", "200", "300", "400", "1.000"}, Sutun(f, 3, 2, 3, 4, 5, 7))
                      Assert.Contains("Ali Veli", Oku("icmal.met"))
                      Tikla(f, "Tekfiyicmal")
                      Assert.Equal({"10", "20", "30", "40", "100"}, Sutun(f, 3, 2, 3, 4, 5, 7))
                      Tikla(f, "Icmalsayfa")
-                     Assert.Equal("Ali Veli", Izgara(f).TextMatrix(10, 2))
+                     Assert.Equal("Ali Veli", H(f, 10, 2))
                      Tikla(f, "Yerteslimi")
                      Assert.True(Global.galrotia.My.MyProject.Forms.Yazi_editoru.Visible)
                      Assert.Equal("YER TESLİM TUTANAĞI", Global.galrotia.My.MyProject.Forms.Yazi_editoru.Text)
@@ -140,14 +109,14 @@ Public Class IcmalArtanTestleri
                      Dim onceki = menu.Checked
                      Tikla(f, "Icmalsayfa")
                      If Not menu.Checked Then Tikla(f, "YaklaMaliGuncelMenu")
-                     Hucre(f, 9, 1, "50000")
-                     Hucre(f, 9, 2, "40")
-                     Hucre(f, 9, 3, "10")
+                     Gir(f, 9, 1, "50000")
+                     Gir(f, 9, 2, "40")
+                     Gir(f, 9, 3, "10")
                      Assert.Equal({"50.000", "40", "10", "22.500"}, Satir(f, 9, 1, 4))
                      Mesajlar.Clear()
-                     Hucre(f, 9, 1, "70000")
+                     Gir(f, 9, 1, "70000")
                      Assert.Contains("Yaklaşık Maliyeti Aştınız.", Mesajlar)
-                     Assert.Equal("17.500", Izgara(f).TextMatrix(9, 4))
+                     Assert.Equal("17.500", H(f, 9, 4))
                      If Not onceki Then Tikla(f, "YaklaMaliGuncelMenu")
                      Kapat(f, "Calismakitap")
                  End Sub)
@@ -163,12 +132,12 @@ Public Class IcmalArtanTestleri
                      Tikla(f, "EoroMenu")
                      Assert.Equal({"€", "TL"}, {Kayit(2), Kayit(4)})
                      Tikla(f, "WordBelgesineDonMenu")
-                     Assert.Contains("51.000" & vbTab & "€", Belge("Götürü_Bedel_Icmal.docx"))
+                     Assert.Contains("51.000" & vbTab & "€", File.ReadAllText(Belge("Götürü_Bedel_Icmal.docx")))
                      Tikla(f, "Birfiytekicmal")
                      Tikla(f, "DolarMenu")
                      Assert.Equal({"€", "$"}, {Kayit(2), Kayit(4)})
                      Tikla(f, "WordBelgesineDonMenu")
-                     Assert.Contains("1.000" & vbTab & "$", Belge("Birim_Fiyat_Teklif_Icmal.docx"))
+                     Assert.Contains("1.000" & vbTab & "$", File.ReadAllText(Belge("Birim_Fiyat_Teklif_Icmal.docx")))
                      Tikla(f, "Icmalsayfa")
                      Tikla(f, "TLMenu")
                      Assert.Equal({"TL", "$"}, {Kayit(2), Kayit(4)})
@@ -204,16 +173,16 @@ Public Class IcmalArtanTestleri
                      Assert.Equal({ek & ".2", "Demir", "40000", "0,6667", "0,6667", "İstenecek"}, Satir(f, 1, 2, 7))
                      Assert.Equal({"0,8334", "0,8501"}, Sutun(f, 6, 2, 3))
                      Assert.Equal({"İstenecek", "İstenilmiyecek"}, Sutun(f, 7, 2, 3))
-                     Assert.Equal("51.000", Izgara(f).TextMatrix(4, 4))
+                     Assert.Equal("51.000", H(f, 4, 4))
                      Tikla(f, "Siralianaliztab")
-                     Assert.Equal({ek & ".2", "Analize Git", ek & ".1", "Analize Git"}, {Izgara(f).TextMatrix(1, 2), Izgara(f).TextMatrix(1, 10), Izgara(f).TextMatrix(3, 2), Izgara(f).TextMatrix(3, 10)})
+                     Assert.Equal({ek & ".2", "Analize Git", ek & ".1", "Analize Git"}, {H(f, 1, 2), H(f, 1, 10), H(f, 3, 2), H(f, 3, 10)})
                      Analiz(f, ek & ".2", {"10.100.1001", "Çimento", "0,3", "ton", "1000"}, {"10.100.1002", "Kum", "2", "m3", "150"}, {"10.100.1003", "Su", "0,2", "m3", "10"})
                      Assert.Equal({"Kum", "Çimento", "Su"}, Sutun(f, 3, 2, 3, 4))
                      Assert.Equal({"İstenecek", "İstenecek", "İstenil- miyecek"}, Sutun(f, 9, 2, 3, 4))
                      Analiz(f, ek & ".1", {"10.100.1002", "Kum", "1,5", "m3", "150"})
                      Tikla(f, "Siralianalizlis")
-                     Assert.Equal({"Kum", "3,5", "İstenecek"}, {Izgara(f).TextMatrix(1, 3), Izgara(f).TextMatrix(1, 6), Izgara(f).TextMatrix(1, 7)})
-                     Assert.Equal({"Su", "İstenilmiyecek"}, {Izgara(f).TextMatrix(3, 3), Izgara(f).TextMatrix(3, 7)})
+                     Assert.Equal({"Kum", "3,5", "İstenecek"}, {H(f, 1, 3), H(f, 1, 6), H(f, 1, 7)})
+                     Assert.Equal({"Su", "İstenilmiyecek"}, {H(f, 3, 3), H(f, 3, 7)})
                      Kapat(f, "Calismakitap")
                  End Sub)
     End Sub
@@ -228,11 +197,11 @@ Public Class IcmalArtanTestleri
         Dim a = Global.galrotia.My.MyProject.Forms.Veribank_analiz
         Assert.Equal(poz, Uye(a, "Poz__No").Text)
         For i = 0 To rayicler.Length - 1
-            Hucre(a, i + 1, 1, CStr(i + 1))
+            Gir(a, i + 1, 1, CStr(i + 1))
             For j = 0 To 3
-                Hucre(a, i + 1, j + 2, rayicler(i)(j))
+                Gir(a, i + 1, j + 2, rayicler(i)(j))
             Next
-            Hucre(a, i + 1, 6, rayicler(i)(4))
+            Gir(a, i + 1, 6, rayicler(i)(4))
         Next
         Tikla(a, "Analiz_Kaydet")
         Assert.False(a.Visible)
@@ -258,13 +227,13 @@ Public Class IcmalArtanTestleri
                      Assert.Equal({"2", "9", "16", "21"}, Satir(f, 4, 5, 8))
                      Dim baslik As AxMSFlexGridLib.AxMSFlexGrid = Uye(f, "AxMSFlexGrid4")
                      Assert.Equal({"2", "9", "16", "21"}, Enumerable.Range(0, 4).Select(Function(c) baslik.TextMatrix(3, c)))
-                     Hucre(f, 6, 5, "50")
+                     Gir(f, 6, 5, "50")
                      Tikla(f, "Tesisatisprog")
                      Tikla(f, "Insaatisprog")
                      Assert.Equal({son, "7 GÜNLÜK"}, {Uye(f, "TextBox13").Text, Uye(f, "ComboBox1").Text})
-                     Assert.Equal({"50", "21"}, {Izgara(f).TextMatrix(6, 5), Izgara(f).TextMatrix(4, 8)})
+                     Assert.Equal({"50", "21"}, {H(f, 6, 5), H(f, 4, 8)})
                      Tikla(f, "WordBelgesineDonMenu")
-                     Assert.Contains("Beton" & vbTab & "m3" & vbTab & "50", Belge("insaat_işprogramı.xlsx"))
+                     Assert.Contains("Beton" & vbTab & "m3" & vbTab & "50", File.ReadAllText(Belge("insaat_işprogramı.xlsx")))
                      Mesajlar.Clear()
                      Yaz(f, "TextBox12", "100")
                      DirectCast(Uye(f, "ComboBox1"), ComboBox).SelectedIndex = 0
@@ -282,17 +251,9 @@ Public Class IcmalArtanTestleri
                      Tikla(f, "Toolonizleme")
                      Assert.True(Global.galrotia.My.MyProject.Forms.On_izleme_grid.Visible)
                      Global.galrotia.My.MyProject.Forms.On_izleme_grid.Hide()
-                     Dim yazici As String = Nothing
-                     Dim t As New Timer With {.Interval = 50}
-                     AddHandler t.Tick, Sub()
-                                            For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                If d.GetType().Name = "DialogForm" AndAlso d.Visible Then yazici = d.Text : d.AcceptButton.PerformClick()
-                                            Next
-                                        End Sub
-                     t.Start()
+                     Diyaloglar.Clear()
                      Tikla(f, "Toolyazdir")
-                     t.Stop()
-                     Assert.Equal("Print", yazici)
+                     Assert.Equal("Print", Diyaloglar.LastOrDefault())
                      Kapat(f, "Calismakitap")
                  End Sub)
     End Sub
@@ -304,14 +265,14 @@ Public Class IcmalArtanTestleri
                      Dim hedef = "hedef " & Date.Now.Ticks
                      BaslangicTestleri.IsAc(CStr(Date.Now.Year), hedef)
                      Dim f = IcmalAc("I8")
-                     Dim hedefKlasor = Path.Combine(Path.GetDirectoryName(Klasor()), hedef)
-                     File.WriteAllText(Path.Combine(Klasor(), "GENEL_TEKNİK_SARTNAME.rtf"), "{\rtf1 genel}")
+                     Dim hedefKlasor = IsKlasoru(, hedef)
+                     File.WriteAllText(Dosya("GENEL_TEKNİK_SARTNAME.rtf"), "{\rtf1 genel}")
                      Sayfa("fiyattutanagi.met", False, {"Analiz"})
                      Tikla(f, "VerileriaktarMenu")
                      Mesajlar.Clear()
                      Tikla(f, "Veriaktartamam")
                      Assert.Contains("İş Dosyası Seçemediniz.", Mesajlar)
-                     IsSec(f, hedef)
+                     HedefIsSec(f, hedef)
                      DirectCast(Uye(f, "CheckBox1"), CheckBox).Checked = True
                      Tikla(f, "Veriaktartamam")
                      Assert.Contains("SEÇTİĞİNİZ VERİLER AKTARILMIŞTIR", Mesajlar)
@@ -320,18 +281,12 @@ Public Class IcmalArtanTestleri
                      Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Artanimalat")
                      Dim a = Global.galrotia.My.MyProject.Forms.Artan_imalat
                      Tikla(a, "VerileriaktarMenu")
-                     IsSec(a, hedef)
+                     HedefIsSec(a, hedef)
                      DirectCast(Uye(a, "CheckBox2"), CheckBox).Checked = True
                      Tikla(a, "Veriaktartamam")
                      Assert.True(File.Exists(Path.Combine(hedefKlasor, "fiyattutanagi.met")))
                      Kapat(a, "Calisma_Kitap")
                  End Sub)
-    End Sub
-
-    Private Shared Sub IsSec(f As Form, isadi As String)
-        DirectCast(Uye(f, "Combo"), ComboBox).SelectedItem = Sifre_reg.DosyaAdlari
-        Dim agac As TreeView = Uye(f, "TreeView1")
-        agac.SelectedNode = agac.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = isadi)
     End Sub
 
     ' The lump-sum increase: comparison total against the approximate cost, and the total contract
@@ -343,17 +298,17 @@ Public Class IcmalArtanTestleri
                      Dim a = ArtanAc("45900")
                      Tikla(a, "Anahtartes_artis")
                      Assert.Equal({"69.000", "35,2941176470588", "51.000", "62.200", "45.900"}, Sutun(a, 3, 7, 8, 9, 10, 11))
-                     Hucre(a, 11, 3, "50000")
+                     Gir(a, 11, 3, "50000")
                      Assert.Equal({"67.666,67", "50.000"}, Sutun(a, 3, 10, 11))
-                     Hucre(a, 12, 2, "Ayşe Kaya")
+                     Gir(a, 12, 2, "Ayşe Kaya")
                      Tikla(a, "Birimfiyat_artis")
                      Assert.Equal({"50.000", "67.666,67"}, {Kayit(27), Kayit(32)})
                      Assert.Equal({"70.000", "60.000", "70.000", "16,6666666666667"}, Sutun(a, 3, 7, 8, 9, 10))
-                     Hucre(a, 11, 2, "Can Er")
+                     Gir(a, 11, 2, "Can Er")
                      Tikla(a, "Anahtartes_artis")
-                     Assert.Equal({"50.000", "Ayşe Kaya"}, {Izgara(a).TextMatrix(11, 3), Izgara(a).TextMatrix(12, 2)})
+                     Assert.Equal({"50.000", "Ayşe Kaya"}, {H(a, 11, 3), H(a, 12, 2)})
                      Tikla(a, "Birimfiyat_artis")
-                     Assert.Equal("Can Er", Izgara(a).TextMatrix(11, 2))
+                     Assert.Equal("Can Er", H(a, 11, 2))
                      Kapat(a, "Calisma_Kitap")
                  End Sub)
     End Sub
@@ -369,13 +324,13 @@ Public Class IcmalArtanTestleri
                      Tikla(a, "Artanimalat_tablo")
                      Assert.Contains("İlk önce 'Artış (Anahtar Teslimi Mukayeseli İcmal)' sayfasına gidin ve 1.Sözleşme bedelini girin !", Mesajlar)
                      Tikla(a, "Anahtartes_artis")
-                     Hucre(a, 11, 3, "45900")
+                     Gir(a, 11, 3, "45900")
                      Tikla(a, "Artanimalat_tablo")
                      Dim menu As ToolStripMenuItem = Uye(a, "YGPozindirTOMenu")
                      Assert.False(menu.Checked)
                      Assert.Equal({"EKSİLEN  İMALATLAR", "ARTAN  İMALATLAR", "YENİ İMALATLAR"}, Sutun(a, 3, 1, 4, 7).Select(Function(s) Trim(s)).ToArray)
                      Assert.Equal({"-1.800", "18.000", "1.000", "17.200"}, Sutun(a, 8, 2, 5, 8, 10))
-                     Assert.Equal("19.000", Izgara(a).TextMatrix(10, 7))
+                     Assert.Equal("19.000", H(a, 10, 7))
                      Tikla(a, "YGPozindirTOMenu")
                      Assert.Equal("olsun", Kayit(26))
                      Assert.Equal({"900", "17.100"}, Sutun(a, 8, 8, 10))
@@ -386,13 +341,13 @@ Public Class IcmalArtanTestleri
                      Assert.Equal(5, Izgara(a).Row)
                      Tikla(a, "Cikbutton")
                      Tikla(a, "WordBelgesineDonMenu")
-                     Assert.Contains("Yeni iş" & vbTab & "20" & vbTab & "m2" & vbTab & "50" & vbTab & "1.000" & vbTab & "900", Belge("Götürü_Bedel_Imalat_Tablosu.docx"))
+                     Assert.Contains("Yeni iş" & vbTab & "20" & vbTab & "m2" & vbTab & "50" & vbTab & "1.000" & vbTab & "900", File.ReadAllText(Belge("Götürü_Bedel_Imalat_Tablosu.docx")))
                      Kapat(a, "Calisma_Kitap", False)
                      Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Artanimalat")
                      a = Global.galrotia.My.MyProject.Forms.Artan_imalat
                      Assert.True(DirectCast(Uye(a, "YGPozindirTOMenu"), ToolStripMenuItem).Checked)
                      Tikla(a, "Anahtartes_artis")
-                     Assert.Equal("62.100", Izgara(a).TextMatrix(10, 3))
+                     Assert.Equal("62.100", H(a, 10, 3))
                      Kapat(a, "Calisma_Kitap")
                  End Sub)
     End Sub
@@ -405,22 +360,22 @@ Public Class IcmalArtanTestleri
         Calistir(Sub()
                      Dim a = ArtanAc("45900")
                      Tikla(a, "Fiyat_tutanagi")
-                     Hucre(a, 1, 3, "Y.1 Yeni iş")
-                     Hucre(a, 3, 5, "2")
-                     Hucre(a, 3, 6, "100")
-                     Hucre(a, 4, 5, "3")
-                     Hucre(a, 4, 6, "50")
-                     Hucre(a, 23, 5, "25")
+                     Gir(a, 1, 3, "Y.1 Yeni iş")
+                     Gir(a, 3, 5, "2")
+                     Gir(a, 3, 6, "100")
+                     Gir(a, 4, 5, "3")
+                     Gir(a, 4, 6, "50")
+                     Gir(a, 23, 5, "25")
                      Assert.Equal({"200", "150", "87,5", "437,5"}, Sutun(a, 7, 3, 4, 23, 24))
                      Assert.Equal(Enumerable.Repeat("Y.1 Yeni iş", 7), Satir(a, 1, 1, 7))
                      Tikla(a, "Piyasafiyat_tutanagi")
-                     Hucre(a, 1, 3, "Belediye")
+                     Gir(a, 1, 3, "Belediye")
                      Assert.Equal(Enumerable.Repeat("Belediye", 4), Satir(a, 1, 3, 6))
                      Tikla(a, "Fiyat_tutanagi")
-                     Assert.Equal({"Y.1 Yeni iş", "437,5"}, {Izgara(a).TextMatrix(1, 1), Izgara(a).TextMatrix(24, 7)})
+                     Assert.Equal({"Y.1 Yeni iş", "437,5"}, {H(a, 1, 1), H(a, 24, 7)})
                      Assert.Contains("Belediye", Oku("arastirmatutanagi.met"))
                      Tikla(a, "Piyasafiyat_tutanagi")
-                     Assert.Equal("Belediye", Izgara(a).TextMatrix(1, 6))
+                     Assert.Equal("Belediye", H(a, 1, 6))
                      Kapat(a, "Calisma_Kitap")
                  End Sub)
     End Sub

@@ -30,65 +30,12 @@ Public Class InsaatMetrajTestleri
                  End Sub)
     End Sub
 
-    Private Shared Function Izgara(f As Form) As AxMSFlexGridLib.AxMSFlexGrid
-        Return Uye(f, "AxMSFlexGrid1")
-    End Function
-
-    ' Types into a cell as the user does: a double-click opens the editor, leaving the cell commits.
-    Private Shared Sub Gir(f As Form, satir As Integer, sutun As Integer, metin As String)
-        Dim g = Izgara(f)
-        g.Row = satir : g.Col = sutun
-        Cagir(f, "AxMSFlexGrid1_DblClick", g, EventArgs.Empty)
-        Yaz(f, "TextBox5", metin)
-        g.Row = If(satir + 1 < g.Rows, satir + 1, satir - 1)
-    End Sub
-
-    ' Picks an entry in the cell's drop-down list (the method, or a transport choice).
-    Private Shared Sub Sec(f As Form, satir As Integer, sutun As Integer, liste As String, sira As Integer)
-        Dim g = Izgara(f)
-        g.Row = satir : g.Col = sutun
-        Cagir(f, "AxMSFlexGrid1_DblClick", g, EventArgs.Empty)
-        Dim c As ComboBox = Uye(f, liste)
-        c.SelectedIndex = sira
-        c.DroppedDown = False
-        Bekle(100)
-    End Sub
-
-    Private Shared Function H(f As Form, satir As Integer, sutun As Integer) As String
-        Return Izgara(f).TextMatrix(satir, sutun)
-    End Function
-
-    Private Shared Function Dosya(ad As String) As String
-        Return Path.Combine(Application.StartupPath, "Galrotia Veriler", "Galrotia Dosyalar", Yil, Sifre_reg.isinadi, ad)
-    End Function
-
-    ' A record of a random file of the job (icsonins.met: 200 bytes, kesins.met and the like: 1500).
-    Private Shared Function Kayit(ad As String, no As Integer, Optional uzunluk As Integer = 200) As String
-        Dim s As String = ""
-        Dim n = FreeFile()
-        FileOpen(n, Dosya(ad), OpenMode.Random, OpenAccess.Read, OpenShare.Shared, uzunluk)
-        FileGet(n, s, no)
-        FileClose(n)
-        Return s
-    End Function
-
-    ' The totals in icsonins.met are kept through Yazi_Sayi.
-    Private Shared Function Toplam(no As Integer) As String
-        Return Sifre_reg.Sayi_Yazi(Kayit("icsonins.met", no))
-    End Function
-
-    ' Answers the program's next InputBox through the start tests' answerer, the one that answers
-    ' them all in this process (it cancels those it has no text for).
-    Private Shared Sub Yanitla(metin As String)
-        Cagir(GetType(BaslangicTestleri), "Gir", New Object() {New String() {metin}})
-    End Sub
-
     ' Two items on the Metraj page: Kazı 2 x 3 = 6 and Beton 5 x 2 = 10.
     Private Shared Sub IkiKalem(f As Form)
         Tikla(f, "Metraj")
-        Gir(f, 1, 1, "1") : Gir(f, 1, 2, "15.100.1001") : Gir(f, 1, 3, "Kazı")
+        Kalem(f, 1, "1", "15.100.1001", "Kazı")
         Gir(f, 2, 4, "2") : Gir(f, 2, 5, "3")
-        Gir(f, 3, 1, "2") : Gir(f, 3, 2, "15.150.1003") : Gir(f, 3, 3, "Beton")
+        Kalem(f, 3, "2", "15.150.1003", "Beton")
         Gir(f, 4, 4, "5") : Gir(f, 4, 5, "2")
     End Sub
 
@@ -96,33 +43,33 @@ Public Class InsaatMetrajTestleri
     Public Sub Metraj_sayfalari_kaydedilir_geri_yuklenir_ve_icmale_gelir()
         IsIle("Metraj sayfaları", Sub(f)
                                       Tikla(f, "Metraj")
-                                      Gir(f, 1, 1, "1") : Gir(f, 1, 2, "15.100.1001") : Gir(f, 1, 3, "Kazı")
+                                      Kalem(f, 1, "1", "15.100.1001", "Kazı")
                                       Gir(f, 2, 4, "2") : Gir(f, 2, 5, "3")
                                       Gir(f, 3, 3, "minha") : Gir(f, 3, 4, "-1") : Gir(f, 3, 5, "2")
-                                      Gir(f, 4, 1, "2") : Gir(f, 4, 2, "15.150.1003") : Gir(f, 4, 3, "Beton")
+                                      Kalem(f, 4, "2", "15.150.1003", "Beton")
                                       Gir(f, 5, 4, "5") : Gir(f, 5, 5, "2")
                                       ' The minha goes to column 9, the item's net total to column 11 of its last row.
                                       Assert.Equal({"-2", "6", "4"}, {H(f, 3, 9), H(f, 3, 10), H(f, 3, 11)})
                                       Assert.Equal("10", H(f, 6, 11))
                                       Tikla(f, "Metrajform")
-                                      Gir(f, 1, 1, "1") : Gir(f, 1, 2, "23.100") : Gir(f, 1, 3, "Profil")
+                                      Kalem(f, 1, "1", "23.100", "Profil")
                                       Gir(f, 2, 4, "2,5") : Gir(f, 2, 5, "2") : Gir(f, 2, 6, "3")
                                       Tikla(f, "Demirmetraj")
-                                      Gir(f, 1, 1, "1") : Gir(f, 1, 2, "23.200") : Gir(f, 1, 3, "Demir")
+                                      Kalem(f, 1, "1", "23.200", "Demir")
                                       ' The diameter gives the kg/m from the table; one not in it leaves the cell.
                                       Gir(f, 2, 4, "12") : Gir(f, 2, 6, "10") : Gir(f, 2, 9, "5")
                                       Gir(f, 3, 4, "7")
                                       Assert.Equal({"0,888", "44,4", ""}, {H(f, 2, 5), H(f, 2, 10), H(f, 3, 5)})
                                       Tikla(f, "Ekmetraj1")
-                                      Gir(f, 1, 1, "1") : Gir(f, 1, 2, "15.100.1001") : Gir(f, 1, 3, "Kazı ek")
+                                      Kalem(f, 1, "1", "15.100.1001", "Kazı ek")
                                       Gir(f, 2, 4, "4")
                                       Tikla(f, "Ekmetraj2")
-                                      Gir(f, 1, 1, "1") : Gir(f, 1, 2, "15.300") : Gir(f, 1, 3, "Sıva")
+                                      Kalem(f, 1, "1", "15.300", "Sıva")
                                       Gir(f, 2, 4, "7")
                                       Mesajlar.Clear()
                                       Tikla(f, "Metrajicmali")
                                       ' Each item is four 1500-byte records: SN, poz, name, total.
-                                      Assert.Equal({"1", "15.100.1001", "Kazı", "4", "2", "15.150.1003", "Beton", "10"}, Enumerable.Range(1, 8).Select(Function(i) Kayit("kesins.met", i, 1500)).ToArray())
+                                      Assert.Equal({"1", "15.100.1001", "Kazı", "4", "2", "15.150.1003", "Beton", "10"}, Enumerable.Range(1, 8).Select(Function(i) Kayit(i, "kesins.met", 1500)).ToArray())
                                       For Each ad In {"ins.met", "metins.met", "metisins.met", "demins.met", "demgonins.met", "ek1ins.met", "ek1kesins.met", "ek2ins.met", "ek2kesins.met"}
                                           Assert.True(File.Exists(Dosya(ad)), ad)
                                       Next
@@ -149,11 +96,8 @@ Public Class InsaatMetrajTestleri
                                      Assert.Equal({"15.100.1001", "15.150.1003"}, {H(f, 1, 2), H(f, 2, 2)})
                                      Gir(f, 1, 4, "Salon, mutfak")
                                      Tikla(f, "Mahal3")
+                                     Gir(f, 1, 4, "SALON")
                                      Dim g = Izgara(f)
-                                     g.Row = 1 : g.Col = 4
-                                     Cagir(f, "AxMSFlexGrid1_DblClick", g, EventArgs.Empty)
-                                     Yaz(f, "TextBox5", "SALON")
-                                     g.Col = 5
                                      g.Row = 2 : g.Col = 4
                                      Cagir(f, "AxMSFlexGrid1_KeyDownEvent", g, New AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent(CShort(Keys.X)))
                                      Tikla(f, "Tarifler")
@@ -180,7 +124,7 @@ Public Class InsaatMetrajTestleri
     Public Sub Yaklasik_maliyet_icmali_usullere_gore_toplanir_ve_kaydedilir()
         IsIle("Yaklaşık maliyet", Sub(f)
                                       IkiKalem(f)
-                                      Gir(f, 5, 1, "3") : Gir(f, 5, 2, "15.300") : Gir(f, 5, 3, "Sıva")
+                                      Kalem(f, 5, "3", "15.300", "Sıva")
                                       Gir(f, 6, 4, "7")
                                       Tikla(f, "Metrajicmali")
                                       Gir(f, 1, 6, "10") : Gir(f, 2, 6, "20") : Gir(f, 3, 6, "20")
@@ -188,7 +132,7 @@ Public Class InsaatMetrajTestleri
                                       Gir(f, 3, 5, "m2") : Gir(f, 1, 6, "on")
                                       Assert.Equal({"", "m2", "Götürü Bedel"}, {H(f, 1, 6), H(f, 3, 5), H(f, 3, 8)})
                                       Gir(f, 1, 6, "10")
-                                      Sec(f, 2, 8, "ComboBox6", 1)
+                                      ListedenSec(f, 2, 8, "ComboBox6", 1)
                                       Assert.Equal({"60", "200", "140", "GENEL TOPLAM=", "400", "Birim Fiyat Teklif"}, {H(f, 1, 7), H(f, 2, 7), H(f, 3, 7), H(f, 4, 6), H(f, 4, 7), H(f, 2, 8)})
                                       ' Leaving the page writes purins.met, and the two methods' totals to records 1 and 9.
                                       Tikla(f, "Goturubedelicmal")
@@ -215,67 +159,61 @@ Public Class InsaatMetrajTestleri
 
     <Fact>
     Public Sub Mukayeseli_sayfalar_kendi_dosyalarina_yazar_ve_farki_gosterir()
-        Calistir(Sub()
-                     Dim f = Ac("Mukayeseli " & Ek)
-                     IkiKalem(f)
-                     Tikla(f, "Metrajicmali")
-                     Gir(f, 1, 6, "10") : Gir(f, 2, 6, "20")
-                     Sec(f, 2, 8, "ComboBox6", 1)
-                     Tikla(f, "Metrajicmalbir")
-                     Gir(f, 1, 6, "30")
-                     Tikla(f, "Calismakitap")
-                     ' The summary of the job is made, then the comparison pages open from the workbook.
-                     With Global.galrotia.My.MyProject.Forms
-                         Tikla(.Calisma_kitaplari, "Icmalsay")
-                         Bekle()
-                         Tikla(.Icmal, "Icmalsayfa")
-                         Tikla(.Icmal, "Calismakitap")
-                         Mesajlar.Clear()
-                         Tikla(.Calisma_kitaplari, "Insaatmukayeseli")
-                         Bekle()
-                         Assert.Contains("MUKAYESELİ SAYFASINA GİRİŞ YAPMAK ÜZERESİNİZ. BUNDAN SONRA MUKAYESELİ SAYFASINDAN GİRİŞ YAPARAK ÇALIŞACAKSINIZ.", Mesajlar)
-                     End With
-                     f = Global.galrotia.My.MyProject.Forms.Insaat_metraj
-                     Try
-                         Assert.True(DirectCast(Uye(f, "Mukayeseli"), Button).Visible)
-                         Dim ins = File.ReadAllText(Dosya("ins.met"))
-                         Tikla(f, "Metraj")
-                         Gir(f, 2, 4, "3")
-                         Gir(f, 5, 1, "3") : Gir(f, 5, 2, "15.300") : Gir(f, 5, 3, "Sıva")
-                         Gir(f, 6, 4, "7")
-                         Tikla(f, "Metrajicmali")
-                         Assert.Equal(ins, File.ReadAllText(Dosya("ins.met")))
-                         Assert.Equal("9", Kayit("kesinsmuk.met", 4, 1500))
-                         Assert.Equal({"9", "10", "20", "Birim Fiyat Teklif", "15.300"}, {H(f, 1, 4), H(f, 1, 6), H(f, 2, 6), H(f, 2, 8), H(f, 3, 2)})
-                         Gir(f, 3, 6, "4")
-                         ' The comparison's lump-sum total goes to record 18; record 1 keeps the first one.
-                         Tikla(f, "Mukayeseli")
-                         Assert.True(File.Exists(Dosya("purinsmuk.met")))
-                         Assert.Equal({"60", "118"}, {Toplam(1), Toplam(18)})
-                         Assert.Equal({"6", "60", "9", "90", "3", "30"}, Enumerable.Range(4, 8).Where(Function(c) c <> 5 AndAlso c <> 6).Select(Function(c) H(f, 1, c)).ToArray())
-                         Assert.Equal({"15.300", "", "7", "28"}, {H(f, 2, 2), H(f, 2, 4), H(f, 2, 8), H(f, 2, 9)})
-                         ' The items added in the comparison (no first quantity) sum to record 28.
-                         Tikla(f, "Metrajicmalbir")
-                         Assert.Equal("28", Kayit("icsonins.met", 28))
-                         Assert.True(File.Exists(Dosya("mukayeseins.met")))
-                         Assert.Equal({"15.150.1003", "30"}, {H(f, 1, 2), H(f, 1, 6)})
-                         Gir(f, 1, 6, "35")
-                         Tikla(f, "Birimfiyatmukayeseli")
-                         Assert.True(File.Exists(Dosya("purinsbirmuk.met")))
-                         Assert.Equal({"300", "350"}, {Toplam(22), Toplam(33)})
-                         Assert.Equal({"15.150.1003", "300", "350", "50"}, {H(f, 1, 2), H(f, 1, 7), H(f, 1, 9), H(f, 1, 11)})
-                     Finally
-                         Global.galrotia.My.MyProject.Forms.Insaat_metraj.Close()
-                         Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
-                     End Try
-                 End Sub)
+        IsIle("Mukayeseli", Sub(f)
+                                IkiKalem(f)
+                                Tikla(f, "Metrajicmali")
+                                Gir(f, 1, 6, "10") : Gir(f, 2, 6, "20")
+                                ListedenSec(f, 2, 8, "ComboBox6", 1)
+                                Tikla(f, "Metrajicmalbir")
+                                Gir(f, 1, 6, "30")
+                                Tikla(f, "Calismakitap")
+                                ' The summary of the job is made, then the comparison pages open from the workbook.
+                                With Global.galrotia.My.MyProject.Forms
+                                    Tikla(.Calisma_kitaplari, "Icmalsay")
+                                    Bekle()
+                                    Tikla(.Icmal, "Icmalsayfa")
+                                    Tikla(.Icmal, "Calismakitap")
+                                    Mesajlar.Clear()
+                                    Tikla(.Calisma_kitaplari, "Insaatmukayeseli")
+                                    Bekle()
+                                    Assert.Contains("MUKAYESELİ SAYFASINA GİRİŞ YAPMAK ÜZERESİNİZ. BUNDAN SONRA MUKAYESELİ SAYFASINDAN GİRİŞ YAPARAK ÇALIŞACAKSINIZ.", Mesajlar)
+                                End With
+                                f = Global.galrotia.My.MyProject.Forms.Insaat_metraj
+                                Assert.True(DirectCast(Uye(f, "Mukayeseli"), Button).Visible)
+                                Dim ins = File.ReadAllText(Dosya("ins.met"))
+                                Tikla(f, "Metraj")
+                                Gir(f, 2, 4, "3")
+                                Kalem(f, 5, "3", "15.300", "Sıva")
+                                Gir(f, 6, 4, "7")
+                                Tikla(f, "Metrajicmali")
+                                Assert.Equal(ins, File.ReadAllText(Dosya("ins.met")))
+                                Assert.Equal("9", Kayit(4, "kesinsmuk.met", 1500))
+                                Assert.Equal({"9", "10", "20", "Birim Fiyat Teklif", "15.300"}, {H(f, 1, 4), H(f, 1, 6), H(f, 2, 6), H(f, 2, 8), H(f, 3, 2)})
+                                Gir(f, 3, 6, "4")
+                                ' The comparison's lump-sum total goes to record 18; record 1 keeps the first one.
+                                Tikla(f, "Mukayeseli")
+                                Assert.True(File.Exists(Dosya("purinsmuk.met")))
+                                Assert.Equal({"60", "118"}, {Toplam(1), Toplam(18)})
+                                Assert.Equal({"6", "60", "9", "90", "3", "30"}, Enumerable.Range(4, 8).Where(Function(c) c <> 5 AndAlso c <> 6).Select(Function(c) H(f, 1, c)).ToArray())
+                                Assert.Equal({"15.300", "", "7", "28"}, {H(f, 2, 2), H(f, 2, 4), H(f, 2, 8), H(f, 2, 9)})
+                                ' The items added in the comparison (no first quantity) sum to record 28.
+                                Tikla(f, "Metrajicmalbir")
+                                Assert.Equal("28", Kayit(28))
+                                Assert.True(File.Exists(Dosya("mukayeseins.met")))
+                                Assert.Equal({"15.150.1003", "30"}, {H(f, 1, 2), H(f, 1, 6)})
+                                Gir(f, 1, 6, "35")
+                                Tikla(f, "Birimfiyatmukayeseli")
+                                Assert.True(File.Exists(Dosya("purinsbirmuk.met")))
+                                Assert.Equal({"300", "350"}, {Toplam(22), Toplam(33)})
+                                Assert.Equal({"15.150.1003", "300", "350", "50"}, {H(f, 1, 2), H(f, 1, 7), H(f, 1, 9), H(f, 1, 11)})
+                            End Sub)
     End Sub
 
     <Fact>
     Public Sub Nakliye_hesabi_formule_gore_bulunur_ve_icmale_eklenir()
         IsIle("Nakliye", Sub(f)
                              Tikla(f, "Metraj")
-                             Gir(f, 1, 1, "1") : Gir(f, 1, 2, "15.100.1001") : Gir(f, 1, 3, "Kazı")
+                             Kalem(f, 1, "1", "15.100.1001", "Kazı")
                              Gir(f, 2, 4, "2") : Gir(f, 2, 5, "3")
                              Tikla(f, "Metrajicmali")
                              Gir(f, 1, 6, "10")
@@ -300,7 +238,7 @@ Public Class InsaatMetrajTestleri
                              Gir(f, 6, 2, "20000")
                              Assert.Equal({"AxKx(0,0007xM+0,01)xG", "2,4"}, {H(f, 8, 4), H(f, 11, 4)})
                              ' Excavated material: A x 0,00023 x K x M x G.
-                             Sec(f, 7, 4, "ComboBox9", 0)
+                             ListedenSec(f, 7, 4, "ComboBox9", 0)
                              Assert.Equal({"Evet", "A x 0,00023 x K x M x G", "0,46"}, {H(f, 7, 4), H(f, 8, 4), H(f, 11, 4)})
                              Mesajlar.Clear()
                              Gir(f, 6, 2, "yirmi")
@@ -339,65 +277,25 @@ Public Class InsaatMetrajTestleri
 
     <Fact>
     Public Sub Teklif_turu_kayit_17ye_yazilir_ve_form_acilirken_okunur()
-        Calistir(Sub()
-                     Dim f = Ac("Teklif türü " & Ek)
-                     Try
-                         Tikla(f, "Metraj")
-                         Gir(f, 1, 1, "1") : Gir(f, 1, 2, "15.100.1001") : Gir(f, 1, 3, "Kazı")
-                         Gir(f, 2, 4, "2") : Gir(f, 2, 8, "3")
-                         ' On a take-off page column 8 is YÜK, not the method: it is left as it is.
-                         Tikla(f, "Birimfiyatteklifmenu")
-                         Assert.Equal({"birim fiyat teklif", "3", "6"}, {Kayit("icsonins.met", 17), H(f, 2, 8), H(f, 2, 10)})
-                         Tikla(f, "Metrajicmali")
-                         Assert.Equal("Birim Fiyat Teklif", H(f, 1, 8))
-                         Tikla(f, "Calismakitap")
-                         Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Insaatisleri")
-                         Bekle()
-                         f = Global.galrotia.My.MyProject.Forms.Insaat_metraj
-                         Assert.True(DirectCast(Uye(f, "Birimfiyatteklifmenu"), ToolStripMenuItem).Checked)
-                         Assert.False(DirectCast(Uye(f, "Goturubedelmenu"), ToolStripMenuItem).Checked)
-                         Tikla(f, "Metrajicmali")
-                         Tikla(f, "Goturubedelmenu")
-                         Assert.Equal({"götürü bedel", "Götürü Bedel"}, {Kayit("icsonins.met", 17), H(f, 1, 8)})
-                     Finally
-                         Global.galrotia.My.MyProject.Forms.Insaat_metraj.Close()
-                         Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
-                     End Try
-                 End Sub)
-    End Sub
-
-    ' Adds a book to a branch of the data bank (ComboBox1: 0 building, 4 profiles) with these
-    ' items, through Veri_bankasi's own menus; returns the book's number.
-    Private Shared Function Kitap(dal As Integer, ad As String, kalemler As String()()) As Integer
-        With Global.galrotia.My.MyProject.Forms
-            .Veri_bankasi.Show()
-            Bekle()
-            Dim dallar As ComboBox = Uye(.Veri_bankasi, "ComboBox1")
-            dallar.SelectedIndex = dal
-            Tikla(.Veri_bankasi, "YeniKitapEkleMenuItem")
-            Yaz(.Veri_bankasi, "TextBox3", ad)
-            Tikla(.Veri_bankasi, "Button2")
-            dallar.SelectedIndex = dal
-            Dim kitaplar As ComboBox = Uye(.Veri_bankasi, "ComboBox2")
-            kitaplar.SelectedIndex = kitaplar.FindStringExact(ad)
-            Tikla(.Veri_bankasi, "TopluKayitlaraGirişMenu")
-            Dim g As AxMSFlexGridLib.AxMSFlexGrid = Uye(.Veri_bankasi, "AxMSFlexGrid1")
-            For i = 0 To kalemler.Length - 1
-                For j = 0 To kalemler(i).Length - 1
-                    g.TextMatrix(i + 1, j + 2) = kalemler(i)(j)
-                Next
-            Next
-            Tikla(.Veri_bankasi, "YeniPozlariEkleMenuItem")
-            .Veri_bankasi.Hide()
-            Return Sifre_reg.saytablo
-        End With
-    End Function
-
-    ' Makes a book of the data bank the default through the form's menu.
-    Private Shared Sub VarsayilanKitap(f As Form, ad As String)
-        Tikla(f, "VarsayilanBFKSecMenu")
-        Dim kitaplar As ComboBox = Uye(f, "ComboBox2")
-        kitaplar.SelectedIndex = kitaplar.FindStringExact(ad)
+        IsIle("Teklif türü", Sub(f)
+                                 Tikla(f, "Metraj")
+                                 Kalem(f, 1, "1", "15.100.1001", "Kazı")
+                                 Gir(f, 2, 4, "2") : Gir(f, 2, 8, "3")
+                                 ' On a take-off page column 8 is YÜK, not the method: it is left as it is.
+                                 Tikla(f, "Birimfiyatteklifmenu")
+                                 Assert.Equal({"birim fiyat teklif", "3", "6"}, {Kayit(17), H(f, 2, 8), H(f, 2, 10)})
+                                 Tikla(f, "Metrajicmali")
+                                 Assert.Equal("Birim Fiyat Teklif", H(f, 1, 8))
+                                 Tikla(f, "Calismakitap")
+                                 Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Insaatisleri")
+                                 Bekle()
+                                 f = Global.galrotia.My.MyProject.Forms.Insaat_metraj
+                                 Assert.True(DirectCast(Uye(f, "Birimfiyatteklifmenu"), ToolStripMenuItem).Checked)
+                                 Assert.False(DirectCast(Uye(f, "Goturubedelmenu"), ToolStripMenuItem).Checked)
+                                 Tikla(f, "Metrajicmali")
+                                 Tikla(f, "Goturubedelmenu")
+                                 Assert.Equal({"götürü bedel", "Götürü Bedel"}, {Kayit(17), H(f, 1, 8)})
+                             End Sub)
     End Sub
 
     Private Shared Function Liste(f As Form, ad As String) As String()
@@ -410,10 +308,10 @@ Public Class InsaatMetrajTestleri
         Dim cift = Yil & " TEST KİTABI A " & Ek, tek = Yil & " TEST KİTABI B " & Ek, profil = "TEST PROFİLLERİ " & Ek
         Calistir(Sub()
                      Basla()
-                     Dim n1 = Kitap(0, cift, {New String() {p1, "Kazı makine ile", "m3", "12,5", "Kazı tarifi", Yil},
+                     Dim n1 = Kitap("İNŞAAT İŞLERİ", cift, {New String() {p1, "Kazı makine ile", "m3", "12,5", "Kazı tarifi", Yil},
                                               New String() {"15.100.1001", "Kazı taşıma", "m3", "9", "", Yil}})
-                     Dim n2 = Kitap(0, tek, {New String() {p2, "Beton C25", "m3", "300", "Beton tarifi", Yil}})
-                     Kitap(4, profil, {New String() {"P" & Ek, "NPU 80", "8,64"}})
+                     Dim n2 = Kitap("İNŞAAT İŞLERİ", tek, {New String() {p2, "Beton C25", "m3", "300", "Beton tarifi", Yil}})
+                     Kitap("PROFİL KİTAPLARI", profil, {New String() {"P" & Ek, "NPU 80", "8,64"}})
                      ' Books numbered one after another: one of them is odd, its items in the "2" table.
                      Assert.Equal(1, Math.Abs(n2 - n1))
                      ' The branch of the default book as the settings ship it (Mono's settings store
@@ -440,7 +338,7 @@ Public Class InsaatMetrajTestleri
                                   Dim profiller As ComboBox = Uye(f, "ComboBox4")
                                   profiller.SelectedIndex = profiller.FindStringExact(profil)
                                   Assert.Equal(profil, Global.galrotia.My.MySettings.Default.prfkitap)
-                                  Gir(f, 1, 1, "1") : Gir(f, 1, 2, "23.100") : Gir(f, 1, 3, "Profil")
+                                  Kalem(f, 1, "1", "23.100", "Profil")
                                   Izgara(f).Row = 2
                                   Tikla(f, "Profileklemenu")
                                   Assert.Equal({"P" & Ek & " - NPU 80 _ 8,64"}, Liste(f, "ComboBox5"))
@@ -466,7 +364,7 @@ Public Class InsaatMetrajTestleri
                                   Assert.Equal({"15.100.1001 = Kazı taşıma", "m3", "9"}, {H(f, 9, 2), H(f, 9, 3), H(f, 9, 4)})
                                   Gir(f, 6, 2, "1000") : Gir(f, 7, 2, "100")
                                   Assert.Equal("26", H(f, 11, 4))
-                                  Sec(f, 5, 4, "ComboBox8", 1)
+                                  ListedenSec(f, 5, 4, "ComboBox8", 1)
                                   Assert.Equal({"Fabrikadan", "23"}, {H(f, 5, 4), H(f, 11, 4)})
                               End Sub)
     End Sub
@@ -481,15 +379,12 @@ Public Class InsaatMetrajTestleri
                                 Gir(f, 1, 6, "10")
                                 Tikla(f, "Metraj")
                                 Tikla(f, "VerileriAktarMenu")
-                                Dim yillar As ComboBox = Uye(f, "Combo")
-                                yillar.SelectedIndex = yillar.FindStringExact(Yil)
-                                Dim agac As TreeView = Uye(f, "TreeView1")
-                                agac.SelectedNode = agac.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = hedef)
+                                HedefIsSec(f, hedef)
                                 DirectCast(Uye(f, "CheckBox12"), CheckBox).Checked = True
                                 Mesajlar.Clear()
                                 Tikla(f, "Veriaktartamam")
                                 Assert.Contains("SEÇTİĞİNİZ VERİLER AKTARILMIŞTIR", Mesajlar)
-                                Dim klasor = Path.Combine(Path.GetDirectoryName(Path.GetDirectoryName(Dosya("ins.met"))), hedef)
+                                Dim klasor = IsKlasoru(, hedef)
                                 For Each ad In {"ins.met", "kesins.met", "purins.met"}
                                     Assert.Equal(File.ReadAllText(Dosya(ad)), File.ReadAllText(Path.Combine(klasor, ad)))
                                 Next
@@ -497,13 +392,12 @@ Public Class InsaatMetrajTestleri
                                 Assert.True(Global.galrotia.My.MyProject.Forms.On_izleme_grid.Visible)
                                 Global.galrotia.My.MyProject.Forms.On_izleme_grid.Close()
                                 Tikla(f, "WordBelgesineDonMenu")
-                                Dim belge = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), Sifre_reg.isinadi)
                                 Try
-                                    Dim satirlar = File.ReadAllLines(Path.Combine(belge, "insaat_metraj.xlsx"))
+                                    Dim satirlar = File.ReadAllLines(Belge("insaat_metraj.xlsx"))
                                     Assert.Equal(Sifre_reg.isinadi, satirlar(0).Trim())
                                     Assert.StartsWith("1" & vbTab & "15.100.1001" & vbTab & "Kazı", satirlar(2))
                                 Finally
-                                    Directory.Delete(belge, True)
+                                    Directory.Delete(Belge(), True)
                                 End Try
                             End Sub)
     End Sub
@@ -518,7 +412,7 @@ Public Class InsaatMetrajTestleri
                                Tikla(f, "ExelYapistirMenu")
                                ' A poz number longer than 8 characters is split there to fit the narrow column.
                                Assert.Equal({"15.150.1 003", "Beton", "", "2", "3", "6"}, {H(f, 1, 2), H(f, 1, 3), H(f, 2, 1), H(f, 2, 4), H(f, 2, 5), H(f, 2, 10)})
-                               Gir(f, 3, 1, "2") : Gir(f, 3, 2, "15.100.1001") : Gir(f, 3, 3, "Kazı")
+                               Kalem(f, 3, "2", "15.100.1001", "Kazı")
                                Gir(f, 4, 4, "5") : Gir(f, 4, 5, "2")
                                Dim g = Izgara(f)
                                g.Row = 2 : g.Col = 4 : g.RowSel = 2 : g.ColSel = 5

@@ -58,57 +58,6 @@ Public Class TesisatElektrikTefrisTestleri
         Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
     End Sub
 
-    Private Shared Function Izgara(f As Form) As AxMSFlexGridLib.AxMSFlexGrid
-        Return Uye(f, "AxMSFlexGrid1")
-    End Function
-
-    Private Shared Function H(f As Form, satir As Integer, sutun As Integer) As String
-        Return Izgara(f).TextMatrix(satir, sutun)
-    End Function
-
-    ' Types into a cell as the user does: a double-click opens the editor, Enter commits it.
-    Private Shared Sub Gir(f As Form, satir As Integer, sutun As Integer, metin As String)
-        Dim g = Izgara(f)
-        g.Row = satir : g.Col = sutun
-        Cagir(f, "AxMSFlexGrid1_DblClick", g, EventArgs.Empty)
-        Yaz(f, "TextBox5", metin)
-        Cagir(f, "TextBox5_KeyDown", Uye(f, "TextBox5"), New KeyEventArgs(Keys.Enter))
-    End Sub
-
-    ' An item of a take-off page: number, item number, name and count.
-    Private Shared Sub Kalem(f As Form, satir As Integer, sn As String, poz As String, ad As String, adet As String)
-        Gir(f, satir, 1, sn) : Gir(f, satir, 2, poz) : Gir(f, satir, 3, ad) : Gir(f, satir, 4, adet)
-    End Sub
-
-    ' Picks the method of a summary row in its drop-down list (0 lump sum, 1 unit price offer).
-    Private Shared Sub Usul(f As Form, satir As Integer, sira As Integer)
-        Dim g = Izgara(f)
-        g.Row = satir : g.Col = 8
-        Cagir(f, "AxMSFlexGrid1_DblClick", g, EventArgs.Empty)
-        Dim c As ComboBox = Uye(f, "ComboBox6")
-        c.SelectedIndex = sira
-        Cagir(f, "ComboBox6_DropDownClosed", c, EventArgs.Empty)
-    End Sub
-
-    Private Shared Function Klasor(Optional isadi As String = Nothing) As String
-        Return Path.Combine(Application.StartupPath, "Galrotia Veriler", "Galrotia Dosyalar", Sifre_reg.DosyaAdlari, If(isadi, Sifre_reg.isinadi))
-    End Function
-
-    ' A record of the job's icsonins.met (200-byte records), as written.
-    Private Shared Function Kayit(n As Integer) As String
-        Dim s As String = ""
-        Dim no = FreeFile()
-        FileOpen(no, Path.Combine(Klasor(), "icsonins.met"), OpenMode.Random, OpenAccess.Read, , 200)
-        FileGet(no, s, n, False)
-        FileClose(no)
-        Return s
-    End Function
-
-    ' A total record, written through Yazi_Sayi.
-    Private Shared Function Toplam(n As Integer) As Double
-        Return CDbl(Sifre_reg.Sayi_Yazi(Kayit(n)))
-    End Function
-
     ' The three summaries of a job: Boru and Kazan lump sum, Vana unit price offer at 18.
     Private Shared Sub Icmal(f As Form)
         Tikla(f, "Metraj")
@@ -117,7 +66,7 @@ Public Class TesisatElektrikTefrisTestleri
         Kalem(f, 5, "3", "15.140.1003", "Kazan", "1")
         Tikla(f, "Metrajicmali")
         Gir(f, 1, 6, "10") : Gir(f, 2, 6, "20") : Gir(f, 3, 6, "140")
-        Usul(f, 2, 1)
+        ListedenSec(f, 2, 8, "ComboBox6", 1)
         Tikla(f, "Metrajicmalbir")
         Gir(f, 1, 6, "18")
     End Sub
@@ -145,7 +94,7 @@ Public Class TesisatElektrikTefrisTestleri
                                  Gir(f, 2, 2, "Boru tarifi")
                                  Tikla(f, "Metraj")
                                  For Each ad In {"", "kes", "met", "metis", "ek1", "ek1kes", "pur", "mah", "mahal", "mahal3", "tarif"}
-                                     Assert.True(File.Exists(Path.Combine(Klasor(), ad & d.Dosya & ".met")), ad & d.Dosya & ".met")
+                                     Assert.True(File.Exists(Dosya(ad & d.Dosya & ".met")), ad & d.Dosya & ".met")
                                  Next
                                  ' Saving by hand with automatic saving off: only what was saved is kept.
                                  Tikla(f, "OtamatikKaydetmeMenu")
@@ -194,12 +143,12 @@ Public Class TesisatElektrikTefrisTestleri
                               Assert.Equal("6", H(f, 1, 4))
                               Assert.Equal("15.140.1003", H(f, 3, 2))
                               Gir(f, 1, 6, "10") : Gir(f, 2, 6, "20") : Gir(f, 3, 6, "140")
-                              Usul(f, 2, 1)
+                              ListedenSec(f, 2, 8, "ComboBox6", 1)
                               Assert.Equal("GENEL TOPLAM=", H(f, 4, 6))
                               Assert.Equal("300", H(f, 4, 7))
                               Tikla(f, "Goturubedelicmal")
-                              Assert.Equal(200, Toplam(d.Goturu))
-                              Assert.Equal(100, Toplam(d.Birim))
+                              Assert.Equal(200, CDbl(Toplam(d.Goturu)))
+                              Assert.Equal(100, CDbl(Toplam(d.Birim)))
                               Assert.Equal("Kazan", H(f, 2, 3))
                               Assert.Equal("200", H(f, 3, 7))
                               Tikla(f, "Teklificmal")
@@ -209,8 +158,8 @@ Public Class TesisatElektrikTefrisTestleri
                               Assert.Equal("Vana", H(f, 1, 3))
                               Gir(f, 1, 6, "18")
                               Tikla(f, "Pursantaj")
-                              Assert.Equal(90, Toplam(d.Teklif))
-                              Assert.True(File.Exists(Path.Combine(Klasor(), "pur" & d.Dosya & "bir.met")))
+                              Assert.Equal(90, CDbl(Toplam(d.Teklif)))
+                              Assert.True(File.Exists(Dosya("pur" & d.Dosya & "bir.met")))
                               ' Shares of the lump sum items, against all branches and against this branch.
                               Tikla(f, "GeneleOranMenu")
                               Assert.Equal("30", H(f, 1, 5))
@@ -273,7 +222,7 @@ Public Class TesisatElektrikTefrisTestleri
                               Tikla(f, "slereOranlaBulMenu")
                               Assert.Equal("40", H(f, 1, 5))
                               For Each ad In {"ihal", "ihalbrans", "ihalisgrub"}
-                                  Assert.True(File.Exists(Path.Combine(Klasor(), ad & d.Dosya & ".met")), ad & d.Dosya & ".met")
+                                  Assert.True(File.Exists(Dosya(ad & d.Dosya & ".met")), ad & d.Dosya & ".met")
                               Next
                           End Sub)
     End Sub
@@ -309,15 +258,15 @@ Public Class TesisatElektrikTefrisTestleri
                              Assert.Equal(New String() {"Vana", "90", "95", "5"}, {H(f, 1, 3), H(f, 1, 7), H(f, 1, 9), H(f, 1, 11)})
                              Tikla(f, "Metraj")
                              ' The first take-off keeps its files and records; the second has its own.
-                             Assert.Equal(160, Toplam(d.Goturu))
-                             Assert.Equal(220, Toplam(d.MukGoturu))
+                             Assert.Equal(160, CDbl(Toplam(d.Goturu)))
+                             Assert.Equal(220, CDbl(Toplam(d.MukGoturu)))
                              Assert.Equal("50", Kayit(d.MukYeni))
-                             Assert.Equal(90, Toplam(d.Teklif))
-                             Assert.Equal(95, Toplam(d.MukTeklif))
+                             Assert.Equal(90, CDbl(Toplam(d.Teklif)))
+                             Assert.Equal(95, CDbl(Toplam(d.MukTeklif)))
                              For Each ad In {d.Dosya & "muk", "kes" & d.Dosya & "muk", "pur" & d.Dosya & "muk", "pur" & d.Dosya & "birmuk", "mukayese" & d.Dosya, "mukayese" & d.Dosya & "birim"}
-                                 Assert.True(File.Exists(Path.Combine(Klasor(), ad & ".met")), ad & ".met")
+                                 Assert.True(File.Exists(Dosya(ad & ".met")), ad & ".met")
                              Next
-                             Assert.StartsWith("""1" & vbTab & "15.140.1001" & vbTab & "Boru" & vbTab & "2" & vbTab, File.ReadAllText(Path.Combine(Klasor(), d.Dosya & ".met")))
+                             Assert.StartsWith("""1" & vbTab & "15.140.1001" & vbTab & "Boru" & vbTab & "2" & vbTab, File.ReadAllText(Dosya(d.Dosya & ".met")))
                              f.Close()
                              ' From now on the plain button sends the user to the comparison.
                              Mesajlar.Clear()
@@ -327,51 +276,6 @@ Public Class TesisatElektrikTefrisTestleri
                          End With
                      Next
                  End Sub)
-    End Sub
-
-    ' Adds a book with its items to the data bank as a user does in Veri_bankasi: the branch, YENİ
-    ' KİTAP EKLE, then the items typed on the bulk entry page and saved.
-    Private Shared Sub Kitap(brans As String, ad As String, ParamArray satirlar()() As String)
-        With Global.galrotia.My.MyProject.Forms
-            .Veri_bankasi.Show()
-            Bekle()
-            Dim c1 As ComboBox = Uye(.Veri_bankasi, "ComboBox1")
-            Dim c2 As ComboBox = Uye(.Veri_bankasi, "ComboBox2")
-            c1.SelectedIndex = c1.FindStringExact(brans)
-            Tikla(.Veri_bankasi, "YeniKitapEkleMenuItem")
-            Yaz(.Veri_bankasi, "TextBox3", ad)
-            Tikla(.Veri_bankasi, "Button2")
-            c1.SelectedIndex = c1.FindStringExact(brans)
-            c2.SelectedIndex = c2.FindStringExact(ad)
-            Tikla(.Veri_bankasi, "TopluKayitlaraGirişMenu")
-            Dim g As AxMSFlexGridLib.AxMSFlexGrid = Uye(.Veri_bankasi, "AxMSFlexGrid1")
-            For i = 0 To satirlar.Length - 1
-                For j = 0 To satirlar(i).Length - 1
-                    g.TextMatrix(i + 1, j + 2) = satirlar(i)(j)
-                Next
-            Next
-            Tikla(.Veri_bankasi, "YeniPozlariEkleMenuItem")
-            .Veri_bankasi.Close()
-        End With
-    End Sub
-
-    Private Shared ReadOnly Girdiler As New Queue(Of String)
-    Private Shared girdiSaati As Timer
-
-    ' Answers the program's next InputBox (a plain modal Form with a TextBox) with this text.
-    Private Shared Sub Yanitla(yanit As String)
-        Girdiler.Enqueue(yanit)
-        If girdiSaati IsNot Nothing Then Return
-        girdiSaati = New Timer With {.Interval = 50}
-        AddHandler girdiSaati.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                            If f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox)().Any() AndAlso Girdiler.Count > 0 Then
-                                                f.Controls.OfType(Of TextBox)().First().Text = Girdiler.Dequeue()
-                                                f.DialogResult = DialogResult.OK
-                                            End If
-                                        Next
-                                    End Sub
-        girdiSaati.Start()
     End Sub
 
     ' Puts the chosen data bank item of a book into a row, as with Poz Ekle and its save button.
@@ -430,9 +334,7 @@ Public Class TesisatElektrikTefrisTestleri
                          Assert.StartsWith("Boru tarifi", H(f, 2, 2))
                          Assert.Equal("Vana tarifi", H(f, 4, 2))
                          ' The default book of the branch.
-                         Tikla(f, "VarsayilanBFKSecMenu")
-                         Dim c2 As ComboBox = Uye(f, "ComboBox2")
-                         c2.SelectedIndex = c2.FindStringExact(a)
+                         VarsayilanKitap(f, a)
                          With Global.galrotia.My.MySettings.Default
                              Assert.Equal(a, If(d.Ad = "Tesisat", .tesisatkitap, If(d.Ad = "Elektrik", .elkkitap, .tefriskitap)))
                          End With
@@ -467,36 +369,25 @@ Public Class TesisatElektrikTefrisTestleri
                          Tikla(f, "Tarifler")
                          Tikla(f, "Metraj")
                          Tikla(f, "VerileriAktarMenu")
-                         Dim yillar As ComboBox = Uye(f, "Combo")
-                         yillar.SelectedIndex = yillar.FindStringExact(Yil)
-                         Dim agac As TreeView = Uye(f, "TreeView1")
-                         agac.SelectedNode = agac.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = hedef)
+                         HedefIsSec(f, hedef)
                          CType(Uye(f, "CheckBox12"), CheckBox).Checked = True
                          Mesajlar.Clear()
                          Tikla(f, "Veriaktartamam")
                          Assert.Contains("SEÇTİĞİNİZ VERİLER AKTARILMIŞTIR", Mesajlar)
                          For Each ad In {"", "kes", "pur", "tarif"}
-                             Assert.True(File.Exists(Path.Combine(Klasor(hedef), ad & d.Dosya & ".met")), ad & d.Dosya & ".met")
+                             Assert.True(File.Exists(Path.Combine(IsKlasoru(, hedef), ad & d.Dosya & ".met")), ad & d.Dosya & ".met")
                          Next
-                         Dim belgeler = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, Sifre_reg.isinadi)
                          Dim dal = If(d.Ad = "Tefris", "tefris", d.Ad.ToLower())
                          Tikla(f, "WordBelgesineDonMenu")
-                         Assert.True(File.Exists(Path.Combine(belgeler, dal & "_metraj.xlsx")))
+                         Assert.True(File.Exists(Belge(dal & "_metraj.xlsx")))
                          Tikla(f, "Tarifler")
                          Tikla(f, "WordBelgesineDonMenu")
-                         Assert.True(File.Exists(Path.Combine(belgeler, dal & "_tarifler.docx")))
-                         Directory.Delete(belgeler, True)
+                         Assert.True(File.Exists(Belge(dal & "_tarifler.docx")))
+                         Directory.Delete(Belge(), True)
                          ' Printing, from the menu and from the preview's own button, to the machine's
                          ' printer (the PDF printer puts a file in ~/PDF for each).
                          Dim pdf = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
                          Dim once = If(Directory.Exists(pdf), Directory.GetFiles(pdf).Length, 0)
-                         Dim onay As New Timer With {.Interval = 50}
-                         AddHandler onay.Tick, Sub()
-                                                   For Each p As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                       If p.GetType().Name = "DialogForm" AndAlso p.Visible AndAlso p.Text = "Print" Then p.AcceptButton.PerformClick()
-                                                   Next
-                                               End Sub
-                         onay.Start()
                          Tikla(f, "YazdirMenu")
                          Tikla(f, "OnizlemeMenu")
                          With Global.galrotia.My.MyProject.Forms
@@ -504,7 +395,6 @@ Public Class TesisatElektrikTefrisTestleri
                              Tikla(.On_izleme_grid, "ToolStripyazdir")
                              .On_izleme_grid.Close()
                          End With
-                         onay.Stop()
                          Dim son = Date.Now.AddSeconds(20)
                          Do Until (Directory.Exists(pdf) AndAlso Directory.GetFiles(pdf).Length >= once + 2) Or Date.Now > son
                              Bekle(200)

@@ -23,7 +23,7 @@ Public Class VeriBankasiTestleri
     End Function
 
     ' A new book in the branch dal (ComboBox1's index) with the form's own entry, Yeni Kitap Ekle
-    ' (a menu the designer keeps hidden) and TAMAM.
+    ' (a menu the designer keeps hidden) and TAMAM; the book is then chosen.
     Private Shared Sub KitapEkle(v As Veri_bankasi, dal As Integer, ad As String)
         Dim dallar As ComboBox = Uye(v, "ComboBox1")
         dallar.SelectedIndex = -1
@@ -31,6 +31,7 @@ Public Class VeriBankasiTestleri
         Tikla(v, "YeniKitapEkleMenuItem")
         Yaz(v, "TextBox3", ad)
         Tikla(v, "Button2")
+        KitapSec(v, dal, ad)
     End Sub
 
     ' Picks the branch, the book's year and the book, which fills the grid.
@@ -50,38 +51,6 @@ Public Class VeriBankasiTestleri
         Tikla(v, "Kitabi_komple_sil")
     End Sub
 
-    ' A new item through Yeni Poz Gir: the analysis form's boxes and breakdown rows (rayiç no,
-    ' name, quantity, unit, price) typed in and saved with POZU KAYDET. The form stays open.
-    Private Shared Function PozGir(v As Veri_bankasi, poz As String, ad As String, fiyat As String, yil As String, kar As String, ParamArray satirlar As String()()) As Veribank_analiz
-        Tikla(v, "Poz_gir")
-        Dim a = Global.galrotia.My.MyProject.Forms.Veribank_analiz
-        Yaz(a, "Poz__No", poz)
-        Yaz(a, "Poz_Adi", ad)
-        Yaz(a, "Olcu", "m3")
-        Yaz(a, "Birim_Fiyat", fiyat)
-        Yaz(a, "Fiyat_Yili", yil)
-        Yaz(a, "Kar_Yuz", kar)
-        For i = 0 To satirlar.Length - 1
-            For j = 0 To 3
-                a.AxMSFlexGrid1.TextMatrix(i + 1, j + 2) = satirlar(i)(j)
-            Next
-            a.AxMSFlexGrid1.TextMatrix(i + 1, 6) = satirlar(i)(4)
-        Next
-        Tikla(a, "Analiz_Kaydet")
-        Return a
-    End Function
-
-    ' Types into a cell as a user does: a double-click opens the cell editor, the text is typed
-    ' and moving to the next row leaves the cell.
-    Private Shared Sub HucreYaz(form As Form, r As Integer, c As Integer, metin As String)
-        Dim g As AxMSFlexGridLib.AxMSFlexGrid = Uye(form, "AxMSFlexGrid1")
-        g.Row = r
-        g.Col = c
-        Cagir(g, "OnDoubleClick", EventArgs.Empty)
-        Yaz(form, "TextBox5", metin)
-        g.Row = r + 1
-    End Sub
-
     ' One value from the data bank, only read here: the rows are written by the program.
     Private Shared Function Oku(sorgu As String, ParamArray degerler() As Object) As Object
         Using b As New System.Data.SQLite.SQLiteConnection("Data Source=" & Path.Combine(Application.StartupPath, Girissifre.Islemci_Serisifre & ".s3db") & ";Read Only=True")
@@ -94,9 +63,18 @@ Public Class VeriBankasiTestleri
         End Using
     End Function
 
-    ' How many rows of the table hold the item poz.
+    ' How many rows of the table hold the item poz; IkiTablodaSay adds those of its "2" twin (the
+    ' tables of the odd-numbered books), and IkiTablodan reads a column of the item from either.
     Private Shared Function Say(tablo As String, poz As String) As Integer
         Return CInt(Oku("SELECT COUNT(*) FROM " & tablo & " WHERE Poz_No=@p0", poz))
+    End Function
+
+    Private Shared Function IkiTablodaSay(tablo As String, poz As String) As Integer
+        Return Say(tablo, poz) + Say(tablo & "2", poz)
+    End Function
+
+    Private Shared Function IkiTablodan(tablo As String, sutun As String, poz As String) As Object
+        Return Oku("SELECT " & sutun & " FROM " & tablo & " WHERE Poz_No=@p0 UNION ALL SELECT " & sutun & " FROM " & tablo & "2 WHERE Poz_No=@p0", poz)
     End Function
 
     <Fact>
@@ -107,7 +85,6 @@ Public Class VeriBankasiTestleri
                      Mesajlar.Clear()
                      KitapEkle(v, 0, kitap)
                      Assert.Contains("Yeni Kitap Eklendi", Mesajlar)
-                     KitapSec(v, 0, kitap)
                      Dim kitaplar As ComboBox = Uye(v, "ComboBox2"), bolumler As ComboBox = Uye(v, "ComboBox3")
                      Assert.All(kitaplar.Items.Cast(Of String), Sub(k) Assert.Contains(Val(k), {0.0, 2025.0}))
                      ' Two headings and sixty items typed into the book's entry grid and added.
@@ -157,7 +134,7 @@ Public Class VeriBankasiTestleri
                      Mesajlar.Clear()
                      Tikla(v, "Guncelle_poz")
                      Assert.Contains(onek & "050 Pozu Güncellendi", Mesajlar)
-                     Assert.Equal(175.5, CDbl(Oku("SELECT Poz_Birim_Fiyati FROM Veribankasiinsaat WHERE Poz_No=@p0 UNION ALL SELECT Poz_Birim_Fiyati FROM Veribankasiinsaat2 WHERE Poz_No=@p0", onek & "050")))
+                     Assert.Equal(175.5, CDbl(IkiTablodan("Veribankasiinsaat", "Poz_Birim_Fiyati", onek & "050")))
                      KitapSec(v, 0, kitap)
                      Assert.Equal("175,5", g.TextMatrix(52, 5))
 
@@ -171,27 +148,15 @@ Public Class VeriBankasiTestleri
                      Mesajlar.Clear()
                      Tikla(v, "SecilipozsilMenu")
                      Assert.Contains("SEÇİLİ POZ SİLİNDİ", Mesajlar)
-                     Assert.Equal(0, Say("Veribankasiinsaat", onek & "050") + Say("Veribankasiinsaat2", onek & "050"))
-                     Assert.Equal(1, Say("Veribankasiinsaat", onek & "051") + Say("Veribankasiinsaat2", onek & "051"))
+                     Assert.Equal(0, IkiTablodaSay("Veribankasiinsaat", onek & "050"))
+                     Assert.Equal(1, IkiTablodaSay("Veribankasiinsaat", onek & "051"))
                      Tikla(v, "Kitabi_komple_sil")
                      Assert.Contains("KİTAP silindi", Mesajlar)
                      Assert.Equal(0, CInt(Oku("SELECT COUNT(*) FROM VeriBankasiKitaplari WHERE Kitaplar=@p0", kitap)))
-                     Assert.Equal(0, Say("Veribankasiinsaat", onek & "051") + Say("Veribankasiinsaat2", onek & "051"))
+                     Assert.Equal(0, IkiTablodaSay("Veribankasiinsaat", onek & "051"))
                      Tikla(v, "Cik")
                  End Sub)
     End Sub
-
-    ' Answers the common dialogs (print, font, colour: Mono's CommonDialog form) with OK.
-    Private Shared Function DiyalogOnayla() As Timer
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "DialogForm" AndAlso f.Visible Then f.AcceptButton.PerformClick()
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
 
     <Fact>
     Public Sub Analiz_pozu_kaydeder_listeye_yazar_yeni_poz_girer_ve_yazdirir()
@@ -199,18 +164,17 @@ Public Class VeriBankasiTestleri
                      Dim v = Ac()
                      Dim kitap = "2024 ANALİZ " & Ek, poz1 = "A" & Ek & ".001", poz2 = "A" & Ek & ".002"
                      KitapEkle(v, 0, kitap)
-                     KitapSec(v, 0, kitap)
                      Mesajlar.Clear()
                      Dim a = PozGir(v, poz1, "Beton", "1250", "2024", "25", {"10.100.1001", "Çimento", "0,3", "ton", "1000"}, {"10.100.1002", "Kum", "2", "m3", "150,25"})
                      Assert.Contains(poz1 & " Pozu Kaydedildi", Mesajlar)
-                     Assert.Equal(2, Say("Analizler", poz1) + Say("Analizler2", poz1))
+                     Assert.Equal(2, IkiTablodaSay("Analizler", poz1))
                      ' The new item is row 1 of the list, and can be updated from there.
                      Dim g = v.AxMSFlexGrid1
                      Assert.Equal({poz1, "Beton", "1250", "2024"}, {g.TextMatrix(1, 2), g.TextMatrix(1, 3), g.TextMatrix(1, 5), g.TextMatrix(1, 7)})
                      g.Row = 1
                      g.TextMatrix(1, 3) = "Beton C25"
                      Tikla(v, "Guncelle_poz")
-                     Assert.Equal("Beton C25", Oku("SELECT Poz_Adi FROM Veribankasiinsaat WHERE Poz_No=@p0 UNION ALL SELECT Poz_Adi FROM Veribankasiinsaat2 WHERE Poz_No=@p0", poz1))
+                     Assert.Equal("Beton C25", IkiTablodan("Veribankasiinsaat", "Poz_Adi", poz1))
 
                      ' Yeni Poz Gir saves the same breakdown under a new number.
                      Mesajlar.Clear()
@@ -218,7 +182,7 @@ Public Class VeriBankasiTestleri
                      Yaz(a, "Poz__No", poz2)
                      Tikla(a, "Analiz_Kaydet")
                      Assert.Contains(poz2 & " Pozu Kaydedildi", Mesajlar)
-                     Assert.Equal(2, Say("Analizler", poz2) + Say("Analizler2", poz2))
+                     Assert.Equal(2, IkiTablodaSay("Analizler", poz2))
                      Tikla(a, "Cik")
 
                      ' The first item opened from the list, a quantity and the price changed in the
@@ -228,21 +192,19 @@ Public Class VeriBankasiTestleri
                      Tikla(v, "Poz_analiz")
                      a = Global.galrotia.My.MyProject.Forms.Veribank_analiz
                      Assert.Equal({poz1, "Beton C25", "10.100.1001", "1", "0,3"}, {CType(Uye(a, "Poz__No"), TextBox).Text, CType(Uye(a, "Poz_Adi"), TextBox).Text, a.AxMSFlexGrid1.TextMatrix(1, 2), a.AxMSFlexGrid1.TextMatrix(1, 1), a.AxMSFlexGrid1.TextMatrix(1, 4)})
-                     HucreYaz(a, 1, 4, "0,35")
+                     Gir(a, 1, 4, "0,35")
                      Yaz(a, "Birim_Fiyat", "1300")
                      Mesajlar.Clear()
                      Tikla(a, "AnakaydetMenu")
                      Assert.Contains(poz1 & " Pozu Güncellendi", Mesajlar)
                      Assert.Equal("1300", g.TextMatrix(1, 5))
                      Assert.Equal(0.35, CDbl(Oku("SELECT Rayic_Miktar FROM Analizler WHERE Poz_No=@p0 AND Rayic_No='10.100.1001' UNION ALL SELECT Rayic_Miktar FROM Analizler2 WHERE Poz_No=@p0 AND Rayic_No='10.100.1001'", poz1)))
-                     Assert.Equal(2, Say("Analizler", poz1) + Say("Analizler2", poz1))
+                     Assert.Equal(2, IkiTablodaSay("Analizler", poz1))
 
                      ' Yazdır prints the analysis; the PDF printer puts a file in ~/PDF.
                      Dim klasor = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
                      Dim once = If(Directory.Exists(klasor), Directory.GetFiles(klasor).Length, 0)
-                     Dim onay = DiyalogOnayla()
                      Tikla(a, "YazdirMenu")
-                     onay.Stop()
                      Dim son = Date.Now.AddSeconds(20)
                      Do Until (Directory.Exists(klasor) AndAlso Directory.GetFiles(klasor).Length > once) Or Date.Now > son
                          Bekle(200)
@@ -256,7 +218,7 @@ Public Class VeriBankasiTestleri
 
     ' One stored breakdown price column of the item, from Analizler or Analizler2.
     Private Shared Function Fiyat(sutun As String, poz As String) As Double
-        Return CDbl(Oku("SELECT " & sutun & " FROM Analizler WHERE Poz_No=@p0 UNION ALL SELECT " & sutun & " FROM Analizler2 WHERE Poz_No=@p0", poz))
+        Return CDbl(IkiTablodan("Analizler", sutun, poz))
     End Function
 
     <Fact>
@@ -265,7 +227,6 @@ Public Class VeriBankasiTestleri
                      Dim v = Ac()
                      Dim kitap = "2025 FİYAT " & Ek, poz1 = "F" & Ek & ".001", poz2 = "F" & Ek & ".002"
                      KitapEkle(v, 0, kitap)
-                     KitapSec(v, 0, kitap)
                      ' 2024 - 2021 (Veri_tarihi) = 3: the price goes to Rayic_Birim_Fiyat3.
                      Tikla(PozGir(v, poz1, "Sıva", "80", "2024", "0", {"R1", "Harç", "1", "m3", "100"}), "Cik")
                      Assert.Equal({0.0, 0.0, 0.0, 100.0}, {Fiyat("Rayic_Birim_Fiyati", poz1), Fiyat("Rayic_Birim_Fiyat1", poz1), Fiyat("Rayic_Birim_Fiyat2", poz1), Fiyat("Rayic_Birim_Fiyat3", poz1)})
@@ -279,7 +240,7 @@ Public Class VeriBankasiTestleri
                      Tikla(v, "Poz_analiz")
                      Dim a = Global.galrotia.My.MyProject.Forms.Veribank_analiz
                      Assert.Equal({"", "100"}, {a.AxMSFlexGrid1.TextMatrix(1, 6), a.AxMSFlexGrid1.TextMatrix(1, 10)})
-                     HucreYaz(a, 1, 6, "120")
+                     Gir(a, 1, 6, "120")
                      Tikla(a, "Analiz_Kaydet")
                      Assert.Equal({120.0, 0.0, 0.0, 100.0}, {Fiyat("Rayic_Birim_Fiyati", poz1), Fiyat("Rayic_Birim_Fiyat1", poz1), Fiyat("Rayic_Birim_Fiyat2", poz1), Fiyat("Rayic_Birim_Fiyat3", poz1)})
                      Tikla(a, "Cik")
@@ -310,7 +271,6 @@ Public Class VeriBankasiTestleri
                      Dim kitaplar = {"2024 TEK-ÇİFT A " & Ek, "2024 TEK-ÇİFT B " & Ek}, pozlar = {"T" & Ek & ".A", "T" & Ek & ".B"}
                      For i = 0 To 1
                          KitapEkle(v, 0, kitaplar(i))
-                         KitapSec(v, 0, kitaplar(i))
                          Tikla(PozGir(v, pozlar(i), "Kalıp", "10", "2024", "0", {"R" & i, "Tahta", "1", "m2", "10"}), "Cik")
                      Next
                      ' Two books made one after the other: one number is odd, and its item and
@@ -335,7 +295,7 @@ Public Class VeriBankasiTestleri
                          Tikla(v, "Guncelle_poz")
                      Next
                      For Each poz In pozlar
-                         Assert.Equal("Kalıp " & poz, Oku("SELECT Poz_Adi FROM Veribankasiinsaat WHERE Poz_No=@p0 UNION ALL SELECT Poz_Adi FROM Veribankasiinsaat2 WHERE Poz_No=@p0", poz))
+                         Assert.Equal("Kalıp " & poz, IkiTablodan("Veribankasiinsaat", "Poz_Adi", poz))
                      Next
                      g.Row = 1
                      g.RowSel = 2
@@ -343,9 +303,9 @@ Public Class VeriBankasiTestleri
                      Tikla(v, "SecilipozsilMenu")
                      Assert.Contains("SEÇİLİ POZLAR SİLİNDİ", Mesajlar)
                      For Each poz In pozlar
-                         Assert.Equal(0, Say("Veribankasiinsaat", poz) + Say("Veribankasiinsaat2", poz))
+                         Assert.Equal(0, IkiTablodaSay("Veribankasiinsaat", poz))
                      Next
-                     For Each kitap In kitaplar
+                     For Each kitap As String In kitaplar
                          KitapSil(v, 0, kitap)
                      Next
                      Tikla(v, "Cik")
@@ -390,17 +350,17 @@ Public Class VeriBankasiTestleri
                      Tikla(v, "Poz_gir")
                      Dim a = Global.galrotia.My.MyProject.Forms.Veribank_analiz, g = a.AxMSFlexGrid1
                      Yaz(a, "Kar_Yuz", "25")
-                     HucreYaz(a, 1, 2, "R1")
-                     HucreYaz(a, 1, 4, "0,3")
-                     HucreYaz(a, 1, 6, "1000")
-                     HucreYaz(a, 2, 2, "R2")
-                     HucreYaz(a, 2, 4, "2")
-                     HucreYaz(a, 2, 6, "150,25")
+                     Gir(a, 1, 2, "R1")
+                     Gir(a, 1, 4, "0,3")
+                     Gir(a, 1, 6, "1000")
+                     Gir(a, 2, 2, "R2")
+                     Gir(a, 2, 4, "2")
+                     Gir(a, 2, 6, "150,25")
                      ' Each amount is quantity × price; under the last row come the total, the
                      ' contractor's profit (Kar_Yuz %) and the grand total.
                      Dim tablo = Function() {g.TextMatrix(1, 7), g.TextMatrix(2, 7), g.TextMatrix(3, 6), g.TextMatrix(3, 7), g.TextMatrix(4, 4), g.TextMatrix(4, 6), g.TextMatrix(4, 7), g.TextMatrix(5, 6), g.TextMatrix(5, 7)}
                      Assert.Equal({"300", "300,5", "Toplam=", "600,5", "MÜT.KARI=", "25", "150,13", "GENEL TOPLAM=", "750,63"}, tablo())
-                     HucreYaz(a, 2, 4, "4")
+                     Gir(a, 2, 4, "4")
                      Assert.Equal({"300", "601", "Toplam=", "901", "MÜT.KARI=", "25", "225,25", "GENEL TOPLAM=", "1.126,25"}, tablo())
                      ' Sil in the grid's menu empties the first quantity; its amount drops out.
                      g.Row = 1
@@ -454,7 +414,6 @@ Public Class VeriBankasiTestleri
                      Dim v = Ac()
                      Dim kitap = "2025 RAYİÇ " & Ek, rayic = "RY" & Ek
                      KitapEkle(v, 0, kitap)
-                     KitapSec(v, 0, kitap)
                      ' The book holds the rayiç at 1000 and an item whose breakdown uses it at 900.
                      Tikla(PozGir(v, rayic, "Çimento", "1000", "2025", "0"), "Cik")
                      Tikla(PozGir(v, "AY" & Ek, "Beton", "2000", "2025", "0", {rayic, "Çimento", "0,3", "ton", "900"}), "Cik")
