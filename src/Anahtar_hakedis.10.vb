@@ -251,12 +251,13 @@ Partial Public Class Anahtar_hakedis
                     If artimiki Then artimiki = False : Exit Sub
                     artimiki = True
                 End If
-                ' Modifier keys and Backspace (17 Ctrl, 8 Backspace, 16 Shift, 20 Caps Lock) must
-                ' not start an edit or clear the cell.
-                If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then Exit Sub
+                ' Modifier keys, arrow keys and Backspace (17 Ctrl, 8 Backspace, 16 Shift, 20 Caps
+                ' Lock, 18 Alt, 37 to 40 arrows) must not start an edit or clear the cell.
+                If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 18 Or (e.keyCode >= 37 And e.keyCode <= 40) Then Exit Sub
                 ' Enter opens the editor over the existing text and keeps the cell unchanged.
                 If e.keyCode = 13 Then
                     GridEditorta(Me, AxMSFlexGrid1, TextBox5)
+                    giridyazim = .Text
                     ikidefa = True
                 Else
                     ' Any other key overwrites the cell. The old text is saved for undo, the cell
