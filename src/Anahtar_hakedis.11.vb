@@ -25,6 +25,7 @@ Partial Public Class Anahtar_hakedis
                     AxMSFlexGrid1.TextMatrix(sonraki, 4) = .TextMatrix(j, 5)
 
                     'pursantaj turu uygulanmayacak diye gönderilen teklif satır yüzdesi toplanan birim fiyatlardaki değişiklik 0
+                    remmiki = 0
                     If birmiki = False Then
                         ' This is the item's share of the chosen group total, e.g. 250,000 of
                         ' 1,000,000 gives 25. A zero group total raises no error here, because
@@ -159,7 +160,7 @@ Partial Public Class Anahtar_hakedis
                 If Trim(.TextMatrix(j, 1)) <> "" And Trim(.TextMatrix(j, 2)) <> "" Then
                     ' Any item below 100 percent selects the calculation without rounding
                     ' correction.
-                    If .TextMatrix(j, 6) < 100 Then
+                    If IsNumeric(.TextMatrix(j, 6)) AndAlso .TextMatrix(j, 6) < 100 Then
                         f1 = True
                     End If
                 End If
@@ -317,6 +318,7 @@ Partial Public Class Anahtar_hakedis
                     .TextMatrix(sonraki, 6) = AxMSFlexGrid2.TextMatrix(j, 7)
 
                     'pursantaj turu uygulanmayacak diye gönderilen teklif satır yüzdesi toplanan birim fiyatlardaki değişiklik 0
+                    remmiki = 0
                     If birmiki = False Then
                         remmiki = CDbl(.TextMatrix(sonraki, 6)) / (sem(0) + sem(1) + sem(2) + sem(3)) * 100
                     Else
