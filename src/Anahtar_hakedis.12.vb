@@ -8,7 +8,7 @@ Partial Public Class Anahtar_hakedis
     ''' folder, or 0 when none of the eight files exists.
     ''' </summary>
     Public Function Gorsifirla() As Byte
-        On Error Resume Next
+        On Error GoTo Hata
 
         Dim Sonuc As Byte
         Sonuc = 0
@@ -40,6 +40,7 @@ Partial Public Class Anahtar_hakedis
             Sonuc = 8
             Return Sonuc
         End If
+Hata:
         Return Sonuc
     End Function
 
