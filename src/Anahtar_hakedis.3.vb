@@ -236,12 +236,17 @@ Partial Public Class Anahtar_hakedis
                     TextBox3.Text = CDbl(TextBox3.Text).ToString("###,###,##0.##")
                 End With
             End If
-        Catch
-            If TextBox3.Text <> "" Then
+        Catch ex As Exception
+            FileClose(23)
+            FileClose(24)
+            Dim girilen As Double
+            If TextBox3.Text <> "" And Not Double.TryParse(Trim(TextBox3.Text), girilen) Then
                 MsgBox("Rakam girmelisiniz.", vbCritical, "Hata Mesajı")
                 TextBox3.Text = ""
                 Panel3.BackColor = Color.Blue
                 TextBox3.Focus()
+            ElseIf TextBox3.Text <> "" Then
+                MsgBox(ex.Message, vbCritical, "Hata Mesajı")
             End If
         End Try
     End Sub
