@@ -135,10 +135,11 @@ Partial Public Class Anahtar_hakedis
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Adres, FileAttribute.Normal) <> "" Then
             ' Each summary uses its own file number. The two goturuhak reads share one number and
             ' close it in between.
+            Err.Clear()
             FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Adres, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
             ' Each Input overwrites k, so only the last field read survives. The file must hold
             ' the whole clip text as its final field.
-            Do Until EOF(40)
+            Do Until Err.Number <> 0 OrElse EOF(40)
                 Input(40, k)
             Loop
             AxMSFlexGrid2.Col = 0
@@ -493,9 +494,11 @@ Partial Public Class Anahtar_hakedis
         AxMSFlexGrid2.Clear()
         AxMSFlexGrid2.Rows = 525
         AxMSFlexGrid2.Cols = 9
+        Dim dosyaHata As Boolean = False
+        Err.Clear()
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Adres, FileAttribute.Normal) <> "" Then
             FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Adres, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-            Do Until EOF(4)
+            Do Until Err.Number <> 0 OrElse EOF(4)
                 Input(4, k)
             Loop
             AxMSFlexGrid2.Col = 0
@@ -505,6 +508,7 @@ Partial Public Class Anahtar_hakedis
             AxMSFlexGrid2.Clip = Sayi_Yazi(k)
             FileClose(4)
         End If
+        If Err.Number <> 0 Then dosyaHata = True
         ' Runs after AxMSFlexGrid2 is filled and before AxMSFlexGrid4 is loaded. The split of
         ' column 5 then acts on the listed rows only.
         Listekalemleri()
@@ -525,9 +529,10 @@ Partial Public Class Anahtar_hakedis
         k = ""
         m = "goturuhakins"
         m += (Val(comboBox1.Text) - 1).ToString
+        Err.Clear()
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & m, FileAttribute.Normal) <> "" Then
             FileOpen(17, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & m, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-            Do Until EOF(17)
+            Do Until Err.Number <> 0 OrElse EOF(17)
                 Input(17, k)
             Loop
             ' For building work the blocks are wider: previous period in columns 1-6, selected
@@ -544,7 +549,7 @@ Partial Public Class Anahtar_hakedis
         m += comboBox1.Text
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & m, FileAttribute.Normal) <> "" Then
             FileOpen(17, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & m, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-            Do Until EOF(17)
+            Do Until Err.Number <> 0 OrElse EOF(17)
                 Input(17, k)
             Loop
             AxMSFlexGrid4.Col = 7
@@ -554,6 +559,7 @@ Partial Public Class Anahtar_hakedis
             AxMSFlexGrid4.Clip = k
             FileClose(17)
         End If
+        If Err.Number <> 0 Then dosyaHata = True
         ' Runs after both period blocks are in AxMSFlexGrid4.
         Listekalemaktar()
         ' Topunun(8) is the building-work view's scroll slot.
@@ -562,8 +568,12 @@ Partial Public Class Anahtar_hakedis
         Else
             MF.TopRow = 1
         End If
-        Insaatliste.Enabled = False
-        Insaatliste.BackColor = Drawing.Color.LightGray
+        If dosyaHata Then
+            MsgBox("Liste dosyası okunamadı.")
+        Else
+            Insaatliste.Enabled = False
+            Insaatliste.BackColor = Drawing.Color.LightGray
+        End If
         MF.Visible = True
     End Sub
 
