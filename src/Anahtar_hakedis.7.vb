@@ -12,8 +12,8 @@ Partial Public Class Anahtar_hakedis
             Ag_baglanti.Agbag()
             If Ag_baglanti.bagyokdevam = False Then Exit Sub
         End If
-        ' From here on a failing step is skipped without notice. A missing or broken file leaves
-        ' its grid cleared or half filled.
+        ' From here on a failing step is skipped. A missing or broken file leaves its grid
+        ' cleared or half filled, and a file that cannot be read is reported at the end.
         On Error Resume Next
         Me.Width = 1306
 
@@ -138,11 +138,13 @@ Partial Public Class Anahtar_hakedis
             Me.AxMSFlexGrid2.Clear()
             Me.AxMSFlexGrid2.Rows = 525
             Me.AxMSFlexGrid2.Cols = 9
+            Dim dosyaHata As Boolean = False
+            Err.Clear()
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3) <> "" Then
                 FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3, OpenMode.Input, OpenAccess.Read)
                 ' Each Input overwrites Edit2, so only the last field read from the file gets
                 ' pasted.
-                While Not EOF(12)
+                While Err.Number = 0 AndAlso Not EOF(12)
                     Input(12, Edit2)
                 End While
                 ' Selecting from row 1, column 0 to the last cell lets Clip fill the grid from its
@@ -156,6 +158,7 @@ Partial Public Class Anahtar_hakedis
                 FileClose(12)
 
             End If
+            If Err.Number <> 0 Then dosyaHata = True
             Listekalemleri()
 
             ' Cell text longer than 10 characters after trimming gets a space after the tenth
@@ -178,12 +181,13 @@ Partial Public Class Anahtar_hakedis
             ' The previous payment file is numbered one below comboBox1. For example, "3" opens
             ' goturuhaktes2, and an empty or non-numeric entry gives goturuhaktes-1.
             Edit3 += (Val(comboBox1.Text) - 1).ToString
+            Err.Clear()
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3) <> "" Then
                 ' File number 18 is reused for the second read, so it has to be closed before
                 ' being opened again.
                 FileOpen(18, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(18)
+                While Err.Number = 0 AndAlso Not EOF(18)
                     Input(18, Edit2)
                 End While
                 ' Previous-period values go into columns 1 to 6, and the current file fills
@@ -202,7 +206,7 @@ Partial Public Class Anahtar_hakedis
             Edit3 += comboBox1.Text
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3) <> "" Then
                 FileOpen(18, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(18)
+                While Err.Number = 0 AndAlso Not EOF(18)
                     Input(18, Edit2)
                 End While
                 Me.AxMSFlexGrid4.Col = 7
@@ -212,6 +216,7 @@ Partial Public Class Anahtar_hakedis
                 Me.AxMSFlexGrid4.Clip = Edit2
                 FileClose(18)
             End If
+            If Err.Number <> 0 Then dosyaHata = True
 
             Listekalemaktar()
 
@@ -224,8 +229,12 @@ Partial Public Class Anahtar_hakedis
             End If
 
             ' Once loaded, the button stays disabled until other code enables it again.
-            Tesisatliste.Enabled = False
-            Tesisatliste.BackColor = Color.LightGray
+            If dosyaHata Then
+                MsgBox("Liste dosyası okunamadı.")
+            Else
+                Tesisatliste.Enabled = False
+                Tesisatliste.BackColor = Color.LightGray
+            End If
             .Visible = True
         End With
 
@@ -352,9 +361,11 @@ Partial Public Class Anahtar_hakedis
             Me.AxMSFlexGrid2.Clear()
             Me.AxMSFlexGrid2.Rows = 525
             Me.AxMSFlexGrid2.Cols = 9
+            Dim dosyaHata As Boolean = False
+            Err.Clear()
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3) <> "" Then
                 FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(40)
+                While Err.Number = 0 AndAlso Not EOF(40)
                     Input(40, Edit2)
                 End While
                 Me.AxMSFlexGrid2.Col = 0
@@ -364,6 +375,7 @@ Partial Public Class Anahtar_hakedis
                 Me.AxMSFlexGrid2.Clip = Sayi_Yazi(Edit2)
                 FileClose(40)
             End If
+            If Err.Number <> 0 Then dosyaHata = True
             Listekalemleri()
 
             For ad = 1 To .Rows - 1
@@ -381,12 +393,13 @@ Partial Public Class Anahtar_hakedis
             Edit2 = ""
             Edit3 = "goturuhakelk"
             Edit3 += (Val(comboBox1.Text) - 1).ToString
+            Err.Clear()
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3) <> "" Then
                 ' File number 19 is opened twice in turn; each read closes it before the next one
                 ' opens it.
                 FileOpen(19, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(19)
+                While Err.Number = 0 AndAlso Not EOF(19)
                     Input(19, Edit2)
                 End While
                 Me.AxMSFlexGrid4.Col = 1
@@ -404,7 +417,7 @@ Partial Public Class Anahtar_hakedis
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3) <> "" Then
                 FileOpen(19, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Edit3, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(19)
+                While Err.Number = 0 AndAlso Not EOF(19)
                     Input(19, Edit2)
                 End While
                 Me.AxMSFlexGrid4.Col = 7
@@ -414,6 +427,7 @@ Partial Public Class Anahtar_hakedis
                 Me.AxMSFlexGrid4.Clip = Edit2
                 FileClose(19)
             End If
+            If Err.Number <> 0 Then dosyaHata = True
 
             Listekalemaktar()
 
@@ -423,8 +437,12 @@ Partial Public Class Anahtar_hakedis
                 .TopRow = 1
             End If
 
-            Elektrikliste.Enabled = False
-            Elektrikliste.BackColor = Color.LightGray
+            If dosyaHata Then
+                MsgBox("Liste dosyası okunamadı.")
+            Else
+                Elektrikliste.Enabled = False
+                Elektrikliste.BackColor = Color.LightGray
+            End If
             .Visible = True
         End With
 
