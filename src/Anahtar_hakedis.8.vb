@@ -126,11 +126,13 @@ Partial Public Class Anahtar_hakedis
             AxMSFlexGrid2.Clear()
             AxMSFlexGrid2.Rows = 525
             AxMSFlexGrid2.Cols = 9
+            Dim dosyaHata As Boolean = False
+            Err.Clear()
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_yazac, FileAttribute.Normal) <> "" Then
                 FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_yazac, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
                 ' The file holds one quoted field written by Write. The loop keeps only the last
                 ' field read.
-                While Not EOF(64)
+                While Err.Number = 0 AndAlso Not EOF(64)
                     Input(64, bir_yaz)
                 End While
                 AxMSFlexGrid2.Col = 0
@@ -142,6 +144,7 @@ Partial Public Class Anahtar_hakedis
                 AxMSFlexGrid2.Clip = Sayi_Yazi(bir_yaz)
                 FileClose(64)
             End If
+            If Err.Number <> 0 Then dosyaHata = True
             Listekalemleri()
             ' Texts in column 5 longer than 10 characters get a space after the tenth character so
             ' they can wrap in the cell. sb is cleared on each pass because it is shared.
@@ -161,9 +164,10 @@ Partial Public Class Anahtar_hakedis
             ' This reads the previous payment's saved list. For payment 1 it looks for
             ' goturuhakris0. If that file does not exist, columns 1 to 6 stay empty.
             dosya_yazac &= (Val(comboBox1.Text) - 1).ToString
+            Err.Clear()
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_yazac, FileAttribute.Normal) <> "" Then
                 FileOpen(20, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_yazac, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-                While Not EOF(20)
+                While Err.Number = 0 AndAlso Not EOF(20)
                     Input(20, bir_yaz)
                 End While
                 AxMSFlexGrid4.Col = 1
@@ -181,7 +185,7 @@ Partial Public Class Anahtar_hakedis
             dosya_yazac &= comboBox1.Text
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_yazac, FileAttribute.Normal) <> "" Then
                 FileOpen(20, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_yazac, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-                While Not EOF(20)
+                While Err.Number = 0 AndAlso Not EOF(20)
                     Input(20, bir_yaz)
                 End While
                 AxMSFlexGrid4.Col = 7
@@ -191,6 +195,7 @@ Partial Public Class Anahtar_hakedis
                 AxMSFlexGrid4.Clip = bir_yaz
                 FileClose(20)
             End If
+            If Err.Number <> 0 Then dosyaHata = True
 
             ' Listekalemaktar runs after both grids are filled, because it depends on their
             ' contents.
@@ -203,8 +208,12 @@ Partial Public Class Anahtar_hakedis
                 .TopRow = 1
             End If
             ' Disabling the button marks this section as active for the save routines.
-            Tefrisliste.Enabled = False
-            Tefrisliste.BackColor = Color.LightGray
+            If dosyaHata Then
+                MsgBox("Liste dosyası okunamadı.")
+            Else
+                Tefrisliste.Enabled = False
+                Tefrisliste.BackColor = Color.LightGray
+            End If
             .Visible = True
         End With
     End Sub
@@ -248,8 +257,10 @@ Partial Public Class Anahtar_hakedis
                     ' renamed over it.
                     FileClose(23)
                     FileClose(24)
-                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
-                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                    If Err.Number = 0 Then
+                        Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                        Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                    End If
                 End If
             End If
             ' Only the first disabled button in this chain is treated as active. Its scroll row is
@@ -317,6 +328,7 @@ Partial Public Class Anahtar_hakedis
             Write(17, bir)
             FileClose(17)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         ' The folder path is reset to galrotiadosya1 after every write.
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -339,6 +351,7 @@ Partial Public Class Anahtar_hakedis
             Write(18, bir)
             FileClose(18)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Public Sub Kaydet_elektrik()
@@ -360,6 +373,7 @@ Partial Public Class Anahtar_hakedis
             Write(19, bir)
             FileClose(19)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Public Sub Kaydet_tefris()
@@ -381,6 +395,7 @@ Partial Public Class Anahtar_hakedis
             Write(20, bir)
             FileClose(20)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         galrotiadosyayolu = galrotiadosya1
     End Sub
     ''' <summary>
@@ -405,6 +420,7 @@ Partial Public Class Anahtar_hakedis
             Write(105, bir)
             FileClose(105)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Public Sub Kaydet_tesgoturicmal()
@@ -426,6 +442,7 @@ Partial Public Class Anahtar_hakedis
             Write(106, bir)
             FileClose(106)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Public Sub Kaydet_elkgoturicmal()
@@ -447,6 +464,7 @@ Partial Public Class Anahtar_hakedis
             Write(108, bir)
             FileClose(108)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Public Sub Kaydet_risgoturicmal()
@@ -468,6 +486,7 @@ Partial Public Class Anahtar_hakedis
             Write(109, bir)
             FileClose(109)
         End With
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         galrotiadosyayolu = galrotiadosya1
     End Sub
     ''' <summary>
