@@ -38,11 +38,13 @@ Partial Public Class Analiz
                 FileClose(64)
             End If
             For i = 1 To .Rows - 1
+                If i > .Rows - 1 Then Exit For
                 ' And binds tighter than Or. A row is removed if it has column 1 but no column 2,
                 ' or if its column 2 starts with "NAK.ANALİZİ-".
                 If Trim(.TextMatrix(i, 1)) <> "" And Trim(.TextMatrix(i, 2)) = "" Or Mid(Trim(.TextMatrix(i, 2)), 1, 12) = "NAK.ANALİZİ-" Then
                     .RowSel = i
                     .RemoveItem(.RowSel)
+                    i = i - 1
                 ElseIf Trim(.TextMatrix(i, 1)) = "" And Trim(.TextMatrix(i, 2)) = "" And Trim(.TextMatrix(i, 3)) = "" Then
                     ' The first row with columns 1 to 3 all blank cuts the grid there, keeping
                     ' that one blank row as the last row.
@@ -147,13 +149,13 @@ Partial Public Class Analiz
                             birbaskapoz = True
                             ' The parent amount is taken now, because satir moves on to the child
                             ' rows in the loop below.
-                            circetKat = .TextMatrix(satir, 7)
+                            If IsNumeric(.TextMatrix(satir, 7)) Then circetKat = .TextMatrix(satir, 7) Else circetKat = 0
                             For Each drow11 As DataRow In table11.Rows
                                 ' A component that has its own analysis is costed through its
                                 ' children. Its amount is taken back out of the total and its
                                 ' column 8 is cleared, so it is not counted twice.
                                 If birbaskapoz Then
-                                    brmfyt = brmfyt - .TextMatrix(satir, 8)
+                                    If IsNumeric(.TextMatrix(satir, 8)) Then brmfyt = brmfyt - .TextMatrix(satir, 8)
                                     .TextMatrix(satir, 1) = "Y.A"
                                     .TextMatrix(satir, 8) = ""
                                     .TextMatrix(satir, 9) = "Analize Git"
@@ -199,10 +201,10 @@ Partial Public Class Analiz
                                     ' Same capture as circetKat, one level deeper. Rows at this
                                     ' third level are not looked up again, so the depth stops at
                                     ' three.
-                                    circetKat2 = .TextMatrix(satir, 7)
+                                    If IsNumeric(.TextMatrix(satir, 7)) Then circetKat2 = .TextMatrix(satir, 7) Else circetKat2 = 0
                                     For Each drow33 As DataRow In table33.Rows
                                         If birbaskapoz2 Then
-                                            brmfyt = brmfyt - .TextMatrix(satir, 8)
+                                            If IsNumeric(.TextMatrix(satir, 8)) Then brmfyt = brmfyt - .TextMatrix(satir, 8)
                                             .TextMatrix(satir, 1) = "Y.A"
                                             .TextMatrix(satir, 8) = ""
                                             .TextMatrix(satir, 9) = "Analize Git"
