@@ -117,10 +117,10 @@ Partial Public Class Analiz
                         ' many sub-rows follow.
                         BoslukVarMi = True
                         ' Sub-component quantities scale by this component's computed quantity.
-                        pozkatsayi = msflexgrid2.TextMatrix(satirsay, 7)
+                        pozkatsayi = If(IsNumeric(msflexgrid2.TextMatrix(satirsay, 7)), CDbl(msflexgrid2.TextMatrix(satirsay, 7)), 0)
                         For Each R1 As DataRow In table11.Rows
                             If BoslukVarMi Then
-                                poztoplam -= CDbl(msflexgrid2.TextMatrix(satirsay, 8))
+                                If IsNumeric(msflexgrid2.TextMatrix(satirsay, 8)) Then poztoplam -= CDbl(msflexgrid2.TextMatrix(satirsay, 8))
                                 ' "Y.A" marks a component whose amount is replaced by its
                                 ' sub-components.
                                 msflexgrid2.TextMatrix(satirsay, 1) = "Y.A"
