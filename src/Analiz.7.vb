@@ -111,13 +111,19 @@ Partial Public Class Analiz
                         ilkdongu = True
                         ' Nested quantities scale by this row's computed quantity. For example, 6
                         ' × 0.5 gives 3.
-                        listeyeekle = sonuc.TextMatrix(satir, 7)
+                        If IsNumeric(sonuc.TextMatrix(satir, 7)) Then
+                            listeyeekle = sonuc.TextMatrix(satir, 7)
+                        Else
+                            listeyeekle = 0
+                        End If
                         For Each altrayic As DataRow In table11.Rows 'alt analizler
                             If ilkdongu = True Then
                                 ' The first nested row makes this row a sub-analysis header. Its
                                 ' amount is taken back out of the item total and cleared, so only
                                 ' nested rows count. With no nested rows the row stays priced.
-                                poztoplami = poztoplami - sonuc.TextMatrix(satir, 8)
+                                If IsNumeric(sonuc.TextMatrix(satir, 8)) Then
+                                    poztoplami = poztoplami - sonuc.TextMatrix(satir, 8)
+                                End If
                                 sonuc.TextMatrix(satir, 1) = "Y.A"
                                 sonuc.TextMatrix(satir, 8) = ""
                                 sonuc.TextMatrix(satir, 9) = "Analize Git"
