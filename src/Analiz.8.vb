@@ -117,10 +117,10 @@ Partial Public Class Analiz
                         fiyatat = True
                         ' Subcomponent quantities are scaled by the component's computed quantity,
                         ' not by the item quantity.
-                        totalizlemecarpan = msf.TextMatrix(her, 7)
+                        totalizlemecarpan = If(IsNumeric(msf.TextMatrix(her, 7)), CDbl(msf.TextMatrix(her, 7)), 0)
                         For Each dr2 As DataRow In table11.Rows
                             If fiyatat = True Then
-                                ToplamFiyat -= CDbl(msf.TextMatrix(her, 8))
+                                ToplamFiyat -= If(IsNumeric(msf.TextMatrix(her, 8)), CDbl(msf.TextMatrix(her, 8)), 0)
                                 msf.TextMatrix(her, 1) = "Y.A"
                                 msf.TextMatrix(her, 8) = ""
                                 msf.TextMatrix(her, 9) = "Analize Git"
@@ -199,8 +199,8 @@ Partial Public Class Analiz
                     .TextMatrix(heradet, 3) = AxMSFlexGrid4.TextMatrix(i, 3)
                     .TextMatrix(heradet, 4) = AxMSFlexGrid4.TextMatrix(i, 4)
                     .TextMatrix(heradet, 5) = AxMSFlexGrid4.TextMatrix(i, 6)
-                    birfiyat = AxMSFlexGrid4.TextMatrix(i, 7)
-                    topfiyat = AxMSFlexGrid4.TextMatrix(i, 8)
+                    birfiyat = If(IsNumeric(AxMSFlexGrid4.TextMatrix(i, 7)), CDbl(AxMSFlexGrid4.TextMatrix(i, 7)), 0)
+                    topfiyat = If(IsNumeric(AxMSFlexGrid4.TextMatrix(i, 8)), CDbl(AxMSFlexGrid4.TextMatrix(i, 8)), 0)
                     For c = i + 1 To AxMSFlexGrid4.Rows - 1
                         If Trim(AxMSFlexGrid4.TextMatrix(i, 2)) = Trim(AxMSFlexGrid4.TextMatrix(c, 2)) Then
                             If IsNumeric(AxMSFlexGrid4.TextMatrix(c, 7)) Then
