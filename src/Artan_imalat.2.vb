@@ -154,10 +154,10 @@ Partial Public Class Artan_imalat
                     .Nodes.Clear()
                     Dim ilkdosya As String
                     ' Dir with the Directory attribute also returns plain files and the "." and
-                    ' ".." entries, so these also become nodes.
+                    ' ".." entries, so these are skipped and only folders become nodes.
                     ilkdosya = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\", FileAttribute.Directory)
                     Do Until ilkdosya = ""
-                        If Len(ilkdosya) >= 1 Then .Nodes.Add(Trim(ilkdosya))
+                        If Len(ilkdosya) >= 1 AndAlso ilkdosya <> "." AndAlso ilkdosya <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & ilkdosya) And FileAttribute.Directory) = FileAttribute.Directory Then .Nodes.Add(Trim(ilkdosya))
                         ilkdosya = Dir()
                     Loop
                 End With
@@ -396,10 +396,12 @@ Partial Public Class Artan_imalat
             End If
             Dim KAYIT As String = ""
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\anahtaricmal.met", FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(84, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\anahtaricmal.met", OpenMode.Input, OpenAccess.Read)
                 ' Each Input overwrites KAYIT, so only the last field in the file is kept.
                 Do While Not EOF(84)
                     Input(84, KAYIT)
+                    If Err.Number <> 0 Then Exit Do
                 Loop
                 .Col = 1
                 .Row = 12
