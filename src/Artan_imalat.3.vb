@@ -165,12 +165,14 @@ Partial Public Class Artan_imalat
 
                 ' File numbers are fixed, not taken from FreeFile. They must not be in use by
                 ' another open file when this runs.
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "birimfiyaticmal.met", OpenMode.Input, OpenAccess.Read)
                 ' Input reads one field per call, so only the last field read is left in satir.
                 ' That single string is what gets pasted.
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 ' Clip pastes into the selection from its top-left cell. Tabs separate cells and
@@ -296,10 +298,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 91
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayeseins.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 ' Each selection runs to the last grid row. A file longer than 525 lines spills
@@ -321,10 +325,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 92
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayesetes.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 .Col = 1
@@ -343,10 +349,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 93
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayeseelk.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 .Col = 1
@@ -365,10 +373,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 95
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayeseris.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 .Col = 1
@@ -481,10 +491,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 45
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayesebirimins.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 ' Same four 525-row blocks as the lump-sum table, filled from the unit-price
@@ -505,10 +517,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 49
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayesetesbirim.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 .Col = 1
@@ -527,10 +541,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 50
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayeseelkbirim.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 .Col = 1
@@ -549,10 +565,12 @@ Partial Public Class Artan_imalat
                 Dim kanal As Integer
                 kanal = 51
 
+                Err.Clear()
                 FileOpen(kanal, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayeserisbirim.met", OpenMode.Input, OpenAccess.Read)
                 While Not EOF(kanal)
 
                     Input(kanal, satir)
+                    If Err.Number <> 0 Then Exit While
 
                 End While
                 .Col = 1
