@@ -132,11 +132,14 @@ Partial Public Class Artan_imalat
             ' It is pasted back into the same range so every cell returns to its position.
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\fiyattutanagi.met") <> "" Then
                 FileOpen(88, galrotiadosyayolu + "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\fiyattutanagi.met", OpenMode.Input, OpenAccess.Read)
-                Do While Not EOF(88)
-                    ' Input removes the quotes that Write added. The variable keeps the last field
-                    ' read.
-                    Input(88, imza)
-                Loop
+                ' The whole file is read as one text and the quotes and the comma that Write added
+                ' around it are removed, and the quotes it doubled are made single again, so quotes
+                ' inside cells stay part of the text.
+                imza = InputString(88, CInt(LOF(88)))
+                If imza.StartsWith("""") Then imza = imza.Substring(1)
+                imza = imza.TrimEnd(ControlChars.Cr, ControlChars.Lf, ","c)
+                If imza.EndsWith("""") Then imza = imza.Substring(0, imza.Length - 1)
+                imza = imza.Replace("""""", """")
                 .Col = 1
                 .Row = 1
                 .ColSel = .Cols - 1
@@ -326,9 +329,11 @@ Partial Public Class Artan_imalat
             .ColAlignment(6) = 1
             Dim imza As String = ""
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\arastirmatutanagi.met") <> "" Then
+                Err.Clear()
                 FileOpen(90, galrotiadosyayolu + "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\arastirmatutanagi.met", OpenMode.Input, OpenAccess.Read)
                 Do While Not EOF(90)
                     Input(90, imza)
+                    If Err.Number <> 0 Then Exit Do
                 Loop
                 .Col = 1
                 .Row = 1
