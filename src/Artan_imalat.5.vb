@@ -136,7 +136,7 @@ Partial Public Class Artan_imalat
             ' with no arguments continues the same listing, and the loop ends on the empty string.
             Filetext = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\\", FileAttribute.Directory)
             Do Until Filetext = ""
-                If Len(Filetext) >= 1 Then
+                If Len(Filetext) >= 1 AndAlso Filetext <> "." AndAlso Filetext <> ".." AndAlso Directory.Exists(galrotiadosyayolu & "\Galrotia Dosyalar\" & Filetext) Then
                     Combo.Items.Add(Trim(Filetext))
                 End If
                 Filetext = Dir()
@@ -424,6 +424,7 @@ Bulundu:
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             Catch myexcp
+                FileClose(23, 24)
                 MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
             End Try
         ElseIf YGPozindirTOMenu.Checked = False Then
@@ -450,6 +451,7 @@ Bulundu:
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             Catch
+                FileClose(23, 24)
                 MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
             End Try
         End If
