@@ -139,6 +139,7 @@ Partial Public Class Artan_imalat
             Men_gerialmak(AxMSFlexGrid1)
         ElseIf Anahtartes_artis.Enabled = False Or Birimfiyat_artis.Enabled = False Then
             Men_gerialmak(AxMSFlexGrid1)
+            If Anahtartes_artis.Enabled = False Then Hesapgotur()
         End If
 
     End Sub
@@ -153,6 +154,7 @@ Partial Public Class Artan_imalat
             Men_ileri(AxMSFlexGrid1)
         ElseIf Anahtartes_artis.Enabled = False Or Birimfiyat_artis.Enabled = False Then
             Men_ileri(AxMSFlexGrid1)
+            If Anahtartes_artis.Enabled = False Then Hesapgotur()
         End If
 
     End Sub
@@ -293,7 +295,7 @@ Partial Public Class Artan_imalat
 
                 ' giridyazim holds the text from before the edit. Only a real change is recorded,
                 ' and any new change empties the redo chain.
-                If giridyazim <> AxMSFlexGrid1.Text Then
+                If giridyazim <> If(.TextMatrix(.Row, 0) = "m" Or .TextMatrix(.Row, 0) = "ma", .Clip, .Text) Then
                     ileri_Sayac = -1
 
                     Geri_Al_Sayac += 1
@@ -392,6 +394,8 @@ Partial Public Class Artan_imalat
 
         ' Ctrl, Backspace, Shift and Caps Lock (virtual keys 17, 8, 16, 20) don't start an edit.
         If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then Exit Sub
+        ' Tab, the arrow keys, Delete and F1 to F12 (virtual keys 9, 37 to 40, 46, 112 to 123) don't start an edit either.
+        If e.keyCode = 9 Or (e.keyCode >= 37 And e.keyCode <= 40) Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 123) Then Exit Sub
 
         With AxMSFlexGrid1
 
