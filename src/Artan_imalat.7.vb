@@ -310,6 +310,8 @@ Partial Public Class Artan_imalat
                 If IsNumeric(.TextMatrix(j + Satirsayi, 5)) Then
                     .TextMatrix(j + Satirsayi, 7) = toplam * CDbl(.TextMatrix(j + Satirsayi, 5)) / 100
                     .TextMatrix(j + Satirsayi, 7) = CDbl(.TextMatrix(j + Satirsayi, 7)).ToString("###,###,##0.##")
+                Else
+                    .TextMatrix(j + Satirsayi, 7) = ""
                 End If
                 If IsNumeric(.TextMatrix(j + Satirsayi, 7)) Then
                     .TextMatrix(j + Satirsayi + 1, 7) = toplam + CDbl(.TextMatrix(j + Satirsayi, 7))
