@@ -130,7 +130,9 @@ Partial Public Class Birimfiy_teklifhakedis
                 ' Records are 1500 bytes long. Each grid row uses four consecutive records, so row
                 ' n reads records 4n-3 to 4n. Column 1 shows the running row number, not the first
                 ' record's value.
+                Err.Clear()
                 FileOpen(60, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, OpenMode.Random, OpenAccess.Read, , 1500)
+                If Err.Number = 0 Then
                 While Not EOF(60)
                     sayac += 1
                     kze += 1
@@ -146,6 +148,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(60, fiyati, kze)
                     .TextMatrix(sayac, 7) = fiyati
                 End While
+                End If
                 FileClose(60)
             End If
             pozhak = ""
