@@ -12,9 +12,9 @@ Partial Public Class Birimfiy_teklifhakedis
             ' The handler stops here when bagyokdevam is False after Agbag.
             If bagyokdevam = False Then Exit Sub
         End If
-        ' From here, any runtime error skips to the next statement. A failed read or grid write
-        ' leaves cells blank instead of ending the handler.
-        On Error Resume Next
+        ' From here, any runtime error jumps to hata_oku. A failed read or grid write closes the
+        ' record files, shows the error and ends the handler.
+        On Error GoTo hata_oku
         ' The grid spans from 2 to 1072, so panel1 starts at 1073, just past its right edge.
         Width = 1306 : panel1.Left = 1073 : Panel2.Left = 969 : calis_kitap.Left = 1075 : Ana_sayfaam.Left = 1186
         Dim sona, sonb, sonc As String, toplamb As String
@@ -175,6 +175,10 @@ son_dolu_satir:
                 AxMSFlexGrid1.TopRow = 1
             End If
         End With
+        Exit Sub
+hata_oku:
+        FileClose(60, 67, 37)
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
     End Sub
 #End Region
 End Class
