@@ -245,7 +245,10 @@ dolusatir2:
                     If okunandeger1 = Trim(AxMSFlexGrid4.TextMatrix(tarama, 2)) Then
                         ComboBox3.Items.Add(okunandeger1 & " - " & AxMSFlexGrid2.TextMatrix(satir, 3))
                         ' Items.Count after Add is the item's 1-based position, so the combo index
-                        ' i maps to rownok(i + 1). The arrays hold entries 1 to 525.
+                        ' i maps to rownok(i + 1). The arrays grow as needed to hold every entry.
+                        If ComboBox3.Items.Count >= UBound(rownok) Then
+                            ReDim Preserve rownok(ComboBox3.Items.Count + 1), rownokson(ComboBox3.Items.Count + 1)
+                        End If
                         rownok(ComboBox3.Items.Count) = satir
                         ' The block runs to the last row unless a later row has a position number.
                         ' For example, entries at rows 3 and 10 give a first block of rows 3 to 9.
