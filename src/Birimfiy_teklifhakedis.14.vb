@@ -122,7 +122,9 @@ Partial Public Class Birimfiy_teklifhakedis
             ' Each section is skipped when Dir returns an empty name, meaning the file does not
             ' exist.
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(78, galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
+                If Err.Number = 0 Then
                 Do While Not EOF(78)
 
                     yz += 1
@@ -145,6 +147,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     .TextMatrix(yz, 7) = mik
                 Loop
                 FileClose(78)
+                End If
             End If
             sn = "" : poz = "" : imi = "" : mik = ""
             kze = 0 : yz = 0
