@@ -140,11 +140,13 @@ Partial Public Class Birimfiy_teklifhakedis
         End With
 
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & satir1, 0) <> "" Then
+            Err.Clear()
             FileOpen(70, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & satir1, OpenMode.Input, OpenAccess.Read)
             ' Only the last field read is kept, so each file is expected to hold the whole grid as
             ' one Clip string.
             Do Until EOF(70)
                 Input(70, satir)
+                If Err.Number <> 0 Then Exit Do
             Loop
             With AxMSFlexGrid2 'ANALIZ FORMU 
                 .Col = 1
@@ -215,6 +217,7 @@ CIK:
                         ComboBox3.Items.Add(poz & " - " & AxMSFlexGrid2.get_TextMatrix(j, 3))
                         ' Indexes start at 1 because Items.Count is read after Add; list entry i
                         ' maps to rownok(i + 1).
+                        If ComboBox3.Items.Count >= UBound(rownok) Then ReDim Preserve rownok(ComboBox3.Items.Count + 1), rownokson(ComboBox3.Items.Count + 1)
                         rownok(ComboBox3.Items.Count) = j
                         ' An item's rows run from its own row to the row before the next non-blank
                         ' item number, or to kze for the last item.
