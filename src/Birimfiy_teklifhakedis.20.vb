@@ -25,9 +25,9 @@ Partial Public Class Birimfiy_teklifhakedis
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
 
-        ' From here on any runtime error is skipped and execution continues with the next
-        ' statement.
-        On Error Resume Next
+        ' From here on any runtime error stops the rebuild, closes the data files and is
+        ' reported.
+        On Error GoTo Nakliye_Hata
         Me.Width = 1060
         panel1.Left = 827
         Panel2.Left = 723
@@ -284,7 +284,11 @@ Partial Public Class Birimfiy_teklifhakedis
         Toolilerigit.Enabled = True
         Toolpozekle.Enabled = True
 
-
+        Exit Sub
+Nakliye_Hata:
+        FileClose(100)
+        FileClose(101)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 
 End Class
