@@ -201,6 +201,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 ' sections start on the same rows.
                 .Rows = 2100
                 .Cols = 5
+                icmal = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purinsbir.met", FileAttribute.Normal) <> "" Then
                     FileOpen(111, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purinsbir.met", OpenMode.Input, OpenAccess.Read)
                     Do Until EOF(111)
