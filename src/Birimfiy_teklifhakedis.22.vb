@@ -62,6 +62,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     curcurrow = curcurrow + 1
                     FilePut(55, Trim(.TextMatrix(i, 1)), curcurrow)
                     curcurrow = curcurrow + 1
+                    hudut = ""
                     If Trim(.TextMatrix(i, 2)) <> "" Then
                         hudut = ""
                         Dim p As Byte
@@ -137,6 +138,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     curcurrow = curcurrow + 1
                     FilePut(57, Trim(.TextMatrix(i, 1)), curcurrow)
                     curcurrow = curcurrow + 1
+                    hudut = ""
                     If Trim(.TextMatrix(i, 2)) <> "" Then
                         hudut = ""
                         Dim p As Byte
@@ -202,6 +204,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     curcurrow = curcurrow + 1
                     FilePut(58, Trim(.TextMatrix(i, 1)), curcurrow)
                     curcurrow = curcurrow + 1
+                    hudut = ""
                     If Trim(.TextMatrix(i, 2)) <> "" Then
                         hudut = ""
                         Dim p As Byte
@@ -446,6 +449,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     curcurrow = curcurrow + 1
                     FilePut(60, Trim(.TextMatrix(i, 1)), curcurrow)
                     curcurrow = curcurrow + 1
+                    hudut = ""
                     If Trim(.TextMatrix(i, 2)) <> "" Then
                         hudut = ""
                         Dim p As Byte
