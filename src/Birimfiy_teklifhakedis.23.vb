@@ -24,8 +24,8 @@ Partial Public Class Birimfiy_teklifhakedis
         ' When Baglantinasil returns below 3, nothing is written and galrotiadosyayolu is not reset
         ' at the end.
         If Baglantinasil() < 3 Then Exit Sub
-        ' From here on, any failing step is skipped and the next line runs. A file that cannot be
-        ' opened leaves the save incomplete, yet the method still returns normally.
+        ' From here on, any failing step is skipped and the next line runs. A failure while the
+        ' sheet file is written is reported and ends the save before the key file is touched.
         On Error Resume Next
         With Me.AxMSFlexGrid1
             FileOpen(31, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya1, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
@@ -40,6 +40,11 @@ Partial Public Class Birimfiy_teklifhakedis
             yazilacak = .Clip
             Write(31, yazilacak)
             FileClose(31)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             Dim Satirsay As Integer
             Dim karakterler As String
             Dim satirno As Integer
@@ -64,6 +69,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     satirno = satirno + 1
                     FilePut(67, Trim(.TextMatrix(Satirsay, 1)), satirno)
                     satirno = satirno + 1
+                    karakterler = ""
                     If Trim(.TextMatrix(Satirsay, 2)) <> "" Then
                         karakterler = ""
                         ' Column 2 is stored with every space removed, e.g. "12 345 6" becomes
@@ -116,6 +122,11 @@ Partial Public Class Birimfiy_teklifhakedis
             yazilacak = .Clip
             Write(34, yazilacak)
             FileClose(34)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             Dim Satirsay As Integer
             Dim karakterler As String
             Dim satirno As Integer
@@ -133,6 +144,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     satirno = satirno + 1
                     FilePut(78, Trim(.TextMatrix(Satirsay, 1)), satirno)
                     satirno = satirno + 1
+                    karakterler = ""
                     If Trim(.TextMatrix(Satirsay, 2)) <> "" Then
                         karakterler = ""
                         For Z = 1 To Len(Trim(.TextMatrix(Satirsay, 2)))
@@ -198,6 +210,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     satirno = satirno + 1
                     FilePut(96, Trim(.TextMatrix(Satirsay, 1)), satirno)
                     satirno = satirno + 1
+                    karakterler = ""
                     If Trim(.TextMatrix(Satirsay, 2)) <> "" Then
                         karakterler = ""
                         For Z = 1 To Len(Trim(.TextMatrix(Satirsay, 2)))
@@ -263,6 +276,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     satirno = satirno + 1
                     FilePut(97, Trim(.TextMatrix(Satirsay, 1)), satirno)
                     satirno = satirno + 1
+                    karakterler = ""
                     If Trim(.TextMatrix(Satirsay, 2)) <> "" Then
                         karakterler = ""
                         For Z = 1 To Len(Trim(.TextMatrix(Satirsay, 2)))
@@ -311,6 +325,11 @@ Partial Public Class Birimfiy_teklifhakedis
             yazilacak = .Clip
             Write(38, yazilacak)
             FileClose(38)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             Dim Satirsay As Integer
             Dim karakterler As String
             Dim satirno As Integer
@@ -328,6 +347,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     satirno = satirno + 1
                     FilePut(98, Trim(.TextMatrix(Satirsay, 1)), satirno)
                     satirno = satirno + 1
+                    karakterler = ""
                     If Trim(.TextMatrix(Satirsay, 2)) <> "" Then
                         karakterler = ""
                         For Z = 1 To Len(Trim(.TextMatrix(Satirsay, 2)))
