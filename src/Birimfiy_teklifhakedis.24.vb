@@ -320,11 +320,12 @@ bulundu:
                 Dim ustSatir As Integer
                 ' Steps through rows 1, 16, 31 and so on, stopping at the first of these at or
                 ' below the top visible row. With TopRow 20 it stops at 31, and the box goes on
-                ' row 32.
+                ' row 32. Past the last block's start, the box goes on that block's second row.
                 For ustSatir = 1 To AxMSFlexGrid1.Rows - 1 Step 15
                     If AxMSFlexGrid1.TopRow <= ustSatir Then Exit For
                 Next ustSatir
                 pozyolu = ustSatir + 1
+                If pozyolu > AxMSFlexGrid1.Rows - 1 Then pozyolu = ustSatir - 14
                 ComboBox3.Top = Ortateker.ConvertTwipsToPixel(Me, AxMSFlexGrid1.RowPos(pozyolu), False) + AxMSFlexGrid1.Top + 5
                 ' Pozyuk and Rayicyuk sit 30 pixels above the combo box, side by side from its
                 ' left edge.
@@ -381,6 +382,7 @@ bulundu:
             ' Recalculation runs only after the new file is in place under the original name.
             Revizebir_hesap()
         Catch
+            FileClose(23) : FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
