@@ -97,12 +97,13 @@ Partial Public Class Birimfiy_teklifhakedis
                     Else
                         ' The old text is kept in giridyazim first, then the cell is emptied so
                         ' the typed key replaces the value rather than appending to it.
+                        If Not ((e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58) Or (e.keyCode > 95 And e.keyCode < 106) Or e.keyCode = 186 Or e.keyCode = 191 Or (e.keyCode > 218 And e.keyCode < 223)) Then Exit Sub
                         .TextMatrix(.Row, .Col) = ""
                         Fonksiyonlar.GridEditorta(Me, AxMSFlexGrid1, TextBox5)
 
                         ' Codes 65–90 are A–Z and 48–57 are the top-row digits. Chr gives the
                         ' uppercase letter whatever the Shift state. Any key code not matched
-                        ' below still leaves the cell cleared and the editor empty.
+                        ' below returns above, before the cell is cleared.
                         If (e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58) Then
                             TextBox5.Text = Chr(e.keyCode)
                             ' The caret goes after the first character so further typing follows
@@ -317,7 +318,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 Case 28
                     .TextMatrix(.Row, 5) = 4.83
                 Case 30
-                    .TextMatrix(.Row, 5) = 5.57
+                    .TextMatrix(.Row, 5) = 5.55
                 Case 32
                     .TextMatrix(.Row, 5) = 6.31
                 Case Else
