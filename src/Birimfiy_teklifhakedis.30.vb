@@ -13,6 +13,7 @@ Partial Public Class Birimfiy_teklifhakedis
         ' unchanged.
         On Error Resume Next
         If ComboBox7.Text = "" Then Exit Sub
+        If UBound(Split(ComboBox7.Text, " - ")) < 3 Then Exit Sub
         With AxMSFlexGrid1
         TextBox5.Visible = False
         ' A new edit clears the redo position and pushes one undo slot.
