@@ -133,15 +133,17 @@ Partial Public Class Birimfiy_teklifhakedis
         Dim sec As String
 
         Dim sec2 As Byte = 0
-        ' Any failing statement is skipped, so a result cell can keep the text it had before.
+        ' Any failing statement is skipped; the first result cell is cleared beforehand so a failed
+        ' step leaves it blank.
         On Error Resume Next
         With AxMSFlexGrid1
             ' AxMSFlexGrid1 holds one 15-row block per material, keyed from its first row i: i+2
             ' col 4 quantity, i+4 col 2 G, i+5 col 2 M, i+6 col 2 K, i+7 col 2 A, i+8 the code and
             ' load, i+10 to i+13 the results.
             For i As Integer = 1 To .Rows - 1 Step 15
-                ' sec2 is not reset per block, so a block whose route cell is neither "Evet" nor
-                ' "Hayır" keeps the previous block's formula.
+                ' sec2 is reset per block, so a block whose route cell is neither "Evet" nor
+                ' "Hayır" gets no formula result.
+                sec2 = 0
                 If .TextMatrix(i + 6, 4) = "Evet" Then
                     .TextMatrix(i + 7, 4) = "A x 0,00023 x K x M x G"
                     sec2 = 1
@@ -202,6 +204,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 End If
                 ' Only the "Evet" formula divides M by 1000; the "Hayır" formula up to 10000 uses
                 ' M as entered.
+                .TextMatrix(i + 10, 4) = ""
                 If sec2 = 1 And IsNumeric(.TextMatrix(i + 5, 2)) Then
                     .TextMatrix(i + 10, 4) = Math.Round(((.TextMatrix(i + 7, 2) * 0.00023) * .TextMatrix(i + 6, 2) * ((.TextMatrix(i + 5, 2)) / 1000) * (.TextMatrix(i + 4, 2)) + yuk), 4).ToString("###,###,##0.##")
                 ElseIf sec2 = 2 And IsNumeric(.TextMatrix(i + 5, 2)) Then
