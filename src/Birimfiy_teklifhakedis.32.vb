@@ -19,7 +19,7 @@ Partial Public Class Birimfiy_teklifhakedis
                         ' planned one (column 6) by more than 20%, and the extra quantity times
                         ' the unit price (column 5) is over 1% of ilksozbed. In the example 30 ×
                         ' 100 = 3000 > 1000.
-                        If CDbl(Me.AxMSFlexGrid2.get_TextMatrix(i, 8)) > CDbl(Me.AxMSFlexGrid2.get_TextMatrix(i, 6)) * 1.2 Then
+                        If IsNumeric(Me.AxMSFlexGrid2.get_TextMatrix(i, 8)) AndAlso IsNumeric(Me.AxMSFlexGrid2.get_TextMatrix(i, 6)) AndAlso IsNumeric(Me.AxMSFlexGrid2.get_TextMatrix(i, 5)) AndAlso CDbl(Me.AxMSFlexGrid2.get_TextMatrix(i, 8)) > CDbl(Me.AxMSFlexGrid2.get_TextMatrix(i, 6)) * 1.2 Then
                             If (CDbl(Me.AxMSFlexGrid2.get_TextMatrix(i, 8)) - CDbl(Me.AxMSFlexGrid2.get_TextMatrix(i, 6))) * CDbl(Me.AxMSFlexGrid2.get_TextMatrix(i, 5)) > ilksozbed * 0.01 Then
 
                                 ' Listed rows are numbered from 1 in the order found, leaving row
