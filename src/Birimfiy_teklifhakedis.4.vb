@@ -463,6 +463,7 @@ Partial Public Class Birimfiy_teklifhakedis
                             ' row before the next row that has any position number, or kze if
                             ' there is none. With position rows 5 and 12 and kze 20, the blocks
                             ' are 5 to 11 and 12 to 20.
+                            If ComboBox3.Items.Count >= UBound(rownok) Then ReDim Preserve rownok(ComboBox3.Items.Count + 1), rownokson(ComboBox3.Items.Count + 1)
                             rownok(ComboBox3.Items.Count) = det
                             rownokson(ComboBox3.Items.Count) = kze
                             For i As Integer = det + 1 To kze
