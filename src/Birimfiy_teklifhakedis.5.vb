@@ -147,9 +147,9 @@ Partial Public Class Birimfiy_teklifhakedis
             FileOpen(13, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & okvar, OpenMode.Input, OpenAccess.Read)
             ' Input reads one field at a time and only the last one is kept, so the file must hold
             ' the whole grid as a single Clip string of tab-separated cells and CR-separated rows.
-            Do While EOF(13) = False
+            Do
                 Input(13, Satiryaz)
-            Loop
+            Loop Until EOF(13)
             ' The Clip is pasted starting at row 1, column 1; column 0 is left as it is.
             AxMSFlexGrid2.Col = 1
             AxMSFlexGrid2.Row = 1
