@@ -124,8 +124,10 @@ Partial Public Class Birimfiy_teklifhakedis
         ' four records in turn: item, number, name and quantity. Row 1 reads records 1 to 4, and
         ' row 2 reads records 5 to 8.
         If Not Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & ks) = "" Then
+            Err.Clear()
             FileOpen(55, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" _
                      & isinadi & "\" & ks, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
+            If Err.Number = 0 Then
             Do Until EOF(55)
                 yaz1 = yaz1 + 1
                 kze += 1
@@ -143,6 +145,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 FileGet(55, miktar, kze)
                 AxMSFlexGrid1.set_TextMatrix(yaz1, 7, miktar)
             Loop
+            End If
             FileClose(55)
         End If
         pozno = ""
