@@ -14,9 +14,9 @@ Partial Public Class Birimfiy_teklifhakedis
             Call Ag_baglanti.Agbag()
             If Ag_baglanti.bagyokdevam = False Then Exit Sub
         End If
-        ' From here on, a failing statement is skipped and the next one runs. A bad read or an
-        ' out-of-range cell leaves the grids partly filled instead of stopping the summary.
-        On Error Resume Next
+        ' From here on, a failing statement stops the summary and closes the data files. A bad
+        ' read or an out-of-range cell is reported instead of leaving the grids partly filled.
+        On Error GoTo hata
 
         Me.Width = 1306
         panel1.left = 1073
@@ -301,6 +301,10 @@ sonsatir2:
             End If
 
         End With
+        Exit Sub
+hata:
+        FileClose(55, 57, 58, 111)
+        MsgBox(Err.Description)
     End Sub
 
 
