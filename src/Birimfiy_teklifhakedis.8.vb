@@ -29,8 +29,9 @@ Partial Public Class Birimfiy_teklifhakedis
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
 
-        ' From here on any runtime error skips to the next statement, so a missing file or a
-        ' failed grid call leaves the sheet partly filled with no message.
+        ' From here on any runtime error skips to the next statement, so a failed grid call
+        ' leaves the sheet partly filled with no message. A period file that cannot be read is
+        ' reported and the action stops.
         On Error Resume Next
         Me.Width = 1060
         panel1.Left = 827
@@ -152,8 +153,13 @@ Partial Public Class Birimfiy_teklifhakedis
         metrajneyi = "ihzarat"
         metrajneyi = metrajneyi + comboBox1.Text
         ' The file name is "ihzarat" followed by the period text, for example "ihzarat4".
+        Err.Clear()
         If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, FileAttribute.Normal) <> "" Then
             FileOpen(99, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, OpenMode.Input, OpenAccess.Read)
+            If Err.Number <> 0 Then
+                MsgBox(metrajneyi + ": " + Err.Description)
+                Exit Sub
+            End If
 
             ' Each Input overwrites satir, so only the last field in the file is pasted.
             Do While Not EOF(99)
@@ -186,8 +192,13 @@ Partial Public Class Birimfiy_teklifhakedis
         ' sheet is pasted into the main grid instead.
         If Trim(satir) = "" And Val(comboBox1.Text) > 1 Then
 
+            Err.Clear()
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, FileAttribute.Normal) <> "" Then
                 FileOpen(99, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox(metrajneyi + ": " + Err.Description)
+                    Exit Sub
+                End If
 
                 Do While Not EOF(99)
                     Input(99, satir)
@@ -214,8 +225,13 @@ Partial Public Class Birimfiy_teklifhakedis
             ' Otherwise the previous period's file goes only into AxMSFlexGrid3, and
             ' Ihzaratkalemleri works from there.
             satir = ""
+            Err.Clear()
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, FileAttribute.Normal) <> "" Then
                 FileOpen(99, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox(metrajneyi + ": " + Err.Description)
+                    Exit Sub
+                End If
 
                 Do While Not EOF(99)
                     Input(99, satir)
