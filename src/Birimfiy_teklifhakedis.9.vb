@@ -136,10 +136,12 @@ Partial Public Class Birimfiy_teklifhakedis
             AxMSFlexGrid2.Clear()
             AxMSFlexGrid2.Rows = 4300 : AxMSFlexGrid2.Cols = 12
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadi) <> "" Then
+                Err.Clear()
                 FileOpen(29, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadi, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                 ' Every field is read, but only the last one is kept in geciciyaz, so the whole
                 ' grid is expected as a single field holding tab- and line-separated text.
                 Do While Not EOF(29)
+                    If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                     Input(29, geciciyaz)
                 Loop
                 ' Clip pastes into the current selection, so the selection must span row 1, column
@@ -171,8 +173,10 @@ cik_dongu:
                 .Rows = 525 : .Cols = 9
                 geciciyaz = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadimuk) <> "" Then
+                    Err.Clear()
                     FileOpen(37, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadimuk, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                     Do While Not EOF(37)
+                        If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                         Input(37, geciciyaz)
                     Loop
                     .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
@@ -221,8 +225,10 @@ cik_dongu2:
             ' Cleared so the fallback test below sees only this payment's file.
             geciciyaz = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhaktesform" & comboBox1.Text) <> "" Then
+                Err.Clear()
                 FileOpen(31, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhaktesform" & comboBox1.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                 Do While Not EOF(31)
+                    If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                     Input(31, geciciyaz)
                 Loop
                 ' Only columns 1 to 11 are pasted, so column 12 (SATIR) keeps what Saydirmetraj
@@ -236,8 +242,10 @@ cik_dongu2:
             If Trim(geciciyaz) = "" And Val(comboBox1.Text) > 1 Then
                 Dim say As Byte = Val(comboBox1.Text) - 1
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhaktesform" & say.ToString) <> "" Then
+                    Err.Clear()
                     FileOpen(31, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhaktesform" & say.ToString, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                     Do While Not EOF(31)
+                        If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                         Input(31, geciciyaz)
                     Loop
                     .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
