@@ -35,13 +35,17 @@ Partial Public Class Calisma_kitaplari
         panel4.BackColor = Color.LightSteelBlue
         If Combo1.Text <> "" Then
 
-            ' FindString does a case-insensitive match on the start of each item, so no folder is
-            ' made if any shortcut already begins with the typed job name.
-            Dim yer As Integer = Combo2.FindString(Combo1.Text)
+            ' FindStringExact does a case-insensitive match on the whole of each item, so no folder
+            ' is made if a shortcut already has the typed job name.
+            Dim yer As Integer = Combo2.FindStringExact(Combo1.Text)
             If yer < 0 Then
                 ' Under On Error Resume Next, a failing MkDir (for example, the folder already
                 ' exists) does not stop the list below from being rebuilt.
                 MkDir(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Combo1.Text)
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, vbCritical, "Hata Mesajı")
+                    Err.Clear()
+                End If
                 Combo2.Items.Clear()
                 ' The list is rebuilt from the folder names on disk rather than by adding one
                 ' item, so it always matches what Dir finds.
@@ -49,7 +53,7 @@ Partial Public Class Calisma_kitaplari
                 Dirname$ = Dir(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\", FileAttribute.Directory)
                 Do While Dirname$ <> ""
                     Dim m As Integer = Len(Dirname$)
-                    If m < 1 Then
+                    If m < 1 OrElse (GetAttr(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Dirname$) And FileAttribute.Directory) <> FileAttribute.Directory Then
                         Dirname$ = Dir()
                         Continue Do
                     End If
@@ -74,7 +78,7 @@ Partial Public Class Calisma_kitaplari
             Dirname$ = Dir(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\", FileAttribute.Directory)
             Do While Dirname$ <> ""
                 Dim m As Integer = Len(Dirname$)
-                If m < 1 Then
+                If m < 1 OrElse (GetAttr(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Dirname$) And FileAttribute.Directory) <> FileAttribute.Directory Then
                     Dirname$ = Dir()
                     Continue Do
                 End If
@@ -288,9 +292,6 @@ Partial Public Class Calisma_kitaplari
                         Dim i As String
                         i = InputBox("ŞİFRENİZİ BELİRLEYİN VE UNUTMAYIN", , )
                         If i.Length = 0 Then Exit Sub
-                        dosyasifreonay = Trim(i)
-                        Sifrevarmi = True
-                        sifrekaydi = Trim(i)
                         '------------------------------------------------
                         If bilgisayar_sec = "KULLANICI" Then
                             Call Agbag()
@@ -305,6 +306,9 @@ Partial Public Class Calisma_kitaplari
                         FileClose(33)
                         Kill(galrotiadosyayolu + "\Galrotia Dosyalar" + "\" + Sifre_reg.DosyaAdlari + "\" + isinadi + "\inselktes.met")
                         Rename(galrotiadosyayolu + "\Galrotia Dosyalar" + "\" + Sifre_reg.DosyaAdlari + "\" + isinadi + "\inselktes1.met", galrotiadosyayolu + "\Galrotia Dosyalar" + "\" + Sifre_reg.DosyaAdlari + "\" + isinadi + "\inselktes.met")
+                        dosyasifreonay = Trim(i)
+                        Sifrevarmi = True
+                        sifrekaydi = Trim(i)
                     End If
                 End If
             End If
