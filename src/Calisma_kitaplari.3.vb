@@ -418,6 +418,7 @@ Partial Public Class Calisma_kitaplari
                 Exit Sub
             End If
         End If
+        Err.Clear()
         ' When Isdosyayedekle is hidden, the project is read from the backup copy under the
         ' startup folder. Otherwise it is read from the working folder under galrotiadosyayolu.
         If Isdosyayedekle.Visible = False Then
@@ -450,12 +451,18 @@ Partial Public Class Calisma_kitaplari
         isinadi = Combo1.Text
         ' Records 1 and 2 are read by fixed record number, so asisinadi gets record 1 and
         ' sifredeger gets record 2. The False argument reads each string with its length prefix
-        ' rather than as a fixed-length string. If the file is empty the loop never runs and
+        ' rather than as a fixed-length string. If the file is empty the block never runs and
         ' sifredeger stays "", so the project is marked as having no password.
-        While Not EOF(32)
+        If Not EOF(32) Then
             FileGet(32, asisinadi, 1, False)
             FileGet(32, sifredeger, 2, False)
-        End While
+        End If
+        If Err.Number <> 0 Then
+            FileClose(32)
+            MsgBox("DOSYA OKUNAMADI.", vbCritical, "UYARI")
+            Combo1.SelectedIndex = -1
+            Exit Sub
+        End If
         ' The stored value passes through Sayi_Yazi before use. Trimming turns a value of only
         ' spaces, such as "   ", into "", which counts as no password.
         sifrekaydi = Trim(Sayi_Yazi(sifredeger))
