@@ -11,6 +11,7 @@ Partial Public Class Calisma_kitaplari
         ' On a single-line If, everything after Then belongs to it, so the bagyokdevam check and
         ' the exit run only when bilgisayar_sec is "KULLANICI".
         If bilgisayar_sec = "KULLANICI" Then Agbag() : If bagyokdevam = False Then Exit Sub
+        Err.Clear()
         ' Isdosyayedekle is hidden only while the backup list is shown, so the file is read from
         ' the backup folder. Otherwise it comes from the live job folder and Combo1 is cleared.
         If Isdosyayedekle.Visible = False Then
@@ -34,10 +35,16 @@ Partial Public Class Calisma_kitaplari
         asisinadi = "" : isinadi = Combo2.Text
         ' Only records 1 and 2 are read, so only the job name and the stored password are taken
         ' from the file.
-        Do While Not EOF(32)
+        If Not EOF(32) Then
             FileGet(32, asisinadi, 1)
             FileGet(32, sifre, 2)
-        Loop
+        End If
+        If Err.Number <> 0 Then
+            FileClose(32)
+            MsgBox("DOSYA OKUNAMADI.", MsgBoxStyle.Critical, "UYARI")
+            Combo2.SelectedIndex = -1
+            Exit Sub
+        End If
         ' Sifrevarmi is set only when the value from Sayi_Yazi, trimmed, is not empty. An empty or
         ' blank record 2 means the job has no password.
         sifrekaydi = Trim(Sayi_Yazi(sifre))
@@ -80,7 +87,7 @@ Partial Public Class Calisma_kitaplari
                     ' The progress bar has two steps: 1 before the copy and 2 after it.
                     Form1.ProgressBar1.Maximum = 2
                     Form1.ProgressBar1.Value = 1
-                    If bilgisayar_sec = "KULLANICI" Then Agbag() : If bagyokdevam = False Then Exit Sub
+                    If bilgisayar_sec = "KULLANICI" Then Agbag() : If bagyokdevam = False Then Form1.Close() : Exit Sub
                     ' MkDir creates only the last folder level, so "Yedek Veriler" itself must
                     ' already exist.
                     If Dir$(Application.StartupPath & "\Yedek Veriler\" & DosyaAdlari, vbDirectory) = "" Then MkDir(Application.StartupPath & "\Yedek Veriler\" & DosyaAdlari)
@@ -143,10 +150,10 @@ Partial Public Class Calisma_kitaplari
                     Form1.Show()
                     Form1.ProgressBar1.Maximum = 2
                     Form1.ProgressBar1.Value = 1
-                    If bilgisayar_sec = "KULLANICI" Then Agbag() : If bagyokdevam = False Then Exit Sub
+                    If bilgisayar_sec = "KULLANICI" Then Agbag() : If bagyokdevam = False Then Form1.Close() : Exit Sub
                     ' The live job folder is deleted before the copy, so it ends up holding only
                     ' the backup's files. Files added after the backup do not survive.
-                    My.Computer.FileSystem.DeleteDirectory(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & Combo2.Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    If My.Computer.FileSystem.DirectoryExists(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & Combo2.Text) Then My.Computer.FileSystem.DeleteDirectory(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & Combo2.Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     My.Computer.FileSystem.CopyDirectory(Application.StartupPath & "\Yedek Veriler\" & DosyaAdlari & "\" & Combo2.Text, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & Combo2.Text, True)
                     Form1.ProgressBar1.Value = 2
                     Form1.Close()
@@ -204,7 +211,7 @@ Partial Public Class Calisma_kitaplari
             yisier = Dir(Application.StartupPath & "\Veri\" & DosyaAdlari & "\", vbDirectory)
             Do Until yisier = ""
                 uzunluk = Len(yisier)
-                If uzunluk >= 1 Then
+                If uzunluk >= 1 AndAlso (GetAttr(Application.StartupPath & "\Veri\" & DosyaAdlari & "\" & yisier) And vbDirectory) = vbDirectory Then
                     .Items.Add(Trim(yisier))
                 End If
                 yisier = Dir()
