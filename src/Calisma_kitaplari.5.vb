@@ -182,6 +182,7 @@ Partial Public Class Calisma_kitaplari
             If Ag_baglanti.bilgisayar_sec = "KULLANICI" Then
                 Ag_baglanti.Agbag()
                 If Not Ag_baglanti.bagyokdevam Then
+                    My.Forms.Form1.Close()
                     Exit Sub
                 End If
             End If
@@ -214,6 +215,7 @@ Partial Public Class Calisma_kitaplari
             ' Records are 200 bytes each and copied into icsonins1.met, which replaces
             ' icsonins.met only after the loop. File numbers 23 and 24 must not be open anywhere
             ' else while this runs.
+            Err.Clear()
             FileOpen(23, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
             FileOpen(24, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
             Sifre_reg.kayitno = 1
@@ -248,10 +250,25 @@ Partial Public Class Calisma_kitaplari
             ' the open handles.
             FileClose(23)
             FileClose(24)
-            ' On Error Resume Next is active here. If Kill fails, the Rename fails too, and the
+            If Err.Number <> 0 Then
+                My.Forms.Form1.Close()
+                MsgBox("İnşaat Mukayeseliniz Sıfırlanamadı.", MsgBoxStyle.OkOnly)
+                Exit Sub
+            End If
+            ' On Error Resume Next is active here. If Kill fails, the Rename is skipped, and the
             ' original summary file is left as it was.
             Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+            If Err.Number <> 0 Then
+                My.Forms.Form1.Close()
+                MsgBox("İnşaat Mukayeseliniz Sıfırlanamadı.", MsgBoxStyle.OkOnly)
+                Exit Sub
+            End If
             Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+            If Err.Number <> 0 Then
+                My.Forms.Form1.Close()
+                MsgBox("İnşaat Mukayeseliniz Sıfırlanamadı.", MsgBoxStyle.OkOnly)
+                Exit Sub
+            End If
             My.Forms.Form1.ProgressBar1.Value = 3
             My.Forms.Form1.Close()
             MsgBox("İnşaat Mukayeseliniz Sıfırlandı.", MsgBoxStyle.OkOnly)
