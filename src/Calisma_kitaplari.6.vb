@@ -5,8 +5,8 @@ Partial Public Class Calisma_kitaplari
 
     Private Sub Tekmuksifir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tekmuksifir.Click
         Dim g As Boolean
-        ' Every failing statement is skipped and the next one runs, including file deletes, opens
-        ' and the rename below.
+        ' Every failing statement is skipped and the next one runs, including file deletes and the
+        ' rename below; a failed open or copy of icsonins.met ends the sub before the original goes.
         On Error Resume Next
         panel4.BackColor = Color.LightSteelBlue
         If Yedekcik.Visible = True Then
@@ -50,6 +50,7 @@ Sifirla:
             If bilgisayar_sec = "KULLANICI" Then
                 Agbag()
                 If bagyokdevam = False Then
+                    Form1.Close()
                     Exit Sub
                 End If
             End If
@@ -78,6 +79,7 @@ Sifirla:
             ' File numbers 23 and 24 must not already be open elsewhere, or FileOpen raises an
             ' error. In Random mode a missing file is created, so an absent icsonins.met is copied
             ' as 50 blank records.
+            Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200) '200 byte kullanacağını belirtiyoruz
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200) '200 byte kullanacağını belirtiyoruz
             kayitno = 1
@@ -113,6 +115,10 @@ Sifirla:
             FileClose(24)
             ' The original is removed first because Rename raises an error when the target name
             ' already exists.
+            If Err.Number <> 0 Then
+                Form1.Close()
+                Exit Sub
+            End If
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             Form1.ProgressBar1.Value = 3
@@ -165,6 +171,7 @@ Sifirla:
             If bilgisayar_sec = "KULLANICI" Then
                 Agbag()
                 If bagyokdevam = False Then
+                    Form1.Close()
                     Exit Sub
                 End If
             End If
@@ -191,6 +198,7 @@ Sifirla:
             '********************************************************
 
 
+            Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200) '200 byte kullanacağını belirtiyoruz
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200) '200 byte kullanacağını belirtiyoruz
             kayitno = 1
@@ -220,6 +228,10 @@ Sifirla:
             FileClose(24)
             ' Both files are closed above; the original goes before the rename so the target name
             ' is free.
+            If Err.Number <> 0 Then
+                Form1.Close()
+                Exit Sub
+            End If
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             Form1.ProgressBar1.Value = 3
