@@ -13,8 +13,8 @@ Partial Public Class Calisma_kitaplari
         Dim sifirlama As Boolean
 
 
-        ' Any runtime error jumps to the end of the sub with no message, so a failure partway
-        ' leaves whatever was already deleted or written.
+        ' Any runtime error jumps to the end of the sub and shows the error message, so a failure
+        ' partway leaves whatever was already deleted or written.
         On Error GoTo Hatakodlama
 
 
@@ -61,6 +61,7 @@ mevcutkod:
                 If Ag_baglanti.bilgisayar_sec = "KULLANICI" Then
                     Call Ag_baglanti.Agbag()
                     If Ag_baglanti.bagyokdevam = False Then
+                        Form1.Close()
                         Exit Sub
                     End If
                 End If
@@ -132,6 +133,9 @@ mevcutkod:
         Exit Sub
 
 Hatakodlama:
+        FileClose(23, 24)
+        Form1.Close()
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Hata Mesajı")
 
 Sonmuk:
 
@@ -184,7 +188,7 @@ Sonmuk:
             kt = Dir(Application.StartupPath & "\Veri\" & Sifre_reg.DosyaAdlari & "\", FileAttribute.Directory)
             Do Until kt = ""
                 sayi = Len(kt)
-                If sayi >= 1 Then
+                If sayi >= 1 AndAlso (GetAttr(Application.StartupPath & "\Veri\" & Sifre_reg.DosyaAdlari & "\" & kt) And FileAttribute.Directory) = FileAttribute.Directory Then
                     .Items.Add(Trim(kt))
                 End If
                 kt = Dir()
@@ -235,7 +239,7 @@ Sonmuk:
         kt = Dir(Application.StartupPath & "\Veri\" & Sifre_reg.DosyaAdlari & "\", FileAttribute.Directory)
         Do Until kt = ""
             sayi = Len(kt)
-            If sayi >= 1 Then
+            If sayi >= 1 AndAlso (GetAttr(Application.StartupPath & "\Veri\" & Sifre_reg.DosyaAdlari & "\" & kt) And FileAttribute.Directory) = FileAttribute.Directory Then
                 Combo2.Items.Add(Trim(kt))
             End If
             kt = Dir()
