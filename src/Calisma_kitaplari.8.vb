@@ -7,8 +7,8 @@ Partial Public Class Calisma_kitaplari
 
     ''' <summary>
     ''' Returns the comparison kind found in the job folder. 1–4 are the ins, tes, elk and ris
-    ''' comparisons, and 5–8 are their unit-price variants. 0 means none was found or the network
-    ''' check failed.
+    ''' comparisons, and 5–8 are their unit-price variants. 0 means none was found, the network
+    ''' check failed or a file check raised an error.
     ''' </summary>
     Public Function Gorsifirla() As Byte
         On Error Resume Next
@@ -21,6 +21,7 @@ Partial Public Class Calisma_kitaplari
                 Exit Function
             End If
         End If
+        On Error GoTo DosyaHatasi
         ' The first matching group wins. A job holding both ins and tes files reports 1, so the
         ' order of these blocks decides the result.
         If Dir(galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & "purinsmuk.met") <> "" Or
@@ -84,7 +85,9 @@ Partial Public Class Calisma_kitaplari
             Gorsifirla = 8
             Exit Function
         End If
-
+        Exit Function
+DosyaHatasi:
+        Gorsifirla = 0
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
