@@ -311,12 +311,13 @@ Partial Public Class Calisma_kitaplari
 
                             For Each sutuncek As DataRow In tablo.Rows()
                                 ' Delete-then-insert replaces one item. The match is on Poz_No
-                                ' alone within the target table, so any row there with that Poz_No
-                                ' is removed, whichever book it belongs to. The fresh row is then
+                                ' and local number dz within the target table, so only that
+                                ' book's row with that Poz_No is removed. The fresh row is then
                                 ' written under local number dz.
-                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No"
+                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No AND Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
                                 Dim command_sil1 = New SQLiteCommand(guncelliste, baglanti2)
                                 command_sil1.Parameters.AddWithValue("@Poz_No", sutuncek.Item("Poz_No"))
+                                command_sil1.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", dz)
                                 command_sil1.ExecuteNonQuery()
                                 Me.Refresh()
                                 guncelliste = "INSERT INTO " & tablo_ismi1 & " (Poz_Kitaplik_Sirasi, Poz_No, Poz_Adi, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Tarifi, Poz_Fiyat_Tarihi, Poz_Kar_Yuz) VALUES (@Poz_Kitaplik_Sirasi, @Poz_No, @Poz_Adi, @Poz_Olcu_Birimi, @Poz_Birim_Fiyati, @Poz_Tarifi, @Poz_Fiyat_Tarihi, @Poz_Kar_Yuz)"
@@ -447,9 +448,10 @@ Partial Public Class Calisma_kitaplari
                             End If
 
                             For Each sutuncek As DataRow In tablo.Rows()
-                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No"
+                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No AND Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
                                 Dim command_sil1 = New SQLiteCommand(guncelliste, baglanti2)
                                 command_sil1.Parameters.AddWithValue("@Poz_No", sutuncek.Item("Poz_No"))
+                                command_sil1.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", dz)
                                 command_sil1.ExecuteNonQuery()
                                 Me.Refresh()
                                 guncelliste = "INSERT INTO " & tablo_ismi1 & " (Poz_Kitaplik_Sirasi, Poz_No, Poz_Adi, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Montaj_Fiyati, Poz_Tarifi, Poz_Fiyat_Tarihi, Poz_Kar_Yuz) VALUES (@Poz_Kitaplik_Sirasi, @Poz_No, @Poz_Adi, @Poz_Olcu_Birimi, @Poz_Birim_Fiyati, @Poz_Montaj_Fiyati, @Poz_Tarifi, @Poz_Fiyat_Tarihi, @Poz_Kar_Yuz)"
@@ -580,9 +582,10 @@ Partial Public Class Calisma_kitaplari
                             End If
 
                             For Each sutuncek As DataRow In tablo.Rows()
-                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No"
+                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No AND Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
                                 Dim command_sil1 = New SQLiteCommand(guncelliste, baglanti2)
                                 command_sil1.Parameters.AddWithValue("@Poz_No", sutuncek.Item("Poz_No"))
+                                command_sil1.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", dz)
                                 command_sil1.ExecuteNonQuery()
                                 Me.Refresh()
                                 guncelliste = "INSERT INTO " & tablo_ismi1 & " (Poz_Kitaplik_Sirasi, Poz_No, Poz_Adi, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Montaj_Fiyati, Poz_Tarifi, Poz_Fiyat_Tarihi, Poz_Kar_Yuz) VALUES (@Poz_Kitaplik_Sirasi, @Poz_No, @Poz_Adi, @Poz_Olcu_Birimi, @Poz_Birim_Fiyati, @Poz_Montaj_Fiyati, @Poz_Tarifi, @Poz_Fiyat_Tarihi, @Poz_Kar_Yuz)"
@@ -689,9 +692,10 @@ Partial Public Class Calisma_kitaplari
                             adapter.Fill(tablo)
                             tablo_ismi1 = "Veribankasitefris"
                             For Each sutuncek As DataRow In tablo.Rows()
-                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No"
+                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No AND Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
                                 Dim command_sil1 = New SQLiteCommand(guncelliste, baglanti2)
                                 command_sil1.Parameters.AddWithValue("@Poz_No", sutuncek.Item("Poz_No"))
+                                command_sil1.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", dz)
                                 command_sil1.ExecuteNonQuery()
                                 Me.Refresh()
                                 guncelliste = "INSERT INTO " & tablo_ismi1 & " (Poz_Kitaplik_Sirasi, Poz_No, Poz_Adi, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Tarifi, Poz_Fiyat_Tarihi, Poz_Kar_Yuz) VALUES (@Poz_Kitaplik_Sirasi, @Poz_No, @Poz_Adi, @Poz_Olcu_Birimi, @Poz_Birim_Fiyati, @Poz_Tarifi, @Poz_Fiyat_Tarihi, @Poz_Kar_Yuz)"
@@ -787,9 +791,10 @@ Partial Public Class Calisma_kitaplari
                             adapter.Fill(tablo)
                             tablo_ismi1 = "Veribankasiprofil"
                             For Each sutuncek As DataRow In tablo.Rows()
-                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No"
+                                guncelliste = "DELETE FROM " & tablo_ismi1 & " WHERE Poz_No=@Poz_No AND Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
                                 Dim command_sil1 = New SQLiteCommand(guncelliste, baglanti2)
                                 command_sil1.Parameters.AddWithValue("@Poz_No", sutuncek.Item("Poz_No"))
+                                command_sil1.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", dz)
                                 command_sil1.ExecuteNonQuery()
                                 Me.Refresh()
 
