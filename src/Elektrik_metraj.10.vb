@@ -294,7 +294,9 @@ Partial Public Class Elektrik_metraj
             FileClose(39)
             Sonmesaj = 0
             ' The old file is read while a new one is written beside it with the suffix "1". Only
-            ' after both are closed is the old one deleted and the new one renamed into its place.
+            ' after both are closed, and when no step failed, is the old one deleted and the new
+            ' one renamed into its place.
+            Err.Clear()
             FileOpen(41, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(42, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             ' Each row with an S.No takes four 1500-byte records: S.No, POZ NO without spaces,
@@ -317,7 +319,7 @@ Partial Public Class Elektrik_metraj
                     Dim Poskon As String = " "
                     If Trim(.TextMatrix(satirsay, 2)) <> "" Then
                         Poskon = ""
-                        For kontroll As Byte = 1 To Len(Trim(.TextMatrix(satirsay, 2)))
+                        For kontroll As Integer = 1 To Len(Trim(.TextMatrix(satirsay, 2)))
                             If Mid(Trim(.TextMatrix(satirsay, 2)), kontroll, 1) <> " " Then
                                 Poskon = Poskon + Mid(Trim(.TextMatrix(satirsay, 2)), kontroll, 1)
                             End If
@@ -340,10 +342,14 @@ Partial Public Class Elektrik_metraj
                     If Karsilasma <> Trim(.TextMatrix(satirsay, 11)) Then Satirkilit = True
                 End If
             Next satirsay
+            ' Records left in the old file beyond the last one written mean rows were removed.
+            If LOF(41) > CLng(Sonmesaj) * 1500 Then Satirkilit = True
             FileClose(41)
             FileClose(42)
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+            End If
             If Satirkilit = True And bagyokdevam = True Then kesifguncel = True
         End With
         ' The path is reset to galrotiadosya1 after every completed save.
@@ -375,6 +381,7 @@ Partial Public Class Elektrik_metraj
             If bagyokdevam = True Then
                 ' All 50 records of 200 bytes are copied unchanged, except the totals in records 5
                 ' and 13, or record 20 in the comparison view.
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 kayitno = 1
@@ -408,8 +415,10 @@ Partial Public Class Elektrik_metraj
                 Loop While kayitno <= 50
                 FileClose(23)
                 FileClose(24)
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                End If
             End If
         End With
         galrotiadosyayolu = galrotiadosya1
