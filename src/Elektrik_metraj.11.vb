@@ -12,8 +12,8 @@ Partial Public Class Elektrik_metraj
         ' Nothing is written unless Baglantinasil is at least 3. The same guard starts every save
         ' method here.
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
-        ' Any failing statement is skipped and execution continues with the next one, including
-        ' the Kill and Rename that follow.
+        ' Any failing statement is skipped and execution continues with the next one. The Kill
+        ' and Rename that follow run only when no step since the files were opened failed.
         On Error Resume Next
 
         Dim g As Object, f As Integer, kesifsiyah As String, GENELTOPLAM As Double
@@ -36,6 +36,7 @@ Partial Public Class Elektrik_metraj
             FileClose(59)
 
             If bagyokdevam = True Then
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins" & ".met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1" & ".met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
                 kayitno = 1
@@ -81,8 +82,10 @@ Partial Public Class Elektrik_metraj
                 FileClose(23)
                 FileClose(24)
                 ' The old file is deleted first because Rename cannot overwrite an existing file.
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins" & ".met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1" & ".met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins" & ".met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1" & ".met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                End If
             End If
         End With
         ' Every save method resets the base path to galrotiadosya1, whatever it was on entry.
@@ -188,6 +191,7 @@ Partial Public Class Elektrik_metraj
             ' column 1, column 2 with every space removed (or " " if empty), column 3, and a
             ' reserved fourth slot. For example, "12", "a b", "m", "x" go to records 1 to 4, and
             ' the next row starts at record 5.
+            Err.Clear()
             FileOpen(46, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             FileOpen(47, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             For kze = 1 To .Rows - 1
@@ -197,8 +201,7 @@ Partial Public Class Elektrik_metraj
                     If EOF(46) = False Then FileGet(46, Karsilasma, ke)
                     FilePut(47, Trim(.TextMatrix(kze, 1)), ke)
                     ' kurt becomes True when any new record differs from the record at the same
-                    ' position in the old file. Records that exist only past the new end are not
-                    ' compared.
+                    ' position in the old file, or when the old file goes on past the new end.
                     If Karsilasma <> Trim(.TextMatrix(kze, 1)) Then kurt = True
                     Karsilasma = ""
                     ke = ke + 1
@@ -206,7 +209,7 @@ Partial Public Class Elektrik_metraj
                     tarifsiyah = " "
                     If Trim(.TextMatrix(kze, 2)) <> "" Then
                         tarifsiyah = ""
-                        For i As Byte = 1 To Len(Trim(.TextMatrix(kze, 2)))
+                        For i As Integer = 1 To Len(Trim(.TextMatrix(kze, 2)))
                             If Mid(Trim(.TextMatrix(kze, 2)), i, 1) <> " " Then tarifsiyah = tarifsiyah & Mid(Trim(.TextMatrix(kze, 2)), i, 1)
                         Next
                     End If
@@ -228,10 +231,13 @@ Partial Public Class Elektrik_metraj
                     If Karsilasma <> Trim(.TextMatrix(kze, 11)) Then kurt = True
                 End If
             Next
+            If LOF(46) > CLng(ke) * 1500 Then kurt = True
             FileClose(46)
             FileClose(47)
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+            End If
 
             ' The estimate is only ever flagged as outdated here; it is never reset to False.
             If kurt = True And bagyokdevam = True Then kesifguncel = True
@@ -283,6 +289,7 @@ Partial Public Class Elektrik_metraj
             Write(77, YEDEK)
             FileClose(77)
             ke = 0
+            Err.Clear()
             FileOpen(80, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             FileOpen(81, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             ' Each row with text in column 1 writes three records plus a reserved slot, and column
@@ -301,7 +308,7 @@ Partial Public Class Elektrik_metraj
                     tarifsiyah = " "
                     If Trim(.TextMatrix(kze, 2)) <> "" Then
                         tarifsiyah = ""
-                        For i As Byte = 1 To Len(Trim(.TextMatrix(kze, 2)))
+                        For i As Integer = 1 To Len(Trim(.TextMatrix(kze, 2)))
                             If Mid(Trim(.TextMatrix(kze, 2)), i, 1) <> " " Then tarifsiyah = tarifsiyah & Mid(Trim(.TextMatrix(kze, 2)), i, 1)
                         Next
                     End If
@@ -322,10 +329,13 @@ Partial Public Class Elektrik_metraj
                     If Karsilasma <> Trim(.TextMatrix(kze, 11)) Then kurt = True
                 End If
             Next
+            If LOF(80) > CLng(ke) * 1500 Then kurt = True
             FileClose(80)
             FileClose(81)
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+            End If
 
             ' kesifguncel is only set to True, and only when bagyokdevam is also True.
             If kurt = True And bagyokdevam = True Then kesifguncel = True
