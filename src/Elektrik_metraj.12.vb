@@ -20,6 +20,7 @@ Partial Public Class Elektrik_metraj
             If bagyokdevam = True Then
                 ' Both files use 200-byte records, so each record read from icsonins.met is copied
                 ' one-to-one into the same slot of icsonins1.met.
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 kayitno = 1
@@ -48,9 +49,12 @@ Partial Public Class Elektrik_metraj
                 Loop Until kayitno > 50
                 FileClose(23)
                 FileClose(24)
-                ' Runs after both files are closed; the rebuilt copy then takes the original name.
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                ' Runs after both files are closed and only when no step above failed; the rebuilt
+                ' copy then takes the original name.
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                End If
 
             End If
             FileOpen(92, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayeseelk.met", OpenMode.Output, OpenAccess.Write)
@@ -184,7 +188,9 @@ Partial Public Class Elektrik_metraj
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyamet1, FileAttribute.Normal) <> "" Then
                 ' 1500-byte records; every four consecutive records fill columns 1 to 4 of one
                 ' grid row.
+                Err.Clear()
                 FileOpen(46, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyamet1, OpenMode.Random, OpenAccess.Read, , 1500)
+                If Err.Number = 0 Then
                 ' EOF is tested only before each group of four records.
                 Do Until EOF(46)
                     ' eskidosya starts at 0, so the first group is records 1 to 4, the next 5 to
@@ -208,9 +214,12 @@ Partial Public Class Elektrik_metraj
                     .TextMatrix(kze, 4) = tutar
                 Loop
                 FileClose(46)
+                End If
             End If
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyamek1, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(80, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyamek1, OpenMode.Random, OpenAccess.Read, , 1500)
+                If Err.Number = 0 Then
                 ' Cleared so the second file does not start from values left by the first.
                 tmp = ""
                 birim = ""
@@ -234,6 +243,7 @@ Partial Public Class Elektrik_metraj
                     .TextMatrix(kze, 4) = tutar
                 Loop
                 FileClose(80)
+                End If
 
             End If
         End With
