@@ -36,7 +36,7 @@ Partial Public Class Elektrik_metraj
             ' continues that same search, so no other Dir call may run inside this loop.
             Filename = Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + "\", vbDirectory)
             Do Until Filename = ""
-                If Len(Filename) >= 1 Then
+                If Filename <> "." AndAlso Filename <> ".." AndAlso (GetAttr(galrotiadosyayolu + "\Galrotia Dosyalar\" + "\" + Filename) And vbDirectory) = vbDirectory Then
                     Combo.Items.Add(Trim(Filename))
                 End If
                 Filename = Dir()
