@@ -90,13 +90,16 @@ Partial Public Class Elektrik_metraj
                 ComboBox5.Items.Clear()
                 Dim c As Integer
                 c = ComboBox4.FindString(My.Settings.prfkitap)
+                If (c < 0) Then
+                    c = 0
+                End If
 
                 ComboBox4.SelectedIndex = c
 
 
                 If prfbaglanti.State = ConnectionState.Closed Then prfbaglanti.Open()
 
-                dataAdapter.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", baglanti)
+                dataAdapter.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", prfbaglanti)
                 dataAdapter.SelectCommand.Parameters.AddWithValue("@sira", veriprfno(c).ToString)
                 table.Clear()
                 dataAdapter.Fill(table)
@@ -369,6 +372,8 @@ cık:
                 If Trim(AxMSFlexGrid1.TextMatrix(kze, 8)) <> "" Then AxMSFlexGrid1.TextMatrix(kze, 8) = "Götürü Bedel"
             Next
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
@@ -409,6 +414,8 @@ cık:
                 If Trim(AxMSFlexGrid1.TextMatrix(kze, 8)) <> "" Then AxMSFlexGrid1.TextMatrix(kze, 8) = "Birim Fiyat Teklif"
             Next
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
