@@ -107,11 +107,13 @@ Partial Public Class Elektrik_metraj
                     AxMSFlexGrid4.Rows = 525
                     AxMSFlexGrid4.Cols = 9
                     If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelk.met") <> "" Then
+                        Err.Clear()
                         FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelk.met", OpenMode.Input, OpenAccess.Read)
                         ' Each Input call overwrites metniki, so only the last comma-delimited
                         ' field read from the file reaches the grid.
                         Do While Not EOF(40)
                             Input(40, metniki)
+                            If Err.Number <> 0 Then Exit Do
                         Loop
                         ' Clip pastes tab-separated columns and CR-separated rows into the
                         ' selection, here from row 1, column 0 to the last cell. Grid 4 below
@@ -511,7 +513,7 @@ Partial Public Class Elektrik_metraj
                 If prfbaglanti.State = ConnectionState.Closed Then
                     prfbaglanti.Open()
                 End If
-                adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> ''" & " AND Poz_Kitaplik_Sirasi=@sira", baglanti)
+                adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> ''" & " AND Poz_Kitaplik_Sirasi=@sira", prfbaglanti)
                 adaptor.SelectCommand.Parameters.AddWithValue("@sira", veriprfno(sayi).ToString)
                 table.Clear()
                 adaptor.Fill(table)
