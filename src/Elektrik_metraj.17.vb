@@ -38,7 +38,11 @@ Partial Public Class Elektrik_metraj
                             Dim gfill As Graphics = Graphics.FromImage(bfill)
                             gfill.Clear(Color.White)
                             Dim mybrush As New SolidBrush(TextBox5.ForeColor)
-                            gfill.DrawString(TextBox5.Text, New Font(TextBox5.Font.Name, TextBox5.Font.Size), mybrush, 5, 0)
+                            Dim myfont As New Font(TextBox5.Font.Name, TextBox5.Font.Size)
+                            gfill.DrawString(TextBox5.Text, myfont, mybrush, 5, 0)
+                            myfont.Dispose()
+                            mybrush.Dispose()
+                            gfill.Dispose()
                             bfill.RotateFlip(RotateFlipType.Rotate270FlipNone)
                             .Row = 1
                             ' The old picture is cleared first so the new bitmap replaces it.
@@ -195,6 +199,7 @@ Partial Public Class Elektrik_metraj
                 Fonksiyonlar.GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                 ikidefa = True
             ElseIf Metrajicmali.Enabled = False And .Col = 8 And Trim(.TextMatrix(.Row, 2)) <> "" Then
+                giridyazim = .Text
                 If Mukayeseli.Visible = False Then
                     Fonksiyonlar.GridEditortacombo(Me, AxMSFlexGrid1, ComboBox6)
                     ikidefa = True
@@ -207,13 +212,14 @@ Partial Public Class Elektrik_metraj
                 End If
 
             ElseIf Mahal3.Enabled = False And .Row = 1 Then
+                giridyazim = .Text
                 Fonksiyonlar.GridEditortamah3(Me, AxMSFlexGrid1, TextBox5)
                 ikidefa = True
                 Exit Sub
 
             End If
-            ' The combo and Mahal3 paths exit before this, so only the TextBox5 editor paths
-            ' record the pre-edit text here.
+            ' The combo and Mahal3 paths record the pre-edit text before their editors open and
+            ' exit; the other paths record it here.
             giridyazim = .Text
         End With
     End Sub
@@ -265,8 +271,12 @@ Partial Public Class Elektrik_metraj
                     Exit Sub
 
                 End If
-                ' Any other key replaces the cell content: the cell is cleared and the editor
-                ' starts with the typed character.
+                ' Arrow, Tab, Delete and function keys leave the cell as it is. Any other key
+                ' replaces the cell content: the cell is cleared and the editor starts with the
+                ' typed character.
+                If e.keyCode = Windows.Forms.Keys.Left Or e.keyCode = Windows.Forms.Keys.Right Or e.keyCode = Windows.Forms.Keys.Up Or e.keyCode = Windows.Forms.Keys.Down Or e.keyCode = Windows.Forms.Keys.Tab Or e.keyCode = Windows.Forms.Keys.Delete Or e.keyCode >= Windows.Forms.Keys.F1 And e.keyCode <= Windows.Forms.Keys.F24 Then
+                    Exit Sub
+                End If
                 .TextMatrix(.Row, .Col) = ""
                 If Mahal3.Enabled = False Then
                     Fonksiyonlar.GridEditortamah3(Me, AxMSFlexGrid1, TextBox5)
@@ -333,7 +343,7 @@ Partial Public Class Elektrik_metraj
             End If
             ' ikiden fazla satır varsa hepsine yazı yazılacak.
 
-            If Mahal3.Enabled = False And .Row > 1 Then
+            If Mahal3.Enabled = False And .Row > 1 And (e.keyCode > 64 And e.keyCode < 91 Or e.keyCode > 47 And e.keyCode < 58) Then
                 Dim selcols As Byte
                 Dim selcole As Byte
                 selcols = .Col
@@ -560,7 +570,7 @@ Partial Public Class Elektrik_metraj
 
             ' Codes longer than eight characters get a space after the eighth. For example,
             ' "ABCDEFGHIJ - X" gives bos 11 and the code "ABCDEFGH IJ".
-            If bos > 8 Then
+            If bos > 9 Then
                 sb.Clear()
                 sb.Append((Trim(Mid(ComboBox3.Text, 1, bos))))
                 sb.Insert(8, " ", 1)
