@@ -107,9 +107,10 @@ Partial Public Class Elektrik_metraj
         ' The file holds fixed 200-byte records. Only records 2, 4 and 17 are kept, and the loop
         ' leaves kayitno at the record count.
         If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "icsonins.met") <> "" Then
+            Err.Clear()
             FileOpen(23, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.Read, , 200)
 
-            Do Until EOF(23)
+            Do Until Err.Number <> 0 OrElse EOF(23)
                 Sifre_reg.kayitno = Sifre_reg.kayitno + 1
                 FileGet(23, Excel_data, Sifre_reg.kayitno)
 
@@ -202,17 +203,17 @@ Partial Public Class Elektrik_metraj
                         ' in column 6 are filled, so prices already entered are kept.
                         If Trim(.TextMatrix(Satir, 1)) <> "" And IsNumeric(.TextMatrix(Satir, 4)) And Trim(.TextMatrix(Satir, 6)) = "" Then
                             ' Olcuno is a Byte, so a code longer than 255 characters overflows and
-                            ' goes to the Catch. A code shorter than 2 characters gives Mid a
-                            ' start below 1, which also ends up in the Catch.
+                            ' goes to the Catch. A code shorter than 2 characters has no
+                            ' suffix and is looked up as it is.
                             Olcuno = Len(Trim(.TextMatrix(Satir, 2).ToString))
                             ' A code suffix picks the price. "/M" or "/m" takes the installation
                             ' price, "/D" or "/d" takes the removal price, and no suffix takes the
                             ' unit price. The suffix is dropped before lookup, so "X/M" looks up
                             ' "X".
-                            If Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/M" Or Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/m" Then
+                            If Olcuno > 1 AndAlso (Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/M" Or Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/m") Then
                                 pozkod = Mid(Trim(.TextMatrix(Satir, 2).ToString), 1, Olcuno - 2)
                                 birimfiyatmontajno = 1
-                            ElseIf Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/D" Or Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/d" Then
+                            ElseIf Olcuno > 1 AndAlso (Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/D" Or Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/d") Then
                                 pozkod = Mid(Trim(.TextMatrix(Satir, 2).ToString), 1, Olcuno - 2)
                                 birimfiyatmontajno = 2
                             Else
@@ -283,7 +284,7 @@ Partial Public Class Elektrik_metraj
                     ' column 2 of the next row. Only pairs whose description cell is still empty
                     ' are looked up.
                     For Satir = 1 To .Rows - 1 Step 2
-                        If Satir < .Rows - 2 AndAlso (Trim(.TextMatrix(Satir, 1)) <> "" And Trim(.TextMatrix(Satir + 1, 2)) = "") Then
+                        If Satir <= .Rows - 2 AndAlso (Trim(.TextMatrix(Satir, 1)) <> "" And Trim(.TextMatrix(Satir + 1, 2)) = "") Then
                             table.Clear()
                             ' Empty descriptions are excluded so they cannot overwrite the cell
                             ' with a blank.
