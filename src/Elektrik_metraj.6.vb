@@ -87,10 +87,14 @@ Partial Public Class Elektrik_metraj
             AxMSFlexGrid2.Cols = 9
             'fiyat onay2
             Dim Dosyario As String
-            ' Only the comparative or plain file is tried, with no fallback. If it is missing, the
-            ' price grid stays empty.
+            ' In comparative mode the plain file is used when the comparative one is missing. If
+            ' neither is found, the price grid stays empty.
             If Mukayeseli.Visible = True Then
-                Dosyario = "purelkmuk.met"
+                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purelkmuk.met", FileAttribute.Normal) <> "" Then
+                    Dosyario = "purelkmuk.met"
+                Else
+                    Dosyario = "purelk.met"
+                End If
             Else
                 Dosyario = "purelk.met"
             End If
