@@ -83,8 +83,9 @@ Partial Public Class Elektrik_metraj
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met") <> Nothing Then
                     ' Records are 200 bytes long. Reading them with a different length would shift
                     ' every record, so the totals would come from the wrong fields.
+                    Err.Clear()
                     FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-                    Do While Not EOF(23)
+                    Do While Err.Number = 0 AndAlso Not EOF(23)
                         kze += 1
                         FileGet(23, yazi_, kze)
                         If kze = 18 Then
@@ -109,8 +110,9 @@ Partial Public Class Elektrik_metraj
             Else
                 icmalyol = "purelk.met"
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met") <> Nothing Then
+                    Err.Clear()
                     FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-                    Do While Not EOF(23)
+                    Do While Err.Number = 0 AndAlso Not EOF(23)
                         kze += 1
                         FileGet(23, yazi_, kze)
                         ' In normal mode the same four totals come from records 1, 3, 5 and 7.
