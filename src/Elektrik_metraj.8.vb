@@ -122,12 +122,23 @@ Partial Public Class Elektrik_metraj
             If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purelkola, FileAttribute.Normal) <> "" Then
                 ' File numbers 40, 54, 48 and 77 are fixed, so each must be closed before another
                 ' open reuses the same number.
+                Err.Clear()
                 FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purelkola, OpenMode.Input, OpenAccess.Read, , -1)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & purelkola, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 ' Each Input overwrites purelk, so only the last field read from the file reaches
                 ' the grid through Clip.
                 While Not EOF(40)
                     Input(40, purelk)
+                    If Err.Number <> 0 Then Exit While
                 End While
+                If Err.Number <> 0 Then
+                    FileClose(40)
+                    MsgBox("Kayıtlı dosya okunamadı: " & purelkola, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 ' Row and Col are set before RowSel and ColSel because moving the current cell
                 ' resets the selection. With ColSel = Cols - 115 = 3, the paste covers columns 0
                 ' to 3 of rows 2 to 525.
@@ -150,10 +161,21 @@ Partial Public Class Elektrik_metraj
         ' AxMSFlexGrid2 is sized like AxMSFlexGrid1 at 526 by 118 and takes the paste from row 0,
         ' column 1 to the last cell. Man_mah3 runs only when this file exists.
         If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & kayityaz, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(54, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & kayityaz, OpenMode.Input, OpenAccess.Read, , -1)
+            If Err.Number <> 0 Then
+                MsgBox("Kayıtlı dosya açılamadı: " & kayityaz, MsgBoxStyle.Critical, "Uyarı")
+                Exit Sub
+            End If
             While Not EOF(54)
                 Input(54, mah3toplam)
+                If Err.Number <> 0 Then Exit While
             End While
+            If Err.Number <> 0 Then
+                FileClose(54)
+                MsgBox("Kayıtlı dosya okunamadı: " & kayityaz, MsgBoxStyle.Critical, "Uyarı")
+                Exit Sub
+            End If
 
             AxMSFlexGrid2.Col = 1
             AxMSFlexGrid2.Row = 0
