@@ -663,7 +663,11 @@ Module Fonksiyonlar
                 Dim g As Graphics = Graphics.FromImage(resim)
                 g.Clear(Color.White)
                 Dim sb1 As New SolidBrush(.ForeColor)
-                g.DrawString(.TextMatrix(0, c).ToString, New Font(.Font.Name, .Font.Size), sb1, 0, 0)
+                Dim fnt As New Font(.Font.Name, .Font.Size)
+                g.DrawString(.TextMatrix(0, c).ToString, fnt, sb1, 0, 0)
+                fnt.Dispose()
+                sb1.Dispose()
+                g.Dispose()
                 ' The 199x22 image is turned 270 degrees, so the header reads bottom to top in a
                 ' tall cell.
                 resim.RotateFlip(RotateFlipType.Rotate270FlipNone)
@@ -743,6 +747,8 @@ Module Fonksiyonlar
                         If Trim(.TextMatrix(a12, col_1)) = Trim(yntext1.Text) Then
                             .TopRow = a12
                             .Col = col_1
+                            .Row = a12
+                            .ColSel = col_1
                             .RowSel = a12
                             .Focus()
                             eskistr = Trim(yntext1.Text)
@@ -799,7 +805,7 @@ Module Fonksiyonlar
                                         Else
                                             Continue For
                                         End If
-                                        If Mid(.TextMatrix(a13, i), Len(Trim(yntext1.Text)) + sayi, 1) = " " Or Len(Trim(yntext1.Text)) + sayi >= (Len(Trim(.TextMatrix(a13, i)))) Then
+                                        If Mid(.TextMatrix(a13, i), Len(Trim(yntext1.Text)) + sayi, 1) = " " Or Len(Trim(yntext1.Text)) + sayi > (Len(Trim(.TextMatrix(a13, i)))) Then
                                             .TopRow = a13
                                             .Col = i
                                             .Row = a13
@@ -889,7 +895,7 @@ Module Fonksiyonlar
                                         Else
                                             Continue For
                                         End If
-                                        If Mid(.TextMatrix(a13, c1), Len(Trim(yntext1.Text)) + sayi, 1) = " " Or Len(Trim(yntext1.Text)) + sayi >= (Len(Trim(.TextMatrix(a13, c1)))) Then
+                                        If Mid(.TextMatrix(a13, c1), Len(Trim(yntext1.Text)) + sayi, 1) = " " Or Len(Trim(yntext1.Text)) + sayi > (Len(Trim(.TextMatrix(a13, c1)))) Then
                                             .Col = c1
                                             .Row = a13
                                             .ColSel = c1
@@ -1622,7 +1628,11 @@ Module Fonksiyonlar
                 Dim g As Graphics = Graphics.FromImage(resim)
                 g.Clear(Color.White)
                 Dim sb1 As New SolidBrush(.ForeColor)
-                g.DrawString(.TextMatrix(0, i).ToString, New Font(.Font.Name, .Font.Size), sb1, 0, 0)
+                Dim fnt As New Font(.Font.Name, .Font.Size)
+                g.DrawString(.TextMatrix(0, i).ToString, fnt, sb1, 0, 0)
+                fnt.Dispose()
+                sb1.Dispose()
+                g.Dispose()
                 resim.RotateFlip(RotateFlipType.Rotate270FlipNone)
                 .Row = 1
                 .Col = i
@@ -2316,7 +2326,7 @@ cik:
                             ' three rows gives 11,12 then 13,14.
                             If artimi And IsNumeric(Trim(.TextMatrix(.Row, .Col))) Then
                                 say = say + 1
-                                .TextMatrix(i, cc) = Val(.TextMatrix(.Row, .Col)) + say
+                                .TextMatrix(i, cc) = Val(Replace(.TextMatrix(.Row, .Col), ",", ".")) + say
                             Else
                                 .TextMatrix(i, cc) = .TextMatrix(.Row, .Col)
                             End If
@@ -2594,6 +2604,7 @@ devam:
                                 .RemoveItem(i)
                                 .AddItem("", .Rows - 1)
                             End If
+                            i -= 1
                         ElseIf mesaj = vbCancel Then
                             geridonus = True
                             Exit Sub
@@ -2616,7 +2627,7 @@ devam:
                     say += 1
                     For j = i + 1 To .Rows - 1
                         ' A later item with the same poz can be merged into the first one.
-                        If IsNumeric(.TextMatrix(i, 1)) And Trim(.TextMatrix(i, 2)) = Trim(.TextMatrix(j, 2)) Then
+                        If IsNumeric(.TextMatrix(j, 1)) And Trim(.TextMatrix(i, 2)) = Trim(.TextMatrix(j, 2)) Then
                             .Col = 2
                             .RowSel = j
                             .TopRow = j
@@ -2683,6 +2694,7 @@ sonraki:
     Public Sub Man_sirayakoy(msflex As AxMSFlexGridLib.AxMSFlexGrid, msflex2 As AxMSFlexGridLib.AxMSFlexGrid, hangi As Byte)
         On Error Resume Next
         Man_hataduzelt(msflex)
+        If geridonus Then Exit Sub
         msflex2.Clear()
         Dim i, j, k As Integer
         Dim boyut As Integer
