@@ -6,7 +6,8 @@ Imports System.Management
 Public Class Galrotia_giris
     Dim kullanici As New Sifre_reg.Kayit
     Private Sub Galrotia_giris_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        AdminRelauncher()
+        ' The copy that started an elevated one stops here, so the two don't work on the same files.
+        If AdminRelauncher() Then Exit Sub
         On Error Resume Next
         Girissifre.MB_Serisifre = Trim(AnaKartSerial())
         If Trim(Girissifre.MB_Serisifre) = "" Then
@@ -242,7 +243,7 @@ Public Class Galrotia_giris
         Galrotia_yardim.RichTextBox1.Select(600, 0)
         Galrotia_yardim.RichTextBox1.ScrollToCaret()
     End Sub
-    Private Sub AdminRelauncher()
+    Private Function AdminRelauncher() As Boolean
 
         If IsRunAsAdmin() = False Then
             ' Restart program and run as admin
@@ -255,12 +256,13 @@ Public Class Galrotia_giris
             Try
                 Process.Start(startInfo)
                 Application.Exit()
+                Return True
             Catch ex As Exception
                 Console.WriteLine("Bu program yönetici olarak çalıştırılmalıdır! \n\n" & ex.ToString)
             End Try
         End If
 
-    End Sub
+    End Function
 
     Public Function IsRunAsAdmin() As Boolean
         Dim id As WindowsIdentity = WindowsIdentity.GetCurrent()
