@@ -1,5 +1,5 @@
 Public Class Galrotia_yardim
-    Private say As Integer = 1
+    Private say As Integer = 0
     Private yazi As String = ""
     Private Sub Galrotia_yardim_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' If the file is missing or unreadable, the error is skipped and the box stays empty.
@@ -12,9 +12,9 @@ Public Class Galrotia_yardim
         Dim uzunluk As Integer
         uzunluk = RichTextBox1.TextLength
         ' The search resumes from "say" only while the trimmed term is unchanged; a new term
-        ' starts again from position 1.
+        ' starts again from position 0.
         If Not yazi = " " & Trim(Bultext.Text) & " " Then
-            say = 1
+            say = 0
         End If
         ' For a whole-word search the term is padded with one space on each side, so a match needs
         ' a space before and after it.
@@ -30,8 +30,8 @@ Public Class Galrotia_yardim
                 RichTextBox1.Select(RichTextBox1.Find(yazi, say, uzunluk, RichTextBoxFinds.None), Len(yazi))
             End If
         Else
-            If Not RichTextBox1.Find(Bultext.Text, say, uzunluk, RichTextBoxFinds.None) > 0 Then
-                say = 1
+            If Not RichTextBox1.Find(Bultext.Text, say, uzunluk, RichTextBoxFinds.None) >= 0 Then
+                say = 0
                 RichTextBox1.Focus()
                 Exit Sub
             Else
