@@ -81,6 +81,7 @@ Partial Module Girissifre
             g.Columns(i).SetWidth(fatekstgenislik, 0)
 
         Next
+        gr.Dispose()
         g.Rows(1).Cells.Shading.BackgroundPatternColorIndex = 0
 
         For n As Integer = 0 To yz1
@@ -396,7 +397,9 @@ sonum:
         Form1.ProgressBar1.Value = yz1 + 2
 
         ' The file goes to Documents\isinadi\dosya_yaz.docx, the folder made at the start.
+        Err.Clear()
         objword.ActiveDocument.SaveAs(FileName:=My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi & "\" & dosya_yaz & ".docx")
+        Dim kayithata As Boolean = (Err.Number <> 0)
         Form1.Close()
         ' The document is closed before Word quits. The references are then cleared and collected
         ' so the COM objects can be released.
@@ -406,7 +409,11 @@ sonum:
         objdocument = Nothing
         objword = Nothing
         GC.Collect()
-        MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Word Belgesi Oluştur")
+        If kayithata Then
+            MsgBox("Word belgesi kaydedilemedi.", MsgBoxStyle.Critical, "Word Belgesi Oluştur")
+        Else
+            MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Word Belgesi Oluştur")
+        End If
 
     End Sub
 
