@@ -10,8 +10,8 @@ Partial Module Girissifre
     ''' the file name, so it must also be a valid file name.
     ''' </summary>
     Public Sub Exele_Cevir(ByVal dosya_yaz As String, ByVal colon As Byte, ByVal satir As Integer, ByVal msflex As AxMSFlexGridLib.AxMSFlexGrid)
-        ' Any failing COM or file step is skipped and the sub carries on, so the success message
-        ' at the end is shown even when Excel could not be started or the save failed.
+        ' Any failing COM or file step is skipped and the sub carries on. If Excel cannot be
+        ' started or the save fails, an error message is shown instead of the success message.
         On Error Resume Next
         If Dir(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi, vbDirectory) = "" Then MkDir(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi)
         Form1.Show()
@@ -308,7 +308,10 @@ Partial Module Girissifre
         Form1.Close()
         ' The folder was created at the start of the sub if missing. An existing file with the
         ' same report name is targeted again on each export.
+        Err.Clear()
         xl.ActiveCell.Worksheet.SaveAs(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi & "\" & dosya_yaz & ".xlsx")
+        Dim kayitBasarisiz As Boolean = (Err.Number <> 0)
+        Dim kayitHatasi As String = Err.Description
 
         ' Closing the workbooks and quitting before releasing the reference lets the Excel process
         ' end. Otherwise a hidden Excel instance can stay running after each export.
@@ -319,7 +322,11 @@ Partial Module Girissifre
         ' This forces collection of the released COM wrapper, so the Excel process does not wait
         ' for a later garbage collection to end.
         GC.Collect()
-        MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Exel Belgesi Oluştur")
+        If kayitBasarisiz Then
+            MsgBox(kayitHatasi, MsgBoxStyle.Critical, "Exel Belgesi Oluştur")
+        Else
+            MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Exel Belgesi Oluştur")
+        End If
     End Sub
 
 End Module
