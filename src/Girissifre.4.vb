@@ -1,7 +1,7 @@
 Partial Module Girissifre
 
     Public Sub Exele_Cevirmah3(ByVal dosya_yaz As String, ByVal colon As Byte, ByVal satir As Integer, ByVal msflex As AxMSFlexGridLib.AxMSFlexGrid)
-        ' A failing step is skipped and the rest still run, including the saved message.
+        ' A failing step is skipped and the rest still run; the saved message is shown only if the save succeeds.
         On Error Resume Next
         If Dir(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi, FileAttribute.Directory) = "" Then MkDir(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi)
         Form1.Show()
@@ -66,12 +66,18 @@ Partial Module Girissifre
         xl.ActiveSheet.pagesetup.PrintTitleColumns = "$A:$C"
         Form1.ProgressBar1.Value = yz1 + 2
         Form1.Close()
+        Err.Clear()
         xl.ActiveCell.Worksheet.SaveAs(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi & "\" & dosya_yaz & ".xlsx")
+        Dim kayitHatasi As Integer = Err.Number
         xl.Workbooks.Close
         xl.Quit
         xl = Nothing
         ' Releasing the late-bound COM reference and collecting lets the Excel process exit.
         GC.Collect()
-        MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", 64, "Exel Belgesi Oluştur")
+        If kayitHatasi = 0 Then
+            MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", 64, "Exel Belgesi Oluştur")
+        Else
+            MsgBox("Exel belgesi kaydedilemedi.", 16, "Exel Belgesi Oluştur")
+        End If
     End Sub
 End Module
