@@ -70,11 +70,17 @@ Partial Module Girissifre
         xl.ActiveSheet.pagesetup.PrintTitleColumns = "$A:$D"
         Form1.ProgressBar1.Value = yz1 + 2
         Form1.Close()
+        Err.Clear()
         xl.ActiveCell.Worksheet.SaveAs(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi & "\" & dosya_yaz & ".xlsx") ' Kaydedileceği adres, dosyanın adı ve uzantısı yazılır.
+        Dim kayitHata As String = If(Err.Number <> 0, Err.Description, "")
         xl.Workbooks.Close() ' Kapatılacağı bellirtilir
         xl.Quit() ' bazı uzntı probleleri ynaşaır için bunu yazma mecburiyetindeyiz.
         xl = Nothing
         GC.Collect()
-        MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Exel Belgesi Oluştur")
+        If kayitHata <> "" Then
+            MsgBox(kayitHata, MsgBoxStyle.Critical, "Exel Belgesi Oluştur")
+        Else
+            MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Exel Belgesi Oluştur")
+        End If
     End Sub
 End Module
