@@ -61,12 +61,19 @@ Partial Module Girissifre
         xl.Worksheets(1).PageSetup.BottomMargin = 35
         Form1.ProgressBar1.Value = yz1 + 2
         Form1.Close()
+        Err.Clear()
         xl.ActiveCell.Worksheet.SaveAs(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Sifre_reg.isinadi & "\" & dosya_yaz & ".xlsx")
+        Dim kayitHata As Integer = Err.Number
+        Dim kayitHataMetni As String = Err.Description
         xl.Workbooks.Close
         xl.Quit
         xl = Nothing
         GC.Collect()
-        MsgBox("'Belgeler'in içindeki: " & Sifre_reg.isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Exel Belgesi Oluştur")
+        If kayitHata = 0 Then
+            MsgBox("'Belgeler'in içindeki: " & Sifre_reg.isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Exel Belgesi Oluştur")
+        Else
+            MsgBox("Excel belgesi kaydedilemedi: " & kayitHataMetni, MsgBoxStyle.Critical, "Exel Belgesi Oluştur")
+        End If
     End Sub
 
 End Module
