@@ -141,10 +141,11 @@ Partial Public Class Hakedis_kapak
                 .Cols = 6
                 .Rows = 21
                 If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\goturkesinhesap") <> "" Then
+                    Err.Clear()
                     FileOpen(119, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\goturkesinhesap", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
                     ' Each Input overwrites the variable, so only the last field in the file
                     ' survives; the whole grid text must be stored as the file's final field.
-                    Do Until EOF(119)
+                    Do While Err.Number = 0 AndAlso Not EOF(119)
                         Input(119, öncekisayfamakine) ' Okunur
                     Loop
                     ' Clip pastes tab- and line-separated text into the current selection, so the
