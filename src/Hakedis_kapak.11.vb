@@ -471,7 +471,7 @@ SatirBulundu:
         ' the file on disk stays as it was.
         If Not Ag_baglanti.Baglantinasil() >= 3 Then Exit Sub
 
-        On Error Resume Next
+        On Error GoTo KayitHatasi
 
         With AxMSFlexGrid1
             ' Output mode creates or truncates the file. Write stores the Clip text as one quoted
@@ -486,6 +486,11 @@ SatirBulundu:
         ' This runs only after a save was attempted. The early exit above leaves galrotiadosyayolu
         ' unchanged.
         galrotiadosyayolu = galrotiadosya1
+        Exit Sub
+KayitHatasi:
+        MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
+        FileClose(47)
+        galrotiadosyayolu = galrotiadosya1
     End Sub
 
     Public Sub Kaydet_birimkapak()
@@ -497,7 +502,7 @@ SatirBulundu:
 
         If Not Ag_baglanti.Baglantinasil() >= 3 Then Exit Sub
 
-        On Error Resume Next
+        On Error GoTo KayitHatasi
         With AxMSFlexGrid1
             FileOpen(56, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Adi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1
@@ -506,6 +511,11 @@ SatirBulundu:
             Write(56, yazi)
             FileClose(56)
         End With
+        galrotiadosyayolu = galrotiadosya1
+        Exit Sub
+KayitHatasi:
+        MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
+        FileClose(56)
         galrotiadosyayolu = galrotiadosya1
     End Sub
 
