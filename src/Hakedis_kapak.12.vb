@@ -15,14 +15,16 @@ Partial Public Class Hakedis_kapak
         ' Exiting here writes nothing, and it also skips restoring galrotiadosyayolu at the end.
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
 
-        ' Errors are swallowed from here on. If the folder is missing, FileOpen fails, Write and
-        ' FileClose fail quietly too, and the routine still reaches the path reset below.
+        ' Errors are skipped from here on. If the folder is missing, FileOpen fails, Write and
+        ' FileClose fail too, the first error is shown, and the routine still reaches the path
+        ' reset below.
         ' OpenMode.Output empties an existing file before writing.
         On Error Resume Next
 
         With AxMSFlexGrid1
 
             FileOpen(110, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & fln_fiyfark, OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             ' Selecting from row 1, column 1 to the last cell makes Clip return everything except
             ' row 0 and column 0. Cells are separated by tabs and rows by carriage returns.
             .Col = 1
@@ -35,6 +37,7 @@ Partial Public Class Hakedis_kapak
             ' returns the unquoted string.
             Write(110, p_secme)
             FileClose(110)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
 
@@ -55,6 +58,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(112, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & fln_fiyfark, OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -63,6 +67,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(112, p_secme)
             FileClose(112)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -76,6 +81,7 @@ Partial Public Class Hakedis_kapak
             ' The name is fixed with no number, so each save overwrites the job's single file of
             ' this kind.
             FileOpen(113, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\birimkesinhesap", OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -84,6 +90,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(113, p_secme)
             FileClose(113)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
         End With
 
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -96,6 +103,7 @@ Partial Public Class Hakedis_kapak
             ' each routine closes the number before returning and KaydetMenu_Click calls them one
             ' after another.
             FileOpen(113, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\birimhesapozet", OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -104,6 +112,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(113, p_secme)
             FileClose(113)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
         End With
 
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -122,6 +131,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(115, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & fln_icsa, OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -130,6 +140,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(115, p_secme)
             FileClose(115)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -146,6 +157,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(116, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & fln_kapak, OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -154,6 +166,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(116, p_secme)
             FileClose(116)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
 
@@ -171,6 +184,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(117, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & fln_fiyfark, OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -179,6 +193,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(117, p_secme)
             FileClose(117)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -195,6 +210,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(118, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & fln_arkasa, OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -203,6 +219,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(118, p_secme)
             FileClose(118)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -213,6 +230,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(119, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\goturkesinhesap", OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -221,6 +239,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(119, p_secme)
             FileClose(119)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
 
@@ -232,6 +251,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(120, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\goturhesapozet", OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -240,6 +260,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(120, p_secme)
             FileClose(120)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -250,6 +271,7 @@ Partial Public Class Hakedis_kapak
         With AxMSFlexGrid1
 
             FileOpen(121, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\kumukesinhesap", OpenMode.Output, OpenAccess.Write)
+            Dim hata_acma As String = Err.Description
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
@@ -258,6 +280,7 @@ Partial Public Class Hakedis_kapak
             p_secme = .Clip
             Write(121, p_secme)
             FileClose(121)
+            If Err.Number <> 0 Then MessageBox.Show(If(hata_acma <> "", hata_acma, Err.Description))
 
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
