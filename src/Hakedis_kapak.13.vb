@@ -181,7 +181,7 @@ Partial Public Class Hakedis_kapak
                     .ColSel = .Cols - 2
                     Yazı_yapis(AxMSFlexGrid1, 2, .Cols - 2, .FixedRows, .Rows - 1)
                     Hakbirimicsyhesap()
-                ElseIf (Birim_hakicsayfa.Enabled = False Or Gotur_Hakicsayfa.Enabled = False) And Not (Val(.TextMatrix(.Row, 0)) = 2) And mergeikidefa = 0 Then
+                ElseIf (Birim_hakicsayfa.Enabled = False Or Gotur_Hakicsayfa.Enabled = False) And (.Col >= Val(.TextMatrix(.Row, 0))) And Not (Val(.TextMatrix(.Row, 0)) = 2) And mergeikidefa = 0 Then
                     Yazı_yapis(AxMSFlexGrid1, 1, .Cols - 1, .FixedRows, .Rows - 1)
                     Hakbirimicsyhesap()
                 ElseIf (Birim_Hakapak.Enabled = False Or Gotur_hakkapak.Enabled = False) And (Val(.TextMatrix(.Row, 0)) = 2) And mergeikidefa = 1 Then
@@ -218,6 +218,9 @@ Partial Public Class Hakedis_kapak
                     Hakparabirim()
                 ElseIf Birim_Kesinhesapfisi.Enabled = False Or Gotur_kesinhesap.Enabled = False Or Kumulatifkesinhesap.Enabled = False Then
                     If Val(.TextMatrix(.Row, 0)) = 1 And mergeikidefa = 4 Then
+                        .RowSel = .Row
+                        .Col = 1
+                        .ColSel = .Cols - 1
                         Yazı_yapis(AxMSFlexGrid1, 1, .Cols - 1, .FixedRows, .Rows - 1)
                     ElseIf (Val(.TextMatrix(.Row, 0)) = 25 And (.Col = 2 Or .Col = 5)) And mergeikidefa = 0 Then
                         Yazı_yapis(AxMSFlexGrid1, 1, .Cols - 1, .FixedRows, .Rows - 1)
