@@ -159,11 +159,13 @@ Partial Public Class Hakedis_kapak
             ' The file name is "birimkapak" plus the payment number, e.g. payment 3 reads
             ' "birimkapak3". Dir returns "" when the file does not exist.
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimkapaksayfa & comboBox1.Text) <> "" Then
+                Err.Clear()
                 FileOpen(56, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimkapaksayfa & comboBox1.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                 ' Input reads delimited fields, and each pass overwrites tgx, so only the last
                 ' field in the file is kept.
                 While Not EOF(56)
                     Input(56, tgx)
+                    If Err.Number <> 0 Then Exit While
                 End While
                 ' The selection must span (1,1) to the last cell before Clip is set. Clip pastes
                 ' tab-separated columns and CR-separated rows into that range.
@@ -183,9 +185,11 @@ Partial Public Class Hakedis_kapak
                 Dim ilay As Byte = Val(comboBox1.Text) - 1
 
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimkapaksayfa & ilay.ToString) <> "" Then
+                    Err.Clear()
                     FileOpen(56, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimkapaksayfa & ilay.ToString, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                     While Not EOF(56)
                         Input(56, tgx)
+                        If Err.Number <> 0 Then Exit While
                     End While
                     AxMSFlexGrid2.Col = 1
                     AxMSFlexGrid2.Row = 1
