@@ -135,8 +135,10 @@ Partial Public Class Hakedis_kapak
             .Rows = 22
             Dim RowsDegerOku As String = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\birimicsayfa" & comboBox1.Text, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(47, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\birimicsayfa" & comboBox1.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                 While Not EOF(47)
+                    If Err.Number <> 0 Then Exit While
                     ' Each Input call overwrites RowsDegerOku, so only the last comma-delimited
                     ' field of the file reaches the grid; a missing file leaves it empty.
                     Input(47, RowsDegerOku)
