@@ -27,9 +27,9 @@ Partial Public Class Hakedis_kapak
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
 
-        ' Errors are ignored from here to the end of the handler, so a missing file, a bad path or
-        ' an out-of-range grid index skips that step silently.
-        On Error Resume Next
+        ' From here to the end of the handler an error, such as an unreadable file, a bad path or
+        ' an out-of-range grid index, stops the handler and is reported.
+        On Error GoTo Icmal_Hata
         Me.Width = 1060
         Me.panel1.Left = 827
         Me.Panel2.Left = 827
@@ -277,6 +277,11 @@ Partial Public Class Hakedis_kapak
         ' re-enables the button.
         Gotur_Hakicsayfa.Enabled = False
         Gotur_Hakicsayfa.BackColor = Color.LightGray
+        Exit Sub
+
+Icmal_Hata:
+        FileClose(105, 106, 108, 109, 115)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 
     End Sub
 
@@ -300,7 +305,7 @@ Partial Public Class Hakedis_kapak
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
 
-        On Error Resume Next
+        On Error GoTo Kapak_Hata
         Me.Width = 1060
         Me.panel1.Left = 827
         Me.Panel2.Left = 827
@@ -508,6 +513,11 @@ Partial Public Class Hakedis_kapak
 
         Gotur_hakkapak.Enabled = False
         Gotur_hakkapak.BackColor = Color.LightGray
+        Exit Sub
+
+Kapak_Hata:
+        FileClose(116)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 
 End Class
