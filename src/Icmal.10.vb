@@ -302,8 +302,9 @@ Partial Public Class Icmal
                 artimiki = True
             End If
         End If
-        ' Ctrl, Backspace, Shift and Caps Lock open no editor. Ctrl also toggles artimiki first.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then
+        ' Ctrl, Backspace, Shift, Caps Lock, Tab, Escape and the arrow keys open no editor. Ctrl
+        ' also toggles artimiki first.
+        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or e.keyCode = 27 Or (e.keyCode >= 37 And e.keyCode <= 40) Then
             Return 
         End If
 
