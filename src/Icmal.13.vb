@@ -5,7 +5,7 @@ Partial Public Class Icmal
 
         Dim dizi As String = ""
 
-        On Error Resume Next
+        On Error GoTo Hata
 
         Dim j As Integer, i As Byte
 
@@ -224,5 +224,9 @@ Partial Public Class Icmal
                 End If
             Next j_icma
         End With
+        Exit Sub
+Hata:
+        FileClose(4, 12, 40, 64)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 End Class
