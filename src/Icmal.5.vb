@@ -83,11 +83,12 @@ Partial Public Class Icmal
             Dim SIRAARAALIS As String
             SIRAARAALIS = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\siraanaliz.met") <> "" Then
+                Err.Clear()
                 FileOpen(107, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\siraanaliz.met", OpenMode.Input, OpenAccess.Read)
                 ' Only the last value read is kept, so the file is expected to hold the whole grid
                 ' as one string. Its tabs separate columns and its line breaks separate rows when
                 ' it is assigned to Clip.
-                While Not EOF(107)
+                While Err.Number = 0 AndAlso Not EOF(107)
                     Input(107, SIRAARAALIS)
                 End While
                 AxMSFlexGrid2.Col = 1
@@ -108,7 +109,7 @@ Partial Public Class Icmal
                         .TextMatrix(ACC, 2) = AxMSFlexGrid2.TextMatrix(ARR, 2)
                         ' The source supplies the rate number in column 2, the quantity in column
                         ' 5 and the unit price in column 6.
-                        VTF = AxMSFlexGrid2.TextMatrix(ARR, 2).ToString
+                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2)).ToString
                         .TextMatrix(ACC, 3) = AxMSFlexGrid2.TextMatrix(ARR, 3)
                         .TextMatrix(ACC, 4) = AxMSFlexGrid2.TextMatrix(ARR, 4)
                         .TextMatrix(ACC, 5) = AxMSFlexGrid2.TextMatrix(ARR, 6)
@@ -128,9 +129,9 @@ Partial Public Class Icmal
                         AxMSFlexGrid2.TextMatrix(ARR, 8) = ""
                         AxMSFlexGrid2.TextMatrix(ARR, 9) = ""
                         For k As Integer = ARR + 1 To AxMSFlexGrid2.Rows - 1
-                            ' VTF keeps the first row's number untrimmed, while later rows are
-                            ' trimmed before comparing, so a later row merges only when the texts
-                            ' match exactly.
+                            ' VTF keeps the first row's number trimmed, as later rows are
+                            ' trimmed before comparing, so a later row merges when the trimmed
+                            ' texts match.
                             If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)).ToString = VTF Then
                                 If Trim(AxMSFlexGrid2.TextMatrix(k, 5)) <> "" Then
                                     TOF = TOF + Convert.ToDouble(AxMSFlexGrid2.TextMatrix(k, 5))
@@ -154,7 +155,7 @@ Partial Public Class Icmal
                         TOF = 0
                         .TextMatrix(ACC, 1) = ACC
                         .TextMatrix(ACC, 2) = AxMSFlexGrid2.TextMatrix(ARR, 2)
-                        VTF = AxMSFlexGrid2.TextMatrix(ARR, 2).ToString
+                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2)).ToString
                         .TextMatrix(ACC, 3) = AxMSFlexGrid2.TextMatrix(ARR, 3)
                         .TextMatrix(ACC, 4) = AxMSFlexGrid2.TextMatrix(ARR, 4)
                         .TextMatrix(ACC, 5) = AxMSFlexGrid2.TextMatrix(ARR, 6)
@@ -431,8 +432,9 @@ Partial Public Class Icmal
             End If
             strrr = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & IGRAFK) <> "" Then
+                Err.Clear()
                 FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & IGRAFK, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(4)
+                While Err.Number = 0 AndAlso Not EOF(4)
                     Input(4, strrr)
                 End While
                 .Col = 0
@@ -454,8 +456,9 @@ Partial Public Class Icmal
             Next
             strrr = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\isprog.met") <> "" Then
+                Err.Clear()
                 FileOpen(83, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\isprog.met", OpenMode.Input, OpenAccess.Read)
-                While Not EOF(83)
+                While Err.Number = 0 AndAlso Not EOF(83)
                     Input(83, strrr)
                 End While
                 ' isprog.met is pasted from row 1, so it fills the header rows as well as the body
