@@ -132,10 +132,11 @@ Partial Public Class Icmal
             End If
             YOLYER = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, OpenMode.Input, OpenAccess.Read)
                 ' Each Input overwrites YOLYER, so only the last field read from the file is used;
                 ' the whole clip must therefore be saved as a single field.
-                Do While Not EOF(12)
+                Do While Err.Number = 0 AndAlso Not EOF(12)
                     Input(12, YOLYER)
                 Loop
                 .Col = 0
@@ -157,8 +158,9 @@ Partial Public Class Icmal
             ' The saved schedule is pasted as-is from row 1, column 5, so it restores the year,
             ' month, week and day header rows as well as the bars.
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tesprog.met", vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(85, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tesprog.met", OpenMode.Input, OpenAccess.Read)
-                Do While Not EOF(85)
+                Do While Err.Number = 0 AndAlso Not EOF(85)
                     Input(85, YOLYER)
                 Loop
                 .Col = 5
@@ -370,10 +372,11 @@ Partial Public Class Icmal
             End If
             YOLYER = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, OpenMode.Input, OpenAccess.Read)
                 ' Only the last field read survives, so the file must hold the whole clip as a
                 ' single field.
-                Do While Not EOF(40)
+                Do While Err.Number = 0 AndAlso Not EOF(40)
                     Input(40, YOLYER)
                 Loop
                 .Col = 0
@@ -390,8 +393,9 @@ Partial Public Class Icmal
             Next
             YOLYER = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\elkprog.met", vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(87, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\elkprog.met", OpenMode.Input, OpenAccess.Read)
-                Do While Not EOF(87)
+                Do While Err.Number = 0 AndAlso Not EOF(87)
                     Input(87, YOLYER)
                 Loop
                 .Col = 5
