@@ -142,10 +142,11 @@ Partial Public Class Icmal
             dosyatext = ""
             ' When the file is missing, the data area stays empty after the Clear above.
             If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Sutunyazi, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Sutunyazi, OpenMode.Input, OpenAccess.Read)
                 ' The file is written as a single Write field, so the last field read holds the
                 ' whole saved block.
-                While Not EOF(64)
+                While Err.Number = 0 AndAlso Not EOF(64)
                     Input(64, dosyatext)
                 End While
 
@@ -171,8 +172,9 @@ Partial Public Class Icmal
             ' cleared it. Loading it earlier would let that loop shift the schedule's first column
             ' into the unit column.
             If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tefprog.met", FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(89, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tefprog.met", OpenMode.Input, OpenAccess.Read)
-                While Not EOF(89)
+                While Err.Number = 0 AndAlso Not EOF(89)
                     Input(89, dosyatext)
                 End While
                 .Col = 5
@@ -482,6 +484,7 @@ Partial Public Class Icmal
             .TextMatrix(5, 8) = ComboBox1.Text
         End With
 
+        Err.Clear()
         FileOpen(83, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\isprog.met", OpenMode.Output, OpenAccess.Write)
 
         With Grid
@@ -493,6 +496,10 @@ Partial Public Class Icmal
             Write(83, yazi)
         End With
         FileClose(83)
+        If Err.Number <> 0 Then
+            MsgBox("İnşaat iş programı kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
+            Err.Clear()
+        End If
         Grid = Nothing
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -513,6 +520,7 @@ Partial Public Class Icmal
             .TextMatrix(5, 8) = ComboBox1.Text
         End With
 
+        Err.Clear()
         FileOpen(85, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tesprog.met", OpenMode.Output, OpenAccess.Write)
 
         With Grid
@@ -524,6 +532,10 @@ Partial Public Class Icmal
             Write(85, yazi)
         End With
         FileClose(85)
+        If Err.Number <> 0 Then
+            MsgBox("Tesisat iş programı kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
+            Err.Clear()
+        End If
         Grid = Nothing
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -544,6 +556,7 @@ Partial Public Class Icmal
             .TextMatrix(5, 8) = ComboBox1.Text
         End With
 
+        Err.Clear()
         FileOpen(87, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\elkprog.met", OpenMode.Output, OpenAccess.Write)
         With Grid
             .Col = 5
@@ -554,6 +567,10 @@ Partial Public Class Icmal
             Write(87, yazi)
         End With
         FileClose(87)
+        If Err.Number <> 0 Then
+            MsgBox("Elektrik iş programı kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
+            Err.Clear()
+        End If
         Grid = Nothing
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -574,6 +591,7 @@ Partial Public Class Icmal
             .TextMatrix(5, 8) = ComboBox1.Text
         End With
 
+        Err.Clear()
         FileOpen(89, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tefprog.met", OpenMode.Output, OpenAccess.Write)
 
         With Grid
@@ -585,6 +603,10 @@ Partial Public Class Icmal
             Write(89, yazi)
         End With
         FileClose(89)
+        If Err.Number <> 0 Then
+            MsgBox("Tefriş-peyzaj iş programı kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
+            Err.Clear()
+        End If
         Grid = Nothing
         galrotiadosyayolu = galrotiadosya1
     End Sub
