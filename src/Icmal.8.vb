@@ -146,7 +146,7 @@ Partial Public Class Icmal
             ' empty string ends it.
             f = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & "\", vbDirectory)
             While f <> ""
-                If Len(f) >= 1 Then Combo.Items.Add(Trim(f))
+                If Len(f) >= 1 AndAlso f <> "." AndAlso f <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & f) And vbDirectory) = vbDirectory Then Combo.Items.Add(Trim(f))
                 f = Dir()
             End While
             TreeView1.Nodes.Add("İş Dosyaları")
@@ -473,6 +473,8 @@ BASLA:
                 End If
             End With
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
