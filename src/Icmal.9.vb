@@ -101,6 +101,8 @@ Partial Public Class Icmal
                 End If
             End With
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
@@ -192,6 +194,8 @@ Partial Public Class Icmal
                 End If
             End With
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
