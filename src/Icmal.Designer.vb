@@ -1027,7 +1027,7 @@ Partial Class Icmal
         Me.MonthCalendar1.ScrollChange = 1
         Me.MonthCalendar1.TabIndex = 50
         Me.MonthCalendar1.TabStop = False
-        Me.MonthCalendar1.TodayDate = New Date(2020, 6, 18, 0, 0, 0, 0)
+        Me.MonthCalendar1.TodayDate = Date.Today
         Me.MonthCalendar1.Visible = False
         '
         'AxMSFlexGrid1
