@@ -31,6 +31,7 @@ Partial Public Class Insaat_metraj
 
             Dim genelduz As Double
             If bagyokdevam = True Then
+                Err.Clear()
                 ' Both files use 200-byte random records. Only records 1 to 50 are rebuilt.
                 FileOpen(23, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
                 FileOpen(24, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
@@ -77,9 +78,12 @@ Partial Public Class Insaat_metraj
 
                 FileClose(23)
                 FileClose(24)
-                ' The summary file is replaced by the rebuilt copy, which now holds the new total.
-                Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met")
-                Rename(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins1.met", galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met")
+                ' The summary file is replaced by the rebuilt copy, which now holds the new total,
+                ' only when the copy was built without error.
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met")
+                    Rename(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins1.met", galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met")
+                End If
             End If
         End With
         ' Every save ends by resetting the base path to galrotiadosya1, so the next save starts
@@ -195,6 +199,7 @@ Partial Public Class Insaat_metraj
             Write(13, Temp)
             FileClose(13)
             i = 0
+            Err.Clear()
             ' Records are 1500 bytes, so a longer cell value does not fit in one record.
             FileOpen(8, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             FileOpen(9, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi + "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
@@ -250,12 +255,19 @@ Partial Public Class Insaat_metraj
             Next x
 
 
+            ' An old file longer than the rebuilt one means rows were removed.
+            If LOF(8) > LOF(9) Then ferdedegisti = True
             FileClose(8)
             FileClose(9)
-            ' The old file is deleted and the rebuilt copy takes its name. Under On Error Resume
-            ' Next, a failed Kill or Rename does not stop the save.
-            Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi)
-            Rename(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi + "1", galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi)
+            ' When the rebuilt copy was written without error, the old file is deleted and the
+            ' copy takes its name. Under On Error Resume Next, a failed Kill or Rename does not
+            ' stop the save.
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi)
+                Rename(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi + "1", galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi)
+            Else
+                Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi + "1")
+            End If
             ' The estimate is flagged out of date only when something changed and bagyokdevam is
             ' set.
             If ferdedegisti = True And bagyokdevam = True Then kesifguncel = True
@@ -290,6 +302,7 @@ Partial Public Class Insaat_metraj
             Write(7, Temp)
             FileClose(7)
             i = 0
+            Err.Clear()
             FileOpen(9, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             FileOpen(10, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu + "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             For x As Integer = 1 To .Rows - 1
@@ -331,10 +344,15 @@ Partial Public Class Insaat_metraj
             Next x
 
 
+            If LOF(9) > LOF(10) Then formdegisti = True
             FileClose(9)
             FileClose(10)
-            Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu)
-            Rename(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu + "1", galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu)
+                Rename(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu + "1", galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu)
+            Else
+                Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu + "1")
+            End If
             If formdegisti = True And bagyokdevam = True Then kesifguncel = True
         End With
         galrotiadosyayolu = galrotiadosya1
