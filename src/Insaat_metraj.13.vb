@@ -13,7 +13,8 @@ Partial Public Class Insaat_metraj
         ' Nothing is written unless Baglantinasil() returns 3 or more. This early exit also skips
         ' restoring galrotiadosyayolu at the end.
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
-        ' Errors are never reported; each failing statement is skipped and the save carries on.
+        ' Errors are never reported; each failing statement is skipped and the save carries on,
+        ' but the old records are only replaced when the new set was written without error.
         On Error Resume Next
         Dim KayitNo As Integer
         With AxMSFlexGrid1
@@ -41,6 +42,7 @@ Partial Public Class Insaat_metraj
             FileClose(69)
 
             KayitNo = 0
+            Err.Clear()
             ' Old records are only read. The new set goes to the "1" file, which replaces the old
             ' file once both are closed.
             FileOpen(71, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -88,13 +90,18 @@ Partial Public Class Insaat_metraj
                     If Sifre_reg.Karsilasma <> Trim(.TextMatrix(I, 11)) Then Kayitliyok = True
                 End If
             Next I
+            If LOF(71) > LOF(72) Then Kayitliyok = True
             FileClose(71)
             FileClose(72)
             ' The old file must already be closed here, or it cannot be deleted and replaced.
-            Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
-            Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
-            ' Only compared records count. If rows are removed at the end, the extra old records
-            ' are dropped without setting the flag. kesifguncel is set here but never cleared.
+            If Err.Number = 0 Then
+                Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
+                Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
+            Else
+                Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1")
+            End If
+            ' Rows removed at the end leave the old file longer than the new one, which also sets
+            ' the flag. kesifguncel is set here but never cleared.
             If Kayitliyok And bagyokdevam Then kesifguncel = True
         End With
         ' Restores the base path for the next file operation.
@@ -129,6 +136,7 @@ Partial Public Class Insaat_metraj
             FileClose(72)
 
             KayitNo = 0
+            Err.Clear()
             FileOpen(73, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(74, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             For I = 1 To .Rows - 1
@@ -166,10 +174,15 @@ Partial Public Class Insaat_metraj
                     If Sifre_reg.Karsilasma <> Trim(.TextMatrix(I, 11)) Then Kayitliyok = True
                 End If
             Next I
+            If LOF(73) > LOF(74) Then Kayitliyok = True
             FileClose(73)
             FileClose(74)
-            Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
-            Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
+            If Err.Number = 0 Then
+                Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
+                Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj)
+            Else
+                Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1")
+            End If
             If Kayitliyok And bagyokdevam Then kesifguncel = True
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -184,6 +197,7 @@ Partial Public Class Insaat_metraj
         With AxMSFlexGrid1
             If bagyokdevam Then
                 ' Record length 200; only records 1 to 50 are copied into the replacement file.
+                Err.Clear()
                 FileOpen(23, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 Sifre_reg.kayitno = 1
@@ -211,8 +225,10 @@ Partial Public Class Insaat_metraj
                 Loop Until Sifre_reg.kayitno > 50
                 FileClose(23)
                 FileClose(24)
-                Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
-                Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+                If Err.Number = 0 Then
+                    Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+                    Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+                End If
             End If
             FileOpen(91, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\mukayeseins.met", OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1
