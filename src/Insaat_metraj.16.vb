@@ -229,6 +229,7 @@ Partial Public Class Insaat_metraj
                 Dim table As New DataTable
                 ComboBox5.Items.Clear()
                 Dim veriyol As Integer = ComboBox4.FindString(My.Settings.prfkitap)
+                If veriyol < 0 Then veriyol = 0
                 ComboBox4.SelectedIndex = veriyol
                 If prfbaglanti.State = 0 Then prfbaglanti.Open()
                 adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", baglanti)
