@@ -50,6 +50,8 @@ Partial Public Class Insaat_metraj
             Next
 sonraki1:
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
@@ -99,6 +101,8 @@ sonraki1:
             Next
 sonraki1:
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
@@ -308,6 +312,10 @@ sonraki1:
             Metrajicmali.BackColor = Color.Aqua
             Exit Sub
         End If
+        If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+            MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", vbOKOnly + vbInformation + vbDefaultButton1, "Bilgi")
+            Exit Sub
+        End If
         Dugme_Kullan()
         ' On a user machine the network link is checked, and building stops when it is not
         ' available.
@@ -383,9 +391,11 @@ sonraki1:
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", FileAttribute.Normal) <> "" Then
                     ' Input overwrites yukleme_s1 on each pass, so only the last field read from
                     ' purins.met is kept and pasted.
+                    Err.Clear()
                     FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", OpenMode.Input, OpenAccess.Read, , -1)
                     Do Until EOF(4)
                         Input(4, yukleme_s1)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
                     AxMSFlexGrid2.Col = 0
                     AxMSFlexGrid2.Row = 1
@@ -419,9 +429,11 @@ sonraki1:
                 AxMSFlexGrid4.Cols = 7
                 yukleme_s1 = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalins.met", FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(123, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalins.met", OpenMode.Input, OpenAccess.Read, , -1)
                     Do Until EOF(123)
                         Input(123, yukleme_s1)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
                     ' ihalins.met is pasted from column 1 into a 7-column grid, without the
                     ' Sayi_Yazi conversion used for purins.met.
