@@ -15,6 +15,12 @@ Partial Public Class Insaat_metraj
                 Metrajicmali.BackColor = Color.Aqua
                 Exit Sub
             End If
+            ' This check runs before the grid, layout and title are reset, so exiting here leaves
+            ' the shown page as it is.
+            If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
+                Exit Sub
+            End If
 
             Call Dugme_Kullan()
             If bilgisayar_sec = "KULLANICI" Then
@@ -84,12 +90,6 @@ Partial Public Class Insaat_metraj
                 .set_ColAlignment(8, 4)
                 Dim acsray As String = ""
                 kze = 0
-                ' This check runs after the grid, layout and title were already reset. Exiting
-                ' here keeps those changes, and the menu stays enabled.
-                If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                    MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
-                    Exit Sub
-                End If
                 Call Text1_yazibuyuk(TextBox1, False)
                 acsray = ""
                 AxMSFlexGrid2.Clear()
@@ -101,12 +101,14 @@ Partial Public Class Insaat_metraj
                 ' File number 4 is used here, and 124 and 125 elsewhere. Each file is closed right
                 ' after its Clip is set.
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met") <> "" Then
+                    Err.Clear()
                     FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", OpenMode.Input, OpenAccess.Read)
                     ' Input reads one comma-delimited field per call, so when the loop ends acsray
                     ' holds only the last field of purins.met. An empty or missing file leaves it
                     ' as "".
                     Do Until EOF(4)
                         Input(4, acsray)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
                     AxMSFlexGrid2.Col = 0
                     AxMSFlexGrid2.Row = 1
@@ -146,9 +148,11 @@ Partial Public Class Insaat_metraj
                 AxMSFlexGrid4.Cols = 9
                 acsray = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalbransins.met") <> "" Then
+                    Err.Clear()
                     FileOpen(124, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalbransins.met", OpenMode.Input, OpenAccess.Read)
                     Do Until EOF(124)
                         Input(124, acsray)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
                     ' This table is pasted from column 1, while purins.met above is pasted from
                     ' column 0. The two files are laid out differently.
@@ -190,6 +194,10 @@ Partial Public Class Insaat_metraj
             If kesifguncel = True Then
                 MsgBox("Metraj Sayfanıza veri girişi yaptınız. 'METRAJ İCMALİ' sayfasına giriş yaparak güncellemiş olacaksınız. ", MsgBoxStyle.Critical, "Uyarı")
                 Metrajicmali.BackColor = Color.Aqua
+                Exit Sub
+            End If
+            If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
                 Exit Sub
             End If
             Call Dugme_Kullan()
@@ -252,10 +260,6 @@ Partial Public Class Insaat_metraj
                 .set_ColAlignment(6, 4)
                 Dim acsray As String = ""
                 kze = 0
-                If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                    MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
-                    Exit Sub
-                End If
                 Call Text1_yazibuyuk(TextBox1, False)
                 acsray = ""
                 AxMSFlexGrid2.Clear()
@@ -265,9 +269,11 @@ Partial Public Class Insaat_metraj
                 AxMSFlexGrid4.Rows = 525
                 AxMSFlexGrid4.Cols = 9
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met") <> "" Then
+                    Err.Clear()
                     FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", OpenMode.Input, OpenAccess.Read)
                     Do Until EOF(4)
                         Input(4, acsray)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
                     AxMSFlexGrid2.Col = 0
                     AxMSFlexGrid2.Row = 1
@@ -304,9 +310,11 @@ Partial Public Class Insaat_metraj
                 AxMSFlexGrid4.Cols = 7
                 acsray = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalisgrubins.met") <> "" Then
+                    Err.Clear()
                     FileOpen(125, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalisgrubins.met", OpenMode.Input, OpenAccess.Read)
                     Do Until EOF(125)
                         Input(125, acsray)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
                     AxMSFlexGrid4.Col = 1
                     AxMSFlexGrid4.Row = 1
