@@ -127,8 +127,8 @@ Partial Public Class Insaat_metraj
                             ' and height swap, so the text reads bottom to top in the tall header
                             ' cell.
                             Dim resim As Bitmap = New Bitmap(TextBox5.Width, TextBox5.Height) : Dim g As Graphics = Graphics.FromImage(resim)
-                            g.Clear(Color.White) : Dim fircaa As New SolidBrush(TextBox5.ForeColor)
-                            g.DrawString(TextBox5.Text, New Font(TextBox5.Font.Name, TextBox5.Font.Size), fircaa, 5, 0)
+                            g.Clear(Color.White) : Dim fircaa As New SolidBrush(TextBox5.ForeColor) : Dim yazifont As New Font(TextBox5.Font.Name, TextBox5.Font.Size)
+                            g.DrawString(TextBox5.Text, yazifont, fircaa, 5, 0) : yazifont.Dispose() : fircaa.Dispose() : g.Dispose()
                             resim.RotateFlip(RotateFlipType.Rotate270FlipNone)
                             ' CellPicture is cleared first so the old picture is dropped before
                             ' the new one is set.
