@@ -117,10 +117,10 @@ Partial Class Insaat_metraj
                     End If
                     ikidefa = True
                 End If
-                ' On the Mahal3 sheet below row 1, the key's character is written into every
-                ' selected cell. The loops run only when the selection extends right and down from
-                ' the current cell.
-                If Mahal3.Enabled = False And (.Row > 1) Then
+                ' On the Mahal3 sheet below row 1, a letter or digit key's character is written into
+                ' every selected cell. The loops run only when the selection extends right and down
+                ' from the current cell.
+                If Mahal3.Enabled = False And (.Row > 1) And ((e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58)) Then
                     For xh1 As Byte = .Col To .ColSel
                         For xh0 As Integer = .Row To .RowSel
                             .TextMatrix(xh0, xh1) = Chr(e.keyCode)
@@ -261,7 +261,7 @@ Partial Class Insaat_metraj
                 Case 28
                     .TextMatrix(.Row, 5) = 4.83
                 Case 30
-                    .TextMatrix(.Row, 5) = 5.57
+                    .TextMatrix(.Row, 5) = 5.55
                 Case 32
                     .TextMatrix(.Row, 5) = 6.31
                 Case Else : Exit Sub
@@ -334,7 +334,7 @@ Partial Class Insaat_metraj
             ileri_Sayac = -1
             Geri_Al_Sayac += 1
             ' This is the same undo bookkeeping as in Kaydet_birfiy_Click, taken here over columns
-            ' 3 and 4.
+            ' 3 and 4, or 3 to 5 on the rebar sheet.
             If Geri_Al_Sayac >= Geri_Al_Yazi.Count Then
                 ReDim Preserve Geri_Al_Yazi(UBound(Geri_Al_Yazi) + 1)
                 ReDim Preserve Geri_Al_Row(UBound(Geri_Al_Row) + 1)
@@ -343,7 +343,7 @@ Partial Class Insaat_metraj
                 ReDim Preserve Al_Col(UBound(Al_Col) + 1)
                 ReDim Preserve Top_R(UBound(Top_R) + 1)
             End If
-            .Row = pozyolu : .Col = 3 : .RowSel = pozyolu : .ColSel = 4
+            .Row = pozyolu : .Col = 3 : .RowSel = pozyolu : .ColSel = If(Demirmetraj.Enabled = False, 5, 4)
             Geri_Al_Row(Geri_Al_Sayac) = .Row : Geri_Al_Col(Geri_Al_Sayac) = .Col : Al_Row(Geri_Al_Sayac) = .RowSel : Al_Col(Geri_Al_Sayac) = .ColSel : Top_R(Geri_Al_Sayac) = .TopRow
             Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
             ' The part before " _ " goes to column 3. With no separator, p is 0, so column 3 is
