@@ -7,7 +7,7 @@ Partial Public Class Insaat_metraj
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Fills columns 2 to 4 of row pozyolu from the ComboBox7 entry. Columns 3 and 4 are recorded
+    ''' Fills columns 2 to 4 of row pozyolu from the ComboBox7 entry. Columns 2 to 4 are recorded
     ''' for undo first.
     ''' </summary>
     Private Sub Kaydetyukbos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Kaydetyukbos.Click
@@ -18,6 +18,8 @@ Partial Public Class Insaat_metraj
 
         ' With no entry chosen, nothing is recorded or changed.
         If ComboBox7.Text = "" Then
+        ElseIf UBound(Split(ComboBox7.Text, " - ")) < 3 Then
+            MsgBox("Seçilen kayıt beklenen biçimde değil.")
 
         Else
             With AxMSFlexGrid1
@@ -62,6 +64,27 @@ Partial Public Class Insaat_metraj
                 .Col = 4
                 .RowSel = pozyolu
                 .ColSel = 4
+                Geri_Al_Row(Geri_Al_Sayac) = .Row
+                Geri_Al_Col(Geri_Al_Sayac) = .Col
+                Al_Row(Geri_Al_Sayac) = .RowSel
+                Al_Col(Geri_Al_Sayac) = .ColSel
+                Top_R(Geri_Al_Sayac) = .TopRow
+                Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
+
+                ileri_Sayac = -1
+                Geri_Al_Sayac = Geri_Al_Sayac + 1
+                If Geri_Al_Sayac >= Geri_Al_Yazi.Count Then
+                    ReDim Preserve Geri_Al_Yazi(UBound(Geri_Al_Yazi) + 1)
+                    ReDim Preserve Geri_Al_Row(UBound(Geri_Al_Row) + 1)
+                    ReDim Preserve Geri_Al_Col(UBound(Geri_Al_Col) + 1)
+                    ReDim Preserve Al_Row(UBound(Al_Row) + 1)
+                    ReDim Preserve Al_Col(UBound(Al_Col) + 1)
+                    ReDim Preserve Top_R(UBound(Top_R) + 1)
+                End If
+                .Row = pozyolu
+                .Col = 2
+                .RowSel = pozyolu
+                .ColSel = 2
                 Geri_Al_Row(Geri_Al_Sayac) = .Row
                 Geri_Al_Col(Geri_Al_Sayac) = .Col
                 Al_Row(Geri_Al_Sayac) = .RowSel
@@ -113,6 +136,8 @@ Partial Public Class Insaat_metraj
         On Error Resume Next
 
         If ComboBox10.Text = "" Then
+        ElseIf UBound(Split(ComboBox10.Text, " - ")) < 3 Then
+            MsgBox("Seçilen kayıt beklenen biçimde değil.")
 
         Else
             ' Four cells are recorded before any is written, one undo entry each: (pozyolu,4),
