@@ -94,12 +94,13 @@ Partial Public Class Insaat_metraj
     ''' amount to row i+10 and the totals to rows i+11 to i+13 of column 4.
     ''' </summary>
     Sub Nakliyehesap()
-        ' nY is set only inside the branches below and is not reset per block. A block whose row
-        ' i+6 column 4 holds neither "Evet" nor "Hayır" keeps the previous block's formula choice.
+        ' nY is reset for each block and set only inside the branches below. A block whose row
+        ' i+6 column 4 holds neither "Evet" nor "Hayır" gets no formula choice.
         Dim yks As Double, pses As String, nY As Byte = 0
         On Error Resume Next
         With AxMSFlexGrid1
             For i As Integer = 1 To .Rows - 1 Step 15
+                nY = 0
                 If .TextMatrix(i + 6, 4) = "Evet" Then
                     .TextMatrix(i + 7, 4) = "A x 0,00023 x K x M x G"
                     nY = 1
@@ -158,6 +159,7 @@ Partial Public Class Insaat_metraj
                         yks = 0
                     End If
                 End If
+                .TextMatrix(i + 10, 4) = ""
                 If nY = 1 And IsNumeric(.TextMatrix(i + 5, 2)) = True Then
                     ' Example: row7=1, row6=100, row5=5000, row4=1, yks=0 gives 1 x 0.00023 x 100
                     ' x 5 x 1 = 0.115.
