@@ -109,7 +109,9 @@ Partial Public Class Insaat_metraj
 
         If Dir(galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met") <> "" Then
             ' The file has fixed 200-byte records, and kayitno counts them from 1.
+            Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
+            If Err.Number = 0 Then
             ' Every record is read up to end of file, even though only records 2, 4 and 17 are
             ' kept.
             Do While Not EOF(23)
@@ -121,6 +123,7 @@ Partial Public Class Insaat_metraj
                 If kayitno = 17 Then metrajbaslikgir = metrajbaslikgir2
             Loop
             FileClose(23)
+            End If
         End If
 
         ' The text must match exactly. An empty value (for example, no file) or any other value
