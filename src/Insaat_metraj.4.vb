@@ -82,9 +82,9 @@ Partial Public Class Insaat_metraj
                     ' In this mode the grid holds pairs of rows. The item row i carries the item
                     ' number in column 1, and the row below it takes the description in column 2.
                     For i = 1 To .Rows - 1 Step 2
-                        ' Example: with 7 rows, i takes 1, 3 and 5. Only 1 and 3 pass this test,
-                        ' so descriptions go into rows 2 and 4.
-                        If i < (.Rows - 2) Then
+                        ' Example: with 7 rows, i takes 1, 3 and 5. All three pass this test,
+                        ' so descriptions go into rows 2, 4 and 6.
+                        If i < (.Rows - 1) Then
                             ' Only pairs whose description cell is still empty are looked up, so
                             ' typed descriptions stay as they are.
                             If (Trim(.TextMatrix(i, 1)) <> "" And Trim(.TextMatrix(i + 1, 2)) = "") = True Then
