@@ -329,7 +329,7 @@ Partial Public Class Insaat_metraj
             ' Transport data comes in blocks of 15 rows. Row K holds the poz number, K+1 the name
             ' and unit, K+2 the quantity, and K+11 the total. A block is used only when the name
             ' and row K+13 column 4 are filled.
-            For K = 1 To AxMSFlexGrid1.Rows - 1 Step 15
+            For K = 1 To AxMSFlexGrid2.Rows - 1 Step 15
                 If Trim(AxMSFlexGrid2.get_TextMatrix(K + 1, 2)) <> "" And Trim(AxMSFlexGrid2.get_TextMatrix(K + 13, 4)) <> "" Then
                     kze += 1
                     AxMSFlexGrid1.set_TextMatrix(kze, 1, kze)
