@@ -46,21 +46,19 @@ Public Class Isin_adi
             Else
                 belge = Trim(TextBox1.Text)
             End If
+            ' Quote, apostrophe, slashes, colon, asterisk, question mark, angle brackets and pipe
+            ' become dots, and CR LF pairs are removed, so the name is valid as a folder name.
+            belge = Replace(belge, Chr(34), ".") : belge = Replace(belge, Chr(39), ".") : belge = Replace(belge, Chr(92), ".") : belge = Replace(belge, Chr(47), ".") : belge = Replace(belge, Chr(58), ".") : belge = Replace(belge, Chr(42), ".") : belge = Replace(belge, Chr(63), ".") : belge = Replace(belge, Chr(60), ".") : belge = Replace(belge, Chr(62), ".") : belge = Replace(belge, Chr(124), ".") : belge = Replace(belge, vbCrLf, "")
             Dim filename As String
-            ' The duplicate check compares the trimmed typed name with each entry in the jobs
-            ' folder, before cutting and character replacement.
+            ' The duplicate check compares the cut and cleaned name with each entry in the jobs
+            ' folder, ignoring letter case.
             filename = Dir(Sifre_reg.galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & Sifre_reg.DosyaAdlari & "\", vbDirectory)    ' Retrieve the first entry.
             Do While filename <> ""    ' Start the loop.
                 Dim dosadiuz As Integer
                 dosadiuz = Len(filename)
-                If Trim(TextBox1.Text) = filename Then MsgBox("ZATEN AYNI ADI TAŞIYAN İŞ DOSYASI VAR LÜTFEN DEĞİŞTİRİN", vbOKOnly + MsgBoxStyle.Critical, "İş adı aynı") : TextBox1.Focus() : Exit Sub
+                If String.Equals(belge, filename, StringComparison.OrdinalIgnoreCase) Then MsgBox("ZATEN AYNI ADI TAŞIYAN İŞ DOSYASI VAR LÜTFEN DEĞİŞTİRİN", vbOKOnly + MsgBoxStyle.Critical, "İş adı aynı") : TextBox1.Focus() : Exit Sub
                 filename = Dir()  ' Get next entry.
             Loop
-            ' Quote, apostrophe, slashes, colon, asterisk, question mark, angle brackets and pipe
-            ' become dots, and CR LF pairs are removed, so the name is valid as a folder name.
-            belge = Replace(belge, Chr(34), ".") : belge = Replace(belge, Chr(39), ".") : belge = Replace(belge, Chr(92), ".") : belge = Replace(belge, Chr(47), ".") : belge = Replace(belge, Chr(58), ".") : belge = Replace(belge, Chr(42), ".") : belge = Replace(belge, Chr(63), ".") : belge = Replace(belge, Chr(60), ".") : belge = Replace(belge, Chr(62), ".") : belge = Replace(belge, Chr(124), ".") : belge = Replace(belge, vbCrLf, "")
-            MkDir((Sifre_reg.galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & Sifre_reg.DosyaAdlari & "\" & belge))
-            Sifre_reg.isinadi = belge
             inputmsg = " "
             Sifre_reg.mesaj = MsgBox("İŞ DOSYANIZA ŞİFRE KOYMAK İSTERMİSİNİZ?", vbQuestion + vbYesNo + vbDefaultButton2)
             If Sifre_reg.mesaj = vbYes Then
@@ -74,6 +72,8 @@ Public Class Isin_adi
                 Ag_baglanti.Agbag()
                 If Ag_baglanti.bagyokdevam = False Then Exit Sub
             End If
+            MkDir((Sifre_reg.galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & Sifre_reg.DosyaAdlari & "\" & belge))
+            Sifre_reg.isinadi = belge
             ' An empty or cancelled password is stored as a single space.
             If inputmsg.Length = 0 Then inputmsg = " "
             ' Record 1 holds the typed name and record 2 holds the converted password, in
@@ -108,14 +108,16 @@ Public Class Isin_adi
             Do While filename <> ""    ' Start the loop.
                 Dim dosadiuz As Integer
                 dosadiuz = Len(filename)
-                If Trim(TextBox1.Text) = filename Then MsgBox("ZATEN AYNI ADI TAŞIYAN İŞ DOSYASI VAR LÜTFEN DEĞİŞTİRİN", vbOKOnly + MsgBoxStyle.Critical, "İş adı aynı") : TextBox1.Focus() : Exit Sub
+                If Trim(TextBox1.Text) = filename AndAlso filename <> Sifre_reg.isinadi Then MsgBox("ZATEN AYNI ADI TAŞIYAN İŞ DOSYASI VAR LÜTFEN DEĞİŞTİRİN", vbOKOnly + MsgBoxStyle.Critical, "İş adı aynı") : TextBox1.Focus() : Exit Sub
                 filename = Dir()  ' Get next entry.
             Loop
             belge = Replace(belge, Chr(34), ".") : belge = Replace(belge, Chr(39), ".") : belge = Replace(belge, Chr(92), ".") : belge = Replace(belge, Chr(47), ".") : belge = Replace(belge, Chr(58), ".") : belge = Replace(belge, Chr(42), ".") : belge = Replace(belge, Chr(63), ".") : belge = Replace(belge, Chr(60), ".") : belge = Replace(belge, Chr(62), ".") : belge = Replace(belge, Chr(124), ".") : belge = Replace(belge, vbCrLf, "")
             ' If the cleaned name is unchanged, nothing is renamed and the form just closes.
             If Sifre_reg.isinadi <> belge Then
                 inputmsg = ""
+                Err.Clear()
                 Rename(Sifre_reg.galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi, Sifre_reg.galrotiadosyayolu & "\" & "Galrotia Dosyalar" & "\" & Sifre_reg.DosyaAdlari & "\" & belge)
+                If Err.Number <> 0 Then MsgBox(Err.Description, vbOKOnly + MsgBoxStyle.Critical, "İş adı hatası") : TextBox1.Focus() : Exit Sub
                 ' The matching folder under Veri is renamed only when it exists.
                 If Dir(Application.StartupPath & "\Veri\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi, vbDirectory) <> "" Then
                     Rename(Application.StartupPath & "\Veri\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi, Application.StartupPath & "\Veri\" & Sifre_reg.DosyaAdlari & "\" & belge)
@@ -159,6 +161,7 @@ Public Class Isin_adi
     Private Sub TextBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox1.KeyDown
         On Error Resume Next
         If e.KeyCode = Keys.Enter Then Button1_Click(sender, e)
+        If e.KeyCode = Keys.Delete Then e.SuppressKeyPress = True
     End Sub
     Private Sub Isin_adi_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         On Error Resume Next
