@@ -473,9 +473,11 @@ Partial Public Class Elektrik_metraj
             AxMSFlexGrid4.Rows = 525
             AxMSFlexGrid4.Cols = 9
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\purelk.met") <> "" Then
+                Err.Clear()
                 FileOpen(40, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\purelk.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                 Do Until EOF(40)
                     Input(40, Read_data)
+                    If Err.Number <> 0 Then Exit Do
                 Loop
                 AxMSFlexGrid2.Col = 0
                 AxMSFlexGrid2.Row = 1

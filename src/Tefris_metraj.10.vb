@@ -331,7 +331,7 @@ Partial Public Class Tefris_metraj
         Dim Data1 As Integer
         Dim Data2 As String
         Dim Metraj As Object
-        Dim L As Byte
+        Dim L As Integer
         Dim A As AxMSFlexGrid
         Dim Dosyayris, Dosyaris As String
         Dim Kontrol As Boolean = False
@@ -365,6 +365,7 @@ Partial Public Class Tefris_metraj
         ' column 3, and a fourth slot filled from column 11 of this row or of unnumbered rows
         ' after it. The first numbered row uses records 1 to 4, the next 5 to 8.
         Kayitno = 0
+        Err.Clear()
         FileOpen(62, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         FileOpen(63, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         For Data1 = 1 To A.Rows - 1
@@ -414,10 +415,13 @@ Partial Public Class Tefris_metraj
                 End If
             End If
         Next Data1
+        If LOF(62) > CLng(Kayitno) * 1500 Then Kontrol = True
         FileClose(62)
         FileClose(63)
-        Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris)
-        Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris)
+        If Err.Number = 0 Then
+            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris)
+            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris)
+        End If
         ' This flag makes Birimfiyatmukayeseli_Click stop with a warning instead of building the
         ' comparison.
         If Kontrol = True And bagyokdevam = True Then kesifguncel = True
@@ -458,6 +462,7 @@ Partial Public Class Tefris_metraj
         ' freshly summed amount.
         If bagyokdevam = True Then
 
+            Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
             kayitno = 1
@@ -497,8 +502,10 @@ Partial Public Class Tefris_metraj
             Loop Until kayitno > 50
             FileClose(23)
             FileClose(24)
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+            End If
         End If
         A = Nothing
         galrotiadosyayolu = galrotiadosya1

@@ -14,7 +14,8 @@ Partial Public Class Tefris_metraj
 
 
         ' With On Error Resume Next, a failed open, read, write, delete or rename is skipped and
-        ' the sub carries on, so a partial save raises no error.
+        ' the sub carries on, so a partial save raises no error. An old record file is deleted
+        ' only when no step since its files were opened failed.
         On Error Resume Next
         Dim m As Object, s As Integer, Dosyadi As String
 
@@ -53,6 +54,7 @@ Partial Public Class Tefris_metraj
 
         If bagyokdevam Then
             ' The contents table uses 200-byte records.
+            Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
 
@@ -130,8 +132,10 @@ Partial Public Class Tefris_metraj
             FileClose(24)
             ' The old table is deleted and the rebuilt one renamed into its place only after both
             ' files are closed.
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met")
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met")
+            End If
 
         End If
 
@@ -320,6 +324,7 @@ Partial Public Class Tefris_metraj
 
         ' Records are 1500 bytes. The new table is built in a file with "1" appended to its name,
         ' and that file then replaces the old one.
+        Err.Clear()
         FileOpen(68, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         FileOpen(69, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         Kontrol4 = AxMSFlexGrid1.Rows - 1
@@ -350,7 +355,7 @@ Partial Public Class Tefris_metraj
                 Dim Gec_alan As String = " "
                 If Trim(AxMSFlexGrid1.TextMatrix(Kayitno, 2)) <> "" Then
 
-                    Dim d, Uzunluk As Byte
+                    Dim d, Uzunluk As Integer
 
                     Gec_alan = ""
                     d = 1
@@ -393,10 +398,13 @@ Partial Public Class Tefris_metraj
 
 
         Next Kayitno
+        If LOF(68) > CLng(Yazdirma) * 1500 Then ver = True
         FileClose(68)
         FileClose(69)
-        Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad)
-        Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad)
+        If Err.Number = 0 Then
+            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad)
+            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad)
+        End If
         ' The estimate is marked changed only if some record differed and bagyokdevam is set.
         If ver And bagyokdevam Then kesifguncel = True
 
@@ -484,6 +492,7 @@ Partial Public Class Tefris_metraj
         Dim Yazdirma, Kayitno As Integer
         Dim Kontrol4 As Integer
         Yazdirma = 0
+        Err.Clear()
         FileOpen(94, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         FileOpen(95, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
 
@@ -507,7 +516,7 @@ Partial Public Class Tefris_metraj
 
                 If Trim(AxMSFlexGrid1.TextMatrix(Kayitno, 2)) <> "" Then
 
-                    Dim d, Uzunluk As Byte
+                    Dim d, Uzunluk As Integer
                     Gec_alan = ""
                     d = 1
 
@@ -544,11 +553,14 @@ Partial Public Class Tefris_metraj
             End If
 
         Next Kayitno
+        If LOF(94) > CLng(Yazdirma) * 1500 Then ver = True
         FileClose(94)
         FileClose(95)
 
-        Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad)
-        Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad)
+        If Err.Number = 0 Then
+            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad)
+            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad)
+        End If
 
         If ver And bagyokdevam Then kesifguncel = True
         galrotiadosyayolu = galrotiadosya1

@@ -4,14 +4,15 @@ Partial Public Class Tefris_metraj
     Public Sub Kaydet_mukinskes()
         ' Saves nothing unless Baglantinasil returns 3 or more.
         If Baglantinasil() < 3 Then Exit Sub
-        ' From here on any failure is skipped silently, including a failed Kill or Rename, and the
-        ' save carries on.
+        ' From here on any failure is skipped silently and the save carries on. Kill and Rename
+        ' run only when no step since the files were opened failed.
         On Error Resume Next
         Dim Crttoplam As Double
 
         If bagyokdevam = True Then
             ' Copies all 50 fixed-length records (200 bytes each) into icsonins1.met, changes only
             ' record 31, then swaps the copy in for the original.
+            Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
             kayitno = 1
@@ -42,8 +43,10 @@ Partial Public Class Tefris_metraj
             ' delete and the rename.
             FileClose(23)
             FileClose(24)
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+            End If
         End If
 
         ' Output mode truncates mukayeseris.met, so each save replaces the whole file.
@@ -154,10 +157,11 @@ Partial Public Class Tefris_metraj
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & C, FileAttribute.Normal) <> "" Then
             ' Records are 1500 bytes and come in groups of four, one group per grid row, filling
             ' columns 1 to 4.
+            Err.Clear()
             FileOpen(68, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & C, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
             ' EOF is tested only before each group of four. Every group is read in full once it
             ' starts.
-            Do While Not EOF(68)
+            Do While Err.Number = 0 AndAlso Not EOF(68)
                 kayitno = kayitno + 1
                 ' kze is not reset here, so rows are appended after whatever row kze already
                 ' points to.
@@ -178,6 +182,7 @@ Partial Public Class Tefris_metraj
         End If
 
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & D, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(94, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & D, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
             ' Cleared so a failed read does not carry text over from the first file.
             Metin1 = ""
@@ -187,7 +192,7 @@ Partial Public Class Tefris_metraj
             ' The record index restarts for the second file, but kze does not, so its rows
             ' continue below the first file's rows.
             kayitno = 0
-            Do While Not EOF(94)
+            Do While Err.Number = 0 AndAlso Not EOF(94)
                 kayitno = kayitno + 1
                 kze += 1
                 FileGet(94, Metin1, kayitno)

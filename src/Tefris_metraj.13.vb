@@ -37,7 +37,7 @@ Partial Public Class Tefris_metraj
             ' the loop.
             Dim fo As String = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\\", FileAttribute.Directory)
             Do Until fo = ""
-                If Len(fo) >= 1 Then
+                If fo <> "." AndAlso fo <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\\" & fo) And vbDirectory) = vbDirectory Then
                     Combo.Items.Add(Trim(fo))
                 End If
                 fo = Dir()

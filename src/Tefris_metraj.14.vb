@@ -96,6 +96,7 @@ Partial Public Class Tefris_metraj
                 dt = New DataTable
                 ComboBox5.Items.Clear()
                 indx = ComboBox4.FindString(My.Settings.prfkitap)
+                If indx < 0 Then indx = 0
                 ComboBox4.SelectedIndex = indx
                 If prfbaglanti.State = ConnectionState.Closed Then prfbaglanti.Open()
                 adp.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE " & "Poz_No <> '' AND Poz_Adi <> '' AND" & " Poz_Kitaplik_Sirasi=@sira", prfbaglanti)
@@ -347,6 +348,8 @@ Partial Public Class Tefris_metraj
                 If Trim(AxMSFlexGrid1.TextMatrix(i, 8)) <> "" Then AxMSFlexGrid1.TextMatrix(i, 8) = "Götürü Bedel"
             Next
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
@@ -384,6 +387,8 @@ Partial Public Class Tefris_metraj
                 If Trim(AxMSFlexGrid1.TextMatrix(i, 8)) <> "" Then AxMSFlexGrid1.TextMatrix(i, 8) = "Birim Fiyat Teklif"
             Next
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
 

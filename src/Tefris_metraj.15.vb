@@ -529,9 +529,11 @@ sonraki2:
                 AxMSFlexGrid4.Cols = 9
                 budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met"
                 If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
                     While Not EOF(64)
                         Input(64, tutar)
+                        If Err.Number <> 0 Then Exit While
                     End While
                     AxMSFlexGrid2.Col = 0
                     AxMSFlexGrid2.Row = 1

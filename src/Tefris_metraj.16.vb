@@ -98,10 +98,12 @@ Partial Public Class Tefris_metraj
             If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purris.met", FileAttribute.Normal) <> "" Then
                 ' File numbers 64 and 134 are fixed, and FileOpen fails if the number is already
                 ' open.
+                Err.Clear()
                 FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
                 ' Each Input overwrites veri, so only the last field of the file reaches the grid.
                 Do While Not EOF(64)
                     Input(64, veri)
+                    If Err.Number <> 0 Then Exit Do
                 Loop
 
                 AxMSFlexGrid2.Col = 0
@@ -445,7 +447,7 @@ Partial Public Class Tefris_metraj
                 ' The index of the matching item selects the entry in veriprfno.
                 Dim k As Integer = ComboBox4.FindString(ComboBox4.Text)
                 If prfbaglanti.State = ConnectionState.Closed Then prfbaglanti.Open()
-                profil_adaptor.SelectCommand = New SQLite.SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", baglanti)
+                profil_adaptor.SelectCommand = New SQLite.SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", prfbaglanti)
                 profil_adaptor.SelectCommand.Parameters.AddWithValue("@sira", veriprfno(k).ToString)
                 profil_table.Clear()
                 profil_adaptor.Fill(profil_table)

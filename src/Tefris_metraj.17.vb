@@ -30,7 +30,11 @@ Partial Public Class Tefris_metraj
                             Dim g As Graphics = Graphics.FromImage(b)
                             g.Clear(Color.White)
                             Dim mySolidBrush As New SolidBrush(Me.TextBox5.ForeColor)
-                            g.DrawString(Me.TextBox5.Text, New Font(Me.TextBox5.Font.Name, Me.TextBox5.Font.Size), mySolidBrush, 5, 0)
+                            Dim myFont As New Font(Me.TextBox5.Font.Name, Me.TextBox5.Font.Size)
+                            g.DrawString(Me.TextBox5.Text, myFont, mySolidBrush, 5, 0)
+                            myFont.Dispose()
+                            mySolidBrush.Dispose()
+                            g.Dispose()
 
                             b.RotateFlip(RotateFlipType.Rotate270FlipNone)
 
@@ -206,6 +210,7 @@ Partial Public Class Tefris_metraj
                 ' Column 8 of Metrajicmali opens the combo only on rows with an item in column 2.
                 ' While Mukayeseli is visible, items listed in usulsec are excluded.
                 If Me.Metrajicmali.Enabled = False And .Col = 8 And Trim(.get_TextMatrix(.Row, 2)) <> "" Then
+                    giridyazim = .Text
                     If Me.Mukayeseli.Visible = False Then
                         GridEditortacombo(Me, AxMSFlexGrid1, Me.ComboBox6)
                         ikidefa = True
@@ -218,6 +223,7 @@ Partial Public Class Tefris_metraj
                         End If
                     End If
                 ElseIf Me.Mahal3.Enabled = False And .Row = 1 Then
+                    giridyazim = .Text
                     GridEditortamah3(Me, AxMSFlexGrid1, Me.TextBox5)
                     ikidefa = True
                     Exit Sub
@@ -276,6 +282,9 @@ Partial Public Class Tefris_metraj
                     ikidefa = True
                     Exit Sub
                 End If
+                ' The arrow keys (37-40), Tab (9), Delete (46) and F1-F24 (112-135) leave the cell
+                ' as it is.
+                If (e.keyCode >= 37 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then Exit Sub
                 ' Typing on an editable cell overwrites it: the cell is emptied and the editor
                 ' opens seeded with the pressed key.
                 .set_TextMatrix(.Row, .Col, "")
@@ -348,9 +357,9 @@ Partial Public Class Tefris_metraj
 
                 ikidefa = True
             End If
-            ' On Mahal3 rows below the header, a key fills every cell of the selection with that
-            ' key's character. mk is a Byte, so columns are limited to 255.
-            If Me.Mahal3.Enabled = False And .Row > 1 Then
+            ' On Mahal3 rows below the header, a letter or digit key fills every cell of the
+            ' selection with that key's character. mk is a Byte, so columns are limited to 255.
+            If Me.Mahal3.Enabled = False And .Row > 1 And ((e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58)) Then
                 For mk As Byte = .Col To .ColSel
                     For mk2 As Integer = .Row To .RowSel
                         .set_TextMatrix(mk2, mk, Chr(e.keyCode))
@@ -595,9 +604,9 @@ Partial Public Class Tefris_metraj
             Al_Col(Geri_Al_Sayac) = .ColSel
             Top_R(Geri_Al_Sayac) = .TopRow
             Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
-            ' When the separator is past position 8, a space is put after the eighth character of
+            ' When the separator is past position 9, a space is put after the eighth character of
             ' the code. Example: "12345678AB - Wall" gives bosluk 11 and code "12345678 AB".
-            If bosluk > 8 Then
+            If bosluk > 9 Then
                 sb.Clear()
                 sb.Append(Trim(Mid(Me.ComboBox3.Text, 1, bosluk)))
                 sb.Insert(8, " ", 1)

@@ -94,8 +94,9 @@ Partial Public Class Tefris_metraj
         ' Record 2 goes to semisye(0), record 4 to semisye(1) and record 17 holds the saved
         ' pricing mode. All other records are read but ignored.
         If Dir(sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & sifre_reg.DosyaAdlari & "\" & sifre_reg.isinadi & "\icsonins.met", FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(23, sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & sifre_reg.DosyaAdlari & "\" & sifre_reg.isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.Read, , 200)
-            Do Until EOF(23)
+            Do Until Err.Number <> 0 OrElse EOF(23)
                 sifre_reg.kayitno = sifre_reg.kayitno + 1
                 FileGet(23, metrajtibisart, sifre_reg.kayitno)
                 If sifre_reg.kayitno = 2 Then
@@ -208,7 +209,7 @@ Partial Public Class Tefris_metraj
                 ' column 2 of row kno + 1.
                 For kno = 1 To (Mg.Rows - 1) Step 2
                     ' Keeps kno + 1 inside the grid.
-                    If kno < Mg.Rows - 2 Then
+                    If kno <= Mg.Rows - 2 Then
                         ' Only empty description cells are filled.
                         If Trim(Mg.TextMatrix(kno, 1)) <> "" And Trim(Mg.TextMatrix((kno + 1), 2)) = "" Then
                             table.Clear()

@@ -90,9 +90,8 @@ Partial Public Class Tefris_metraj
         AxMSFlexGrid2.Rows = 525
         AxMSFlexGrid2.Cols = 9
         Dim dosmetr As String
-        ' With Mukayeseli visible only purrismuk.met is tried; if it is absent the helper grid
-        ' stays empty.
-        If Mukayeseli.Visible = True Then
+        ' With Mukayeseli visible purrismuk.met is used when present, and purris.met otherwise.
+        If Mukayeseli.Visible = True And Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\purrismuk.met", FileAttribute.Normal) <> "" Then
             dosmetr = "purrismuk.met"
         Else
             dosmetr = "purris.met"

@@ -92,8 +92,9 @@ Partial Public Class Tefris_metraj
 
                 If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", FileAttribute.Normal) <> "" Then
                     ' Random access with 200-byte records. Each record holds one total as text.
+                    Err.Clear()
                     FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-                    Do While Not EOF(23)
+                    Do While Err.Number = 0 AndAlso Not EOF(23)
                         kze += 1
                         FileGet(23, yz1, kze, False)
                         ' In comparative mode the four totals are records 18 to 21. A record that
@@ -128,8 +129,9 @@ Partial Public Class Tefris_metraj
                 isimm1 = "purris.met"
 
                 If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-                    Do While Not EOF(23)
+                    Do While Err.Number = 0 AndAlso Not EOF(23)
                         kze += 1
                         FileGet(23, yz1, kze, False)
                         ' Without comparative mode the same four totals are records 1, 3, 5 and 7.

@@ -116,12 +116,23 @@ Partial Public Class Tefris_metraj
                 If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & m, FileAttribute.Normal) <> "" Then
                     ' The file number is fixed for this sheet and closed right after reading, so
                     ' it must not be held open elsewhere when this runs.
+                    Err.Clear()
                     FileOpen(64, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & m, OpenMode.Input, OpenAccess.Read)
+                    If Err.Number <> 0 Then
+                        MsgBox("Kayıtlı dosya açılamadı: " & m, MsgBoxStyle.Critical, "Uyarı")
+                        Exit Sub
+                    End If
                     ' Each Input call overwrites k, so only the last field read from the file
                     ' survives the loop and reaches the grid.
                     Do While Not EOF(64)
                         Input(64, k)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
+                    If Err.Number <> 0 Then
+                        FileClose(64)
+                        MsgBox("Kayıtlı dosya okunamadı: " & m, MsgBoxStyle.Critical, "Uyarı")
+                        Exit Sub
+                    End If
                     .Col = 0
                     .Row = 2
                     ' With 118 columns this is 118 - 115 = 3, so the pasted block covers columns 0
@@ -138,10 +149,21 @@ Partial Public Class Tefris_metraj
                 AxMSFlexGrid2.Cols = 118
                 k = ""
                 If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & l, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(74, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & l, OpenMode.Input, OpenAccess.Read)
+                    If Err.Number <> 0 Then
+                        MsgBox("Kayıtlı dosya açılamadı: " & l, MsgBoxStyle.Critical, "Uyarı")
+                        Exit Sub
+                    End If
                     Do While Not EOF(74)
                         Input(74, k)
+                        If Err.Number <> 0 Then Exit Do
                     Loop
+                    If Err.Number <> 0 Then
+                        FileClose(74)
+                        MsgBox("Kayıtlı dosya okunamadı: " & l, MsgBoxStyle.Critical, "Uyarı")
+                        Exit Sub
+                    End If
                     AxMSFlexGrid2.Col = 1
                     AxMSFlexGrid2.Row = 0
                     AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1

@@ -206,6 +206,7 @@ Partial Public Class Tesisat_metraj
             ' description. The next slot takes the column 11 value. For example, the first
             ' numbered row fills records 1 to 3, its column 11 value goes in record 4, and the
             ' next numbered row starts at 5.
+            Err.Clear()
             FileOpen(11, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             For kze = 1 To .Rows - 1
@@ -224,7 +225,7 @@ Partial Public Class Tesisat_metraj
                     If Trim(.get_TextMatrix(kze, 2)) <> "" Then
                         ' POZ NO is stored with every space removed. An empty POZ NO is stored as
                         ' a single space.
-                        msd = "" : For i As Byte = 1 To Len(Trim(.get_TextMatrix(kze, 2))) : If Mid(Trim(.get_TextMatrix(kze, 2)), i, 1) <> " " Then msd = msd + Mid(Trim(.get_TextMatrix(kze, 2)), i, 1)
+                        msd = "" : For i As Integer = 1 To Len(Trim(.get_TextMatrix(kze, 2))) : If Mid(Trim(.get_TextMatrix(kze, 2)), i, 1) <> " " Then msd = msd + Mid(Trim(.get_TextMatrix(kze, 2)), i, 1)
                         Next
                     End If
                     FilePut(12, msd, sayi1) : If Karsilasma <> msd Then kayitbul = True
@@ -239,12 +240,15 @@ Partial Public Class Tesisat_metraj
                     FilePut(12, Trim(.get_TextMatrix(kze, 11)), sayi1) : If Karsilasma <> Trim(.get_TextMatrix(kze, 11)) Then kayitbul = True
                 End If
             Next
+            If LOF(11) > CLng(sayi1) * 1500 Then kayitbul = True
             FileClose(11)
             FileClose(12)
             ' The new file replaces the old one only after both are closed, because the old
             ' records are read while the new ones are written.
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya)
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya)
+            End If
             ' This flag is what blocks the comparison view in Birimfiyatmukayeseli_Click.
             If kayitbul And bagyokdevam Then kesifguncel = True
         End With
@@ -267,6 +271,7 @@ Partial Public Class Tesisat_metraj
                 Dim tp As Double
                 ' icsonins.met holds 50 records of 200 bytes. Only the total slots are rewritten;
                 ' every other record is copied unchanged.
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 kayitno = 1
@@ -298,8 +303,10 @@ Partial Public Class Tesisat_metraj
                 Loop While kayitno <= 50
                 FileClose(23)
                 FileClose(24)
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
+                End If
             End If
         End With
         galrotiadosyayolu = galrotiadosya1

@@ -34,6 +34,7 @@ Partial Public Class Tesisat_metraj
             FileClose(37)
             'kesif
             If bagyokdevam = True Then
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 ' Copies the 50 fixed 200-byte records of icsonins.met into icsonins1.met one at a
@@ -75,10 +76,12 @@ Partial Public Class Tesisat_metraj
                     End If
                 Next kayitno
                 FileClose(23) : FileClose(24)
-                ' Both files are closed first, then the old file is deleted and the copy takes its
-                ' name.
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                ' Both files are closed first, then, when no step failed, the old file is deleted
+                ' and the copy takes its name.
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                End If
             End If
         End With
         ' Every save that passes the Baglantinasil check ends by restoring galrotiadosyayolu to
@@ -186,6 +189,7 @@ Partial Public Class Tesisat_metraj
             Write(29, s1)
             FileClose(29)
             Dim kayitno As Integer = 0
+            Err.Clear()
             FileOpen(27, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             ' The new record file is built under the same name plus "1" and replaces the old file
             ' after the loop.
@@ -210,7 +214,7 @@ Partial Public Class Tesisat_metraj
                     okunan = " "
                     If Trim(.TextMatrix(i, 2)) <> "" Then
                         okunan = ""
-                        For i4 As Byte = 1 To Len(Trim(.TextMatrix(i, 2)))
+                        For i4 As Integer = 1 To Len(Trim(.TextMatrix(i, 2)))
                             If Mid(Trim(.TextMatrix(i, 2)), i4, 1) <> " " Then
                                 okunan = okunan & Mid(Trim(.TextMatrix(i, 2)), i4, 1)
                             End If
@@ -234,10 +238,13 @@ Partial Public Class Tesisat_metraj
                     If Karsilasma <> Trim(.TextMatrix(i, 11)) Then kaydedilenler = True
                 End If
             Next i
+            If LOF(27) > CLng(kayitno) * 1500 Then kaydedilenler = True
             FileClose(27)
             FileClose(28)
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+            End If
             ' The estimate is flagged out of date only when something changed and bagyokdevam is
             ' set. Nothing here ever clears kesifguncel.
             If kaydedilenler = True And bagyokdevam = True Then kesifguncel = True
@@ -291,6 +298,7 @@ Partial Public Class Tesisat_metraj
             Write(75, s1)
             FileClose(75)
             Dim kayitno As Integer = 0
+            Err.Clear()
             FileOpen(76, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(77, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             For i As Integer = 1 To .Rows - 1
@@ -306,7 +314,7 @@ Partial Public Class Tesisat_metraj
                     okunan = " "
                     If Trim(.TextMatrix(i, 2)) <> "" Then
                         okunan = ""
-                        For i4 As Byte = 1 To Len(Trim(.TextMatrix(i, 2)))
+                        For i4 As Integer = 1 To Len(Trim(.TextMatrix(i, 2)))
                             If Mid(Trim(.TextMatrix(i, 2)), i4, 1) <> " " Then
                                 okunan = okunan & Mid(Trim(.TextMatrix(i, 2)), i4, 1)
                             End If
@@ -328,10 +336,13 @@ Partial Public Class Tesisat_metraj
                     If Karsilasma <> Trim(.TextMatrix(i, 11)) Then kaydedilenler = True
                 End If
             Next i
+            If LOF(76) > CLng(kayitno) * 1500 Then kaydedilenler = True
             FileClose(76)
             FileClose(77)
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+            End If
             If kaydedilenler = True And bagyokdevam = True Then kesifguncel = True
         End With
         galrotiadosyayolu = galrotiadosya1

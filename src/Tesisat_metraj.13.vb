@@ -20,6 +20,7 @@ Partial Public Class Tesisat_metraj
             If bagyokdevam = True Then
                 ' icsonins.met uses 200-byte records. Any code that reads or writes this file must
                 ' use the same record length, or the record numbers will not line up.
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 ' The new content goes into icsonins1.met first. The original file is only removed
                 ' after all 50 records have been written.
@@ -58,8 +59,10 @@ Partial Public Class Tesisat_metraj
                 FileClose(24)
                 ' Both files must be closed before Kill and Rename, and the temp file only takes
                 ' the original name after the original is gone.
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                End If
             End If
             FileOpen(93, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayesetes.met", OpenMode.Output, OpenAccess.Write)
             Dim u
@@ -201,11 +204,12 @@ Partial Public Class Tesisat_metraj
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kayi, vbNormal) <> "" Then
                 ' Records are 1500 bytes long. This must match the length the files were written
                 ' with.
+                Err.Clear()
                 FileOpen(27, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kayi, OpenMode.Random, OpenAccess.Read, , 1500)
                 ' Each grid row takes four consecutive records: number, position, description and
                 ' unit. Row n of a file comes from records 4n-3 to 4n, so its second row is
                 ' records 5 to 8. EOF is checked only before the first of the four.
-                Do Until EOF(27) = True
+                Do Until Err.Number <> 0 OrElse EOF(27) = True
                     sayac = sayac + 1
                     ' kze is not reset here. Rows follow on from wherever the caller left it, and
                     ' the grid must already have enough rows for every file row.
@@ -228,6 +232,7 @@ Partial Public Class Tesisat_metraj
                 FileClose(27)
             End If
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & aciklamal, vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(76, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & aciklamal, OpenMode.Random, OpenAccess.Read, , 1500)
                 ' Cleared so a failed read in the second file does not show a value left over from
                 ' the first.
@@ -238,7 +243,7 @@ Partial Public Class Tesisat_metraj
                 ' The record counter starts again for the second file, but kze keeps counting, so
                 ' ek1 rows come directly after the main list.
                 sayac = 0
-                Do Until EOF(76) = True
+                Do Until Err.Number <> 0 OrElse EOF(76) = True
                     sayac = sayac + 1
                     kze += 1
                     FileGet(76, no1, sayac)

@@ -38,13 +38,13 @@ Partial Public Class Tesisat_metraj
 
 
             ' Dir$ with the Directory attribute also returns plain files and the "." and ".."
-            ' entries, and all of them are added to Combo. Each call to Dir$() continues the
+            ' entries; only the folders are added to Combo. Each call to Dir$() continues the
             ' search started here. Any other Dir$ call made inside the loop would restart it.
             sOutput = Dir$(galrotiadosyayolu + "\Galrotia Dosyalar\" + "\", FileAttribute.Directory)
 
             ' Dir$ returns an empty string when no entries remain, which ends the loop.
             Do Until sOutput = ""
-                If Len(sOutput) >= 1 Then Combo.Items.Add(Trim(sOutput))
+                If sOutput <> "." AndAlso sOutput <> ".." AndAlso (GetAttr(galrotiadosyayolu + "\Galrotia Dosyalar\" + "\" + sOutput) And vbDirectory) = vbDirectory Then Combo.Items.Add(Trim(sOutput))
                 sOutput = Dir$()
             Loop
 

@@ -108,13 +108,14 @@ Partial Public Class Tesisat_metraj
                 prftable = New DataTable
                 ComboBox5.Items.Clear()
                 indekss = ComboBox4.FindString(My.Settings.prfkitap)
+                If indekss < 0 Then indekss = 0
                 ComboBox4.SelectedIndex = indekss
 
                 If prfbaglanti.State = ConnectionState.Closed Then
                     prfbaglanti.Open()
                 End If
 
-                prfadaptor.SelectCommand = New SQLiteCommand("SELECT * FROM " & "Veribankasiprofil" & " WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", baglanti)
+                prfadaptor.SelectCommand = New SQLiteCommand("SELECT * FROM " & "Veribankasiprofil" & " WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", prfbaglanti)
                 prfadaptor.SelectCommand.Parameters.AddWithValue("@sira", veriprfno(indekss).ToString)
                 prftable.Clear()
                 prfadaptor.Fill(prftable)
@@ -403,6 +404,8 @@ Partial Public Class Tesisat_metraj
                 End If
             Next i
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
@@ -450,6 +453,8 @@ Partial Public Class Tesisat_metraj
                 End If
             Next i
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub

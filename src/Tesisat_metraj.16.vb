@@ -523,9 +523,11 @@ cık:
 
 
                     If Dir$(kaynak) <> "" Then
+                        Err.Clear()
                         FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
                         Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
                             Input(dosyano, bir3) 'giris matrise alınıor
+                            If Err.Number <> 0 Then Exit Do
                         Loop
                         AxMSFlexGrid2.Col = 0
                         AxMSFlexGrid2.Row = 1

@@ -101,11 +101,13 @@ Partial Public Class Tesisat_metraj
                         AxMSFlexGrid4.Cols = 9
 
                         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtes.met", FileAttribute.Normal) <> "" Then
+                            Err.Clear()
                             FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtes.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                             ' Input overwrites veri1 on every pass, so only the last field in the
                             ' file survives and is pasted into the grid below.
                             While Not EOF(12)
                                 Input(12, veri1)
+                                If Err.Number <> 0 Then Exit While
                             End While
                             ' The selection runs from row 1, column 0 to the last cell, so the
                             ' Clip paste fills the grid from there and leaves the header row 0
@@ -508,7 +510,7 @@ Partial Public Class Tesisat_metraj
                 If prfbaglanti.State = ConnectionState.Closed Then
                     prfbaglanti.Open()
                 End If
-                prfadaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", baglanti)
+                prfadaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", prfbaglanti)
                 prfadaptor.SelectCommand.Parameters.AddWithValue("@sira", veriprfno(prfsiran).ToString)
                 table1.Clear()
                 prfadaptor.Fill(table1)

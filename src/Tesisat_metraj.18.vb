@@ -23,7 +23,11 @@ Partial Public Class Tesisat_metraj
                         Dim Gr As Graphics = Graphics.FromImage(Bmp2)
                         Gr.Clear(Color.White)
                         Dim solidBrush As New SolidBrush(TextBox5.ForeColor)
-                        Gr.DrawString(TextBox5.Text, New Font(TextBox5.Font.Name, TextBox5.Font.Size), solidBrush, 5, 0)
+                        Dim yaziFont As New Font(TextBox5.Font.Name, TextBox5.Font.Size)
+                        Gr.DrawString(TextBox5.Text, yaziFont, solidBrush, 5, 0)
+                        yaziFont.Dispose()
+                        solidBrush.Dispose()
+                        Gr.Dispose()
                         ' Rotate270 turns the drawn text so it reads bottom to top as a vertical
                         ' header. The bitmap is sized from TextBox5 before rotating, so its width
                         ' and height swap.
@@ -162,6 +166,7 @@ Partial Public Class Tesisat_metraj
                 Fonksiyonlar.GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                 ikidefa = True
             ElseIf Metrajicmali.Enabled = False And .Col = 8 And Trim(.get_TextMatrix(.Row, 2)) <> "" Then
+                giridyazim = .Text
                 If Mukayeseli.Visible = False Then
                     Fonksiyonlar.GridEditortacombo(Me, AxMSFlexGrid1, ComboBox6)
                     ikidefa = True
@@ -174,11 +179,12 @@ Partial Public Class Tesisat_metraj
                     End If
                 End If
             ElseIf Mahal3.Enabled = False And .Row = 1 Then
+                giridyazim = .Text
                 Fonksiyonlar.GridEditortamah3(Me, AxMSFlexGrid1, TextBox5)
                 ikidefa = True
                 Exit Sub
             End If
-            ' The paths above that exit early leave giridyazim unchanged.
+            ' The paths above that exit early record giridyazim before their editors open.
             giridyazim = .Text
         End With
     End Sub
@@ -221,9 +227,13 @@ Partial Public Class Tesisat_metraj
                     End If
                     ikidefa = True
                     Exit Sub
+                ElseIf (e.keyCode >= 37 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then
+                    ' The arrow keys (37-40), Tab (9), Delete (46) and F1-F24 (112-135) leave the
+                    ' cell as it is.
+                    Exit Sub
                 Else
-                    ' Any key other than Enter empties the cell first, so typing replaces its
-                    ' content instead of appending to it.
+                    ' Any other key empties the cell first, so typing replaces its content instead
+                    ' of appending to it.
                     .set_TextMatrix(.Row, .Col, "")
                     If Mahal3.Enabled = False Then
                         Fonksiyonlar.GridEditortamah3(Me, AxMSFlexGrid1, TextBox5)
@@ -288,10 +298,10 @@ Partial Public Class Tesisat_metraj
                     ikidefa = True
                 End If
             End If
-            ' Below the header row in this view, a key fills every cell of the selection with its
-            ' character and opens no editor. The loops count upward only, so a selection that ends
-            ' before Col or Row is left unchanged.
-            If Mahal3.Enabled = False And .Row > 1 Then
+            ' Below the header row in this view, a letter or digit key fills every cell of the
+            ' selection with its character and opens no editor. The loops count upward only, so a
+            ' selection that ends before Col or Row is left unchanged.
+            If Mahal3.Enabled = False And .Row > 1 And ((e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58)) Then
                 For zz As Byte = .Col To .ColSel
                     For zzz As Integer = .Row To .RowSel
                         .set_TextMatrix(zzz, zz, Chr(e.keyCode))
@@ -420,7 +430,7 @@ Partial Public Class Tesisat_metraj
                 ' Example: for "12345678901 - Pipe", " - " is at 12. The code becomes "12345678
                 ' 901" with a space after the eighth character, and the description, from position
                 ' 15, is "Pipe".
-                If kodboslugu > 8 Then
+                If kodboslugu > 9 Then
                     sb.Clear()
                     sb.Append(Trim(Mid(ComboBox3.Text, 1, kodboslugu)))
                     sb.Insert(8, " ", 1)

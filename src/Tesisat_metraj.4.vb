@@ -99,8 +99,9 @@ Partial Public Class Tesisat_metraj
         ' The job file is random-access with 200-byte records, numbered from 1. Records 2 and 4 go
         ' to semisye and record 17 holds the saved contract type.
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", vbNormal) <> "" Then  'dosya varmı
+            Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.Read, , 200)
-            Do While Not EOF(23)
+            Do While Err.Number = 0 AndAlso Not EOF(23)
                 kayitno = kayitno + 1
                 FileGet(23, hizadi, kayitno, False)
                 If kayitno = 2 Then
@@ -196,10 +197,10 @@ Partial Public Class Tesisat_metraj
                         ' is cut off before the lookup: "15.140.1001/M" is looked up as
                         ' "15.140.1001".
                         poz_no_uzunlugu = Len(Trim(msf4t.TextMatrix(grupno, 2).ToString))
-                        If Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/M" Or Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/m" Then
+                        If poz_no_uzunlugu > 1 AndAlso (Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/M" Or Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/m") Then
                             gelenpozno = Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), 1, poz_no_uzunlugu - 2) : veribank_grupno = 1
 
-                        ElseIf Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/D" Or Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/d" Then
+                        ElseIf poz_no_uzunlugu > 1 AndAlso (Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/D" Or Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/d") Then
                             gelenpozno = Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), 1, poz_no_uzunlugu - 2) : veribank_grupno = 2
 
                         Else : gelenpozno = Trim(msf4t.TextMatrix(grupno, 2).ToString) : veribank_grupno = 3
@@ -260,7 +261,7 @@ Partial Public Class Tesisat_metraj
 
                 'Tarife, birim, birim fiyat, montaj fiyatları veribankasından alınır.
                 For grupno = 1 To msf4t.Rows - 1 Step 2
-                    If grupno < msf4t.Rows - 2 Then
+                    If grupno <= msf4t.Rows - 2 Then
                         'GrupBasligi-Malzeme-Iscilik-Nakliye
                         If Trim(msf4t.TextMatrix(grupno, 1)) <> "" And Trim(msf4t.TextMatrix(grupno + 1, 2)) = "" Then
                             table.Clear()

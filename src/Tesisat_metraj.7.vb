@@ -84,7 +84,7 @@ Partial Public Class Tesisat_metraj
                 AxMSFlexGrid2.Rows = 525
                 AxMSFlexGrid2.Cols = 9
                 Dim purtes As String
-                If Mukayeseli.Visible = True Then
+                If Mukayeseli.Visible = True And Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtesmuk.met", FileAttribute.Normal) <> vbNullString Then
                     purtes = "purtesmuk.met"
                 Else
                     purtes = "purtes.met"

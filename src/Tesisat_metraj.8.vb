@@ -93,9 +93,10 @@ Partial Public Class Tesisat_metraj
                 ' Records are fixed at 200 bytes and FileGet reads record number kze, so kze must
                 ' start at 0 and grow by one per pass. In comparison mode only records 18 to 21
                 ' are kept; all others are skipped.
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi &
                          "\icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-                Do Until EOF(23)
+                Do Until Err.Number <> 0 OrElse EOF(23)
                     kze += 1
                     ' A missing file or a non-numeric record leaves that sem entry holding
                     ' whatever it held before, because sem is not reset in this method.
@@ -129,9 +130,10 @@ Partial Public Class Tesisat_metraj
         Else
             Purdosya = "purtes.met"
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi &
                          "\icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-                Do Until EOF(23)
+                Do Until Err.Number <> 0 OrElse EOF(23)
                     kze += 1
                     FileGet(23, yaziyeri, kze)
                     If kze = 1 Then

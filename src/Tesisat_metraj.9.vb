@@ -119,13 +119,24 @@ Partial Public Class Tesisat_metraj
                 GoTo Atla_Kodlar
 
             End If
+            Err.Clear()
             FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2, OpenMode.Input, OpenAccess.Read)
+            If Err.Number <> 0 Then
+                MsgBox("Kayıtlı dosya açılamadı: " & dosyaadi2, MsgBoxStyle.Critical, "Uyarı")
+                Exit Sub
+            End If
             ' Each Input overwrites yaziokunacak, so only the last field read reaches the grid.
             ' The file is read as one clip string, with tabs between cells and carriage returns
             ' between rows.
             Do While Not EOF(12)
                 Input(12, yaziokunacak)
+                If Err.Number <> 0 Then Exit Do
             Loop
+            If Err.Number <> 0 Then
+                FileClose(12)
+                MsgBox("Kayıtlı dosya okunamadı: " & dosyaadi2, MsgBoxStyle.Critical, "Uyarı")
+                Exit Sub
+            End If
             .Col = 0
             .Row = 2
             ' With 118 columns this gives ColSel = 3, so the clip fills only columns 0 to 3 from
@@ -148,11 +159,22 @@ Atla_Kodlar:
         Else
             GoTo Atla_Kodlar1
         End If
+        Err.Clear()
         FileOpen(33, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, OpenMode.Input, OpenAccess.Read)
+        If Err.Number <> 0 Then
+            MsgBox("Kayıtlı dosya açılamadı: " & dosyaadi, MsgBoxStyle.Critical, "Uyarı")
+            Exit Sub
+        End If
         ' As above, only the last field read from the file is kept and pasted.
         Do While Not EOF(33)
             Input(33, yaziokunacak1)
+            If Err.Number <> 0 Then Exit Do
         Loop
+        If Err.Number <> 0 Then
+            FileClose(33)
+            MsgBox("Kayıtlı dosya okunamadı: " & dosyaadi, MsgBoxStyle.Critical, "Uyarı")
+            Exit Sub
+        End If
         AxMSFlexGrid2.Col = 1
         AxMSFlexGrid2.Row = 0
         AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
