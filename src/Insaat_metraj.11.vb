@@ -300,6 +300,7 @@ cik:
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1 : iss = .Clip : Write(1, iss) : FileClose(1)
 
             Numara = 0
+            Err.Clear()
             ' The old and new record files use 1500-byte records. Each row with a value in column
             ' 1 takes four records: S.No, POZ NO with all spaces removed (a single space when
             ' empty), description, and column 11. The new file is compared record by record
@@ -346,12 +347,17 @@ cik:
                 End If
 
             Next
+            If LOF(2) > LOF(3) Then Karsiladeg = True
             FileClose(2)
             FileClose(3)
             ' The new file replaces the old one only after both are closed. Any mismatch found
             ' above marks the summaries stale through kesifguncel.
-            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen)
-            Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen)
+            If Err.Number = 0 Then
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen)
+            Else
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen & "1")
+            End If
             ' The summaries are marked stale only when bagyokdevam is also set.
             If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
 
@@ -379,6 +385,7 @@ cik:
             Dim Toplamson As Double
             ' The totals file is rewritten only when bagyokdevam is set.
             If bagyokdevam Then
+                Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
                 kayitno = 1
@@ -425,8 +432,10 @@ cik:
                 Loop
                 FileClose(23)
                 FileClose(24)
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                End If
             End If
         End With
 
