@@ -220,6 +220,7 @@ Cikisyap:
                             ComboBox3.Items.Add(gecici1 & " - " & AxMSFlexGrid2.TextMatrix(j, 3))
                             ' Items.Count is read after Add, so the arrays are 1-based and index 0
                             ' stays unused.
+                            If ComboBox3.Items.Count >= UBound(rownok) Then ReDim Preserve rownok(ComboBox3.Items.Count + 1), rownokson(ComboBox3.Items.Count + 1)
                             rownok(ComboBox3.Items.Count) = j
                             ' With no later item row, the block runs to kze. Example: item rows 5
                             ' and 12, last row 20 give blocks 5 to 11 and 12 to 20.

@@ -118,9 +118,9 @@ Partial Public Class Birimfiy_teklifhakedis
             sontefri = "purrisbir.met"
             birmiki = False
         Else
-            ' A comparison applies from period mukno onward, e.g. mukno 2 keeps periods 1 and 2 on
-            ' the comparison files and sends period 3 to the base files. With mukno 0, only hakno
-            ' 0 selects them.
+            ' A comparison applies from period mukno onward, e.g. mukno 2 keeps period 1 on the base
+            ' files and sends periods 2 and 3 to the comparison files. With mukno 0, only hakno 0
+            ' selects them.
             If mukno = 0 Then
                 If hakno = 0 Then
                     yol1 = "rismuk.met"
@@ -288,6 +288,7 @@ sor1:
                             ComboBox3.Items.Add(sontefri + " - " + .TextMatrix(i, 3))
 
                             ' Items.Count right after Add gives the new entry's 1-based index.
+                            If ComboBox3.Items.Count >= UBound(rownok) Then ReDim Preserve rownok(ComboBox3.Items.Count + 1), rownokson(ComboBox3.Items.Count + 1)
                             rownok(ComboBox3.Items.Count) = i
                             ' This default covers an item with no later item row below it.
                             rownokson(ComboBox3.Items.Count) = kze
