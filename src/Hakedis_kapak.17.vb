@@ -257,9 +257,9 @@ Partial Public Class Hakedis_kapak
     ''' found. If several files exist the earlier check wins, so the order must be kept.
     ''' </summary>
     Function Gorsifirla() As Byte
-        On Error Resume Next
-        ' Dir returns an empty string when the file does not exist. An error in the path is
-        ' skipped, so that check counts as not found.
+        On Error GoTo Hata
+        ' Dir returns an empty string when the file does not exist. An error in the path ends
+        ' the checks, so it counts as not found.
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purinsmuk" & ".met") <> "" Then    'DosyaYapisi kullanilarak kaydedilmis dosya varmi
             Gorsifirla = 1 'SADECE DIKEY FIZIBILITE 1
             Gorsifirla = Gorsifirla
@@ -285,6 +285,7 @@ Partial Public Class Hakedis_kapak
             Gorsifirla = 8 'SADECE BIRIM RIS 4
             Gorsifirla = Gorsifirla
         End If
+Hata:
     End Function
 
     Private Sub Hakedis_kapak_Resize(sender As Object, e As EventArgs) Handles Me.Resize
