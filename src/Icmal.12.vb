@@ -62,6 +62,8 @@ Partial Public Class Icmal
                 Rename((galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met"), (galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met"))
             End If
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub
@@ -142,6 +144,8 @@ Partial Public Class Icmal
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             Rename((galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met"), (galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met"))
         Catch
+            FileClose(23)
+            FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub

@@ -197,11 +197,12 @@ Partial Public Class Icmal
                 Dim s As String
                 With .Nodes.Item(0)
                     .Nodes.Clear()
-                    ' Dir with the Directory attribute also returns plain files. Each Dir() call
-                    ' continues this same listing, so no other Dir call may run inside the loop.
+                    ' Dir with the Directory attribute also returns plain files, so they are skipped.
+                    ' Each Dir() call continues this same listing, so no other Dir call may run
+                    ' inside the loop.
                     s = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\", FileAttribute.Directory)
                     Do Until s = ""
-                        If Len(s) >= 1 Then .Nodes.Add(Trim(s))
+                        If Len(s) >= 1 AndAlso s <> "." AndAlso s <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & s) And FileAttribute.Directory) = FileAttribute.Directory Then .Nodes.Add(Trim(s))
                         s = Dir()
                     Loop
                 End With

@@ -92,8 +92,9 @@ Partial Public Class Icmal
             Dim pursgec As String
             pursgec = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\pursanicmal.met") <> "" Then
+                Err.Clear()
                 FileOpen(122, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\pursanicmal.met", OpenMode.Input, OpenAccess.Read, )
-                Do While Not EOF(122)
+                Do While Err.Number = 0 AndAlso Not EOF(122)
                     ' Each Input call overwrites pursgec, so the value pasted below is the last
                     ' field read from the file.
                     Input(122, pursgec)
