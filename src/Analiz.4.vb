@@ -330,11 +330,13 @@ Partial Public Class Analiz
                 FileClose(4)
             End If
             For X As Integer = 1 To .Rows - 1
+                If X > .Rows - 1 Then Exit For
                 ' And binds tighter than Or here. A row is removed when column 1 is filled and
                 ' column 2 is empty, or when column 2 starts with "NAK.ANALİZİ-".
                 If Trim(.get_TextMatrix(X, 1)) <> "" And Trim(.get_TextMatrix(X, 2)) = "" Or Mid(Trim(.get_TextMatrix(X, 2)), 1, 12) = "NAK.ANALİZİ-" Then
                     .RowSel = X
                     .RemoveItem(.RowSel)
+                    X = X - 1
                 ElseIf Trim(.get_TextMatrix(X, 1)) = "" And Trim(.get_TextMatrix(X, 2)) = "" And Trim(.get_TextMatrix(X, 3)) = "" Then
 
                     ' The first row with columns 1 to 3 all blank becomes the last row kept.
@@ -374,9 +376,11 @@ Partial Public Class Analiz
                 FileClose(12)
             End If
             For X As Integer = 1 To .Rows - 1
+                If X > .Rows - 1 Then Exit For
                 If Trim(.get_TextMatrix(X, 1)) <> "" And Trim(.get_TextMatrix(X, 2)) = "" Or Mid(Trim(.get_TextMatrix(X, 2)), 1, 12) = "NAK.ANALİZİ-" Then
                     .RowSel = X
                     .RemoveItem(.RowSel)
+                    X = X - 1
                 ElseIf Trim(.get_TextMatrix(X, 1)) = "" And Trim(.get_TextMatrix(X, 2)) = "" And Trim(.get_TextMatrix(X, 3)) = "" Then
 
                     .Rows = X + 1
@@ -414,9 +418,11 @@ Partial Public Class Analiz
                 FileClose(40)
             End If
             For X As Integer = 1 To .Rows - 1
+                If X > .Rows - 1 Then Exit For
                 If Trim(.get_TextMatrix(X, 1)) <> "" And Trim(.get_TextMatrix(X, 2)) = "" Or Mid(Trim(.get_TextMatrix(X, 2)), 1, 12) = "NAK.ANALİZİ-" Then
                     .RowSel = X
                     .RemoveItem(.RowSel)
+                    X = X - 1
                 ElseIf Trim(.get_TextMatrix(X, 1)) = "" And Trim(.get_TextMatrix(X, 2)) = "" And Trim(.get_TextMatrix(X, 3)) = "" Then
 
                     .Rows = X + 1

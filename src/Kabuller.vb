@@ -169,7 +169,7 @@ Public Class Kabuller
             Dim yil As String
             yil = Dir((galrotiadosyayolu & "\Galrotia Dosyalar\\"), FileAttribute.Directory)
             Do Until yil = ""
-                If Len(yil) >= 1 Then
+                If Len(yil) >= 1 AndAlso yil <> "." AndAlso yil <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & yil) And FileAttribute.Directory) = FileAttribute.Directory Then
                     Combo.Items.Add(Trim(yil))
                 End If
                 yil = Dir()
@@ -223,7 +223,7 @@ Public Class Kabuller
                     ' from disk on each selection.
                     klasor = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\", FileAttribute.Directory)
                     Do Until klasor = ""
-                        If Len(klasor) >= 1 Then
+                        If Len(klasor) >= 1 AndAlso klasor <> "." AndAlso klasor <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & klasor) And FileAttribute.Directory) = FileAttribute.Directory Then
                             .Nodes.Add(Trim(klasor))
                         End If
                         klasor = Dir()

@@ -251,6 +251,7 @@ SonrakiSatir:
         objdocument.PageSetup.BottomMargin = PageSetupDialog1.PageSettings.Margins.Bottom
 
         Form1.ProgressBar1.Value = 3
+        Err.Clear()
         If Me.Text = "RAPOR" Then
             Dim kullanici As String = ""
             kullanici = InputBox("RAPOR ADI:", "KAYDET")
@@ -266,6 +267,7 @@ SonrakiSatir:
             ' same .docx.
             objword.ActiveDocument.SaveAs(FileName:=My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & isinadi & "\" & Me.Text & ".docx")
         End If
+        Dim kayithata As Boolean = (Err.Number <> 0)
 
         Form1.ProgressBar1.Value = 4
         objword.Quit()
@@ -278,7 +280,11 @@ SonrakiSatir:
         Form1.ProgressBar1.Value = 5
         Form1.Close()
 
-        MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Word Belgesi Oluştur")
+        If kayithata Then
+            MsgBox("Word belgesi kaydedilemedi.", MsgBoxStyle.Critical, "Word Belgesi Oluştur")
+        Else
+            MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Word Belgesi Oluştur")
+        End If
     End Sub
 #End Region
 
