@@ -945,8 +945,9 @@ Public Class Veribank_analiz
                 artimiki = True
             End If
         End If
-        ' Ctrl, Backspace (8), Shift (16) and Caps Lock (20) never open the editor.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then Exit Sub
+        ' Ctrl, Backspace (8), Shift (16), Caps Lock (20), Tab (9) and the arrow keys (37-40)
+        ' never open the editor.
+        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or (e.keyCode >= 37 And e.keyCode <= 40) Then Exit Sub
         On Error Resume Next
         ' Delete (46) goes through the Sil menu item, so it recalculates just as the menu does.
         If e.keyCode = 46 Then
