@@ -134,6 +134,32 @@ Public Class BaslangicTestleri
                  End Sub)
     End Sub
 
+    ' A new job whose name differs from a job of the year only in letter case is refused, and the
+    ' job's name record stays; renaming a job to its own name just closes the form.
+    <Fact>
+    Public Sub Yeni_is_adi_buyuk_kucuk_harf_farkiyla_da_reddedilir()
+        Calistir(Sub()
+                     Dim ad = "Depo " & Ek
+                     IsAc("2023", ad)
+                     With Global.galrotia.My.MyProject.Forms
+                         Tikla(.Calisma_kitaplari, "Isismidegis")
+                         Mesajlar.Clear()
+                         Tikla(.Isin_adi, "Button1")
+                         Assert.Empty(Mesajlar)
+                         Assert.False(.Isin_adi.Visible)
+                         Tikla(.Calisma_kitaplari, "Yeniisac")
+                         Yaz(.Isin_adi, "TextBox1", ad.ToUpperInvariant())
+                         Cevap = DialogResult.No
+                         Tikla(.Isin_adi, "Button1")
+                         Cevap = DialogResult.Yes
+                         Assert.Contains("ZATEN AYNI ADI TAŞIYAN İŞ DOSYASI VAR LÜTFEN DEĞİŞTİRİN", Mesajlar)
+                         .Isin_adi.Close()
+                         Assert.Equal(ad, Trim(Kayit(1, "inselktes.met", 1500)))
+                         .Calisma_kitaplari.Hide()
+                     End With
+                 End Sub)
+    End Sub
+
     <Fact>
     Public Sub Isin_adi_degistirilir_ve_is_silinir()
         Calistir(Sub()
@@ -178,6 +204,20 @@ Public Class BaslangicTestleri
                          Assert.Equal(-1, sik.FindStringExact(ad))
                          k.Hide()
                      End With
+                 End Sub)
+    End Sub
+
+    ' A job whose name begins another favourite's name is still added to the favourites.
+    <Fact>
+    Public Sub Adi_baska_sik_kullanilanin_basi_olan_is_eklenir()
+        Calistir(Sub()
+                     Dim ad = "Sık ön " & Ek
+                     IsAc("2023", ad & " 2")
+                     Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Sikkullanekle")
+                     IsAc("2023", ad)
+                     Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Sikkullanekle")
+                     Assert.True(Directory.Exists(Path.Combine(Application.StartupPath, "Veri", "2023", ad)))
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
                  End Sub)
     End Sub
 
@@ -621,6 +661,55 @@ Public Class BaslangicTestleri
                      System.Data.SQLite.SQLiteConnection.ClearAllPools()
                      File.Delete(kitapDosyasi)
                      Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    ' A correction book replaces its own book's items only: an item of another book with the same
+    ' number in the same table stays.
+    <Fact>
+    Public Sub Duzeltme_kitabi_baska_kitabin_kalemini_silmez()
+        Calistir(Sub()
+                     IsAc("2023", "Okul binası " & Ek)
+                     Dim banka = "Data Source=" & Path.Combine(Application.StartupPath, Girissifre.Islemci_Serisifre & ".s3db")
+                     Dim kitapDosyasi = Path.Combine(Application.StartupPath, "yamveriguncel.s3db")
+                     File.Delete(kitapDosyasi)
+                     Dim ad = "2025 DÜZELTİLEN " & Ek, pozno = "D" & Ek & "/01", no As Integer, tablo As String
+                     Dim kalem = "INSERT INTO {0} (Poz_Kitaplik_Sirasi, Poz_No, Poz_Adi, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Tarifi, Poz_Fiyat_Tarihi, Poz_Kar_Yuz) VALUES ({1}, '" & pozno & "', 'Beton', 'm³', {2}, '', 2025, 25)"
+                     Using b As New System.Data.SQLite.SQLiteConnection(banka)
+                         b.Open()
+                         Dim yaz = Function(sql As String) New System.Data.SQLite.SQLiteCommand(sql, b).ExecuteScalar()
+                         yaz("INSERT INTO VeriBankasiKitaplari (Kitaplar) VALUES ('" & ad & "')")
+                         no = CInt(yaz("SELECT Poz_Kitaplik_Sirasi FROM VeriBankasiKitaplari WHERE Kitaplar = '" & ad & "'"))
+                         tablo = If(no Mod 2 <> 0, "Veribankasiinsaat2", "Veribankasiinsaat")
+                         yaz(String.Format(kalem, tablo, no, 1500))
+                         yaz(String.Format(kalem, tablo, 9000 + no Mod 2, 999))
+                         Using k As New System.Data.SQLite.SQLiteConnection("Data Source=" & kitapDosyasi)
+                             k.Open()
+                             Using r = New System.Data.SQLite.SQLiteCommand("SELECT name, sql FROM sqlite_master WHERE type='table' AND name NOT LIKE 'sqlite%'", b).ExecuteReader()
+                                 While r.Read()
+                                     Call New System.Data.SQLite.SQLiteCommand(r.GetString(1), k).ExecuteNonQuery()
+                                     If r.GetString(0).Contains("ankasi") Then Call New System.Data.SQLite.SQLiteCommand(r.GetString(1).Replace("CREATE TABLE " & r.GetString(0), "CREATE TABLE " & r.GetString(0).Replace("ankasi", "enkasi")), k).ExecuteNonQuery()
+                                 End While
+                             End Using
+                             Call New System.Data.SQLite.SQLiteCommand("INSERT INTO VeriBenkasiKitaplari VALUES (3, 'G" & ad & "')", k).ExecuteNonQuery()
+                             Call New System.Data.SQLite.SQLiteCommand(String.Format(kalem, "Veribenkasiinsaat2", 3, 1700), k).ExecuteNonQuery()
+                         End Using
+                     End Using
+                     System.Data.SQLite.SQLiteConnection.ClearAllPools()
+                     Dim k2 = Global.galrotia.My.MyProject.Forms.Calisma_kitaplari
+                     k2.GetType().GetField("karsilas", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(k2, New String("0"c, 71) & "yamveriguncel")
+                     Mesajlar.Clear()
+                     Cagir(k2, "Guncel")
+                     Assert.Equal({" VARSA DÜZELTMELER YAPILDI."}, Mesajlar.ToArray())
+                     Using b As New System.Data.SQLite.SQLiteConnection(banka & ";Read Only=True")
+                         b.Open()
+                         Dim oku = Function(sql As String) New System.Data.SQLite.SQLiteCommand(sql, b).ExecuteScalar()
+                         Assert.Equal(1700.0, oku("SELECT Poz_Birim_Fiyati FROM " & tablo & " WHERE Poz_No = '" & pozno & "' AND Poz_Kitaplik_Sirasi = " & no))
+                         Assert.Equal(999.0, oku("SELECT Poz_Birim_Fiyati FROM " & tablo & " WHERE Poz_No = '" & pozno & "' AND Poz_Kitaplik_Sirasi = " & (9000 + no Mod 2)))
+                     End Using
+                     System.Data.SQLite.SQLiteConnection.ClearAllPools()
+                     File.Delete(kitapDosyasi)
+                     k2.Hide()
                  End Sub)
     End Sub
 End Class

@@ -117,6 +117,37 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Hakedis_hucresi_ok_tusuyla_silinmez_enterla_duzeltmesi_geri_alinir()
+        Calistir(Sub()
+                     GoturuIs("Götürü tuş")
+                     Dim f = GoturuIlkHakedis()
+                     Dim g = Izgara(f)
+                     ' Enter opens the editor over the cell, and undo brings back the text it had
+                     g.Row = 1 : g.Col = 6
+                     Cagir(g, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                     Yaz(f, "TextBox5", "70")
+                     g.Row = 2
+                     Assert.Equal("70", g.TextMatrix(1, 6))
+                     Tikla(f, "Toolgerial")
+                     Assert.Equal("50", g.TextMatrix(1, 6))
+                     ' an arrow key moves on and leaves the cell as it is
+                     g.Row = 1 : g.Col = 6
+                     Cagir(g, "OnKeyDown", New KeyEventArgs(Keys.Down))
+                     Assert.Equal({"50", "100"}, {g.TextMatrix(1, 6), g.TextMatrix(2, 6)})
+                     f.Close()
+                     Dim k = Ac("Hakedissayfa")
+                     g = Izgara(k)
+                     Tikla(k, "Gotur_Malzmfiyfark")
+                     Gir(k, 3, 2, "100")
+                     g.Row = 3 : g.Col = 2
+                     Cagir(g, "OnKeyDown", New KeyEventArgs(Keys.Down))
+                     Assert.Equal("100", g.TextMatrix(3, 2))
+                     k.Close()
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Birim_fiyat_hakedisi_kesif_metrajindan_icmal_yapar()
         Calistir(Sub()
                      BirimIs("Birim iş")
@@ -154,6 +185,29 @@ Public Class HakedisTestleri
                      f.Close()
                      Assert.Equal({"1", "ARA"}, {Kayit(12), Kayit(14)})
                      Assert.True(File.Exists(Dosya("teklifhakins1")) And File.Exists(Dosya("ksteklifhakins1")) And File.Exists(Dosya("insaatbirimicmal1")))
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Birim_fiyat_hakedisi_pozsuz_kalemi_ve_demir_agirligini_dogru_yazar()
+        Calistir(Sub()
+                     BirimIs("Birim pozsuz")
+                     Dim f = BirimIlkHakedis()
+                     Dim g = Izgara(f)
+                     ' an item saved without a position number after the concrete item: its
+                     ' position record (6) in the key file stays empty, it does not take the concrete's
+                     Tikla(f, "Insaatmetrajicmali")
+                     Tikla(f, "Insaat_metraj")
+                     g.TextMatrix(4, 1) = "2" : g.TextMatrix(4, 3) = "Özel iş"
+                     Tikla(f, "kaydetMenu")
+                     Dim ks = Function(n As Integer) Kayit(n, "ksteklifhakins1", 1500) & ""
+                     Assert.Equal({"Y.16.050/01", "2", "", "Özel iş"}, {ks(2), ks(5), ks(6), ks(7)})
+                     ' a 30 mm bar weighs 0,006165 x 30 x 30 = 5,55 kg/m
+                     Tikla(f, "Demirmetraj")
+                     Gir(f, 1, 4, "30")
+                     Assert.Equal("5,55", g.TextMatrix(1, 5))
+                     f.Close()
                      Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
                  End Sub)
     End Sub

@@ -99,6 +99,21 @@ Public Class IcmalArtanTestleri
                  End Sub)
     End Sub
 
+    ' An arrow key on the summary grid moves on and leaves the cell's text as it was.
+    <Fact>
+    Public Sub Icmal_ok_tusu_hucreyi_silmez()
+        Calistir(Sub()
+                     Dim f = IcmalAc("I9")
+                     Tikla(f, "Icmalsayfa")
+                     Gir(f, 10, 2, "Ali Veli")
+                     Dim g = Izgara(f)
+                     g.Row = 10 : g.Col = 2
+                     Cagir(f, "AxMSFlexGrid1_KeyDownEvent", g, New AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent(CShort(Keys.Down)))
+                     Assert.Equal("Ali Veli", H(f, 10, 2))
+                     Kapat(f, "Calismakitap")
+                 End Sub)
+    End Sub
+
     ' With Yaklaşık Maliyet Güncelle, the updated cost is (total - institution items) + institution
     ' items x current index / base index; institution items above the total are refused.
     <Fact>
@@ -348,6 +363,35 @@ Public Class IcmalArtanTestleri
                      Assert.True(DirectCast(Uye(a, "YGPozindirTOMenu"), ToolStripMenuItem).Checked)
                      Tikla(a, "Anahtartes_artis")
                      Assert.Equal("62.100", H(a, 10, 3))
+                     Kapat(a, "Calisma_Kitap")
+                 End Sub)
+    End Sub
+
+    ' Undoing the first contract price typed in the lump-sum increase table takes the total
+    ' contract price back with it.
+    <Fact>
+    Public Sub Artan_imalat_artis_tablosunda_geri_alinan_sozlesme_bedeli_yeniden_hesaplanir()
+        Calistir(Sub()
+                     Dim a = ArtanAc("45900")
+                     Tikla(a, "Anahtartes_artis")
+                     Gir(a, 11, 3, "50000")
+                     Assert.Equal("67.666,67", H(a, 10, 3))
+                     Tikla(a, "Toolgerial")
+                     Assert.Equal({"62.200", "45.900"}, Sutun(a, 3, 10, 11))
+                     Kapat(a, "Calisma_Kitap")
+                 End Sub)
+    End Sub
+
+    ' A saved price minutes cell with a double quote in it comes back whole, with the cells around
+    ' it.
+    <Fact>
+    Public Sub Fiyat_tutanaginda_tirnakli_hucre_yeniden_acilinca_korunur()
+        Calistir(Sub()
+                     Dim a = ArtanAc("45900")
+                     Sayfa("fiyattutanagi.met", False, {"Y.1 Yeni iş"}, {"1/2"" boru", "Demir"})
+                     Tikla(a, "Fiyat_tutanagi")
+                     Assert.Equal({"Y.1 Yeni iş", "1/2"" boru"}, Sutun(a, 1, 1, 2))
+                     Assert.Equal("Demir", H(a, 2, 2))
                      Kapat(a, "Calisma_Kitap")
                  End Sub)
     End Sub

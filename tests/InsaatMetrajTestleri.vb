@@ -459,4 +459,81 @@ Public Class InsaatMetrajTestleri
                                   Assert.False(DirectCast(Uye(f, "Pursantaj"), Button).Enabled)
                               End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Son_kalem_silinince_icmale_girilmeden_diger_sayfalar_acilmaz()
+        IsIle("Son kalem silindi", Sub(f)
+                                       IkiKalem(f)
+                                       Tikla(f, "Metrajform")
+                                       Kalem(f, 1, "1", "23.100", "Profil")
+                                       Gir(f, 2, 4, "2")
+                                       Kalem(f, 3, "2", "23.101", "Lama")
+                                       Gir(f, 4, 4, "3")
+                                       Tikla(f, "Metrajicmali")
+                                       ' Deleting the last item's two rows changes no record that remains.
+                                       For Each sayfa In {"Metraj", "Metrajform"}
+                                           Tikla(f, sayfa)
+                                           Izgara(f).Row = 3 : Izgara(f).Col = 1
+                                           Tikla(f, "TekSatirsilMenu")
+                                           Tikla(f, "TekSatirsilMenu")
+                                           Mesajlar.Clear()
+                                           Tikla(f, "Pursantaj")
+                                           Assert.True(Mesajlar.Any(Function(m) m.StartsWith("Metraj Sayfanıza veri girişi yaptınız.")), sayfa)
+                                           Tikla(f, "Metrajicmali")
+                                       Next
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Mukayeselide_ihale_bedeli_menuleri_sayfayi_oldugu_gibi_birakir()
+        IsIle("Mukayeseli ihale", Sub(f)
+                                      IkiKalem(f)
+                                      Tikla(f, "Metrajicmali")
+                                      Gir(f, 1, 6, "10") : Gir(f, 2, 6, "20")
+                                      Tikla(f, "Calismakitap")
+                                      With Global.galrotia.My.MyProject.Forms
+                                          Tikla(.Calisma_kitaplari, "Icmalsay")
+                                          Bekle()
+                                          Tikla(.Icmal, "Icmalsayfa")
+                                          Tikla(.Icmal, "Calismakitap")
+                                          Tikla(.Calisma_kitaplari, "Insaatmukayeseli")
+                                          Bekle()
+                                      End With
+                                      f = Global.galrotia.My.MyProject.Forms.Insaat_metraj
+                                      ' The first save of a page in the comparison starts its own files.
+                                      For Each sayfa In {"Metraj", "Metrajicmali", "Metraj"}
+                                          Tikla(f, sayfa)
+                                      Next
+                                      For Each menu In {"GeneleOranlaMenu", "slereOranlaMenu", "GrubuOraniylaBulMenu"}
+                                          Mesajlar.Clear()
+                                          Tikla(f, menu)
+                                          Assert.Contains(Mesajlar, Function(m) m.StartsWith("'MUKAYESELİ' de çalışıyorsunuz."))
+                                          ' The refusal leaves the Metraj page shown as it was.
+                                          Assert.True(Izgara(f).Visible, menu)
+                                          Assert.False(DirectCast(Uye(f, "Metraj"), Button).Enabled, menu)
+                                          Assert.Equal({"Kazı", "2", "Beton"}, {H(f, 1, 3), H(f, 2, 4), H(f, 3, 3)})
+                                      Next
+                                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Demir_capi_30_birim_agirligi_5_55()
+        IsIle("Demir 30", Sub(f)
+                              Tikla(f, "Demirmetraj")
+                              Kalem(f, 1, "1", "23.200", "Demir")
+                              Gir(f, 2, 4, "30")
+                              Assert.Equal("5,55", H(f, 2, 5))
+                          End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Ok_tusu_hucreyi_silmez()
+        IsIle("Ok tuşu", Sub(f)
+                             IkiKalem(f)
+                             Dim g = Izgara(f)
+                             g.Row = 1 : g.Col = 3
+                             Cagir(f, "AxMSFlexGrid1_KeyDownEvent", g, New AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent(CShort(Keys.Right)))
+                             Assert.Equal("Kazı", H(f, 1, 3))
+                         End Sub)
+    End Sub
 End Class

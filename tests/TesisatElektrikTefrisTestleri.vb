@@ -451,4 +451,38 @@ Public Class TesisatElektrikTefrisTestleri
                                   Assert.Equal(New String() {"Valf 1/2'", "Boru"}, {H(f, 1, 3), H(f, 3, 3)})
                               End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Son_kalem_silinince_icmal_guncellenmeli_uyarisi_verilir()
+        HerDalda("kalem silme", Sub(d, f)
+                                    Tikla(f, "Metraj")
+                                    Kalem(f, 1, "1", "15.140.1001", "Boru", "2")
+                                    Kalem(f, 3, "2", "15.140.1002", "Vana", "5")
+                                    Tikla(f, "Metrajicmali")
+                                    Tikla(f, "Metraj")
+                                    ' The last item goes; the records of the first stay as saved.
+                                    Izgara(f).Row = 3
+                                    Tikla(f, "TekSatirsilMenu")
+                                    Mesajlar.Clear()
+                                    Tikla(f, "Pursantaj")
+                                    Assert.Contains("Metraj Sayfanıza veri girişi yaptınız. 'METRAJ İCMALİ' sayfasına giriş yaparak güncellemiş olacaksınız. ", Mesajlar)
+                                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Ok_tuslari_hucreleri_silmez_ve_degistirmez()
+        HerDalda("ok tuşları", Sub(d, f)
+                                   Tikla(f, "Metraj")
+                                   Kalem(f, 1, "1", "15.140.1001", "Boru", "2")
+                                   Dim g = Izgara(f)
+                                   g.Row = 1 : g.Col = 3
+                                   Cagir(f, "AxMSFlexGrid1_KeyDownEvent", g, New AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent(CShort(Keys.Right)))
+                                   Assert.Equal("Boru", H(f, 1, 3))
+                                   Tikla(f, "Metrajicmali")
+                                   Tikla(f, "Mahal3")
+                                   g.Row = 2 : g.Col = 4
+                                   Cagir(f, "AxMSFlexGrid1_KeyDownEvent", g, New AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent(CShort(Keys.Down)))
+                                   Assert.Equal("", H(f, 2, 4))
+                               End Sub)
+    End Sub
 End Class
