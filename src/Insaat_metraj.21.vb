@@ -71,26 +71,11 @@ Partial Public Class Insaat_metraj
                 Top_R(Geri_Al_Sayac) = .TopRow
                 Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
 
-                ileri_Sayac = -1
-                Geri_Al_Sayac = Geri_Al_Sayac + 1
-                If Geri_Al_Sayac >= Geri_Al_Yazi.Count Then
-                    ReDim Preserve Geri_Al_Yazi(UBound(Geri_Al_Yazi) + 1)
-                    ReDim Preserve Geri_Al_Row(UBound(Geri_Al_Row) + 1)
-                    ReDim Preserve Geri_Al_Col(UBound(Geri_Al_Col) + 1)
-                    ReDim Preserve Al_Row(UBound(Al_Row) + 1)
-                    ReDim Preserve Al_Col(UBound(Al_Col) + 1)
-                    ReDim Preserve Top_R(UBound(Top_R) + 1)
-                End If
                 .Row = pozyolu
                 .Col = 2
                 .RowSel = pozyolu
                 .ColSel = 2
-                Geri_Al_Row(Geri_Al_Sayac) = .Row
-                Geri_Al_Col(Geri_Al_Sayac) = .Col
-                Al_Row(Geri_Al_Sayac) = .RowSel
-                Al_Col(Geri_Al_Sayac) = .ColSel
-                Top_R(Geri_Al_Sayac) = .TopRow
-                Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
+                Degis_gerial(AxMSFlexGrid1)
                 Dim A As String
                 Dim L As String
                 Dim K As Integer
