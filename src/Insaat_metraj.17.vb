@@ -312,6 +312,7 @@ sonraki1:
             Metrajicmali.BackColor = Color.Aqua
             Exit Sub
         End If
+        ' Eğer ihale bedeli bulunmuşsa
         If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
             MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", vbOKOnly + vbInformation + vbDefaultButton1, "Bilgi")
             Exit Sub
@@ -375,80 +376,74 @@ sonraki1:
             .ColAlignment(6) = 4
             Dim yukleme_s1 As String = ""
             kze = 0
-            ' Eğer ihale bedeli bulunmuşsa
-            If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", vbOKOnly + vbInformation + vbDefaultButton1, "Bilgi")
-                Exit Sub
-            Else
-                Text1_yazibuyuk(TextBox1, False)
-                yukleme_s1 = ""
-                AxMSFlexGrid2.Clear()          ' metraj icmal dosyasını yükleyecek
-                AxMSFlexGrid2.Rows = 525
-                AxMSFlexGrid2.Cols = 9
-                AxMSFlexGrid4.Clear()          ' pozlar eşitlendikten sonra oluşan sıralı dizi
-                AxMSFlexGrid4.Rows = 525
-                AxMSFlexGrid4.Cols = 9
-                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", FileAttribute.Normal) <> "" Then
-                    ' Input overwrites yukleme_s1 on each pass, so only the last field read from
-                    ' purins.met is kept and pasted.
-                    Err.Clear()
-                    FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", OpenMode.Input, OpenAccess.Read, , -1)
-                    Do Until EOF(4)
-                        Input(4, yukleme_s1)
-                        If Err.Number <> 0 Then Exit Do
-                    Loop
-                    AxMSFlexGrid2.Col = 0
-                    AxMSFlexGrid2.Row = 1
-                    ' Clip fills the selection from row 1, col 0 to the last cell with the tab and
-                    ' line separated text.
-                    AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
-                    AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                    AxMSFlexGrid2.Clip = Sayi_Yazi(yukleme_s1)
+            Text1_yazibuyuk(TextBox1, False)
+            yukleme_s1 = ""
+            AxMSFlexGrid2.Clear()          ' metraj icmal dosyasını yükleyecek
+            AxMSFlexGrid2.Rows = 525
+            AxMSFlexGrid2.Cols = 9
+            AxMSFlexGrid4.Clear()          ' pozlar eşitlendikten sonra oluşan sıralı dizi
+            AxMSFlexGrid4.Rows = 525
+            AxMSFlexGrid4.Cols = 9
+            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", FileAttribute.Normal) <> "" Then
+                ' Input overwrites yukleme_s1 on each pass, so only the last field read from
+                ' purins.met is kept and pasted.
+                Err.Clear()
+                FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purins.met", OpenMode.Input, OpenAccess.Read, , -1)
+                Do Until EOF(4)
+                    Input(4, yukleme_s1)
+                    If Err.Number <> 0 Then Exit Do
+                Loop
+                AxMSFlexGrid2.Col = 0
+                AxMSFlexGrid2.Row = 1
+                ' Clip fills the selection from row 1, col 0 to the last cell with the tab and
+                ' line separated text.
+                AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
+                AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
+                AxMSFlexGrid2.Clip = Sayi_Yazi(yukleme_s1)
 
-                    FileClose(4)
-                End If
-                ' metraj_sayfasının2 sutunu buraya aktarılıyor.
-                Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
-                ' yuzdesat ends as the last row with an amount in column 7. For example, amounts
-                ' in rows 1 to 12 give yuzdesat = 12 and, below, Rows = 13, so that row is the
-                ' last one shown. With no amounts it stays 1 and the grid keeps two rows.
-                yuzdesat = 1
-                For i = 1 To AxMSFlexGrid4.Rows - 1
-                    .TextMatrix(i, 1) = AxMSFlexGrid4.TextMatrix(i, 1)
-                    .TextMatrix(i, 2) = AxMSFlexGrid4.TextMatrix(i, 2)
-                    .TextMatrix(i, 3) = AxMSFlexGrid4.TextMatrix(i, 3)
-                    .TextMatrix(i, 4) = AxMSFlexGrid4.TextMatrix(i, 7)
-                    If Trim(AxMSFlexGrid4.TextMatrix(i, 7)) <> "" Then yuzdesat = i
-                Next i
-                Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
-                ' Trimming comes after Man_sirakoyilk, so the layout routine still sees all 525
-                ' rows.
-                .Rows = yuzdesat + 1
-                AxMSFlexGrid4.Clear()
-                AxMSFlexGrid4.Rows = 525
-                AxMSFlexGrid4.Cols = 7
-                yukleme_s1 = ""
-                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalins.met", FileAttribute.Normal) <> "" Then
-                    Err.Clear()
-                    FileOpen(123, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalins.met", OpenMode.Input, OpenAccess.Read, , -1)
-                    Do Until EOF(123)
-                        Input(123, yukleme_s1)
-                        If Err.Number <> 0 Then Exit Do
-                    Loop
-                    ' ihalins.met is pasted from column 1 into a 7-column grid, without the
-                    ' Sayi_Yazi conversion used for purins.met.
-                    AxMSFlexGrid4.Col = 1
-                    AxMSFlexGrid4.Row = 1
-                    AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
-                    AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
-                    AxMSFlexGrid4.Clip = yukleme_s1
-                    FileClose(123)
-                End If
-
-                Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
-                .Visible = True
-                .TopRow = 1
+                FileClose(4)
             End If
+            ' metraj_sayfasının2 sutunu buraya aktarılıyor.
+            Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
+            ' yuzdesat ends as the last row with an amount in column 7. For example, amounts
+            ' in rows 1 to 12 give yuzdesat = 12 and, below, Rows = 13, so that row is the
+            ' last one shown. With no amounts it stays 1 and the grid keeps two rows.
+            yuzdesat = 1
+            For i = 1 To AxMSFlexGrid4.Rows - 1
+                .TextMatrix(i, 1) = AxMSFlexGrid4.TextMatrix(i, 1)
+                .TextMatrix(i, 2) = AxMSFlexGrid4.TextMatrix(i, 2)
+                .TextMatrix(i, 3) = AxMSFlexGrid4.TextMatrix(i, 3)
+                .TextMatrix(i, 4) = AxMSFlexGrid4.TextMatrix(i, 7)
+                If Trim(AxMSFlexGrid4.TextMatrix(i, 7)) <> "" Then yuzdesat = i
+            Next i
+            Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
+            ' Trimming comes after Man_sirakoyilk, so the layout routine still sees all 525
+            ' rows.
+            .Rows = yuzdesat + 1
+            AxMSFlexGrid4.Clear()
+            AxMSFlexGrid4.Rows = 525
+            AxMSFlexGrid4.Cols = 7
+            yukleme_s1 = ""
+            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalins.met", FileAttribute.Normal) <> "" Then
+                Err.Clear()
+                FileOpen(123, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalins.met", OpenMode.Input, OpenAccess.Read, , -1)
+                Do Until EOF(123)
+                    Input(123, yukleme_s1)
+                    If Err.Number <> 0 Then Exit Do
+                Loop
+                ' ihalins.met is pasted from column 1 into a 7-column grid, without the
+                ' Sayi_Yazi conversion used for purins.met.
+                AxMSFlexGrid4.Col = 1
+                AxMSFlexGrid4.Row = 1
+                AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
+                AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
+                AxMSFlexGrid4.Clip = yukleme_s1
+                FileClose(123)
+            End If
+
+            Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
+            .Visible = True
+            .TopRow = 1
         End With
         ' The percentages entered in column 5 give the approximate cost in column 6 through
         ' Hesapihal.
