@@ -55,11 +55,12 @@ Public Class Kullanici_ekle
 
     End Sub
     '***************************************************************************************************************************************
-    Private Sub Kullanici_ekle_Closed(sender As Object, e As EventArgs) Handles Me.Closed
+    Private Sub Kullanici_ekle_Closed(sender As Object, e As EventArgs) Handles Me.FormClosing
         On Error Resume Next
         If Sorgulama = "" Then
             mesaj = MsgBox("Kullanıcı bilgilerini girmediniz program sonlanacak, emin misiniz?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Kullanıcı Bilgileri Girilmedi")
             If mesaj = vbYes Then End
+            DirectCast(e, FormClosingEventArgs).Cancel = True
 
         Else
             Galrotia.Show()
@@ -75,6 +76,8 @@ Public Class Kullanici_ekle
                 Galrotia.Show()
             End If
         ElseIf sildegis = 2 Then
+            FormBos()
+            If hata = False Then Exit Sub
             Veri_Degis()
             If sildegis = 4 Then
                 Me.Close()
@@ -86,7 +89,7 @@ Public Class Kullanici_ekle
             'kayit varmi sorgula..varsa giriş olmuyor
             Veri_tab_Ekle()
             If tam = True Then
-                Sorgulama = Trim(Fkullanici.Text)
+                If Sorgulama = "" Then Sorgulama = Trim(Fkullanici.Text)
                 Me.Close()
                 Galrotia.Show()
             End If
@@ -264,7 +267,7 @@ Public Class Kullanici_ekle
                 kayitno = kayitno + 1
                 FileGet(7, kullanici, kayitno)
                 Karsilasma = Sayi_Yazi(kullanici.KAdi)
-                If Trim(Fkullanici.Text) <> Karsilasma Then
+                If Sorgulama <> Karsilasma Then
                     kay2 += 1
                     FilePut(8, kullanici, kay2)
                 End If
@@ -283,6 +286,7 @@ Public Class Kullanici_ekle
             FileClose(8)
             Kill(dosyaadi)
             Rename(Application.StartupPath & "\Veri\yeddata5.met", dosyaadi)
+            Sorgulama = Trim(Fkullanici.Text)
             sildegis = 4
         ElseIf mesaj = vbNo Then
             Exit Sub

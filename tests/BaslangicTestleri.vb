@@ -397,6 +397,12 @@ Public Class BaslangicTestleri
                          Assert.Contains("1-şükrü", liste)
                          Assert.Contains("-" & ad, liste)
                          Tikla(ke, "ListedencıkToolStripMenuItem")
+                         Assert.Equal("şükrü", DirectCast(Uye(ke, "Fkullanici"), TextBox).Text)
+                         Tikla(ke, "Iptal")
+                         .Galrotia.Hide()
+                         Giris(ad, "ç1")
+                         Tikla(.Galrotia, "Kullanici_bilgisi")
+                         ke = .Kullanici_ekle
                          Tikla(ke, "SifreToolStripMenuItem1")
                          Assert.Equal(ad, DirectCast(Uye(ke, "Fkullanici"), TextBox).Text)
                          Yaz(ke, "FYsifre", "yeni") : Yaz(ke, "FTekrar", "yeni")
