@@ -463,9 +463,9 @@ Public Class On_izleme_grid
         Pag.Image = AxMSFlexGrid1.Picture
 
         Dim bm1 As Bitmap = New Bitmap(gwidth, hheight)
-        Dim bm2 As Bitmap = New Bitmap(gwidth, hheight)
 
         Dim brush As New SolidBrush(yenitext.ForeColor)
+        Dim yazifont As New Font(yenitext.Font.Name, yenitext.Font.Size)
 
         Using g1 As Graphics = Graphics.FromImage(bm1)
 
@@ -491,13 +491,13 @@ Public Class On_izleme_grid
             yenitext.SelectionStart = 0
 
             yenitext.SelectionLength = sayfa1 - 1
-            g1.DrawString(yenitext.SelectedText, New Font(yenitext.Font.Name, yenitext.Font.Size), brush, 0, 0)
+            g1.DrawString(yenitext.SelectedText, yazifont, brush, 0, 0)
 
             If cizgivar = 1 Then
 
                 yenitext.SelectionStart = sayfa1
                 yenitext.SelectionLength = Len(yenitext.Text) - sayfa1
-                g1.DrawString(yenitext.SelectedText, New Font(yenitext.Font.Name, yenitext.Font.Size), brush, 0, 16)
+                g1.DrawString(yenitext.SelectedText, yazifont, brush, 0, 16)
 
             End If
 
@@ -511,6 +511,7 @@ Public Class On_izleme_grid
                 g1.DrawLine(myPen, 0, 32, 1045, 32)
 
             End If
+            myPen.Dispose()
 
             ' Pic.Left and Pic.Top must stay at 30 and 45, or the source corner taken from the
             ' grid picture shifts by the same amount.
@@ -523,6 +524,8 @@ Public Class On_izleme_grid
             g1.DrawImage(Pag.Image, srcRect, destRect, GraphicsUnit.Pixel)
 
         End Using
+        brush.Dispose()
+        yazifont.Dispose()
 
         Pic.Image = bm1
 
@@ -968,14 +971,18 @@ Public Class On_izleme_grid
 
 
 
+            Dim eskiresim As Image = Pic.Image
             Pic.Image = Nothing
+            If eskiresim IsNot Nothing Then eskiresim.Dispose()
+            eskiresim = Pag.Image
             Pag.Image = Nothing
+            If eskiresim IsNot Nothing Then eskiresim.Dispose()
 
             Pag.Image = AxMSFlexGrid1.Picture
             Dim bm1 As Bitmap = New Bitmap(gwidth, hheight)
-            Dim bm2 As Bitmap = New Bitmap(gwidth, hheight)
 
             Dim brush As New SolidBrush(yntext.ForeColor)
+            Dim yazifont As New Font(yntext.Font.Name, yntext.Font.Size)
 
             Using g1 As Graphics = Graphics.FromImage(bm1)
 
@@ -995,13 +1002,13 @@ Public Class On_izleme_grid
                 yntext.SelectionStart = 0
 
                 yntext.SelectionLength = sayfa1 - 1
-                g1.DrawString(yntext.SelectedText, New Font(yntext.Font.Name, yntext.Font.Size), brush, 0, 0)
+                g1.DrawString(yntext.SelectedText, yazifont, brush, 0, 0)
 
                 If cizgivar = 1 Then
 
                     yntext.SelectionStart = sayfa1
                     yntext.SelectionLength = Len(yntext.Text) - sayfa1
-                    g1.DrawString(yntext.SelectedText, New Font(yntext.Font.Name, yntext.Font.Size), brush, 0, 16)
+                    g1.DrawString(yntext.SelectedText, yazifont, brush, 0, 16)
 
                 End If
 
@@ -1015,12 +1022,15 @@ Public Class On_izleme_grid
                     g1.DrawLine(myPen, 0, 32, 1045, 32)
 
                 End If
+                myPen.Dispose()
 
                 Dim destRect As New Rectangle(Pic.Left - 30, Pic.Top - 45, gwidth, hheight)
                 Dim srcRect As New Rectangle(0, 34, gwidth, hheight)
                 g1.DrawImage(Pag.Image, srcRect, destRect, GraphicsUnit.Pixel)
 
             End Using
+            brush.Dispose()
+            yazifont.Dispose()
 
             Pic.Image = bm1
 
@@ -1315,15 +1325,19 @@ Public Class On_izleme_grid
 
         End If
 
+        Dim eskiresim As Image = Pic.Image
         Pic.Image = Nothing
+        If eskiresim IsNot Nothing Then eskiresim.Dispose()
+        eskiresim = Pag.Image
         Pag.Image = Nothing
+        If eskiresim IsNot Nothing Then eskiresim.Dispose()
 
         Pag.Image = AxMSFlexGrid1.Picture
 
         Dim bm1 As Bitmap = New Bitmap(gwidth, hheight)
-        Dim bm2 As Bitmap = New Bitmap(gwidth, hheight)
 
         Dim brush As New SolidBrush(yntext.ForeColor)
+        Dim yazifont As New Font(yntext.Font.Name, yntext.Font.Size)
 
         Using g1 As Graphics = Graphics.FromImage(bm1)
 
@@ -1343,13 +1357,13 @@ Public Class On_izleme_grid
             yntext.SelectionStart = 0
 
             yntext.SelectionLength = sayfa1 - 1
-            g1.DrawString(yntext.SelectedText, New Font(yntext.Font.Name, yntext.Font.Size), brush, 0, 0)
+            g1.DrawString(yntext.SelectedText, yazifont, brush, 0, 0)
 
             If cizgivar = 1 Then
 
                 yntext.SelectionStart = sayfa1
                 yntext.SelectionLength = Len(yntext.Text) - sayfa1
-                g1.DrawString(yntext.SelectedText, New Font(yntext.Font.Name, yntext.Font.Size), brush, 0, 16)
+                g1.DrawString(yntext.SelectedText, yazifont, brush, 0, 16)
 
             End If
 
@@ -1363,12 +1377,15 @@ Public Class On_izleme_grid
                 g1.DrawLine(myPen, 0, 32, 1045, 32)
 
             End If
+            myPen.Dispose()
 
             Dim destRect As New Rectangle(Pic.Left - 30, Pic.Top - 45, gwidth, hheight)
             Dim srcRect As New Rectangle(0, 34, gwidth, hheight)
             g1.DrawImage(Pag.Image, srcRect, destRect, GraphicsUnit.Pixel)
 
         End Using
+        brush.Dispose()
+        yazifont.Dispose()
 
         Pic.Image = bm1
 
