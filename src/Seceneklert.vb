@@ -1,6 +1,7 @@
 Public Class Seceneklert
     Private Sub Seceneklert_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         TopMost = True
+        KeyPreview = True
         Kdvorani.Text = Sifre_reg.kdv.ToString
         Bkatsayi.Text = Sifre_reg.bkat.ToString
         Damgavergi.Text = Sifre_reg.damgav.ToString
