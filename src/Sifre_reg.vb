@@ -108,13 +108,15 @@ Module Sifre_reg
         Dim U As String
         Dim regkey As Microsoft.Win32.RegistryKey
         regkey = Registry.CurrentUser.OpenSubKey("Software", True)
-        If Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Galrotia7") Is Nothing Then
-            Registry.CurrentUser.OpenSubKey("Software", True).CreateSubKey("Galrotia7")
+        Dim altkey As Microsoft.Win32.RegistryKey = regkey.OpenSubKey("Galrotia7", True)
+        If altkey Is Nothing Then
+            altkey = regkey.CreateSubKey("Galrotia7")
         End If
-        If regkey.OpenSubKey("Galrotia7").GetValue(strPath) Is Nothing Then
-            Registry.CurrentUser.OpenSubKey("Software", True).OpenSubKey("Galrotia7", True).SetValue(strPath, strValue)
+        If altkey.GetValue(strPath) Is Nothing Then
+            altkey.SetValue(strPath, strValue)
         End If
-        U = regkey.OpenSubKey("Galrotia7").GetValue(strPath)
+        U = altkey.GetValue(strPath)
+        altkey.Close()
         regkey.Close()
         Return U
     End Function
@@ -123,12 +125,14 @@ Module Sifre_reg
         Dim U As String
         Dim regkey As Microsoft.Win32.RegistryKey
         regkey = Registry.CurrentUser.OpenSubKey("Software", True)
-        If Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Galrotia7") Is Nothing Then
-            Registry.CurrentUser.OpenSubKey("Software", True).CreateSubKey("Galrotia7")
+        Dim altkey As Microsoft.Win32.RegistryKey = regkey.OpenSubKey("Galrotia7", True)
+        If altkey Is Nothing Then
+            altkey = regkey.CreateSubKey("Galrotia7")
         End If
 
-        Registry.CurrentUser.OpenSubKey("Software", True).OpenSubKey("Galrotia7", True).SetValue(strPath, strValue)
-        U = regkey.OpenSubKey("Galrotia7").GetValue(strPath)
+        altkey.SetValue(strPath, strValue)
+        U = altkey.GetValue(strPath)
+        altkey.Close()
         regkey.Close()
         Return U
     End Function
