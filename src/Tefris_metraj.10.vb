@@ -180,7 +180,7 @@ Partial Public Class Tefris_metraj
                 End If
 
                 For Sayakzc = 1 To .Rows - 1
-                    If Trim(.get_TextMatrix(Sayakzc, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
+                    If Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) <> "" And Trim(.get_TextMatrix(Sayakzc, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
                         .set_TextMatrix(Sayakzc, 8, AxMSFlexGrid4.get_TextMatrix(kze, 4))
                         .set_TextMatrix(Sayakzc, 9, AxMSFlexGrid4.get_TextMatrix(kze, 7))
 
