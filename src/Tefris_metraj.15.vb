@@ -267,6 +267,10 @@ sonraki2:
             Metrajicmali.BackColor = Color.Aqua
             Exit Sub
         End If
+        If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+            MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", vbInformation + vbOKOnly, "Bilgi")
+            Exit Sub
+        End If
 
         Dugme_Kullan()
         ' The connection check runs only for the KULLANICI setting; if it reports no connection,
@@ -449,6 +453,10 @@ sonraki2:
 
             MsgBox("Metraj Sayfanıza veri girişi yaptınız. 'METRAJ İCMALİ' sayfasına giriş yaparak güncellemiş olacaksınız. ", vbCritical + vbOKOnly, "Uyarı")
             Metrajicmali.BackColor = Color.Aqua
+            Exit Sub
+        End If
+        If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+            MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", vbInformation + vbOKOnly, "Bilgi")
             Exit Sub
         End If
         Dugme_Kullan()
