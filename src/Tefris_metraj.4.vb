@@ -209,9 +209,9 @@ Partial Public Class Tefris_metraj
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
 
-        ' From here to the end, a failing statement is skipped and the next one runs, so a bad
-        ' file or grid call leaves the sheet partly set up without a message.
-        On Error Resume Next
+        ' From here to the end, a failing statement stops the setup and the failure is shown
+        ' in a message.
+        Try
         Me.Width = 1060
         panel1.Left = 827
         panel2.Left = 827
@@ -341,6 +341,10 @@ Partial Public Class Tefris_metraj
             ' The second grid gets the same 4300 rows as the first, but only 9 columns.
             .Rows = 4300
         End With
+        Catch ex As Exception
+            FileClose(61)
+            MsgBox("Metraj dosyası yüklenemedi. " & ex.Message, MsgBoxStyle.Critical, "Uyarı")
+        End Try
 
     End Sub
 
