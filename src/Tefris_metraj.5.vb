@@ -228,11 +228,14 @@ Partial Public Class Tefris_metraj
                         ' The quantities are added into the first row and the duplicate row is
                         ' removed. A blank row is appended so Rows stays constant, and kx steps
                         ' back so the row that moved up into kx is checked too.
+                        Err.Clear()
                         AxMSFlexGrid1.set_TextMatrix(kayit, 4, CDbl(AxMSFlexGrid1.get_TextMatrix(kayit, 4)) + CDbl(AxMSFlexGrid1.get_TextMatrix(kx, 4)))
-                        AxMSFlexGrid1.RowSel = kx
-                        AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
-                        AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
-                        birlestirmevar = True : kx -= 1
+                        If Err.Number = 0 Then
+                            AxMSFlexGrid1.RowSel = kx
+                            AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
+                            AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
+                            birlestirmevar = True : kx -= 1
+                        End If
                     ElseIf Trim(AxMSFlexGrid1.get_TextMatrix(kayit, 2)) = Trim(AxMSFlexGrid1.get_TextMatrix(kx, 2)) And AxMSFlexGrid1.get_TextMatrix(kayit, 8) = AxMSFlexGrid1.get_TextMatrix(kx, 8) And al.Contains(Trim(AxMSFlexGrid1.get_TextMatrix(kayit, 2))) = False Then
                         AxMSFlexGrid1.Row = kx
                         AxMSFlexGrid1.Col = 1
@@ -242,7 +245,10 @@ Partial Public Class Tefris_metraj
                         AxMSFlexGrid1.Focus()
                         mesaj = MsgBox("Aynı Pozu Bir Daha Kullanmışsınız. Birleştirilsinmi?", 4 + 32, "BİRLEŞTİRME")
                         If mesaj = 6 Then
+                            Err.Clear()
                             AxMSFlexGrid1.set_TextMatrix(kayit, 4, CDbl(AxMSFlexGrid1.get_TextMatrix(kayit, 4)) + CDbl(AxMSFlexGrid1.get_TextMatrix(kx, 4)))
+                        End If
+                        If mesaj = 6 And Err.Number = 0 Then
                             ' The approved poz goes into the first empty column 0 cell and into
                             ' al, so later duplicates of it merge without asking again.
                             For d = 1 To AxMSFlexGrid1.Rows - 1
@@ -370,9 +376,9 @@ Partial Public Class Tefris_metraj
         AxMSFlexGrid2.Rows = 525
         AxMSFlexGrid2.Cols = 9
         Dim purrisdosya As String
-        ' Unlike the summary view, this always reads purrismuk.met in comparative mode and does
-        ' not fall back to purris.met. If that file is absent, AxMSFlexGrid2 stays empty.
-        If Mukayeseli.Visible = True Then
+        ' As in the summary view, purrismuk.met is read in comparative mode when it exists;
+        ' otherwise purris.met is read.
+        If Mukayeseli.Visible = True And Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purrismuk.met") <> "" Then
             purrisdosya = "purrismuk.met"
         Else
             purrisdosya = "purris.met"
