@@ -97,9 +97,10 @@ Partial Public Class Tefris_metraj
             dosmetr = "purris.met"
         End If
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & dosmetr, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & dosmetr, OpenMode.Input, OpenAccess.Read)
             ' Each Input overwrites metr, so only the last field read is pasted.
-            Do While Not EOF(64)
+            Do While Err.Number = 0 AndAlso Not EOF(64)
                 Input(64, metr)
             Loop
             ' Clip pastes tab and line separated text into the selection, starting at row 1,
@@ -259,8 +260,9 @@ Partial Public Class Tefris_metraj
         AxMSFlexGrid2.Cols = 9
         metr = ""
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & dosmetr, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & dosmetr, OpenMode.Input, OpenAccess.Read)
-            Do While Not EOF(64)
+            Do While Err.Number = 0 AndAlso Not EOF(64)
                 Input(64, metr)
             Loop
             AxMSFlexGrid2.Col = 0
@@ -277,8 +279,9 @@ Partial Public Class Tefris_metraj
         AxMSFlexGrid2.Clear()
         metr = ""
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & bireku, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(63, galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\" & bireku, OpenMode.Input, OpenAccess.Read)
-            Do While Not EOF(63)
+            Do While Err.Number = 0 AndAlso Not EOF(63)
                 Input(63, metr)
             Loop
             ' This paste starts at column 1, not column 0 as the first one does.
