@@ -35,8 +35,8 @@ Partial Public Class Tesisat_metraj
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
 
-        ' From here on, any runtime error skips to the next statement. A failing step can leave
-        ' the grid partly filled without any message.
+        ' During the layout steps, any runtime error skips to the next statement. Errors while
+        ' loading the descriptions are reported to the user and stop the page.
         On Error Resume Next
         Width = 1060
         panel1.Left = 828
@@ -78,6 +78,7 @@ Partial Public Class Tesisat_metraj
         AxMSFlexGrid2.Rows = 1020
         AxMSFlexGrid2.Cols = 6
 
+        On Error GoTo Tarif_Hata
         Dim buffer As String = ""
         Dim buffertarif, bufferpur As String
         ' On the comparative page, the files ending in "muk.met" are used when present. Otherwise
@@ -160,6 +161,7 @@ Partial Public Class Tesisat_metraj
             Next a
         End With
         baglanti.Close()
+        On Error Resume Next
 
         ' Yüklenen tarifleri maksimum yüksekliğe kadar artırma----
         For kze = 1 To AxMSFlexGrid1.Rows - 1
@@ -191,6 +193,13 @@ Partial Public Class Tesisat_metraj
         Toolsayfageri.Enabled = False
         Toolsayfaileri.Enabled = False
         Toolpozekle.Enabled = False
+        Exit Sub
+Tarif_Hata:
+        ' The page is not shown, so leaving it saves no partly loaded page over the files.
+        MsgBox("Tarifler yüklenirken hata oluştu: " & Err.Description, MsgBoxStyle.Critical, "Uyarı")
+        FileClose(12)
+        FileClose(14)
+        baglanti.Close()
     End Sub
 
     Private Sub Mukayeseli_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Mukayeseli.Click
