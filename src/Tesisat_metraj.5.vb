@@ -14,9 +14,9 @@ Partial Public Class Tesisat_metraj
                     .Nodes.Clear()
                     strProjeAdı = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\", vbDirectory)
                     ' This loops while Dir returns a name. With vbDirectory, Dir also returns
-                    ' plain files and the "." and ".." entries, so these appear as nodes too.
+                    ' plain files and the "." and ".." entries, so only real folders are added.
                     Do Until Not strProjeAdı <> ""
-                        If Len(strProjeAdı) >= 1 Then .Nodes.Add(Trim(strProjeAdı))
+                        If Len(strProjeAdı) >= 1 AndAlso strProjeAdı <> "." AndAlso strProjeAdı <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & strProjeAdı) And vbDirectory) = vbDirectory Then .Nodes.Add(Trim(strProjeAdı))
                         strProjeAdı = Dir()
                     Loop
                 End With
@@ -334,10 +334,11 @@ Partial Public Class Tesisat_metraj
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyaad, FileAttribute.Normal) <> "" Then
                 ' File number 10 is fixed. It is closed right after the paste, and under Resume
                 ' Next the close still runs if Clip fails.
+                Err.Clear()
                 FileOpen(10, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyaad, OpenMode.Input, OpenAccess.Read)
                 ' Each Input call overwrites sj, so only the last field read from the file reaches
                 ' the grid.
-                While Not EOF(10)
+                While Err.Number = 0 AndAlso Not EOF(10)
                     Input(10, sj)
                 End While
                 ' The selection runs from column 1 to Cols - 2 (column 11), so Clip fills SN
