@@ -229,15 +229,18 @@ Partial Public Class Tesisat_metraj
                     ' quantity is added, and the repeated row is removed.
                     If Trim(AxMSFlexGrid1.get_TextMatrix(i, 2)) = Trim(AxMSFlexGrid1.get_TextMatrix(k, 2)) And yenibir.Contains(Trim(AxMSFlexGrid1.get_TextMatrix(i, 2))) Then
                         ' A quantity that CDbl cannot read raises an error, which is skipped. Row
-                        ' i's quantity then stays unchanged.
+                        ' i's quantity then stays unchanged and row k is kept.
+                        Err.Clear()
                         AxMSFlexGrid1.set_TextMatrix(i, 4, CDbl(AxMSFlexGrid1.get_TextMatrix(i, 4)) + CDbl(AxMSFlexGrid1.get_TextMatrix(k, 4)))
-                        AxMSFlexGrid1.RowSel = k
-                        AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
-                        AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
-                        zaa = True
-                        ' The row after k has moved up into position k, so k is stepped back to
-                        ' examine it.
-                        k -= 1
+                        If Err.Number = 0 Then
+                            AxMSFlexGrid1.RowSel = k
+                            AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
+                            AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
+                            zaa = True
+                            ' The row after k has moved up into position k, so k is stepped back to
+                            ' examine it.
+                            k -= 1
+                        End If
                     ElseIf Trim(AxMSFlexGrid1.get_TextMatrix(i, 2)) = Trim(AxMSFlexGrid1.get_TextMatrix(k, 2)) And AxMSFlexGrid1.get_TextMatrix(i, 8) = AxMSFlexGrid1.get_TextMatrix(k, 8) And Not yenibir.Contains(Trim(AxMSFlexGrid1.get_TextMatrix(i, 2))) Then
                         AxMSFlexGrid1.Row = k
                         AxMSFlexGrid1.Col = 1
@@ -248,19 +251,22 @@ Partial Public Class Tesisat_metraj
                         mesaj = MsgBox("Aynı Pozu Bir Daha Kullanmışsınız. Birleştirilsinmi?", vbYesNo + MsgBoxStyle.Question, "BİRLEŞTİRME")
 
                         If mesaj = vbYes Then
+                            Err.Clear()
                             AxMSFlexGrid1.set_TextMatrix(i, 4, CDbl(AxMSFlexGrid1.get_TextMatrix(i, 4)) + CDbl(AxMSFlexGrid1.get_TextMatrix(k, 4)))
-                            For kk = 1 To AxMSFlexGrid1.Rows - 1
-                                If Trim(AxMSFlexGrid1.get_TextMatrix(kk, 0)) = "" Then Exit For
-                            Next
-                            ' The poz goes into the first empty column 0 cell and into yenibir, so
-                            ' later repeats of it merge without a prompt.
-                            AxMSFlexGrid1.set_TextMatrix(kk, 0, Trim(AxMSFlexGrid1.get_TextMatrix(i, 2)))
-                            yenibir.Add(Trim(AxMSFlexGrid1.get_TextMatrix(i, 2)))
-                            AxMSFlexGrid1.RowSel = k
-                            AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
-                            AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
-                            zaa = True
-                            k -= 1
+                            If Err.Number = 0 Then
+                                For kk = 1 To AxMSFlexGrid1.Rows - 1
+                                    If Trim(AxMSFlexGrid1.get_TextMatrix(kk, 0)) = "" Then Exit For
+                                Next
+                                ' The poz goes into the first empty column 0 cell and into yenibir, so
+                                ' later repeats of it merge without a prompt.
+                                AxMSFlexGrid1.set_TextMatrix(kk, 0, Trim(AxMSFlexGrid1.get_TextMatrix(i, 2)))
+                                yenibir.Add(Trim(AxMSFlexGrid1.get_TextMatrix(i, 2)))
+                                AxMSFlexGrid1.RowSel = k
+                                AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
+                                AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
+                                zaa = True
+                                k -= 1
+                            End If
                         End If
                     ElseIf k = AxMSFlexGrid1.Rows - 2 And zaa = False And yenibir.Contains(Trim(AxMSFlexGrid1.get_TextMatrix(i, 2))) Then
                         For kk = 1 To AxMSFlexGrid1.Rows - 1
