@@ -41,19 +41,19 @@ Partial Public Class Veri_bankasi
 
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
 
-                            If Trim(.TextMatrix(i, 3)) <> "" And Trim(.TextMatrix(i, 4)) <> "" Then
+                            If Trim(.TextMatrix(i, 3)) <> "" And IsNumeric(.TextMatrix(i, 4)) Then
                                 ' Poz_No <> '' keeps a grid row with an empty code from matching
                                 ' stored entries that also have no code.
                                 sorgu = "UPDATE " & veriadi & " Set Poz_Adi = @Poz_Adi, Profil_Agirligi = @Profil_Agirligi WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
 
-                            ElseIf Trim(.TextMatrix(i, 3)) = "" And Trim(.TextMatrix(i, 4)) <> "" Then
+                            ElseIf Trim(.TextMatrix(i, 3)) = "" And IsNumeric(.TextMatrix(i, 4)) Then
                                 sorgu = "UPDATE " & veriadi & " Set Profil_Agirligi = @Profil_Agirligi WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
 
-                            ElseIf Trim(.TextMatrix(i, 3)) <> "" And Trim(.TextMatrix(i, 4)) = "" Then
+                            ElseIf Trim(.TextMatrix(i, 3)) <> "" And Not IsNumeric(.TextMatrix(i, 4)) Then
                                 sorgu = "UPDATE " & veriadi & " Set Poz_Adi = @Poz_Adi WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
 
                             Else
-                                ' With both name and weight empty there is nothing to write, and
+                                ' With the name empty and no numeric weight there is nothing to write, and
                                 ' the progress bar is not advanced for this row.
                                 Continue For
                             End If
@@ -70,7 +70,7 @@ Partial Public Class Veri_bankasi
                             ' values are kept.
                             For k As Byte = 3 To .Cols - 1
 
-                                If Trim(.TextMatrix(i, k)) <> "" Then
+                                If Trim(.TextMatrix(i, k)) <> "" And (k < 7 Or IsNumeric(.TextMatrix(i, k))) Then
 
                                     alanbos = True
 
@@ -116,7 +116,7 @@ Partial Public Class Veri_bankasi
                             ' one column to the right, up to column 9.
                             For k As Byte = 3 To .Cols - 1
 
-                                If Trim(.TextMatrix(i, k)) <> "" Then
+                                If Trim(.TextMatrix(i, k)) <> "" And (k < 8 And k <> 6 Or IsNumeric(.TextMatrix(i, k))) Then
 
                                     alanbos2 = True
 
@@ -173,7 +173,7 @@ Partial Public Class Veri_bankasi
                         ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
 
                             If Trim(.TextMatrix(i, 4)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4).ToString)
-                            If Trim(.TextMatrix(i, 5)) <> "" And IsNumeric(.TextMatrix(i, 5)) Then Komut.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(i, 5)), 2))
+                            If Trim(.TextMatrix(i, 5)) <> "" And IsNumeric(.TextMatrix(i, 5)) Then Komut.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(i, 5)), 2))
                             If Trim(.TextMatrix(i, 6)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 6).ToString)
                             If Trim(.TextMatrix(i, 7)) <> "" And IsNumeric(.TextMatrix(i, 7)) Then Komut.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(i, 7)))
                             If Trim(.TextMatrix(i, 8)) <> "" And IsNumeric(.TextMatrix(i, 8)) Then Komut.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(i, 8)))
@@ -181,8 +181,8 @@ Partial Public Class Veri_bankasi
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
 
                             If Trim(.TextMatrix(i, 4)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4).ToString)
-                            If Trim(.TextMatrix(i, 5)) <> "" And IsNumeric(.TextMatrix(i, 5)) Then Komut.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(i, 5)), 2))
-                            If Trim(.TextMatrix(i, 6)) <> "" And IsNumeric(.TextMatrix(i, 6)) Then Komut.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CSng(.TextMatrix(i, 6)), 2))
+                            If Trim(.TextMatrix(i, 5)) <> "" And IsNumeric(.TextMatrix(i, 5)) Then Komut.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(i, 5)), 2))
+                            If Trim(.TextMatrix(i, 6)) <> "" And IsNumeric(.TextMatrix(i, 6)) Then Komut.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(i, 6)), 2))
                             If Trim(.TextMatrix(i, 7)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 7).ToString)
                             If IsNumeric(.TextMatrix(i, 8)) Then Komut.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(i, 8)))
                             If IsNumeric(.TextMatrix(i, 9)) Then Komut.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(i, 9)))
