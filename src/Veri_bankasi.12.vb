@@ -33,13 +33,13 @@ Partial Public Class Veri_bankasi
                         MDuz = True
                         SatirDb = ""
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
-                            If Trim(.TextMatrix(Satir, 3)) <> "" And Trim(.TextMatrix(Satir, 4)) <> "" Then
+                            If Trim(.TextMatrix(Satir, 3)) <> "" And Trim(.TextMatrix(Satir, 4)) <> "" And IsNumeric(.TextMatrix(Satir, 4)) Then
                                 ' A table name cannot be bound as a parameter, so veriadi is
                                 ' concatenated into the SQL.
                                 SatirDb = "UPDATE " & veriadi & " Set Poz_Adi = @Poz_Adi, Profil_Agirligi = @Profil_Agirligi WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
-                            ElseIf Trim(.TextMatrix(Satir, 3)) = "" And Trim(.TextMatrix(Satir, 4)) <> "" Then
+                            ElseIf Trim(.TextMatrix(Satir, 3)) = "" And Trim(.TextMatrix(Satir, 4)) <> "" And IsNumeric(.TextMatrix(Satir, 4)) Then
                                 SatirDb = "UPDATE " & veriadi & " Set Profil_Agirligi = @Profil_Agirligi WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
-                            ElseIf Trim(.TextMatrix(Satir, 3)) <> "" And Trim(.TextMatrix(Satir, 4)) = "" Then
+                            ElseIf Trim(.TextMatrix(Satir, 3)) <> "" Then
                                 SatirDb = "UPDATE " & veriadi & " Set Poz_Adi = @Poz_Adi WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
                             Else
                                 ' Name and weight are both empty, so there is no update. The row
@@ -52,7 +52,7 @@ Partial Public Class Veri_bankasi
                             ' Only columns 3–8 add a SET clause. The Byte counter needs .Cols - 1
                             ' to stay within 255.
                             For SutunSayisi As Byte = 3 To .Cols - 1
-                                If Trim(.TextMatrix(Satir, SutunSayisi)) <> "" Then
+                                If Trim(.TextMatrix(Satir, SutunSayisi)) <> "" And (IsNumeric(.TextMatrix(Satir, SutunSayisi)) Or (SutunSayisi <> 5 And SutunSayisi <> 7 And SutunSayisi <> 8)) Then
                                     Kontrol = True
                                     Select Case SutunSayisi
                                         Case 3
@@ -88,7 +88,7 @@ Partial Public Class Veri_bankasi
                             SatirDb = "UPDATE " & veriadi & " Set "
                             Kontrol = False
                             For SutunSayisi As Byte = 3 To .Cols - 1
-                                If Trim(.TextMatrix(Satir, SutunSayisi)) <> "" Then
+                                If Trim(.TextMatrix(Satir, SutunSayisi)) <> "" And (IsNumeric(.TextMatrix(Satir, SutunSayisi)) Or (SutunSayisi <> 5 And SutunSayisi <> 6 And SutunSayisi <> 8 And SutunSayisi <> 9)) Then
                                     Kontrol = True
                                     Select Case SutunSayisi
                                         Case 3
@@ -125,8 +125,8 @@ Partial Public Class Veri_bankasi
                         ' The untrimmed cell text is bound, so surrounding spaces must match the
                         ' stored Poz_No.
                         sorgu.Parameters.AddWithValue("@Poz_No", .TextMatrix(Satir, 2).ToString)
-                        ' A parameter is added only when its cell is non-empty, the same rule that
-                        ' put its SET clause into SatirDb. Change both together.
+                        ' A parameter is added only when its cell is non-empty (and numeric for number
+                        ' columns), the same rule that put its SET clause into SatirDb. Change both together.
                         If Trim(.TextMatrix(Satir, 3)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(Satir, 3).ToString)
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
                             ' IsNumeric and CSng use the current culture. Under a comma-decimal
