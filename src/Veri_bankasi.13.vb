@@ -10,6 +10,7 @@ Partial Public Class Veri_bankasi
         Try
             ' Row 0 is the header and results start at row 1, so more than 29,999 rows cannot fit
             ' and end in the Catch.
+            AxMSFlexGrid1.Clear()
             AxMSFlexGrid1.Rows = 30000
             AxMSFlexGrid1.ColWidth(0) = 500
             AxMSFlexGrid1.ColWidth(1) = 1500
@@ -120,11 +121,11 @@ Partial Public Class Veri_bankasi
     Private Sub YeniPozlariEkleMenuItem_Click(sender As Object, e As EventArgs) Handles YeniPozlariEkleMenuItem.Click
         Dim sorguName As String = ""
         Dim UPD As Boolean
+        mesaj = MsgBox("KİTABINIZA GİRDİĞİNİZ KALEMLER EKLENECEKTİR, DEVAM ETMAK İSTİYORMUSUNUZ?", vbQuestion + vbYesNo, "YENİ KALEMLER")
+        If mesaj = vbNo Then
+            Exit Sub
+        End If
         Try
-            mesaj = MsgBox("KİTABINIZA GİRDİĞİNİZ KALEMLER EKLENECEKTİR, DEVAM ETMAK İSTİYORMUSUNUZ?", vbQuestion + vbYesNo, "YENİ KALEMLER")
-            If mesaj = vbNo Then
-                Exit Sub
-            End If
 
             If ComboBox1.Text = "PROFİL KİTAPLARI" Then
                 sorguName = "INSERT INTO " & veriadi & " (Poz_Kitaplik_Sirasi, Poz_No, Poz_Adi, Profil_Agirligi) VALUES (@Poz_Kitaplik_Sirasi, @Poz_No, @Poz_Adi, @Profil_Agirligi)"
