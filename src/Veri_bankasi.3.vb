@@ -220,7 +220,7 @@ Partial Public Class Veri_bankasi
             ' Runs backwards so RemoveAt does not shift entries not yet visited. Books with no
             ' leading number (k = 0) stay under every year. With 2022 selected, "2021 ..." goes
             ' and "2022 ..." stays.
-            For i = ComboBox2.Items.Count - 1 To 1 Step -1
+            For i = ComboBox2.Items.Count - 1 To 0 Step -1
                 k = Val(ComboBox2.Items.Item(i))
                 If j <> k And k > 0 Then
                     ComboBox2.Items.RemoveAt(i)
