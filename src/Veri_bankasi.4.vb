@@ -71,6 +71,7 @@ Partial Public Class Veri_bankasi
 
                     Dim jetEngine = New JRO.JetEngine
                     'Veriana.accdb yi küçültüp Verianayeni.accdb oluşturacak
+                    If System.IO.File.Exists(galrotiadosyayolu + "\Veriana.accdb") Then System.IO.File.Delete(galrotiadosyayolu + "\Verianayeni.accdb")
                     jetEngine.CompactDatabase("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + galrotiadosyayolu + "\Veriana.accdb", _
                         "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" + galrotiadosyayolu + "\Verianayeni.accdb;" & "Jet OLEDB:Engine Type=5")
 
@@ -80,11 +81,12 @@ Partial Public Class Veri_bankasi
                         'eski veritabanını siliyor
                         System.IO.File.Delete(galrotiadosyayolu + "\Veriana.accdb")
                         'yeni yaratılan veritabanına veriana.accdb adı veriliyor.
+                        Err.Clear()
                         System.IO.File.Copy(galrotiadosyayolu + "\Verianayeni.accdb", galrotiadosyayolu + "\Veriana.accdb")
 
-                        ' The temporary copy is removed so the next compaction can create it
-                        ' again.
-                        System.IO.File.Delete(galrotiadosyayolu + "\Verianayeni.accdb")
+                        ' Once the copy succeeds, the temporary copy is removed so the next
+                        ' compaction can create it again.
+                        If Err.Number = 0 Then System.IO.File.Delete(galrotiadosyayolu + "\Verianayeni.accdb")
                     End If
                 End If
                 ' Shared data is view-only here, so editing controls are turned off.
