@@ -344,7 +344,7 @@ Partial Public Class Veri_bankasi
                         kayit.ExecuteNonQuery()
                         ' Linked analyses are removed only for items in book 1. Items from other
                         ' books keep theirs.
-                        If AxMSFlexGrid1.TextMatrix(i, 0) = 1 And veriadi <> "Veribankasiprofil" Then
+                        If Val(AxMSFlexGrid1.TextMatrix(i, 0)) = 1 And veriadi <> "Veribankasiprofil" Then
                             ekletx = "DELETE FROM " & sorgu_kitaplar & " WHERE Poz_No=@Poz_No"
                             Dim kayit2 As New SQLite.SQLiteCommand(ekletx, baglanti)
                             kayit2.Parameters.AddWithValue("@Poz_No", Trim(AxMSFlexGrid1.TextMatrix(i, 2).ToString))
@@ -381,7 +381,8 @@ Partial Public Class Veri_bankasi
         Dim ekletx As String
         Dim ekleme As Boolean
         Try
-            ' Choosing No also runs Finally, which reloads the book and disables this menu.
+            ' The book is reloaded and this menu disabled only after a save or when there is nothing
+            ' to save, so after No or a failed save the typed profiles stay in the grid.
             mesaj = MsgBox("KİTABINIZA GİRDİĞİNİZ PROFİLLER KAYDEDİLECEK, DEVAM ETMAK İSTİYORMUSUNUZ?", vbYesNo + vbQuestion, "YENİ PROFİLLER")
             If mesaj = vbNo Then Exit Sub
             ekletx = "INSERT INTO " & veriadi & " (Poz_Kitaplik_Sirasi, Poz_No, Poz_Adi, Profil_Agirligi) VALUES (@Poz_Kitaplik_Sirasi, @Poz_No, @Poz_Adi, @Profil_Agirligi)"
@@ -397,22 +398,18 @@ Partial Public Class Veri_bankasi
                 Form1.ProgressBar1.Maximum = form1say + 1
                 For i As Integer = 1 To .Rows - 1
                     ' A row is saved if it has a number or a name. Each saved cell is cleared
-                    ' right after it is read, so running this again does not insert the row twice.
+                    ' once the transaction commits, so running this again does not insert the row twice.
                     If Trim(.TextMatrix(i, 2)) <> "" Or Trim(.TextMatrix(i, 3)) <> "" Then
                         ekleme = True
                         kayit.Parameters.Clear()
                         kayit.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo)
-                        .TextMatrix(i, 1) = ""
                         kayit.Parameters.AddWithValue("@Poz_No", .TextMatrix(i, 2).ToString)
-                        .TextMatrix(i, 2) = ""
                         kayit.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(i, 3).ToString)
-                        .TextMatrix(i, 3) = ""
                         If IsNumeric(.TextMatrix(i, 4)) Then
                             ' The weight is stored to 4 decimals, for example 12.34567 becomes
                             ' 12.3457. A non-numeric weight is stored as 0, and that cell is left
                             ' as entered.
                             kayit.Parameters.AddWithValue("@Profil_Agirligi", Math.Round(CSng(.TextMatrix(i, 4)), 4))
-                            .TextMatrix(i, 4) = ""
                         Else
                             kayit.Parameters.AddWithValue("@Profil_Agirligi", 0)
                         End If
@@ -426,21 +423,31 @@ Partial Public Class Veri_bankasi
                     Form1.Close()
                     baglanti.Close()
                     MsgBox("Kayıt Bulunamadı")
+                    ComboBox2_SelectedIndexChanged(sender, e)
+                    ProfilleriniziKaydetMenu.Enabled = False
                     Exit Sub
                 End If
                 transaction.Commit()
+                For i As Integer = 1 To .Rows - 1
+                    If Trim(.TextMatrix(i, 2)) <> "" Or Trim(.TextMatrix(i, 3)) <> "" Then
+                        .TextMatrix(i, 1) = ""
+                        .TextMatrix(i, 2) = ""
+                        .TextMatrix(i, 3) = ""
+                        If IsNumeric(.TextMatrix(i, 4)) Then .TextMatrix(i, 4) = ""
+                    End If
+                Next
                 Refresh()
             End With
             Form1.Close()
             MsgBox("Yeni Kayıt Tamamlandı")
+            ComboBox2_SelectedIndexChanged(sender, e)
+            ProfilleriniziKaydetMenu.Enabled = False
         Catch
             Form1.Close()
             MsgBox("Kaydetme Başarısız")
         Finally
             baglanti.Close()
             Form1.Close()
-            ComboBox2_SelectedIndexChanged(sender, e)
-            ProfilleriniziKaydetMenu.Enabled = False
             My.Settings.Vyazimtarih = System.IO.File.GetLastWriteTime(Application.StartupPath & "\" & Girissifre.Islemci_Serisifre & ".s3db").ToString()
             My.Settings.Save()
             DegerYaz("Veri Tarihi", My.Settings.Vyazimtarih)
