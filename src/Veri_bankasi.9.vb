@@ -67,7 +67,7 @@ Partial Public Class Veri_bankasi
                         adaptor.Fill(table)
                     Else
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiinsaat WHERE " & ara & " LIKE @aranan1 UNION SELECT * FROM Veribankasiinsaat2 WHERE " & ara & " LIKE @aranan2", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@aranan1", "%" & TextBox1.Text & "%")
+                        adaptor.SelectCommand.Parameters.AddWithValue("@aranan1", "%" & Trim(TextBox1.Text) & "%")
                         adaptor.SelectCommand.Parameters.AddWithValue("@aranan2", "%" & Trim(TextBox1.Text) & "%")
                         adaptor.Fill(table)
                     End If
@@ -79,7 +79,7 @@ Partial Public Class Veri_bankasi
                         adaptor.Fill(table)
                     Else
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasitesisat WHERE " & ara & " LIKE @aranan1 UNION SELECT * FROM Veribankasitesisat2 WHERE " & ara & " LIKE @aranan2", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@aranan1", "%" & TextBox1.Text & "%")
+                        adaptor.SelectCommand.Parameters.AddWithValue("@aranan1", "%" & Trim(TextBox1.Text) & "%")
                         adaptor.SelectCommand.Parameters.AddWithValue("@aranan2", "%" & Trim(TextBox1.Text) & "%")
                         adaptor.Fill(table) 'adaptöre veri atıyoruz
                     End If
@@ -91,7 +91,7 @@ Partial Public Class Veri_bankasi
                         adaptor.Fill(table)
                     Else
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasielektrik WHERE " & ara & " LIKE @aranan1 UNION SELECT * FROM Veribankasielektrik2 WHERE " & ara & " LIKE @aranan2", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@aranan1", "%" & TextBox1.Text & "%")
+                        adaptor.SelectCommand.Parameters.AddWithValue("@aranan1", "%" & Trim(TextBox1.Text) & "%")
                         adaptor.SelectCommand.Parameters.AddWithValue("@aranan2", "%" & Trim(TextBox1.Text) & "%")
                         adaptor.Fill(table)
                     End If
