@@ -33,7 +33,12 @@ Partial Public Class Yazi_editoru
             ' name after the last "\".
             sFilekaydet = .FileName.Replace("/", "\")
         End With
+        Err.Clear()
         RtfText.LoadFile(sFilekaydet, RichTextBoxStreamType.RichText)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description)
+            Exit Sub
+        End If
         yaziyukle = RtfText.Text
         RtfText.Refresh()
         ' Example: "C:\a\b\X.rtf" gives 7 here, and Mid from 8 gives "X.rtf". A path with no
@@ -107,9 +112,10 @@ Partial Public Class Yazi_editoru
         Try
             If bilgisayar_sec = "KULLANICI" Then Agbag()
 
-            ' Branch order matters: fixed titles first, then the opened file name, then "RAPOR".
-            ' If no branch matches, nothing is written, yet yaziyukle is still updated and the
-            ' text counts as saved.
+            ' Branch order matters: fixed titles first, then the opened file name, then "RAPOR"
+            ' or any other title, the empty one after a delete included, which asks for a name.
+            ' yaziyukle is updated only after the text has been written, so only then does the
+            ' text count as saved.
             If Text = "GENEL TEKNİK ŞARTNAME" Then
                 RtfText.SaveFile(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\GENEL_TEKNİK_SARTNAME.rtf", RichTextBoxStreamType.RichText)
             ElseIf Text = "ÖZEL TEKNİK ŞARTNAME" Then
@@ -136,9 +142,9 @@ Partial Public Class Yazi_editoru
                 RtfText.SaveFile(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\EK_İMALAT_OLURU.rtf", RichTextBoxStreamType.RichText)
             ElseIf Text = "GEREKÇE RAPORU" Then
                 RtfText.SaveFile(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\GEREKCE_RAPORU.rtf", RichTextBoxStreamType.RichText)
-            ElseIf Text = bul Then
+            ElseIf Text = bul And bul <> "" Then
                 RtfText.SaveFile(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & bul, RichTextBoxStreamType.RichText)
-            ElseIf Text = "RAPOR" Then
+            Else
                 bul = ""
                 bul = InputBox("RAPOR ADI:", "KAYDET")
                 ' InputBox returns an empty string on Cancel as well as on empty input; both
@@ -192,9 +198,11 @@ Partial Public Class Yazi_editoru
                     ElseIf Text = Mid(sFilekaydet, InStrRev(sFilekaydet, "\", , CompareMethod.Text) + 1) Then
                         Kill(sFilekaydet)
                     End If
-                    ' Clearing the title makes a second delete stop at the empty-title check.
+                    ' Clearing the title makes a second delete stop at the empty-title check, and
+                    ' the emptied text counts as saved.
                     Text = ""
                     RtfText.Text = ""
+                    yaziyukle = ""
                     Panel1.BackColor = Color.Gray
                     RtfText.BackColor = Color.Gray
                 End If
@@ -220,10 +228,6 @@ Partial Public Class Yazi_editoru
             PrintDialog1.PrinterSettings.ToPage = 1
             If PrintDialog1.ShowDialog() = DialogResult.OK Then
                 PrintDocument1.Print()
-            Else
-                ' If the first dialog is not confirmed, it is shown once more and that result is
-                ' ignored, so nothing prints.
-                PrintDialog1.ShowDialog()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
