@@ -875,7 +875,7 @@ Partial Class Yazi_editoru
         Me.RtfText.ForeColor = System.Drawing.SystemColors.WindowText
         Me.RtfText.Location = New System.Drawing.Point(63, 63)
         Me.RtfText.Name = "RtfText"
-        Me.RtfText.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.RtfText.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.RtfText.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.ForcedVertical
         Me.RtfText.ShowSelectionMargin = True
         Me.RtfText.Size = New System.Drawing.Size(711, 639)
