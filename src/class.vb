@@ -15,6 +15,7 @@ Module Ortateker
         Else
             lngPixels = lngTwips / 1440 * snWidth.DpiY
         End If
+        snWidth.Dispose()
         Return lngPixels
     End Function
     Sub Ortatekerim(ByVal msflex As AxMSFlexGridLib.AxMSFlexGrid, ByVal flexorta As Integer)
@@ -43,12 +44,24 @@ Module Ortateker
             Gorduzelt = False
             Exit Function
         Else
+            Err.Clear()
             FileOpen(32, galrotiadosyayolu & "\Galrotia Dosyalar\" & yncombo.Text & "\" & yenitrewiev.SelectedNode.Text & "\inselktes.met", OpenMode.Random, OpenAccess.Read, , 1500)
+            If Err.Number <> 0 Then
+                MsgBox("Dosya içeriği bozulmuş olabilir!", MsgBoxStyle.Critical, "Hata")
+                Gorduzelt = False
+                Exit Function
+            End If
         End If
 
         Do While Not EOF(32)
             FileGet(32, verii, 2)
         Loop
+        If Err.Number <> 0 Then
+            FileClose(32)
+            MsgBox("Dosya içeriği bozulmuş olabilir!", MsgBoxStyle.Critical, "Hata")
+            Gorduzelt = False
+            Exit Function
+        End If
         FileClose(32)
         If Trim(Sayi_Yazi(verii)) = "" Then
             Gorduzelt = True
