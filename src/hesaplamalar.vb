@@ -459,12 +459,13 @@ Module hesaplamalar
 
             Next
 
-            ' Starting at Rows - 4 keeps the three footer rows inside the grid. The footer goes
+            ' The grid grows when needed so the three footer rows fit inside it. The footer goes
             ' right below the last row with text in columns 1 to 3; a grid without such a row gets
             ' none.
-            For b = .Rows - 4 To 1 Step -1
+            For b = .Rows - 1 To 1 Step -1
 
                 If Trim(.TextMatrix(b, 1)) <> "" Or Trim(.TextMatrix(b, 2)) <> "" Or Trim(.TextMatrix(b, 3)) <> "" Then
+                    If b + 3 > .Rows - 1 Then .Rows = b + 4
                     .TextMatrix(b + 1, 6) = "Toplam="
 
                     .TextMatrix(b + 2, 4) = "MÜT.KARI="
@@ -647,8 +648,9 @@ Module hesaplamalar
 
             For b = 1 To .Rows - 1
 
-                If IsNumeric(.TextMatrix(b, 7)) Then yazilata += .TextMatrix(b, 7)
-                If IsNumeric(.TextMatrix(b, 9)) Then duztes += .TextMatrix(b, 9)
+                Dim toplamsatiri As Boolean = (b > 1 And (Trim(.TextMatrix(b, 1)) <> "" And Trim(.TextMatrix(b, 2)) = "")) Or (Trim(.TextMatrix(b, 1)) = "" And Trim(.TextMatrix(b, 2)) = "" And Trim(.TextMatrix(b, 6)) <> "")
+                If Not toplamsatiri And IsNumeric(.TextMatrix(b, 7)) Then yazilata += .TextMatrix(b, 7)
+                If Not toplamsatiri And IsNumeric(.TextMatrix(b, 9)) Then duztes += .TextMatrix(b, 9)
 
 
                 ' Quantity difference, column 8 minus column 4, with a missing side counted as 0:
@@ -677,7 +679,7 @@ Module hesaplamalar
                 End If
 
 
-                If IsNumeric(.TextMatrix(b, 11)) Then toplamfark += .TextMatrix(b, 11)
+                If Not toplamsatiri And IsNumeric(.TextMatrix(b, 11)) Then toplamfark += .TextMatrix(b, 11)
                 ' And binds tighter than Or, so the b > 1 test guards only the first case.
                 ' Subtotals close on a heading row past the first (column 1 filled, column 2
                 ' empty), or on any row with empty columns 1 and 2 and text in column 6 other than
