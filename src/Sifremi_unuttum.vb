@@ -1,6 +1,7 @@
 Public Class Sifremi_unuttum
     Dim kullanici As Sifre_reg.Kayit = New Sifre_reg.Kayit
     Private Sub Sifremi_unuttum_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        KeyPreview = True
         KullaniciAdi.Text = Sifre_reg.Sorgulama
         ' These strings are compared to the decoded stored topic, so they must match it exactly.
         HatirlatmaSoru.Items.Add("Aile")
