@@ -51,4 +51,77 @@ Public Class GirisTestleri
                      End With
                  End Sub)
     End Sub
+
+    ' On the first start, closing the registration and answering No to the exit question keeps
+    ' the registration open.
+    <Fact>
+    Public Sub Ilk_kullanici_kaydi_kapatilirken_hayir_denirse_acik_kalir()
+        Calistir(Sub()
+                     With Global.galrotia.My.MyProject.Forms
+                         Sifre_reg.Sorgulama = ""
+                         .Kullanici_ekle.Show()
+                         Mesajlar.Clear()
+                         Cevap = DialogResult.No
+                         Try
+                             .Kullanici_ekle.Close()
+                             Bekle()
+                         Finally
+                             Cevap = DialogResult.Yes
+                         End Try
+                         Assert.Equal({"Kullanıcı bilgilerini girmediniz program sonlanacak, emin misiniz?"}, Mesajlar.ToArray())
+                         Assert.True(.Kullanici_ekle.Visible)
+                         IlkKullanici("şükrü", "ığdır")
+                         .Galrotia.Hide()
+                     End With
+                 End Sub)
+    End Sub
+
+    ' The logged-in user changes his name in the change menu: a mismatched password repeat is
+    ' refused, and the record is renamed, not copied, so the old name no longer logs in.
+    <Fact>
+    Public Sub Kullanici_adi_degisince_eski_adla_girilmez()
+        Calistir(Sub()
+                     Basla()
+                     With Global.galrotia.My.MyProject.Forms
+                         Dim giris = Sub(ad As String, sifre As String)
+                                         .Galrotia_giris.Show()
+                                         Yaz(.Galrotia_giris, "TextBox1", ad)
+                                         Yaz(.Galrotia_giris, "TextBox2", sifre)
+                                         Tikla(.Galrotia_giris, "Tamam")
+                                         .Galrotia_giris.Hide()
+                                     End Sub
+                         .Galrotia.Show()
+                         Tikla(.Galrotia, "Kullanici_bilgisi")
+                         Dim ke = .Kullanici_ekle
+                         Tikla(ke, "EkleToolStripMenuItem")
+                         Yaz(ke, "Fad", "Ali") : Yaz(ke, "Fsoyad", "Kaya") : Yaz(ke, "Fkullanici", "ali")
+                         Yaz(ke, "FYsifre", "a1") : Yaz(ke, "FTekrar", "a1") : Yaz(ke, "FHKonu", "İş") : Yaz(ke, "FHCevap", "taş")
+                         Tikla(ke, "Tamam")
+                         .Galrotia.Hide()
+                         giris("ali", "a1")
+                         Tikla(.Galrotia, "Kullanici_bilgisi")
+                         ke = .Kullanici_ekle
+                         Tikla(ke, "SifreToolStripMenuItem1")
+                         Yaz(ke, "Fkullanici", "veli") : Yaz(ke, "FYsifre", "v1") : Yaz(ke, "FTekrar", "v2")
+                         Mesajlar.Clear()
+                         Tikla(ke, "Tamam")
+                         Assert.Equal({"Yeni Şifre ile Şifre Tekrarı birbirine eşit değil !"}, Mesajlar.ToArray())
+                         Yaz(ke, "FTekrar", "v1")
+                         Tikla(ke, "Tamam")
+                         Assert.False(ke.Visible)
+                         .Galrotia.Hide()
+                         Mesajlar.Clear()
+                         giris("ali", "a1")
+                         Assert.Equal({"Geçerli Kullanıcı Adı Değil!"}, Mesajlar.ToArray())
+                         giris("veli", "v1")
+                         Assert.True(.Galrotia.Visible)
+                         Tikla(.Galrotia, "Kullanici_bilgisi")
+                         Tikla(.Kullanici_ekle, "SilToolStripMenuItem")
+                         Tikla(.Kullanici_ekle, "Tamam")
+                         .Galrotia.Hide()
+                         giris("şükrü", "ığdır")
+                         .Galrotia.Hide()
+                     End With
+                 End Sub)
+    End Sub
 End Class
