@@ -108,8 +108,8 @@ Public Class Veribank_analiz
                 End If
             Else
                 If tesisatmi = True Then
-                    ' The row is found by Poz_Kitaplik_Sirasi and by the number captured in Aktar,
-                    ' so changing the number in the box still updates that same row.
+                    ' The row is found by Poz_Kitaplik_Sirasi and by the number captured in Aktar
+                    ' or at the last save, so changing the number in the box still updates that row.
                     sqlstring = "UPDATE " & veriadi & " Set Poz_No = @Poz_No, Poz_Adi = @Poz_Adi, Poz_Olcu_Birimi = @Poz_Olcu_Birimi, Poz_Birim_Fiyati = @Poz_Birim_Fiyati, Poz_Montaj_Fiyati = @Poz_Montaj_Fiyati, Poz_Tarifi = @Poz_Tarifi, Poz_Fiyat_Tarihi = @Poz_Fiyat_Tarihi, Poz_Kar_Yuz = @Poz_Kar_Yuz WHERE Poz_Kitaplik_Sirasi=@Eski_Sira And Poz_No=@Eski_Poz_No"
                 Else
                     sqlstring = "UPDATE " & veriadi & " Set Poz_No = @Poz_No, Poz_Adi = @Poz_Adi, Poz_Olcu_Birimi = @Poz_Olcu_Birimi, Poz_Birim_Fiyati = @Poz_Birim_Fiyati, Poz_Tarifi = @Poz_Tarifi, Poz_Fiyat_Tarihi = @Poz_Fiyat_Tarihi, Poz_Kar_Yuz = @Poz_Kar_Yuz WHERE Poz_Kitaplik_Sirasi=@Eski_Sira And Poz_No=@Eski_Poz_No"
@@ -243,33 +243,33 @@ Public Class Veribank_analiz
                 veribankadi = "Analizlertefris"
             End If
             ' Old breakdown rows are deleted only on update, and they are matched by the number
-            ' now in the box. For the Analizler pair both tables are cleared, matching Aktar,
-            ' which reads their union. The insert below writes only to the table chosen from
-            ' veriadi.
+            ' the item was loaded or last saved under. For the Analizler pair both tables are
+            ' cleared, matching Aktar, which reads their union. The insert below writes only to
+            ' the table chosen from veriadi.
             If yenipozmi = False Then
                 If veribankadi = "Analizler2" Or veribankadi = "Analizler" Then
                     sqlstring = "DELETE FROM Analizler WHERE Poz_No=@Poz_No"
                     sqlkay = New SQLiteCommand(sqlstring, baglanti)
-                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(Poz__No.Text))
+                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(If(pozadiak, Poz__No.Text)))
                     sqlkay.ExecuteNonQuery()
                     sqlstring = "DELETE FROM Analizler2 WHERE Poz_No=@Poz_No"
                     sqlkay = New SQLiteCommand(sqlstring, baglanti)
-                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(Poz__No.Text))
+                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(If(pozadiak, Poz__No.Text)))
                     sqlkay.ExecuteNonQuery()
                 ElseIf veribankadi = "Analizlerelektrik" Then
                     sqlstring = "DELETE FROM Analizlerelektrik WHERE Poz_No=@Poz_No"
                     sqlkay = New SQLiteCommand(sqlstring, baglanti)
-                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(Poz__No.Text))
+                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(If(pozadiak, Poz__No.Text)))
                     sqlkay.ExecuteNonQuery()
                 ElseIf veribankadi = "Analizlertesisat" Then
                     sqlstring = "DELETE FROM Analizlertesisat WHERE Poz_No=@Poz_No"
                     sqlkay = New SQLiteCommand(sqlstring, baglanti)
-                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(Poz__No.Text))
+                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(If(pozadiak, Poz__No.Text)))
                     sqlkay.ExecuteNonQuery()
                 ElseIf veribankadi = "Analizlertefris" Then
                     sqlstring = "DELETE FROM Analizlertefris WHERE Poz_No=@Poz_No"
                     sqlkay = New SQLiteCommand(sqlstring, baglanti)
-                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(Poz__No.Text))
+                    sqlkay.Parameters.AddWithValue("@Poz_No", Trim(If(pozadiak, Poz__No.Text)))
                     sqlkay.ExecuteNonQuery()
                 End If
             End If
@@ -424,6 +424,7 @@ Public Class Veribank_analiz
             Else
                 MsgBox(Poz__No.Text & " Pozu Güncellendi")
             End If
+            pozadiak = Poz__No.Text
             If icmalmi Then
                 With Icmal.AxMSFlexGrid1
                     Dim yazirow As Integer = .Row
@@ -456,7 +457,7 @@ Public Class Veribank_analiz
                             ' and drops whatever was on the last row. Otherwise the free slot is
                             ' overwritten. The last grid row is never written, and a row that does
                             ' not fit is not counted.
-                            If (yazirow + rowsayici < .Rows - 2) And (Trim(.get_TextMatrix(yazirow + rowsayici + 2, 1)) <> "" Or Trim(.get_TextMatrix(yazirow + rowsayici + 1, 1)) <> "") Then
+                            If (yazirow + rowsayici < .Rows - 2) AndAlso (Trim(.get_TextMatrix(yazirow + rowsayici + 2, 1)) <> "" Or Trim(.get_TextMatrix(yazirow + rowsayici + 1, 1)) <> "") Then
                                 .AddItem("", yazirow + 1 + rowsayici)
                                 .RemoveItem(.Rows - 1)
                                 ' Unit and quantity trade places: local column 5 (ÖLÇÜ) goes to
@@ -557,7 +558,7 @@ Public Class Veribank_analiz
 
                     For yaz = 1 To AxMSFlexGrid1.Rows - 1
                         If Trim(AxMSFlexGrid1.get_TextMatrix(yaz, 1)) <> "" Then
-                            If (yazirow + rowsayici < .Rows - 2) And (Trim(.get_TextMatrix(yazirow + rowsayici + 2, 1)) <> "" Or Trim(.get_TextMatrix(yazirow + rowsayici + 1, 1)) <> "") Then
+                            If (yazirow + rowsayici < .Rows - 2) AndAlso (Trim(.get_TextMatrix(yazirow + rowsayici + 2, 1)) <> "" Or Trim(.get_TextMatrix(yazirow + rowsayici + 1, 1)) <> "") Then
                                 .AddItem("", yazirow + 1 + rowsayici)
                                 .RemoveItem(.Rows - 1)
                                 .set_TextMatrix(yazirow + 1 + rowsayici, 2, AxMSFlexGrid1.get_TextMatrix(yaz, 2))
@@ -572,7 +573,7 @@ Public Class Veribank_analiz
                                 .set_TextMatrix(yazirow + 1 + rowsayici, 5, AxMSFlexGrid1.get_TextMatrix(yaz, 4))
                                 .set_TextMatrix(yazirow + 1 + rowsayici, 6, AxMSFlexGrid1.get_TextMatrix(yaz, 6))
                             End If
-                            If IsNumeric(.get_TextMatrix(yazirow + 1 + rowsayici, 5)) = True And IsNumeric(.get_TextMatrix(yazirow + 1 + rowsayici, 6)) = True Then
+                            If yazirow + rowsayici < .Rows - 2 AndAlso (IsNumeric(.get_TextMatrix(yazirow + 1 + rowsayici, 5)) = True And IsNumeric(.get_TextMatrix(yazirow + 1 + rowsayici, 6)) = True) Then
                                 ' Column 7 becomes breakdown quantity × item quantity, and column
                                 ' 8 that result × price. Example: item quantity 20, breakdown
                                 ' quantity 0.5 and price 12 give 10 and 120. The total adds up the
@@ -586,9 +587,12 @@ Public Class Veribank_analiz
                             rowsayici = rowsayici + 1
                         End If
                     Next
-                    ' The item total goes on the row right after the last breakdown row.
-                    .set_TextMatrix(yazirow + 1 + rowsayici, 7, "Poz Toplamı=")
-                    .set_TextMatrix(yazirow + 1 + rowsayici, 8, toplampoz.ToString("###,###,##0.##"))
+                    ' The item total goes on the row right after the last breakdown row, when the
+                    ' grid has that row.
+                    If yazirow + 1 + rowsayici < .Rows Then
+                        .set_TextMatrix(yazirow + 1 + rowsayici, 7, "Poz Toplamı=")
+                        .set_TextMatrix(yazirow + 1 + rowsayici, 8, toplampoz.ToString("###,###,##0.##"))
+                    End If
                     toplampoz = 0
                 End With
                 analizmi = False
@@ -945,9 +949,9 @@ Public Class Veribank_analiz
                 artimiki = True
             End If
         End If
-        ' Ctrl, Backspace (8), Shift (16), Caps Lock (20), Tab (9) and the arrow keys (37-40)
-        ' never open the editor.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or (e.keyCode >= 37 And e.keyCode <= 40) Then Exit Sub
+        ' Ctrl, Backspace (8), Shift (16), Caps Lock (20), Tab (9) and the Page, End, Home and
+        ' arrow keys (33 to 40) never open the editor.
+        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Then Exit Sub
         On Error Resume Next
         ' Delete (46) goes through the Sil menu item, so it recalculates just as the menu does.
         If e.keyCode = 46 Then
