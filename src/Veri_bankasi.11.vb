@@ -4,16 +4,14 @@ Partial Public Class Veri_bankasi
     Inherits System.Windows.Forms.Form
 
     Private Sub KayitGuncellestirMenu_Click(sender As Object, e As EventArgs) Handles KayitGuncellestirMenu.Click
+        mesaj = MsgBox("KİTABINIZ GÜNCELLENECEK, DEVAM ETMAK İSTİYORMUSUNUZ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "GÜNCELLEME")
+        ' Asked before the Try, so answering No leaves the edited grid as it is.
+        If mesaj = vbNo Then
+            Exit Sub
+        End If
         Try
             Dim eklenecek As Boolean
             Dim sorgu As String
-
-            mesaj = MsgBox("KİTABINIZ GÜNCELLENECEK, DEVAM ETMAK İSTİYORMUSUNUZ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "GÜNCELLEME")
-            ' Exit Sub inside Try still runs Finally, so answering No also closes the connection,
-            ' reloads through ComboBox2_SelectedIndexChanged and rewrites the stored data date.
-            If mesaj = vbNo Then
-                Exit Sub
-            End If
 
             If baglanti.State = ConnectionState.Closed Then
                 baglanti.Open()

@@ -6,8 +6,8 @@ Partial Public Class Veri_bankasi
     ''' <summary>
     ''' Saves the grid rows of the current book in two passes. First each row with a Poz_No in
     ''' column 2 is tried as an UPDATE. Then every row still holding a Poz_No is INSERTed inside one
-    ''' transaction. Rows are cleared as they are saved, so the second pass only sees rows the first
-    ''' pass did not clear.
+    ''' transaction. Updated rows are cleared, so the second pass only sees rows the first pass did
+    ''' not clear.
     ''' </summary>
     Private Sub KayitGuncelVeYeniMenu_Click(sender As Object, e As EventArgs) Handles KayitGuncelVeYeniMenu.Click
         Try
@@ -16,7 +16,8 @@ Partial Public Class Veri_bankasi
             Dim SatirDb As String
             Dim YazmaKodu As String
             ' Answering No exits inside the Try, so the Finally block still runs: it closes the
-            ' connection, reloads the grid and rewrites the data-date setting.
+            ' connection and rewrites the data-date setting. The grid is reloaded only when nothing
+            ' typed is left unsaved, so after No or a failed save the rows stay in it.
             mesaj = MsgBox("KİTABINIZA GİRDİĞİNİZ KALEMLER VARSA GÜNCELLENECEK YOKSA EKLENECEKTİR, DEVAM ETMAK İSTİYORMUSUNUZ?", vbQuestion + vbYesNo, "GÜNCELLEME VE YENİ KALEMLER")
             If mesaj = vbNo Then Exit Sub
             If baglanti.State = ConnectionState.Closed Then baglanti.Open()
@@ -137,15 +138,15 @@ Partial Public Class Veri_bankasi
                             ' Prices are rounded to 2 decimals and profile weights to 4. For
                             ' example 12.3456 is stored as 12.35, and a weight of 3.14159 as
                             ' 3.1416.
-                            If Trim(.TextMatrix(Satir, 5)) <> "" And IsNumeric(.TextMatrix(Satir, 5)) = True Then sorgu.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(Satir, 5)), 2))
+                            If Trim(.TextMatrix(Satir, 5)) <> "" And IsNumeric(.TextMatrix(Satir, 5)) = True Then sorgu.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
                             If Trim(.TextMatrix(Satir, 6)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 6).ToString)
                             ' CInt rounds halves to even, so "12.5" is stored as 12.
                             If Trim(.TextMatrix(Satir, 7)) <> "" And IsNumeric(.TextMatrix(Satir, 7)) = True Then sorgu.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 7)))
                             If Trim(.TextMatrix(Satir, 8)) <> "" And IsNumeric(.TextMatrix(Satir, 8)) = True Then sorgu.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(Satir, 8)))
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
                             If Trim(.TextMatrix(Satir, 4)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4).ToString)
-                            If Trim(.TextMatrix(Satir, 5)) <> "" And IsNumeric(.TextMatrix(Satir, 5)) = True Then sorgu.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(Satir, 5)), 2))
-                            If Trim(.TextMatrix(Satir, 6)) <> "" And IsNumeric(.TextMatrix(Satir, 6)) = True Then sorgu.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CSng(.TextMatrix(Satir, 6)), 2))
+                            If Trim(.TextMatrix(Satir, 5)) <> "" And IsNumeric(.TextMatrix(Satir, 5)) = True Then sorgu.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
+                            If Trim(.TextMatrix(Satir, 6)) <> "" And IsNumeric(.TextMatrix(Satir, 6)) = True Then sorgu.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 6)), 2))
                             If Trim(.TextMatrix(Satir, 7)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 7).ToString)
                             If IsNumeric(.TextMatrix(Satir, 8)) Then sorgu.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 8)))
                             If IsNumeric(.TextMatrix(Satir, 9)) Then sorgu.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(Satir, 9)))
@@ -169,6 +170,7 @@ Partial Public Class Veri_bankasi
                     Form1.Close()
                     baglanti.Close()
                     MsgBox("Kayıt Bulunamadı")
+                    ComboBox2_SelectedIndexChanged(sender, e)
                     Exit Sub
                 End If
                 Me.Refresh()
@@ -194,36 +196,27 @@ Partial Public Class Veri_bankasi
                     If Trim(.TextMatrix(Satir, 2)) <> "" Then
                         sorgu0.Parameters.Clear()
                         sorgu0.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo)
-                        ' Each cell is cleared right after it is bound. Numeric columns are
-                        ' cleared only when the text parsed, so non-numeric text stays visible in
-                        ' the grid.
-                        .TextMatrix(Satir, 1) = ""
+                        ' The cells stay until the book is reloaded after the commit, so a failed
+                        ' insert leaves every row to be saved again.
                         sorgu0.Parameters.AddWithValue("@Poz_No", .TextMatrix(Satir, 2).ToString)
-                        .TextMatrix(Satir, 2) = ""
                         sorgu0.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(Satir, 3).ToString)
-                        .TextMatrix(Satir, 3) = ""
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
                             If IsNumeric(.TextMatrix(Satir, 4)) Then
                                 sorgu0.Parameters.AddWithValue("@Profil_Agirligi", Math.Round(CSng(.TextMatrix(Satir, 4)), 4))
-                                .TextMatrix(Satir, 4) = ""
                             Else
                                 ' A missing or non-numeric weight is inserted as 0.
                                 sorgu0.Parameters.AddWithValue("@Profil_Agirligi", 0)
                             End If
                         ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
                             sorgu0.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4).ToString)
-                            .TextMatrix(Satir, 4) = ""
                             If IsNumeric(.TextMatrix(Satir, 5)) Then
-                                sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(Satir, 5)), 2))
-                                .TextMatrix(Satir, 5) = ""
+                                sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
                             Else
                                 sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                             End If
                             sorgu0.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 6).ToString)
-                            .TextMatrix(Satir, 6) = ""
                             If IsNumeric(.TextMatrix(Satir, 7)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 7)))
-                                .TextMatrix(Satir, 7) = ""
                             Else
                                 ' A missing or non-numeric price date defaults to the current
                                 ' year.
@@ -231,37 +224,30 @@ Partial Public Class Veri_bankasi
                             End If
                             If IsNumeric(.TextMatrix(Satir, 8)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(Satir, 8)))
-                                .TextMatrix(Satir, 8) = ""
                             Else
                                 ' A missing or non-numeric profit percentage is inserted as 0.
                                 sorgu0.Parameters.AddWithValue("@Poz_Kar_Yuz", 0)
                             End If
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
                             sorgu0.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4).ToString)
-                            .TextMatrix(Satir, 4) = ""
                             If IsNumeric(.TextMatrix(Satir, 5)) Then
-                                sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(Satir, 5)), 2))
-                                .TextMatrix(Satir, 5) = ""
+                                sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
                             Else
                                 sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                             End If
                             If IsNumeric(.TextMatrix(Satir, 6)) Then
-                                sorgu0.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CSng(.TextMatrix(Satir, 6)), 2))
-                                .TextMatrix(Satir, 6) = ""
+                                sorgu0.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 6)), 2))
                             Else
                                 sorgu0.Parameters.AddWithValue("@Poz_Montaj_Fiyati", 0)
                             End If
                             sorgu0.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 7).ToString)
-                            .TextMatrix(Satir, 7) = ""
                             If IsNumeric(.TextMatrix(Satir, 8)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 8)))
-                                .TextMatrix(Satir, 8) = ""
                             Else
                                 sorgu0.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", Year(Now))
                             End If
                             If IsNumeric(.TextMatrix(Satir, 9)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(Satir, 9)))
-                                .TextMatrix(Satir, 9) = ""
                             Else
                                 sorgu0.Parameters.AddWithValue("@Poz_Kar_Yuz", 0)
                             End If
@@ -275,13 +261,13 @@ Partial Public Class Veri_bankasi
             End With
             Form1.Close()
             MsgBox("Yeni Kayıt ve Güncelleme Tamamlandı")
+            ComboBox2_SelectedIndexChanged(sender, e)
         Catch
             Form1.Close()
             MsgBox("İşlem Başarısız")
         Finally
             baglanti.Close()
             Form1.Close()
-            ComboBox2_SelectedIndexChanged(sender, e)
             ' Runs after the connection is closed. It stores the .s3db file's last write time in
             ' the settings and also writes it out as "Veri Tarihi".
             My.Settings.Vyazimtarih = File.GetLastWriteTime(Application.StartupPath & "\" & Girissifre.Islemci_Serisifre & ".s3db").ToString

@@ -150,31 +150,25 @@ Partial Public Class Veri_bankasi
                 Dim i As Integer
                 ' Only rows with text in column 2 or 3 become new items. Every insert shares one
                 ' transaction, so nothing is stored unless the loop finishes and Commit runs.
-                ' Column 1 is blanked and never stored.
+                ' Column 1 is never stored.
                 For i = 1 To .Rows - 1
                     If Trim(.TextMatrix(i, 2)) <> "" Or Trim(.TextMatrix(i, 3)) <> "" Then
                         UPD = True
                         EKL.Parameters.Clear()
 
                         EKL.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo)
-                        ' Each cell is blanked right after its value is bound. Once the loop has
-                        ' passed a row, its text is gone from the grid whether or not the
-                        ' transaction later commits.
-                        .TextMatrix(i, 1) = ""
+                        ' The cells stay until the book is reloaded after the commit, so a failed
+                        ' insert leaves every row to be saved again.
                         EKL.Parameters.AddWithValue("@Poz_No", .TextMatrix(i, 2).ToString)
-                        .TextMatrix(i, 2) = ""
                         EKL.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(i, 3).ToString)
-                        .TextMatrix(i, 3) = ""
 
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
-                            ' A cell that fails IsNumeric is stored as 0 and left in the grid;
-                            ' only cells taken as numbers are cleared. IsNumeric and the Single
+                            ' A cell that fails IsNumeric is stored as 0. IsNumeric and the Single
                             ' conversion both follow the current culture's decimal separator.
                             If IsNumeric(.TextMatrix(i, 4)) Then
                                 ' The weight is kept to four places, for example "3.14159" becomes
                                 ' 3.1416.
                                 EKL.Parameters.AddWithValue("@Profil_Agirligi", Math.Round(CType(.TextMatrix(i, 4), Single), 4))
-                                .TextMatrix(i, 4) = ""
                             Else
                                 EKL.Parameters.AddWithValue("@Profil_Agirligi", 0)
                             End If
@@ -182,26 +176,22 @@ Partial Public Class Veri_bankasi
                         ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
 
                             EKL.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4).ToString)
-                            .TextMatrix(i, 4) = ""
 
                             If IsNumeric(.TextMatrix(i, 5)) Then
                                 ' The price is kept to two places, for example "7.129" becomes
                                 ' 7.13 and "12.5" stays 12.5.
-                                EKL.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CType(.TextMatrix(i, 5), Single), 2))
-                                .TextMatrix(i, 5) = ""
+                                EKL.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(i, 5)), 2))
                             Else
                                 EKL.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                             End If
 
 
                             EKL.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 6).ToString)
-                            .TextMatrix(i, 6) = ""
                             If IsNumeric(.TextMatrix(i, 7)) Then
                                 ' CInt rounds a fractional year to a whole number. A value outside
                                 ' Integer range throws, which sends the whole batch to Catch
                                 ' without a commit.
                                 EKL.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(i, 7)))
-                                .TextMatrix(i, 7) = ""
                             Else
                                 ' A blank or non-numeric year becomes the current year.
                                 EKL.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", Year(Now))
@@ -209,7 +199,6 @@ Partial Public Class Veri_bankasi
 
                             If IsNumeric(.TextMatrix(i, 8)) Then
                                 EKL.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(i, 8)))
-                                .TextMatrix(i, 8) = ""
                             Else
                                 EKL.Parameters.AddWithValue("@Poz_Kar_Yuz", 0)
                             End If
@@ -217,37 +206,31 @@ Partial Public Class Veri_bankasi
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
 
                             EKL.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4).ToString)
-                            .TextMatrix(i, 4) = ""
 
                                 If IsNumeric(.TextMatrix(i, 5)) Then
-                                    EKL.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CType(.TextMatrix(i, 5), Single), 2))
-                                    .TextMatrix(i, 5) = ""
+                                    EKL.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(i, 5)), 2))
                                 Else
                                     EKL.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                                 End If
 
 
                             If IsNumeric(.TextMatrix(i, 6)) Then
-                                EKL.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CType(.TextMatrix(i, 6), Single), 2))
-                                .TextMatrix(i, 6) = ""
+                                EKL.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(i, 6)), 2))
                             Else
                                 EKL.Parameters.AddWithValue("@Poz_Montaj_Fiyati", 0)
                             End If
 
 
                             EKL.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 7).ToString)
-                            .TextMatrix(i, 7) = ""
 
                             If IsNumeric(.TextMatrix(i, 8)) Then
                                 EKL.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(i, 8)))
-                                .TextMatrix(i, 8) = ""
                             Else
                                 EKL.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", Year(Now))
                             End If
 
                             If IsNumeric(.TextMatrix(i, 9)) Then
                                 EKL.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(i, 9)))
-                                .TextMatrix(i, 9) = ""
                             Else
                                 EKL.Parameters.AddWithValue("@Poz_Kar_Yuz", 0)
                             End If
@@ -261,12 +244,13 @@ Partial Public Class Veri_bankasi
                             End If
                     End If
                 Next i
-                ' With no qualifying rows the transaction is never committed. Exit Sub still runs
-                ' Finally, which reloads the book and records the file time.
+                ' With no qualifying rows the transaction is never committed. The book is reloaded,
+                ' and Exit Sub still runs Finally, which records the file time.
                 If UPD = False Then
                     Form1.Close()
                     baglanti.Close()
                     MsgBox("Kayıt Bulunamadı")
+                    ComboBox2_SelectedIndexChanged(sender, e)
                     Exit Sub
                 End If
                 tr.Commit()
@@ -274,13 +258,13 @@ Partial Public Class Veri_bankasi
             End With
             Form1.Close()
             MsgBox("Yeni Kayıt Tamamlandı")
+            ComboBox2_SelectedIndexChanged(sender, e)
         Catch
             Form1.Close()
             MsgBox("Kaydetme Başarısız")
         Finally
             baglanti.Close()
             Form1.Close()
-            ComboBox2_SelectedIndexChanged(sender, e)
             ' This also runs after a failed or empty insert, so the stored date always follows the
             ' file on disk.
             My.Settings.Vyazimtarih = File.GetLastWriteTime(Application.StartupPath & "\" & Islemci_Serisifre & ".s3db").ToString

@@ -97,9 +97,8 @@ Partial Public Class Veri_bankasi
                     ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
                         KayitEkle.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(.Row, 4).ToString)
                         If IsNumeric(.TextMatrix(.Row, 5)) Then
-                            ' Prices keep 2 decimals, for example "3.14159" becomes 3.14. CSng
-                            ' holds only about 7 significant digits before rounding.
-                            KayitEkle.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(.Row, 5)), 2))
+                            ' Prices keep 2 decimals, for example "3.14159" becomes 3.14.
+                            KayitEkle.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(.Row, 5)), 2))
                         Else
                             KayitEkle.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                         End If
@@ -121,12 +120,12 @@ Partial Public Class Veri_bankasi
                     ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
                         KayitEkle.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(.Row, 4).ToString)
                         If IsNumeric(.TextMatrix(.Row, 5)) Then
-                            KayitEkle.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(.Row, 5)), 2))
+                            KayitEkle.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(.Row, 5)), 2))
                         Else
                             KayitEkle.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                         End If
                         If IsNumeric(.TextMatrix(.Row, 6)) Then
-                            KayitEkle.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CSng(.TextMatrix(.Row, 6)), 2))
+                            KayitEkle.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(.Row, 6)), 2))
                         Else
                             KayitEkle.Parameters.AddWithValue("@Poz_Montaj_Fiyati", 0)
                         End If
@@ -274,7 +273,7 @@ Partial Public Class Veri_bankasi
                     ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
                         KayitEkle11.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(.Row, 4).ToString)
                         If IsNumeric(.TextMatrix(.Row, 5)) Then
-                            KayitEkle11.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(.Row, 5)), 2))
+                            KayitEkle11.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(.Row, 5)), 2))
                         Else
                             KayitEkle11.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                         End If
@@ -292,12 +291,12 @@ Partial Public Class Veri_bankasi
                     ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
                         KayitEkle11.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(.Row, 4).ToString)
                         If IsNumeric(.TextMatrix(.Row, 5)) Then
-                            KayitEkle11.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(.TextMatrix(.Row, 5)), 2))
+                            KayitEkle11.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(.Row, 5)), 2))
                         Else
                             KayitEkle11.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                         End If
                         If IsNumeric(.TextMatrix(.Row, 6)) Then
-                            KayitEkle11.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CSng(.TextMatrix(.Row, 6)), 2))
+                            KayitEkle11.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(.Row, 6)), 2))
                         Else
                             KayitEkle11.Parameters.AddWithValue("@Poz_Montaj_Fiyati", 0)
                         End If

@@ -82,7 +82,7 @@ Partial Public Class Veri_bankasi
                 If IsNumeric(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 5)) Then
                     ' Prices are rounded to 2 decimals, so 1250.456 is saved as 1250.46. Any
                     ' non-numeric text is saved as 0.
-                    command.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 5)), 2))
+                    command.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 5)), 2))
                 Else
                     command.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                 End If
@@ -103,12 +103,12 @@ Partial Public Class Veri_bankasi
                 command.Parameters.AddWithValue("@Poz_Idana", Val(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 10)))
                 command.Parameters.AddWithValue("@Poz_Olcu_Birimi", AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 4).ToString)
                 If IsNumeric(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 5)) Then
-                    command.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 5)), 2))
+                    command.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 5)), 2))
                 Else
                     command.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                 End If
                 If IsNumeric(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 6)) Then
-                    command.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CSng(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 6)), 2))
+                    command.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 6)), 2))
                 Else
                     command.Parameters.AddWithValue("@Poz_Montaj_Fiyati", 0)
                 End If

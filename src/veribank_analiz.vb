@@ -131,14 +131,13 @@ Public Class Veribank_analiz
                 ' way.
                 sqlkay.Parameters.AddWithValue("@Poz_Olcu_Birimi", Mid(Olcu.Text, 1, 20))
                 If IsNumeric(Birim_Fiyat.Text) = True Then
-                    ' CSng keeps about seven significant digits before rounding to two decimals,
-                    ' so 1234567.89 is stored as 1234568. Non-numeric text is stored as 0.
-                    sqlkay.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(Birim_Fiyat.Text), 2))
+                    ' The price is rounded to two decimals. Non-numeric text is stored as 0.
+                    sqlkay.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(Birim_Fiyat.Text), 2))
                 Else
                     sqlkay.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                 End If
                 If IsNumeric(Montaj_Fiyat.Text) = True Then
-                    sqlkay.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CSng(Montaj_Fiyat.Text), 2))
+                    sqlkay.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(Montaj_Fiyat.Text), 2))
                 Else
                     sqlkay.Parameters.AddWithValue("@Poz_Montaj_Fiyati", 0)
                 End If
@@ -160,7 +159,7 @@ Public Class Veribank_analiz
             Else
                 sqlkay.Parameters.AddWithValue("@Poz_Olcu_Birimi", Mid(Olcu.Text, 1, 20))
                 If IsNumeric(Birim_Fiyat.Text) = True Then
-                    sqlkay.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CSng(Birim_Fiyat.Text), 2))
+                    sqlkay.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(Birim_Fiyat.Text), 2))
                 Else
                     sqlkay.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                 End If
