@@ -4,9 +4,9 @@ Partial Public Class Veri_bankasi
     Inherits System.Windows.Forms.Form
 
     Private Sub AxMSFlexGrid1_KeyDownEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent) Handles AxMSFlexGrid1.KeyDownEvent
-        ' Modifier keys and Backspace return here so they neither open the editor nor clear the
-        ' cell.
-        If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Then Exit Sub
+        ' Modifier keys, Backspace, Tab and the Page, End, Home and arrow keys return here so they
+        ' neither open the editor nor clear the cell.
+        If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Or e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Then Exit Sub
         On Error Resume Next
         With AxMSFlexGrid1
             ' Typing never opens the editor on column 7.
