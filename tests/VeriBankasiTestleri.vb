@@ -426,4 +426,57 @@ Public Class VeriBankasiTestleri
                      Tikla(v, "Cik")
                  End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Hayir_denince_yeni_kalemler_izgarada_kalir_milyonluk_fiyat_kurusuyla_kaydedilir()
+        Calistir(Sub()
+                     Dim v = Ac()
+                     Dim kitap = "2025 MİLYON " & Ek, poz = "M" & Ek & ".001"
+                     KitapEkle(v, 0, kitap)
+                     Tikla(v, "TopluKayitlaraGirişMenu")
+                     Dim g = v.AxMSFlexGrid1
+                     g.TextMatrix(1, 2) = poz
+                     g.TextMatrix(1, 3) = "Köprü"
+                     g.TextMatrix(1, 4) = "ad"
+                     g.TextMatrix(1, 5) = "12345678,91"
+                     ' No keeps the typed row; Yes then saves it, the price with its kuruş.
+                     Cevap = DialogResult.No
+                     Tikla(v, "YeniPozlariEkleMenuItem")
+                     Cevap = DialogResult.Yes
+                     Assert.Equal({poz, "12345678,91"}, {g.TextMatrix(1, 2), g.TextMatrix(1, 5)})
+                     Tikla(v, "YeniPozlariEkleMenuItem")
+                     Assert.Equal(12345678.91, CDbl(IkiTablodan("Veribankasiinsaat", "Poz_Birim_Fiyati", poz)))
+                     KitapSil(v, 0, kitap)
+                     Tikla(v, "Cik")
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Analizde_yeni_numarayla_kaydedilen_poz_kendi_satirini_gunceller_numarasi_degisince_analizini_goturur()
+        Calistir(Sub()
+                     Dim v = Ac()
+                     Dim kitap = "2024 NUMARA " & Ek, poz1 = "N" & Ek & ".001", poz2 = "N" & Ek & ".002", poz3 = "N" & Ek & ".003"
+                     KitapEkle(v, 0, kitap)
+                     Tikla(PozGir(v, poz1, "Sıva", "100", "2024", "0", {"R1", "Kum", "1", "m3", "50"}), "Cik")
+                     ' Opened from the list, saved under a new number, then changed and saved again:
+                     ' the new item is updated and the first stays as it was.
+                     KitapSec(v, 0, kitap)
+                     v.AxMSFlexGrid1.Row = 1
+                     Tikla(v, "Poz_analiz")
+                     Dim a = Global.galrotia.My.MyProject.Forms.Veribank_analiz
+                     Tikla(a, "YeniPozgirMenu")
+                     Yaz(a, "Poz__No", poz2)
+                     Tikla(a, "Analiz_Kaydet")
+                     Yaz(a, "Poz_Adi", "Sıva 2")
+                     Tikla(a, "Analiz_Kaydet")
+                     Assert.Equal({"Sıva", "Sıva 2"}, {IkiTablodan("Veribankasiinsaat", "Poz_Adi", poz1), IkiTablodan("Veribankasiinsaat", "Poz_Adi", poz2)})
+                     ' A new number given to the item takes its breakdown along.
+                     Yaz(a, "Poz__No", poz3)
+                     Tikla(a, "Analiz_Kaydet")
+                     Assert.Equal({0, 1}, {IkiTablodaSay("Analizler", poz2), IkiTablodaSay("Analizler", poz3)})
+                     Tikla(a, "Cik")
+                     KitapSil(v, 0, kitap)
+                     Tikla(v, "Cik")
+                 End Sub)
+    End Sub
 End Class
