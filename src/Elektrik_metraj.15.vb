@@ -238,6 +238,10 @@ Partial Public Class Elektrik_metraj
             Metrajicmali.BackColor = Color.Aqua
             Exit Sub
         End If
+        If Mukayeseli.Visible Or Birimfiyatmukayeseli.Visible = True Then
+            MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
+            Exit Sub
+        End If
         Dugme_Kullan()
         If Ag_baglanti.bilgisayar_sec = "KULLANICI" Then
             Ag_baglanti.Agbag()
@@ -298,13 +302,6 @@ Partial Public Class Elektrik_metraj
 
             Dim Read_data As String = ""
             kze = 0
-            ' The grid has already been cleared and given a new header at this point, so leaving
-            ' here shows only the empty header.
-            If Mukayeseli.Visible Or Birimfiyatmukayeseli.Visible = True Then
-                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
-                Exit Sub
-            End If
-
             Fonksiyonlar.Text1_yazibuyuk(textBox1, False)
             Read_data = ""
             AxMSFlexGrid2.Clear()
@@ -397,6 +394,10 @@ Partial Public Class Elektrik_metraj
             Metrajicmali.BackColor = Color.Aqua
             Exit Sub
         End If
+        If Mukayeseli.Visible Or Birimfiyatmukayeseli.Visible = True Then
+            MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
+            Exit Sub
+        End If
         Dugme_Kullan()
         If Ag_baglanti.bilgisayar_sec = "KULLANICI" Then
             Ag_baglanti.Agbag()
@@ -459,11 +460,6 @@ Partial Public Class Elektrik_metraj
             .ColAlignment(8) = 4
             Dim Read_data As String = ""
             kze = 0
-            If Mukayeseli.Visible Or Birimfiyatmukayeseli.Visible = True Then
-                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
-                Exit Sub
-            End If
-
             Fonksiyonlar.Text1_yazibuyuk(textBox1, False)
             Read_data = ""
             AxMSFlexGrid2.Clear()

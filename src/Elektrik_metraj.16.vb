@@ -27,6 +27,9 @@ Partial Public Class Elektrik_metraj
                 MsgBox("Metraj Sayfanıza veri girişi yaptınız. 'METRAJ İCMALİ' sayfasına giriş yaparak güncellemiş olacaksınız. ", MsgBoxStyle.Critical, "Uyarı")
                 Metrajicmali.BackColor = Color.Aqua
                 Exit Sub
+            ElseIf Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
+                Exit Sub
             Else
                 Call Dugme_Kullan()
             End If
@@ -92,8 +95,6 @@ Partial Public Class Elektrik_metraj
                 .ColAlignment(6) = 4
                 Dim metniki As String = ""
                 kze = 0
-                ' This exit comes after the grid was cleared and given its headers, so in
-                ' comparative mode only the header row remains and the menu stays enabled.
                 If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
                     MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
                     Exit Sub
