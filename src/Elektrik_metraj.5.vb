@@ -228,16 +228,19 @@ Partial Public Class Elektrik_metraj
                     ' row count stays fixed and the bound stays valid.
                     For xa = i + 1 To .Rows - 2
                         If Trim(.get_TextMatrix(i, 2)) = Trim(.get_TextMatrix(xa, 2)) And icsira.Contains(Trim(.get_TextMatrix(i, 2))) = True Then
+                            Err.Clear()
                             .set_TextMatrix(i, 4, CStr(CDbl(.get_TextMatrix(i, 4)) + CDbl(.get_TextMatrix(xa, 4))))
-                            .RowSel = xa
-                            ' Removing row xa shifts later rows up. A blank row is then appended
-                            ' at the end so the grid keeps 525 rows.
-                            .RemoveItem(.RowSel)
-                            .AddItem("", .Rows - 1)
-                            f1 = True
-                            ' Steps back so the next pass re-checks the row that just moved into
-                            ' position xa.
-                            xa = xa - 1
+                            If Err.Number = 0 Then
+                                .RowSel = xa
+                                ' Removing row xa shifts later rows up. A blank row is then appended
+                                ' at the end so the grid keeps 525 rows.
+                                .RemoveItem(.RowSel)
+                                .AddItem("", .Rows - 1)
+                                f1 = True
+                                ' Steps back so the next pass re-checks the row that just moved into
+                                ' position xa.
+                                xa = xa - 1
+                            End If
                         ElseIf Trim(.get_TextMatrix(i, 2)) = Trim(.get_TextMatrix(xa, 2)) And .get_TextMatrix(i, 8) = .get_TextMatrix(xa, 8) And icsira.Contains(Trim(.get_TextMatrix(i, 2))) = False Then
                             .Row = xa
                             .Col = 1
@@ -247,7 +250,10 @@ Partial Public Class Elektrik_metraj
                             .Focus()
                             mesaj = MsgBox("Aynı Pozu Bir Daha Kullanmışsınız. Birleştirilsinmi?", vbQuestion + vbYesNo, "BİRLEŞTİRME")
                             If mesaj = vbYes Then
+                                Err.Clear()
                                 .set_TextMatrix(i, 4, CStr(CDbl(.get_TextMatrix(i, 4)) + CDbl(.get_TextMatrix(xa, 4))))
+                            End If
+                            If mesaj = vbYes And Err.Number = 0 Then
                                 For x = 1 To .Rows - 1
                                     If Trim(.get_TextMatrix(x, 0)) = "" Then
                                         Exit For
@@ -394,9 +400,8 @@ Partial Public Class Elektrik_metraj
             AxMSFlexGrid2.Rows = 525
             AxMSFlexGrid2.Cols = 9
             Dim mukay As String
-            ' In comparative mode only purelkmuk.met is read. If that file is absent, grid 2 stays
-            ' empty.
-            If Mukayeseli.Visible = True Then
+            ' In comparative mode purelkmuk.met is read when it exists, and purelk.met otherwise.
+            If Mukayeseli.Visible = True And Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\purelkmuk.met", vbNormal) <> "" Then
                 mukay = "purelkmuk.met"
             Else
                 mukay = "purelk.met"
