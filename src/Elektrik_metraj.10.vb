@@ -140,7 +140,7 @@ Partial Public Class Elektrik_metraj
                 For satirsay = 1 To .Rows - 1
                     ' Rows are matched on trimmed POZ NO, and only the first match is taken. The
                     ' second quantity and amount go to columns 8 and 9.
-                    If Trim(.TextMatrix(satirsay, 2)) = Trim(AxMSFlexGrid4.TextMatrix(kze, 2)) Then
+                    If Trim(AxMSFlexGrid4.TextMatrix(kze, 2)) <> "" And Trim(.TextMatrix(satirsay, 2)) = Trim(AxMSFlexGrid4.TextMatrix(kze, 2)) Then
                         .TextMatrix(satirsay, 8) = AxMSFlexGrid4.TextMatrix(kze, 4)
                         .TextMatrix(satirsay, 9) = AxMSFlexGrid4.TextMatrix(kze, 7)
                         ' Clearing S.No and POZ NO marks the row as used, so the append loop skips

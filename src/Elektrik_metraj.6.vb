@@ -99,10 +99,11 @@ Partial Public Class Elektrik_metraj
                 Dosyario = "purelk.met"
             End If
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyario, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyario, OpenMode.Input, OpenAccess.Read)
                 ' Input overwrites the variable on every pass, so only the last field read
                 ' survives. The price file is expected to hold the whole table as one field.
-                While Not EOF(40)
+                While Err.Number = 0 AndAlso Not EOF(40)
                     Input(40, birim_dosyaadi)
                 End While
                 ' Selecting from row 1, column 0 to the last cell lets the single Clip assignment
@@ -249,8 +250,9 @@ Partial Public Class Elektrik_metraj
             AxMSFlexGrid2.Cols = 9
             'fiyat onay2
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyario, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyario, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(40)
+                While Err.Number = 0 AndAlso Not EOF(40)
                     Input(40, birim_dosyaadi)
 
                 End While
@@ -267,8 +269,9 @@ Partial Public Class Elektrik_metraj
             birim_dosyaadi = ""
             'fiyat onay2
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyar, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(59, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyar, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(59)
+                While Err.Number = 0 AndAlso Not EOF(59)
                     Input(59, birim_dosyaadi)
                 End While
                 ' This file is pasted from column 1, one column to the right of the first file,
