@@ -235,9 +235,9 @@ Partial Public Class Elektrik_metraj
             ReDim Top_R(1)
             Geri_Al_Sayac = -1
             ileri_Sayac = -1
-            ' From here to the end of the method, any layout, grid or file error is skipped
-            ' silently and execution continues.
-            On Error Resume Next
+            ' From here to the end of the method, a failing layout, grid or file call stops the
+            ' load and the failure is shown in a message.
+            Try
             ' The grid ends at 2 + 812 = 814 px, so the side panels at 828 sit just to its right.
             Me.Width = 1060
             panel1.Left = 828
@@ -359,6 +359,10 @@ Partial Public Class Elektrik_metraj
             AxMSFlexGrid2.Clear()
             AxMSFlexGrid2.Cols = 9
             AxMSFlexGrid2.Rows = 4300
+            Catch ex As Exception
+                FileClose(39)
+                MsgBox("Metraj dosyası yüklenemedi. " & ex.Message, MsgBoxStyle.Critical, "Uyarı")
+            End Try
         End If
     End Sub
 End Class
