@@ -485,4 +485,36 @@ Public Class TesisatElektrikTefrisTestleri
                                    Assert.Equal("", H(f, 2, 4))
                                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Mukayeselide_ihale_bedeli_menuleri_sayfayi_oldugu_gibi_birakir()
+        Calistir(Sub()
+                     Mesajlar.Clear()
+                     For Each d In Dallar
+                         If d.Ad = "Tesisat" Then Continue For
+                         Dim f = Ac(d, "mukayeseli ihale " & d.Dosya & " " & Ek)
+                         Icmal(f)
+                         Tikla(f, "Calismakitap")
+                         With Global.galrotia.My.MyProject.Forms
+                             Tikla(.Calisma_kitaplari, "Icmalsay")
+                             Tikla(.Icmal, "Icmalsayfa")
+                             Tikla(.Icmal, "Calismakitap")
+                         End With
+                         f = Ac(d, Sifre_reg.isinadi, "mukayeseli")
+                         For Each sayfa In {"Metraj", "Metrajicmali", "Metraj"}
+                             Tikla(f, sayfa)
+                         Next
+                         For Each menu In {"GeneleOranlaBulMenu", "slereOranlaBulMenu"}
+                             Mesajlar.Clear()
+                             Tikla(f, menu)
+                             Assert.Contains(Mesajlar, Function(m) m.StartsWith("'MUKAYESELİ' de çalışıyorsunuz."))
+                             ' The refusal leaves the Metraj page shown as it was.
+                             Assert.True(Izgara(f).Visible, menu)
+                             Assert.False(DirectCast(Uye(f, "Metraj"), Button).Enabled, menu)
+                             Assert.Equal({"Boru", "Vana"}, {H(f, 1, 3), H(f, 3, 3)})
+                         Next
+                         Kapat(d)
+                     Next
+                 End Sub)
+    End Sub
 End Class
