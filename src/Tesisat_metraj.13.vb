@@ -57,11 +57,10 @@ Partial Public Class Tesisat_metraj
                 Loop Until kayitno > 50
                 FileClose(23)
                 FileClose(24)
-                ' Both files must be closed before Kill and Rename, and the temp file only takes
-                ' the original name after the original is gone.
+                ' Both files must be closed before the temp file replaces the original in one
+                ' step, which leaves the original in place if the replacement fails.
                 If Err.Number = 0 Then
-                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                    System.IO.File.Replace(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", Nothing)
                 End If
             End If
             FileOpen(93, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayesetes.met", OpenMode.Output, OpenAccess.Write)
