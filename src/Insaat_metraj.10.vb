@@ -40,7 +40,8 @@ Partial Public Class Insaat_metraj
         ReDim Geri_Al_Yazi(1), Geri_Al_Row(1), Geri_Al_Col(1), Al_Row(1), Al_Col(1), Top_R(1)
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
-        ' From here on, any statement that raises an error is skipped and the next one runs.
+        ' During the layout steps, any statement that raises an error is skipped and the next one
+        ' runs. Errors while loading the descriptions are reported to the user and stop the page.
         On Error Resume Next
 
 
@@ -89,6 +90,7 @@ Partial Public Class Insaat_metraj
             .Cols = 6
         End With
 
+        On Error GoTo Tarif_Hata
         Dim rapor As String = ""
 
         Dim yapilan_adres As String
@@ -188,6 +190,7 @@ Partial Public Class Insaat_metraj
         End With
 
         baglanti.Close()
+        On Error Resume Next
 
 
         For kze = 1 To AxMSFlexGrid1.Rows - 1
@@ -228,8 +231,13 @@ Partial Public Class Insaat_metraj
         Toolsayfageri.Enabled = False
         Toolsayfaileri.Enabled = False
         Toolpozekle.Enabled = False
-
-
+        Exit Sub
+Tarif_Hata:
+        ' The page is not shown, so leaving it saves no partly loaded page over the files.
+        MsgBox("Tarifler yüklenirken hata oluştu: " & Err.Description, MsgBoxStyle.Critical, "Uyarı")
+        FileClose(3)
+        FileClose(4)
+        baglanti.Close()
     End Sub
 
 

@@ -225,9 +225,10 @@ Partial Public Class Insaat_metraj
                 Loop Until Sifre_reg.kayitno > 50
                 FileClose(23)
                 FileClose(24)
+                ' The copy replaces the original in one step, which leaves the original in place if
+                ' the replacement fails.
                 If Err.Number = 0 Then
-                    Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
-                    Rename(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met")
+                    System.IO.File.Replace(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met", Nothing)
                 End If
             End If
             FileOpen(91, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\mukayeseins.met", OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)

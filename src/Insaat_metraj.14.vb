@@ -536,11 +536,11 @@ Partial Public Class Insaat_metraj
             End If
 
             Dim dosyayolu As String
-            ' Dir with FileAttribute.Directory returns plain files as well as folders, so the list
-            ' is not limited to project folders.
+            ' Dir with FileAttribute.Directory returns plain files and the "." and ".." entries as
+            ' well as folders; only the folders are added.
             dosyayolu = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & "\", FileAttribute.Directory)
             Do While dosyayolu <> ""
-                If Len(dosyayolu) >= 1 Then Combo.Items.Add(Trim(dosyayolu))
+                If dosyayolu <> "." AndAlso dosyayolu <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & "\" & dosyayolu) And vbDirectory) = vbDirectory Then Combo.Items.Add(Trim(dosyayolu))
                 dosyayolu = Dir()
             Loop
 

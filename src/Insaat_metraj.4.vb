@@ -139,10 +139,10 @@ Partial Public Class Insaat_metraj
                     .Nodes.Clear()
                     ' Dir with FileAttribute.Directory lists the entries of the year folder one
                     ' name at a time. Each later Dir() call with no arguments continues that same
-                    ' listing until it returns an empty string.
+                    ' listing until it returns an empty string. Only real folders are added.
                     DosyaAdi = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\", FileAttribute.Directory)
                     Do While DosyaAdi <> ""
-                        If Len(DosyaAdi) >= 1 Then
+                        If Len(DosyaAdi) >= 1 AndAlso DosyaAdi <> "." AndAlso DosyaAdi <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & DosyaAdi) And vbDirectory) = vbDirectory Then
                             .Nodes.Add(Trim(DosyaAdi))
                         End If
                         DosyaAdi = Dir()

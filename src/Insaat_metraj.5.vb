@@ -117,9 +117,10 @@ Partial Public Class Insaat_metraj
             dosyadi = "ins.met"
         End If
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadi) <> "" Then
+            Err.Clear()
             FileOpen(1, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadi, OpenMode.Input, OpenAccess.Read)
             ' Each Input overwrites isimm, so only the last field read is pasted.
-            While Not EOF(1)
+            While Err.Number = 0 AndAlso Not EOF(1)
                 Input(1, isimm)
             End While
             With AxMSFlexGrid1
@@ -388,16 +389,20 @@ Partial Public Class Insaat_metraj
                 silinsinmi = False
                 For use = K + 1 To AxMSFlexGrid1.Rows - 2
                     ' A poz already listed in birlestir has consent on record. It is merged
-                    ' without asking, even when column 8 of the two rows differs.
+                    ' without asking, even when column 8 of the two rows differs. A quantity that
+                    ' CDbl cannot read leaves both rows as they are.
                     If Trim(AxMSFlexGrid1.get_TextMatrix(K, 2)) = Trim(AxMSFlexGrid1.get_TextMatrix(use, 2)) And birlestir.Contains(Trim(AxMSFlexGrid1.get_TextMatrix(K, 2))) Then
+                        Err.Clear()
                         AxMSFlexGrid1.set_TextMatrix(K, 4, CDbl(AxMSFlexGrid1.get_TextMatrix(K, 4)) + CDbl(AxMSFlexGrid1.get_TextMatrix(use, 4)))
-                        AxMSFlexGrid1.RowSel = use
-                        AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
-                        AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
-                        silinsinmi = True
-                        ' The next row has shifted up into position use, so the counter steps back
-                        ' to check it before moving on.
-                        use -= 1
+                        If Err.Number = 0 Then
+                            AxMSFlexGrid1.RowSel = use
+                            AxMSFlexGrid1.RemoveItem(AxMSFlexGrid1.RowSel)
+                            AxMSFlexGrid1.AddItem("", AxMSFlexGrid1.Rows - 1)
+                            silinsinmi = True
+                            ' The next row has shifted up into position use, so the counter steps
+                            ' back to check it before moving on.
+                            use -= 1
+                        End If
                     ElseIf Trim(AxMSFlexGrid1.get_TextMatrix(K, 2)) = Trim(AxMSFlexGrid1.get_TextMatrix(use, 2)) And AxMSFlexGrid1.get_TextMatrix(K, 8) = AxMSFlexGrid1.get_TextMatrix(use, 8) And birlestir.Contains(Trim(AxMSFlexGrid1.get_TextMatrix(K, 2))) = False Then
                         AxMSFlexGrid1.Row = use
                         AxMSFlexGrid1.Col = 1
@@ -408,7 +413,10 @@ Partial Public Class Insaat_metraj
 
                         mesaj = MsgBox("Aynı Pozu Bir Daha Kullanmışsınız. Birleştirilsinmi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "BİRLEŞTİRME")
                         If mesaj = vbYes Then
+                            Err.Clear()
                             AxMSFlexGrid1.set_TextMatrix(K, 4, CDbl(AxMSFlexGrid1.get_TextMatrix(K, 4)) + CDbl(AxMSFlexGrid1.get_TextMatrix(use, 4)))
+                        End If
+                        If mesaj = vbYes And Err.Number = 0 Then
                             For sayi = 1 To AxMSFlexGrid1.Rows - 1
                                 If Trim(AxMSFlexGrid1.get_TextMatrix(sayi, 0)) = "" Then
                                     Exit For
