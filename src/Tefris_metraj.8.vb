@@ -312,7 +312,12 @@ Partial Public Class Tefris_metraj
                     l = "metris.met"
                 End If
                 If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & l, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(70, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & l, OpenMode.Input, OpenAccess.Read)
+                    If Err.Number <> 0 Then
+                        MsgBox("Kayıtlı dosya açılamadı: " & l, MsgBoxStyle.Critical, "Uyarı")
+                        Exit Sub
+                    End If
                     Do While Not EOF(70)
                         Input(70, k)
                     Loop
@@ -441,7 +446,12 @@ Partial Public Class Tefris_metraj
                     l = "ek1ris.met"
                 End If
                 If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & l, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(82, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & l, OpenMode.Input, OpenAccess.Read)
+                    If Err.Number <> 0 Then
+                        MsgBox("Kayıtlı dosya açılamadı: " & l, MsgBoxStyle.Critical, "Uyarı")
+                        Exit Sub
+                    End If
                     Do While Not EOF(82)
                         Input(82, k)
                     Loop
