@@ -27,6 +27,10 @@ Partial Public Class Tefris_metraj
             Metrajicmali.BackColor = Color.Aqua
             Exit Sub
         End If
+        ' In comparative mode the view is refused before Dugme_Kullan hides the page.
+        If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+            MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi") : Exit Sub
+        End If
         Dugme_Kullan()
         ' The network check runs only in "KULLANICI" mode, and a failed check stops the build.
         If bilgisayar_sec = "KULLANICI" Then
@@ -81,10 +85,6 @@ Partial Public Class Tefris_metraj
             .ColWidth(6) = 1700 : .ColAlignment(6) = 4
             Dim veri As String = ""
             kze = 0
-            ' By this point the main grid has already been cleared and given new headers.
-            If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi") : Exit Sub
-            End If
             Text1_yazibuyuk(textBox1, False)
             veri = ""
             AxMSFlexGrid2.Clear()
