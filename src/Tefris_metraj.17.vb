@@ -1,6 +1,8 @@
 Partial Public Class Tefris_metraj
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub AxMSFlexGrid1_LeaveCell(sender As Object, e As EventArgs) Handles AxMSFlexGrid1.LeaveCell
         On Error Resume Next
         If Me.Pursantaj.Enabled = False Or Me.Mukayeseli.Enabled = False Or Me.Goturubedelicmal.Enabled = False Or Me.Birimfiyatmukayeseli.Enabled = False Or Me.Teklificmal.Enabled = False Then Exit Sub
@@ -418,11 +420,14 @@ Partial Public Class Tefris_metraj
 
     Private Sub TextBox5_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
-        If e.KeyCode = Keys.Delete Then
+        ' The Sil menu's Delete shortcut keeps the key from the text box, so the character is
+        ' removed here. While that item is disabled, the text box gets KeyDown and deletes itself.
+        If e.KeyCode = Keys.Delete And Not silTusuBasildi Then
             Me.TextBox5.Select(TextBox5.SelectionStart, 1)
             Me.TextBox5.SelectedText = ""
 
         End If
+        silTusuBasildi = False
         If e.KeyCode = Keys.Down Then
             Me.AxMSFlexGrid1.Focus()
 
@@ -462,6 +467,9 @@ Partial Public Class Tefris_metraj
                 ' visible TextBox5.
                 Case Keys.Escape
                     Me.TextBox5.Visible = False
+
+                Case Keys.Delete
+                    silTusuBasildi = True
 
                 Case Keys.Enter
                     If Me.Mahal3.Enabled = False Then
