@@ -517,4 +517,32 @@ Public Class TesisatElektrikTefrisTestleri
                      Next
                  End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Acilamayan_metraj_formu_dosyasi_uyari_verir_program_donmaz()
+        Dim d = Dallar(2)
+        Dim f As Form = Nothing
+        Calistir(Sub()
+                     f = Ac(d, "kilitli form " & Ek)
+                     Tikla(f, "Metrajform")
+                     Kalem(f, 1, "1", "15.140.1003", "Radyatör", "4")
+                     Tikla(f, "Metraj")
+                     Mesajlar.Clear()
+                 End Sub)
+        ' Another user on the shared folder holds the take-off form's file while the sheet opens.
+        Dim bitti As Boolean
+        Using kilit As New FileStream(Dosya("metris.met"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            bitti = f.BeginInvoke(Sub() Tikla(f, "Metrajform")).AsyncWaitHandle.WaitOne(30000)
+        End Using
+        Assert.True(bitti, "Metrajform açılamayan dosyada döngüde kaldı")
+        Calistir(Sub()
+                     Try
+                         Assert.Contains("Kayıtlı dosya açılamadı: metris.met", Mesajlar)
+                         Tikla(f, "Metrajform")
+                         Assert.Equal("Radyatör", H(f, 1, 3))
+                     Finally
+                         Kapat(d)
+                     End Try
+                 End Sub)
+    End Sub
 End Class
