@@ -49,8 +49,8 @@ Public Class Sifremi_unuttum
             MsgBox("Kullanıcı Bulunamadı!", vbCritical, "Hatalı Giriş ...")
             GoTo hata
         Catch
-            ' Any failure, including a missing file, recreates the file through Dosya_olus without
-            ' showing a message.
+            ' Any failure, including a missing file, goes to Dosya_olus, which asks before it
+            ' recreates the file.
             FileClose(7)
             Sifre_reg.Dosya_olus()
             GoTo hata
