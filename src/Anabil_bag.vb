@@ -3,6 +3,7 @@ Public Class Anabil_bag
     Private Sub Anabil_bag_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
         Me.TopMost = True
+        Me.KeyPreview = True
 
         If agbaglansoru = 1 Then
             label1.Visible = False

@@ -3,6 +3,7 @@ Public Class Isin_adi
         ' Every error in this handler is skipped silently and the next line still runs.
         On Error Resume Next
         Me.TopMost = True
+        Me.KeyPreview = True
         ' The caption set by the caller picks the mode, so these strings must match the ones
         ' tested in Button1_Click exactly.
         If Me.Text = "İŞİN ADINI DEĞİŞTİR" Then
