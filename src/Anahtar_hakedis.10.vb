@@ -251,9 +251,9 @@ Partial Public Class Anahtar_hakedis
                     If artimiki Then artimiki = False : Exit Sub
                     artimiki = True
                 End If
-                ' Modifier keys, arrow keys and Backspace (17 Ctrl, 8 Backspace, 16 Shift, 20 Caps
-                ' Lock, 18 Alt, 37 to 40 arrows) must not start an edit or clear the cell.
-                If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 18 Or (e.keyCode >= 37 And e.keyCode <= 40) Then Exit Sub
+                ' Modifier keys, Tab, Page Up/Down, End, Home, arrow keys and Backspace (17 Ctrl, 8 Backspace, 16 Shift, 20 Caps
+                ' Lock, 18 Alt, 9 Tab, 33 to 40 Page, End, Home and arrows) must not start an edit or clear the cell.
+                If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 18 Or e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Then Exit Sub
                 ' Enter opens the editor over the existing text and keeps the cell unchanged.
                 If e.keyCode = 13 Then
                     GridEditorta(Me, AxMSFlexGrid1, TextBox5)

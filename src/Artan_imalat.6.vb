@@ -394,8 +394,8 @@ Partial Public Class Artan_imalat
 
         ' Ctrl, Backspace, Shift and Caps Lock (virtual keys 17, 8, 16, 20) don't start an edit.
         If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then Exit Sub
-        ' Tab, the arrow keys, Delete and F1 to F12 (virtual keys 9, 37 to 40, 46, 112 to 123) don't start an edit either.
-        If e.keyCode = 9 Or (e.keyCode >= 37 And e.keyCode <= 40) Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 123) Then Exit Sub
+        ' Tab, Page Up/Down, End, Home, the arrow keys, Delete and F1 to F12 (virtual keys 9, 33 to 40, 46, 112 to 123) don't start an edit either.
+        If e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 123) Then Exit Sub
 
         With AxMSFlexGrid1
 

@@ -11,10 +11,10 @@ Partial Public Class Hakedis_kapak
         On Error Resume Next
         ' Summary pages are computed, so keys never open the editor there.
         If Birim_Hakedisozeti.Enabled = False Or Gotur_hakozet.Enabled = False Or Kumalatifozet.Enabled = False Then Exit Sub
-        ' Modifier keys, arrow keys and Backspace alone must not clear a cell.
+        ' Modifier keys, Tab, the Page, End, Home and arrow keys and Backspace alone must not clear a cell.
         If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or _
             e.keyCode = Keys.Capital Or e.keyCode = Keys.Menu Or e.keyCode = Keys.Left Or _
-            e.keyCode = Keys.Right Or e.keyCode = Keys.Up Or e.keyCode = Keys.Down Then Exit Sub
+            e.keyCode = Keys.Right Or e.keyCode = Keys.Up Or e.keyCode = Keys.Down Or e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Home) Then Exit Sub
         With AxMSFlexGrid1
             ikidefa = False
             ' Rows with a non-numeric code in column 0 are never editable.

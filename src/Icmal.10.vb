@@ -302,9 +302,9 @@ Partial Public Class Icmal
                 artimiki = True
             End If
         End If
-        ' Ctrl, Backspace, Shift, Caps Lock, Tab, Escape and the arrow keys open no editor. Ctrl
+        ' Ctrl, Backspace, Shift, Caps Lock, Tab, Escape, Page Up/Down, End, Home and the arrow keys open no editor. Ctrl
         ' also toggles artimiki first.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or e.keyCode = 27 Or (e.keyCode >= 37 And e.keyCode <= 40) Then
+        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or e.keyCode = 27 Or (e.keyCode >= 33 And e.keyCode <= 40) Then
             Return 
         End If
 
