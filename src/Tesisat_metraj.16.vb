@@ -252,6 +252,9 @@ cık:
                 MsgBox("Metraj Sayfanıza veri girişi yaptınız. 'METRAJ İCMALİ' sayfasına giriş yaparak güncellemiş olacaksınız. ", MsgBoxStyle.Critical, "Uyarı")
                 Metrajicmali.BackColor = Color.Aqua
                 Exit Sub
+            ElseIf Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
+                Exit Sub
             Else
                 Dugme_Kullan()
                 ' In KULLANICI mode a network check runs first, and a failed check stops here.
@@ -319,8 +322,6 @@ cık:
                 Dim bir3 As String = ""
                 Dim i As Integer
                 kze = 0
-                ' On a comparison page only a message is shown, but the layout changes above have
-                ' already been applied.
                 If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
                     MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
 
@@ -438,6 +439,9 @@ cık:
             If kesifguncel = True Then
                 MsgBox("Metraj Sayfanıza veri girişi yaptınız. 'METRAJ İCMALİ' sayfasına giriş yaparak güncellemiş olacaksınız. ", MsgBoxStyle.Critical, "Uyarı")
                 Metrajicmali.BackColor = Color.Aqua
+                Exit Sub
+            ElseIf Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
                 Exit Sub
             Else
                 Dugme_Kullan()

@@ -16,6 +16,8 @@ Partial Public Class Tesisat_metraj
             If kesifguncel = True Then
                 MsgBox("Metraj Sayfanıza veri girişi yaptınız. 'METRAJ İCMALİ' sayfasına giriş yaparak güncellemiş olacaksınız. ", MsgBoxStyle.Critical, "Uyarı")
                 Metrajicmali.BackColor = Color.Aqua
+            ElseIf Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
+                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
             Else
                 Dugme_Kullan()
 
@@ -85,8 +87,6 @@ Partial Public Class Tesisat_metraj
                     Dim veri1 As String = ""
 
                     kze = 0
-                    ' In the comparative views no file is read and no data is loaded. The toolbar
-                    ' and menu items below also stay enabled.
                     If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
                         MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
                     Else
