@@ -74,7 +74,7 @@ Partial Public Class Insaat_metraj
             ' columns.
             AxMSFlexGrid2.Clear() : AxMSFlexGrid2.Rows = 525 : AxMSFlexGrid2.Cols = 9
             Dim metins As String
-            If Mukayeseli.Visible = True Then
+            If Mukayeseli.Visible = True And Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\purinsmuk.met") <> "" Then
                 metins = "purinsmuk.met"
             Else
                 metins = "purins.met"
@@ -180,7 +180,7 @@ Partial Public Class Insaat_metraj
             Dim kum As String = ""
             AxMSFlexGrid2.Clear() : AxMSFlexGrid2.Rows = 525 : AxMSFlexGrid2.Cols = 9
             Dim metins As String
-            If Mukayeseli.Visible = True Then
+            If Mukayeseli.Visible = True And Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\purinsmuk.met") <> "" Then
                 metins = "purinsmuk.met"
             Else
                 metins = "purins.met"

@@ -401,9 +401,8 @@ Partial Public Class Tesisat_metraj
             .Rows = 525
             .Cols = 9
             Dim Kestxt As String
-            ' Comparative mode reads only purtesmuk.met. If that file is absent, the price grid
-            ' stays empty.
-            If Mukayeseli.Visible Then
+            ' Comparative mode reads purtesmuk.met when it exists, and purtes.met otherwise.
+            If Mukayeseli.Visible And Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtesmuk.met", FileAttribute.Normal) <> "" Then
                 Kestxt = "purtesmuk.met"
             Else
                 Kestxt = "purtes.met"
