@@ -112,7 +112,7 @@ Partial Public Class Insaat_metraj
                     Sira = Val(.get_TextMatrix(kze, 1))
                 End If
                 For kzei = 1 To .Rows - 1
-                    If Trim(.get_TextMatrix(kzei, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
+                    If Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) <> "" And Trim(.get_TextMatrix(kzei, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
                         .set_TextMatrix(kzei, 8, AxMSFlexGrid4.get_TextMatrix(kze, 4))
                         .set_TextMatrix(kzei, 9, AxMSFlexGrid4.get_TextMatrix(kze, 7))
                         AxMSFlexGrid4.set_TextMatrix(kze, 1, "") : AxMSFlexGrid4.set_TextMatrix(kze, 2, "")

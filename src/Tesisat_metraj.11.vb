@@ -76,7 +76,7 @@ Partial Public Class Tesisat_metraj
 
                 If IsNumeric(.get_TextMatrix(kze, 1)) Then noo0 = Val(.get_TextMatrix(kze, 1))
                 For nuu = 1 To .Rows - 1
-                    If Trim(.get_TextMatrix(nuu, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
+                    If Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) <> "" And Trim(.get_TextMatrix(nuu, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
                         .set_TextMatrix(nuu, 8, AxMSFlexGrid4.get_TextMatrix(kze, 4))
                         .set_TextMatrix(nuu, 9, AxMSFlexGrid4.get_TextMatrix(kze, 7))
                         AxMSFlexGrid4.set_TextMatrix(kze, 1, "") : AxMSFlexGrid4.set_TextMatrix(kze, 2, "")
