@@ -186,8 +186,9 @@ Partial Public Class Insaat_metraj
                 metins = "purins.met"
             End If
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metins) <> "" Then
+                Err.Clear()
                 FileOpen(4, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metins, OpenMode.Input, OpenAccess.Read, -1)
-                While EOF(4) = 0
+                While Err.Number = 0 AndAlso EOF(4) = 0
                     Input(4, kum)
                 End While
                 AxMSFlexGrid2.Col = 0 : AxMSFlexGrid2.Row = 1
@@ -308,8 +309,9 @@ Partial Public Class Insaat_metraj
             AxMSFlexGrid2.Clear() : AxMSFlexGrid2.Rows = 525 : AxMSFlexGrid2.Cols = 9
             kum = ""
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metins) <> "" Then
+                Err.Clear()
                 FileOpen(4, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metins, OpenMode.Input, OpenAccess.Read, -1)
-                While EOF(4) = 0
+                While Err.Number = 0 AndAlso EOF(4) = 0
                     Input(4, kum)
                 End While
                 AxMSFlexGrid2.Col = 0 : AxMSFlexGrid2.Row = 1
@@ -323,8 +325,9 @@ Partial Public Class Insaat_metraj
             AxMSFlexGrid2.Clear()
             kum = ""
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metinsbir) <> "" Then
+                Err.Clear()
                 FileOpen(111, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metinsbir, OpenMode.Input, OpenAccess.Read, -1)
-                While EOF(111) = 0
+                While Err.Number = 0 AndAlso EOF(111) = 0
                     Input(111, kum)
                 End While
                 ' This paste starts at column 1, so fields from the unit-price file land one

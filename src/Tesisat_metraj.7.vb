@@ -90,10 +90,11 @@ Partial Public Class Tesisat_metraj
                     purtes = "purtes.met"
                 End If
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purtes, FileAttribute.Normal) <> vbNullString Then
+                    Err.Clear()
                     FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purtes, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                     ' Each Input overwrites puryaz, so only the last field read survives. The file
                     ' is expected to hold the whole grid text as one field.
-                    Do Until EOF(12)
+                    Do Until Err.Number <> 0 OrElse EOF(12)
                         Input(12, puryaz)
                     Loop
                     ' Selects row 1, column 0 through the last cell so that Clip fills the whole
@@ -246,8 +247,9 @@ Partial Public Class Tesisat_metraj
                 AxMSFlexGrid2.Cols = 9
                 Dim varpur As String = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purtes, FileAttribute.Normal) <> vbNullString Then
+                    Err.Clear()
                     FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purtes, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
-                    Do Until EOF(12)
+                    Do Until Err.Number <> 0 OrElse EOF(12)
                         Input(12, varpur)
                     Loop
                     AxMSFlexGrid2.Col = 0
@@ -265,8 +267,9 @@ Partial Public Class Tesisat_metraj
 
                 varpur = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & puryaz, FileAttribute.Normal) <> vbNullString Then
+                    Err.Clear()
                     FileOpen(37, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & puryaz, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
-                    Do Until EOF(37)
+                    Do Until Err.Number <> 0 OrElse EOF(37)
                         Input(37, varpur)
                     Loop
                     ' The second file is pasted from column 1, not 0, so its first field lands in
