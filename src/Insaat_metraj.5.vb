@@ -21,9 +21,9 @@ Partial Public Class Insaat_metraj
         Al_Row = New Integer(1) {} : Al_Col = New Integer(1) {} : Top_R = New Integer(1) {}
         Geri_Al_Sayac = -1 : ileri_Sayac = -1
 
-        ' From here every runtime error is skipped silently, including failed file reads and
-        ' out-of-range cells.
-        On Error Resume Next
+        ' From here, a runtime error, such as a failed file read or an out-of-range cell, stops
+        ' the load and is shown in a message.
+        Try
         Me.Width = 1060
         Panel1.Left = 828
         Panel2.Left = 828
@@ -144,6 +144,10 @@ Partial Public Class Insaat_metraj
         Toolsayfageri.Enabled = False : Toolsayfaileri.Enabled = False
 
         AxMSFlexGrid2.Clear() : AxMSFlexGrid2.Cols = 9 : AxMSFlexGrid2.Rows = 4300
+        Catch ex As Exception
+            FileClose(1)
+            MsgBox("Metraj dosyası yüklenemedi. " & ex.Message, MsgBoxStyle.Critical, "Uyarı")
+        End Try
 
     End Sub
     '**********************************************************************************************

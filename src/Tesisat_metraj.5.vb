@@ -246,9 +246,9 @@ Partial Public Class Tesisat_metraj
         ReDim Top_R(1)
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
-        ' From here on, errors in layout, file reading or grid setup are skipped silently. The
-        ' save, the geridonus check and Agbag above are not covered by this.
-        On Error Resume Next
+        ' From here on, a failing layout, file or grid call stops the load and the failure is
+        ' shown in a message. The save, the geridonus check and Agbag above are not covered by this.
+        Try
         Me.Width = 1060
         panel1.Left = 828
         panel2.Left = 828
@@ -332,8 +332,8 @@ Partial Public Class Tesisat_metraj
             End If
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyaad, FileAttribute.Normal) <> "" Then
-                ' File number 10 is fixed. It is closed right after the paste, and under Resume
-                ' Next the close still runs if Clip fails.
+                ' File number 10 is fixed. It is closed right after the paste, or in the Catch
+                ' below if the load fails.
                 Err.Clear()
                 FileOpen(10, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyaad, OpenMode.Input, OpenAccess.Read)
                 ' Each Input call overwrites sj, so only the last field read from the file reaches
@@ -363,5 +363,9 @@ Partial Public Class Tesisat_metraj
         AxMSFlexGrid2.Clear()
         AxMSFlexGrid2.Cols = 9
         AxMSFlexGrid2.Rows = 4300
+        Catch ex As Exception
+            FileClose(10)
+            MsgBox("Metraj dosyası yüklenemedi. " & ex.Message, MsgBoxStyle.Critical, "Uyarı")
+        End Try
     End Sub
 End Class
