@@ -476,7 +476,12 @@ Partial Public Class Insaat_metraj
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metok, FileAttribute.Normal) <> "" Then
 
 
+                Err.Clear()
                 FileOpen(13, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metok, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & metok, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
 
                 Do Until EOF(13)
 
@@ -693,7 +698,12 @@ Partial Public Class Insaat_metraj
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metok, FileAttribute.Normal) <> "" Then
 
 
+                Err.Clear()
                 FileOpen(7, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metok, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & metok, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
 
                 Do Until EOF(7)
 

@@ -356,7 +356,12 @@ atlaa:
                 sayikelime1 = "ek1ins.met"
             End If
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sayikelime1) <> "" Then
+                Err.Clear()
                 FileOpen(69, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sayikelime1, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & sayikelime1, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 Do While Not EOF(69)
                     Input(69, sayikelime)
                 Loop
@@ -474,7 +479,12 @@ atlaa:
             End If
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sayikelime1) <> "" Then
+                Err.Clear()
                 FileOpen(72, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sayikelime1, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & sayikelime1, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 Do While Not EOF(72)
                     Input(72, sayikelime)
                 Loop

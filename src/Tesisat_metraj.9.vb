@@ -322,7 +322,12 @@ Atla_Kodlar1:
                 dosyaadi = "mettes.met"
             End If
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(29, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & dosyaadi, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 Do While Not EOF(29)
                     Input(29, yaziokcak5)
                 Loop
@@ -446,7 +451,12 @@ Atla_Kodlar1:
                 dosyaadi = "ek1tes.met"
             End If
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, vbNormal) <> "" Then
+                Err.Clear()
                 FileOpen(75, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, OpenMode.Input, OpenAccess.Read)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & dosyaadi, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 Do While Not EOF(75)
                     Input(75, yaziokunacak)
                 Loop
