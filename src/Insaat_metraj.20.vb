@@ -15,6 +15,8 @@ Imports System.Management
 Partial Class Insaat_metraj
 	Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub AxMSFlexGrid1_KeyDownEvent(sender As Object, e As AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent) Handles AxMSFlexGrid1.KeyDownEvent
         On Error Resume Next
         ' On these sheets the grid accepts no typed input.
@@ -159,7 +161,10 @@ Partial Class Insaat_metraj
     End Sub
     Private Sub TextBox5_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
-        If e.KeyCode = Keys.Delete Then TextBox5.Select(TextBox5.SelectionStart, 1) : TextBox5.SelectedText = ""
+        ' The Sil menu's Delete shortcut keeps the key from the text box, so the character is
+        ' removed here. While that item is disabled, the text box gets KeyDown and deletes itself.
+        If e.KeyCode = Keys.Delete And Not silTusuBasildi Then TextBox5.Select(TextBox5.SelectionStart, 1) : TextBox5.SelectedText = ""
+        silTusuBasildi = False
         ' The row has already moved in KeyDown; here focus goes back to the grid.
         If e.KeyCode = Keys.Down Then AxMSFlexGrid1.Focus()
         If e.KeyCode = Keys.Up Then AxMSFlexGrid1.Focus()
@@ -177,6 +182,8 @@ Partial Class Insaat_metraj
             Select Case (e.KeyCode)
                 Case Keys.Escape
                     TextBox5.Visible = False
+                Case Keys.Delete
+                    silTusuBasildi = True
                 Case Keys.Enter
                     ' On the Mahal3 sheet, Enter moves right up to the last column and then down.
                     ' On other sheets it moves down. On the last row the cell stays where it is.

@@ -1,6 +1,8 @@
 Partial Public Class Tesisat_metraj
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub AxMSFlexGrid1_LeaveCell(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxMSFlexGrid1.LeaveCell
         On Error Resume Next
         ' The view whose menu item is disabled decides the editing rules; these five views get no
@@ -340,7 +342,10 @@ Partial Public Class Tesisat_metraj
     End Sub
     Private Sub TextBox5_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
-        If e.KeyCode = Keys.Delete Then TextBox5.Select(TextBox5.SelectionStart, 1) : TextBox5.SelectedText = ""
+        ' The Sil menu's Delete shortcut keeps the key from the text box, so the character is
+        ' removed here. While that item is disabled, the text box gets KeyDown and deletes itself.
+        If e.KeyCode = Keys.Delete And Not silTusuBasildi Then TextBox5.Select(TextBox5.SelectionStart, 1) : TextBox5.SelectedText = ""
+        silTusuBasildi = False
         ' TextBox5_KeyDown has already moved the grid row. Returning focus lets the grid take the
         ' following keys.
         If e.KeyCode = Keys.Down Then AxMSFlexGrid1.Focus()
@@ -362,6 +367,8 @@ Partial Public Class Tesisat_metraj
                     ' The editor is hidden without committing, so the next LeaveCell finds it
                     ' hidden and writes nothing back.
                     TextBox5.Visible = False
+                Case Keys.Delete
+                    silTusuBasildi = True
                 Case Keys.Enter
                     If Mahal3.Enabled = False Then
                         ' In this view Enter moves right along the header row, and it moves to the
