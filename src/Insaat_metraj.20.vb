@@ -27,9 +27,9 @@ Partial Class Insaat_metraj
             If artimiki = True Then artimiki = False : Exit Sub
             artimiki = True
         End If
-        ' Ctrl, Backspace (8), Shift (16), Caps Lock (20), Tab (9) and the arrow keys (37-40)
-        ' never open the editor.
-        If e.keyCode = System.Windows.Forms.Keys.ControlKey Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or (e.keyCode >= 37 And e.keyCode <= 40) Then Exit Sub
+        ' Ctrl, Backspace (8), Shift (16), Caps Lock (20), Tab (9) and the Page, End, Home and
+        ' arrow keys (33 to 40) never open the editor.
+        If e.keyCode = System.Windows.Forms.Keys.ControlKey Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Then Exit Sub
         ' Escape (27) hides every lookup box and save button that floats over the grid.
         If e.keyCode = 27 Then
             ComboBox1.Visible = False : ComboBox2.Visible = False : ComboBox3.Visible = False : ComboBox4.Visible = False : ComboBox5.Visible = False : ComboBox6.Visible = False

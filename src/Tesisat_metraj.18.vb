@@ -229,9 +229,9 @@ Partial Public Class Tesisat_metraj
                     End If
                     ikidefa = True
                     Exit Sub
-                ElseIf (e.keyCode >= 37 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then
-                    ' The arrow keys (37-40), Tab (9), Delete (46) and F1-F24 (112-135) leave the
-                    ' cell as it is.
+                ElseIf (e.keyCode >= 33 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then
+                    ' The Page, End, Home and arrow keys (33-40), Tab (9), Delete (46) and F1-F24
+                    ' (112-135) leave the cell as it is.
                     Exit Sub
                 Else
                     ' Any other key empties the cell first, so typing replaces its content instead
