@@ -491,7 +491,6 @@ Public Class TesisatElektrikTefrisTestleri
         Calistir(Sub()
                      Mesajlar.Clear()
                      For Each d In Dallar
-                         If d.Ad = "Tesisat" Then Continue For
                          Dim f = Ac(d, "mukayeseli ihale " & d.Dosya & " " & Ek)
                          Icmal(f)
                          Tikla(f, "Calismakitap")
