@@ -20,7 +20,7 @@ Partial Public Class Elektrik_metraj
                     ' inside the loop.
                     dosya = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\", FileAttribute.Directory)
                     While dosya <> ""
-                        If Len(dosya) >= 1 Then Call .Nodes.Add(Trim(dosya))
+                        If Len(dosya) >= 1 AndAlso dosya <> "." AndAlso dosya <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & dosya) And vbDirectory) = vbDirectory Then Call .Nodes.Add(Trim(dosya))
                         dosya = Dir()
                     End While
 

@@ -252,7 +252,7 @@ Partial Public Class Tefris_metraj
                     ' no argument continues the same search and returns "" when no entries remain.
                     Sonuc = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\", FileAttribute.Directory)
                     Do While Not Sonuc = ""
-                        If Len(Sonuc) >= 1 Then .Nodes.Add(Trim(Sonuc))
+                        If Len(Sonuc) >= 1 AndAlso Sonuc <> "." AndAlso Sonuc <> ".." AndAlso (GetAttr(galrotiadosyayolu & "\Galrotia Dosyalar\" & Combo.Text & "\" & Sonuc) And vbDirectory) = vbDirectory Then .Nodes.Add(Trim(Sonuc))
                         Sonuc = Dir()
                     Loop
                 End With
