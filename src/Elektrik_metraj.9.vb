@@ -35,8 +35,9 @@ Partial Public Class Elektrik_metraj
         ReDim Top_R(1)
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
-        ' From here on, any runtime error, such as a missing grid property or a file error, is
-        ' skipped and the next statement runs.
+        ' During the layout steps, any runtime error, such as a missing grid property, is skipped
+        ' and the next statement runs. An error while loading the descriptions is reported and
+        ' stops the page.
         On Error Resume Next
         Me.Width = 1060
         panel1.Left = 828
@@ -74,6 +75,7 @@ Partial Public Class Elektrik_metraj
             .ColWidth(2) = 9650
             .ColAlignment(2) = 1
 
+            On Error GoTo Tarif_Hata
             If baglanti.State = ConnectionState.Closed Then
                 baglanti.Open()
             End If
@@ -160,6 +162,7 @@ Partial Public Class Elektrik_metraj
                 End If
             Next
             baglanti.Close()
+            On Error Resume Next
             For kze = 1 To .Rows - 1
                 .RowHeight(kze) = 500
             Next
@@ -191,6 +194,13 @@ Partial Public Class Elektrik_metraj
         Toolsayfageri.Enabled = False
         Toolsayfaileri.Enabled = False
         Toolpozekle.Enabled = False
+        Exit Sub
+Tarif_Hata:
+        ' The page is not shown, so leaving it saves no partly loaded page over the files.
+        MsgBox("Tarifler yüklenirken hata oluştu: " & Err.Description, MsgBoxStyle.Critical, "Uyarı")
+        FileClose(12)
+        FileClose(42)
+        baglanti.Close()
     End Sub
     Private Sub Mukayeseli_Click(sender As Object, e As EventArgs) Handles Mukayeseli.Click
         Sonkaydet()

@@ -41,8 +41,8 @@ Partial Public Class Tefris_metraj
 
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
-        ' From here on any runtime error moves on to the next statement, so a missing or malformed
-        ' file does not stop the page from opening.
+        ' During the layout steps, any runtime error moves on to the next statement. An error while
+        ' loading the descriptions is reported to the user and stops the page.
         On Error Resume Next
         Me.Width = 1060
         Panel1.Left = 827
@@ -84,6 +84,7 @@ Partial Public Class Tefris_metraj
         AxMSFlexGrid2.Clear()
         AxMSFlexGrid2.Rows = 1020
         AxMSFlexGrid2.Cols = 6
+        On Error GoTo Tarif_Hata
         Dim satir As String = ""
         Dim tarifris As String
         Dim purris As String
@@ -181,6 +182,7 @@ Partial Public Class Tefris_metraj
         Next sayac
 
         baglanti.Close()
+        On Error Resume Next
 
         For kze = 1 To AxMSFlexGrid1.Rows - 1
             AxMSFlexGrid1.RowHeight(kze) = 500
@@ -218,6 +220,13 @@ Partial Public Class Tefris_metraj
         toolsayfageri.Enabled = False
         toolsayfaileri.Enabled = False
         toolpozekle.Enabled = False
+        Exit Sub
+Tarif_Hata:
+        ' The page is not shown, so leaving it saves no partly loaded page over the files.
+        MsgBox("Tarifler yüklenirken hata oluştu: " & Err.Description, MsgBoxStyle.Critical, "Uyarı")
+        FileClose(64)
+        FileClose(79)
+        baglanti.Close()
     End Sub
     ''' <summary>
     ''' Builds the comparative summary. Columns 4 and 7 hold the first quantity and amount, 8 and 9
