@@ -50,10 +50,10 @@ Partial Public Class Elektrik_metraj
                 FileClose(23)
                 FileClose(24)
                 ' Runs after both files are closed and only when no step above failed; the rebuilt
-                ' copy then takes the original name.
+                ' copy then replaces the original in one step, which leaves the original in place if
+                ' the replacement fails.
                 If Err.Number = 0 Then
-                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                    System.IO.File.Replace(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", Nothing)
                 End If
 
             End If

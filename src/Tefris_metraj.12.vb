@@ -4,8 +4,8 @@ Partial Public Class Tefris_metraj
     Public Sub Kaydet_mukinskes()
         ' Saves nothing unless Baglantinasil returns 3 or more.
         If Baglantinasil() < 3 Then Exit Sub
-        ' From here on any failure is skipped silently and the save carries on. Kill and Rename
-        ' run only when no step since the files were opened failed.
+        ' From here on any failure is skipped silently and the save carries on. The copy replaces
+        ' the original only when no step since the files were opened failed.
         On Error Resume Next
         Dim Crttoplam As Double
 
@@ -39,13 +39,12 @@ Partial Public Class Tefris_metraj
                 End If
                 kayitno = kayitno + 1
             Loop Until kayitno > 50
-            ' Both files must be closed before Kill and Rename, or the open handles block the
-            ' delete and the rename.
+            ' Both files must be closed before the copy replaces the original in one step, which
+            ' leaves the original in place if the replacement fails.
             FileClose(23)
             FileClose(24)
             If Err.Number = 0 Then
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                System.IO.File.Replace(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", Nothing)
             End If
         End If
 
