@@ -330,7 +330,12 @@ Partial Public Class Elektrik_metraj
             End If
 
             If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purameola, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(48, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purameola, OpenMode.Input, OpenAccess.Read, , -1)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & purameola, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 While Not EOF(48)
                     Input(48, purame)
                 End While
@@ -464,7 +469,12 @@ Partial Public Class Elektrik_metraj
             End If
 
             If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purameola, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(77, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purameola, OpenMode.Input, OpenAccess.Read, , -1)
+                If Err.Number <> 0 Then
+                    MsgBox("Kayıtlı dosya açılamadı: " & purameola, MsgBoxStyle.Critical, "Uyarı")
+                    Exit Sub
+                End If
                 While Not EOF(77)
                     Input(77, purame)
                 End While
