@@ -7,6 +7,8 @@ Imports System.Data.SQLite
 Partial Public Class Elektrik_metraj
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub AxMSFlexGrid1_LeaveCell(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxMSFlexGrid1.LeaveCell
         On Error Resume Next
         ' A disabled view item marks the view shown in the grid, because Dugme_Kullan re-enables
@@ -408,11 +410,14 @@ Partial Public Class Elektrik_metraj
 
     Private Sub TextBox5_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
-        If e.KeyCode = Windows.Forms.Keys.Delete Then
-            ' Delete removes the character after the caret.
+        If e.KeyCode = Windows.Forms.Keys.Delete And Not silTusuBasildi Then
+            ' The Sil menu's Delete shortcut keeps the key from the text box, so the character after
+            ' the caret is removed here. While that item is disabled, the text box gets KeyDown and
+            ' deletes it itself.
             TextBox5.Select(TextBox5.SelectionStart, 1)
             TextBox5.SelectedText = ""
         End If
+        silTusuBasildi = False
         ' Up and Down return focus to the grid.
         If e.KeyCode = Windows.Forms.Keys.Down Then AxMSFlexGrid1.Focus()
         If e.KeyCode = Windows.Forms.Keys.Up Then AxMSFlexGrid1.Focus()
@@ -433,6 +438,8 @@ Partial Public Class Elektrik_metraj
 
                 Case Keys.Escape
                     TextBox5.Visible = False
+                Case Keys.Delete
+                    silTusuBasildi = True
                 Case Windows.Forms.Keys.Enter
                     If Mahal3.Enabled = False Then
                         ' In Mahal3, Enter moves right along the row and moves down only from the
