@@ -273,10 +273,10 @@ Partial Public Class Elektrik_metraj
                     Exit Sub
 
                 End If
-                ' Arrow, Tab, Delete and function keys leave the cell as it is. Any other key
-                ' replaces the cell content: the cell is cleared and the editor starts with the
-                ' typed character.
-                If e.keyCode = Windows.Forms.Keys.Left Or e.keyCode = Windows.Forms.Keys.Right Or e.keyCode = Windows.Forms.Keys.Up Or e.keyCode = Windows.Forms.Keys.Down Or e.keyCode = Windows.Forms.Keys.Tab Or e.keyCode = Windows.Forms.Keys.Delete Or e.keyCode >= Windows.Forms.Keys.F1 And e.keyCode <= Windows.Forms.Keys.F24 Then
+                ' The Page, End, Home and arrow keys, Tab, Delete and function keys leave the cell as
+                ' it is. Any other key replaces the cell content: the cell is cleared and the editor
+                ' starts with the typed character.
+                If (e.keyCode >= Windows.Forms.Keys.PageUp And e.keyCode <= Windows.Forms.Keys.Down) Or e.keyCode = Windows.Forms.Keys.Tab Or e.keyCode = Windows.Forms.Keys.Delete Or e.keyCode >= Windows.Forms.Keys.F1 And e.keyCode <= Windows.Forms.Keys.F24 Then
                     Exit Sub
                 End If
                 .TextMatrix(.Row, .Col) = ""

@@ -284,9 +284,9 @@ Partial Public Class Tefris_metraj
                     ikidefa = True
                     Exit Sub
                 End If
-                ' The arrow keys (37-40), Tab (9), Delete (46) and F1-F24 (112-135) leave the cell
-                ' as it is.
-                If (e.keyCode >= 37 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then Exit Sub
+                ' The Page, End, Home and arrow keys (33-40), Tab (9), Delete (46) and F1-F24
+                ' (112-135) leave the cell as it is.
+                If (e.keyCode >= 33 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then Exit Sub
                 ' Typing on an editable cell overwrites it: the cell is emptied and the editor
                 ' opens seeded with the pressed key.
                 .set_TextMatrix(.Row, .Col, "")
