@@ -95,90 +95,85 @@ Partial Public Class Elektrik_metraj
                 .ColAlignment(6) = 4
                 Dim metniki As String = ""
                 kze = 0
-                If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                    MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
-                    Exit Sub
-                Else
-                    Call Text1_yazibuyuk(Me.textBox1, False)
-                    metniki = ""
-                    AxMSFlexGrid2.Clear()
-                    AxMSFlexGrid2.Rows = 525
-                    AxMSFlexGrid2.Cols = 9
-                    AxMSFlexGrid4.Clear()
-                    AxMSFlexGrid4.Rows = 525
-                    AxMSFlexGrid4.Cols = 9
-                    If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelk.met") <> "" Then
-                        Err.Clear()
-                        FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelk.met", OpenMode.Input, OpenAccess.Read)
-                        ' Each Input call overwrites metniki, so only the last comma-delimited
-                        ' field read from the file reaches the grid.
-                        Do While Not EOF(40)
-                            Input(40, metniki)
-                            If Err.Number <> 0 Then Exit Do
-                        Loop
-                        ' Clip pastes tab-separated columns and CR-separated rows into the
-                        ' selection, here from row 1, column 0 to the last cell. Grid 4 below
-                        ' starts at column 1 instead, and changing either start shifts every
-                        ' pasted column.
-                        AxMSFlexGrid2.Col = 0
-                        AxMSFlexGrid2.Row = 1
-                        AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
-                        AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                        AxMSFlexGrid2.Clip = Sayi_Yazi(metniki)
-                        FileClose(40)
-                    End If
-                    Call Goturubirimyerles(Me.AxMSFlexGrid4, Me.AxMSFlexGrid2)
-                    Me.yuzdesat = 1
-                    ' Grid 1 and grid 4 are indexed row for row, and grid 1 has 525 rows, so grid
-                    ' 4 must not have more after Goturubirimyerles.
-                    Dim GrbSonSatir As Integer = AxMSFlexGrid4.Rows - 1
-                    ' Copies SN, POZ NO and name unchanged and puts grid 4's column 7 into TUTARI.
-                    ' yuzdesat ends as the last row with a non-blank amount, or stays 1 if there
-                    ' is none.
-                    For tar As Integer = 1 To GrbSonSatir
-                        .TextMatrix(tar, 1) = AxMSFlexGrid4.TextMatrix(tar, 1)
-                        .TextMatrix(tar, 2) = AxMSFlexGrid4.TextMatrix(tar, 2)
-                        .TextMatrix(tar, 3) = AxMSFlexGrid4.TextMatrix(tar, 3)
-                        .TextMatrix(tar, 4) = AxMSFlexGrid4.TextMatrix(tar, 7)
-                        If Trim(AxMSFlexGrid4.TextMatrix(tar, 7)) <> "" Then
-                            Me.yuzdesat = tar
-                        End If
-                    Next
-                    Call Man_sirakoyilk(Me, AxMSFlexGrid1, Me.TextBox2)
-                    Dim ileri As Integer = .Rows - 1
-                    ' This runs over all 525 rows before the trim. Only rows with a POZ NO get 0
-                    ' in the percent and cost columns; the other rows stay blank there.
-                    For tar As Integer = 1 To ileri
-                        If Trim(.TextMatrix(tar, 2)) <> "" Then
-                            .TextMatrix(tar, 5) = 0
-                            .TextMatrix(tar, 6) = 0
-                        End If
-                    Next
-                    ' Cuts the 525 rows back to the header plus the rows up to the last amount.
-                    ' For example, a last amount in row 37 gives 38 rows, and rows below it are
-                    ' dropped even if they have a POZ NO.
-                    .Rows = Me.yuzdesat + 1
-                    ' Grid 4 is reused with 7 columns for the saved group percentages read next.
-                    AxMSFlexGrid4.Clear()
-                    AxMSFlexGrid4.Rows = 525
-                    AxMSFlexGrid4.Cols = 7
-                    metniki = ""
-                    If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalisgrubelk.met") <> "" Then
-                        FileOpen(128, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalisgrubelk.met", OpenMode.Input, OpenAccess.Read)
-                        Do While Not EOF(128)
-                            Input(128, metniki)
-                        Loop
-                        AxMSFlexGrid4.Col = 1
-                        AxMSFlexGrid4.Row = 1
-                        AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
-                        AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
-                        AxMSFlexGrid4.Clip = metniki
-                        FileClose(128)
-                    End If
-                    Call Man_mahihal(Me.AxMSFlexGrid1, Me.AxMSFlexGrid4, 5, 0)
-                    .Visible = True
-                    .TopRow = 1
+                Call Text1_yazibuyuk(Me.textBox1, False)
+                metniki = ""
+                AxMSFlexGrid2.Clear()
+                AxMSFlexGrid2.Rows = 525
+                AxMSFlexGrid2.Cols = 9
+                AxMSFlexGrid4.Clear()
+                AxMSFlexGrid4.Rows = 525
+                AxMSFlexGrid4.Cols = 9
+                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelk.met") <> "" Then
+                    Err.Clear()
+                    FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelk.met", OpenMode.Input, OpenAccess.Read)
+                    ' Each Input call overwrites metniki, so only the last comma-delimited
+                    ' field read from the file reaches the grid.
+                    Do While Not EOF(40)
+                        Input(40, metniki)
+                        If Err.Number <> 0 Then Exit Do
+                    Loop
+                    ' Clip pastes tab-separated columns and CR-separated rows into the
+                    ' selection, here from row 1, column 0 to the last cell. Grid 4 below
+                    ' starts at column 1 instead, and changing either start shifts every
+                    ' pasted column.
+                    AxMSFlexGrid2.Col = 0
+                    AxMSFlexGrid2.Row = 1
+                    AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
+                    AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
+                    AxMSFlexGrid2.Clip = Sayi_Yazi(metniki)
+                    FileClose(40)
                 End If
+                Call Goturubirimyerles(Me.AxMSFlexGrid4, Me.AxMSFlexGrid2)
+                Me.yuzdesat = 1
+                ' Grid 1 and grid 4 are indexed row for row, and grid 1 has 525 rows, so grid
+                ' 4 must not have more after Goturubirimyerles.
+                Dim GrbSonSatir As Integer = AxMSFlexGrid4.Rows - 1
+                ' Copies SN, POZ NO and name unchanged and puts grid 4's column 7 into TUTARI.
+                ' yuzdesat ends as the last row with a non-blank amount, or stays 1 if there
+                ' is none.
+                For tar As Integer = 1 To GrbSonSatir
+                    .TextMatrix(tar, 1) = AxMSFlexGrid4.TextMatrix(tar, 1)
+                    .TextMatrix(tar, 2) = AxMSFlexGrid4.TextMatrix(tar, 2)
+                    .TextMatrix(tar, 3) = AxMSFlexGrid4.TextMatrix(tar, 3)
+                    .TextMatrix(tar, 4) = AxMSFlexGrid4.TextMatrix(tar, 7)
+                    If Trim(AxMSFlexGrid4.TextMatrix(tar, 7)) <> "" Then
+                        Me.yuzdesat = tar
+                    End If
+                Next
+                Call Man_sirakoyilk(Me, AxMSFlexGrid1, Me.TextBox2)
+                Dim ileri As Integer = .Rows - 1
+                ' This runs over all 525 rows before the trim. Only rows with a POZ NO get 0
+                ' in the percent and cost columns; the other rows stay blank there.
+                For tar As Integer = 1 To ileri
+                    If Trim(.TextMatrix(tar, 2)) <> "" Then
+                        .TextMatrix(tar, 5) = 0
+                        .TextMatrix(tar, 6) = 0
+                    End If
+                Next
+                ' Cuts the 525 rows back to the header plus the rows up to the last amount.
+                ' For example, a last amount in row 37 gives 38 rows, and rows below it are
+                ' dropped even if they have a POZ NO.
+                .Rows = Me.yuzdesat + 1
+                ' Grid 4 is reused with 7 columns for the saved group percentages read next.
+                AxMSFlexGrid4.Clear()
+                AxMSFlexGrid4.Rows = 525
+                AxMSFlexGrid4.Cols = 7
+                metniki = ""
+                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalisgrubelk.met") <> "" Then
+                    FileOpen(128, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalisgrubelk.met", OpenMode.Input, OpenAccess.Read)
+                    Do While Not EOF(128)
+                        Input(128, metniki)
+                    Loop
+                    AxMSFlexGrid4.Col = 1
+                    AxMSFlexGrid4.Row = 1
+                    AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
+                    AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
+                    AxMSFlexGrid4.Clip = metniki
+                    FileClose(128)
+                End If
+                Call Man_mahihal(Me.AxMSFlexGrid1, Me.AxMSFlexGrid4, 5, 0)
+                .Visible = True
+                .TopRow = 1
             End With
             Call Hesapihalisgrub(Me.AxMSFlexGrid1)
             ' Once the table is built, paging, adding items, undo/redo and Word export stay

@@ -335,98 +335,93 @@ sonraki2:
             .ColAlignment(6) = 4
             tutar = ""
             kze = 0
-            If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", vbInformation + vbOKOnly, "Bilgi")
-                Exit Sub
-            Else
 
-                Text1_yazibuyuk(textBox1, False)
-                tutar = ""
-                AxMSFlexGrid2.Clear()
-                AxMSFlexGrid2.Rows = 525
-                AxMSFlexGrid2.Cols = 9
-                AxMSFlexGrid4.Clear()
-                AxMSFlexGrid4.Rows = 525
-                AxMSFlexGrid4.Cols = 9
+            Text1_yazibuyuk(textBox1, False)
+            tutar = ""
+            AxMSFlexGrid2.Clear()
+            AxMSFlexGrid2.Rows = 525
+            AxMSFlexGrid2.Cols = 9
+            AxMSFlexGrid4.Clear()
+            AxMSFlexGrid4.Rows = 525
+            AxMSFlexGrid4.Cols = 9
 
-                budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met"
-                If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
-                    ' File numbers 64, 132 and 133 are fixed. If one is already open elsewhere,
-                    ' FileOpen fails and the failure is skipped, so the reads that follow use
-                    ' whatever is open under that number.
-                    FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-                    ' Each Input call overwrites tutar, so only the last field read from the file
-                    ' reaches the grid.
-                    While Not EOF(64)
-                        Input(64, tutar)
-                    End While
-                    AxMSFlexGrid2.Col = 0
-                    AxMSFlexGrid2.Row = 1
-                    AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
-                    AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                    ' Clip fills cells from tab- and carriage-return-separated text, starting at
-                    ' row 1, column 0. If the file is absent, AxMSFlexGrid2 stays empty from the
-                    ' Clear above.
-                    AxMSFlexGrid2.Clip = Sayi_Yazi(tutar)
-                    FileClose(64)
-                End If
-
-
-                Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
-                yuzdesat = 1
-                ' yuzdesat ends as the last row whose column 7 is non-empty. It starts at 1, so an
-                ' empty source still keeps one data row.
-                For kze1 As Integer = 1 To (AxMSFlexGrid4.Rows - 1)
-                    .TextMatrix(kze1, 1) = AxMSFlexGrid4.TextMatrix(kze1, 1)
-                    .TextMatrix(kze1, 2) = AxMSFlexGrid4.TextMatrix(kze1, 2)
-                    .TextMatrix(kze1, 3) = AxMSFlexGrid4.TextMatrix(kze1, 3)
-                    .TextMatrix(kze1, 4) = AxMSFlexGrid4.TextMatrix(kze1, 7)
-                    If Trim(AxMSFlexGrid4.TextMatrix(kze1, 7)) <> "" Then
-
-                        yuzdesat = kze1
-                    End If
-                Next
-
-                ' Man_sirakoyilk runs while the grid still has all 525 rows; the cut to the used
-                ' rows comes after it.
-                Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
-
-                ' This drops the empty tail. If the last amount is on row 37, Rows becomes 38: the
-                ' header plus 37 data rows.
-                .Rows = yuzdesat + 1
-
-                ' The source table is already copied into AxMSFlexGrid1, so AxMSFlexGrid4 is
-                ' cleared and reloaded from ihalris.met.
-                AxMSFlexGrid4.Clear()
-                AxMSFlexGrid4.Rows = 525
-                AxMSFlexGrid4.Cols = 7
-
-                tutar = ""
-
-                budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalris.met"
-                If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
-
-                    FileOpen(132, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-
-                    While Not EOF(132)
-                        Input(132, tutar)
-                    End While
-                    ' Unlike purris.met, this paste starts at column 1 and the text is used
-                    ' without Sayi_Yazi.
-                    AxMSFlexGrid4.Col = 1
-                    AxMSFlexGrid4.Row = 1
-                    AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
-                    AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
-                    AxMSFlexGrid4.Clip = tutar
-                    FileClose(132)
-                End If
-
-                ' The per-trade menu passes 7 here, matching its extra input column; this 7-column
-                ' layout passes 0.
-                Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
-                .Visible = True
-                .TopRow = 1
+            budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met"
+            If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
+                ' File numbers 64, 132 and 133 are fixed. If one is already open elsewhere,
+                ' FileOpen fails and the failure is skipped, so the reads that follow use
+                ' whatever is open under that number.
+                FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
+                ' Each Input call overwrites tutar, so only the last field read from the file
+                ' reaches the grid.
+                While Not EOF(64)
+                    Input(64, tutar)
+                End While
+                AxMSFlexGrid2.Col = 0
+                AxMSFlexGrid2.Row = 1
+                AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
+                AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
+                ' Clip fills cells from tab- and carriage-return-separated text, starting at
+                ' row 1, column 0. If the file is absent, AxMSFlexGrid2 stays empty from the
+                ' Clear above.
+                AxMSFlexGrid2.Clip = Sayi_Yazi(tutar)
+                FileClose(64)
             End If
+
+
+            Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
+            yuzdesat = 1
+            ' yuzdesat ends as the last row whose column 7 is non-empty. It starts at 1, so an
+            ' empty source still keeps one data row.
+            For kze1 As Integer = 1 To (AxMSFlexGrid4.Rows - 1)
+                .TextMatrix(kze1, 1) = AxMSFlexGrid4.TextMatrix(kze1, 1)
+                .TextMatrix(kze1, 2) = AxMSFlexGrid4.TextMatrix(kze1, 2)
+                .TextMatrix(kze1, 3) = AxMSFlexGrid4.TextMatrix(kze1, 3)
+                .TextMatrix(kze1, 4) = AxMSFlexGrid4.TextMatrix(kze1, 7)
+                If Trim(AxMSFlexGrid4.TextMatrix(kze1, 7)) <> "" Then
+
+                    yuzdesat = kze1
+                End If
+            Next
+
+            ' Man_sirakoyilk runs while the grid still has all 525 rows; the cut to the used
+            ' rows comes after it.
+            Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
+
+            ' This drops the empty tail. If the last amount is on row 37, Rows becomes 38: the
+            ' header plus 37 data rows.
+            .Rows = yuzdesat + 1
+
+            ' The source table is already copied into AxMSFlexGrid1, so AxMSFlexGrid4 is
+            ' cleared and reloaded from ihalris.met.
+            AxMSFlexGrid4.Clear()
+            AxMSFlexGrid4.Rows = 525
+            AxMSFlexGrid4.Cols = 7
+
+            tutar = ""
+
+            budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalris.met"
+            If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
+
+                FileOpen(132, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
+
+                While Not EOF(132)
+                    Input(132, tutar)
+                End While
+                ' Unlike purris.met, this paste starts at column 1 and the text is used
+                ' without Sayi_Yazi.
+                AxMSFlexGrid4.Col = 1
+                AxMSFlexGrid4.Row = 1
+                AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
+                AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
+                AxMSFlexGrid4.Clip = tutar
+                FileClose(132)
+            End If
+
+            ' The per-trade menu passes 7 here, matching its extra input column; this 7-column
+            ' layout passes 0.
+            Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
+            .Visible = True
+            .TopRow = 1
         End With
 
         Hesapihal(AxMSFlexGrid1)
@@ -522,79 +517,74 @@ sonraki2:
             .ColAlignment(8) = 4
             tutar = ""
             kze = 0
-            If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", vbInformation + vbOKOnly, "Bilgi")
-                Exit Sub
-            Else
 
-                Text1_yazibuyuk(textBox1, False)
-                tutar = ""
-                AxMSFlexGrid2.Clear()
-                AxMSFlexGrid2.Rows = 525
-                AxMSFlexGrid2.Cols = 9
-                AxMSFlexGrid4.Clear()
-                AxMSFlexGrid4.Rows = 525
-                AxMSFlexGrid4.Cols = 9
-                budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met"
-                If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
-                    Err.Clear()
-                    FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-                    While Not EOF(64)
-                        Input(64, tutar)
-                        If Err.Number <> 0 Then Exit While
-                    End While
-                    AxMSFlexGrid2.Col = 0
-                    AxMSFlexGrid2.Row = 1
-                    AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
-                    AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                    AxMSFlexGrid2.Clip = Sayi_Yazi(tutar)
-                    FileClose(64)
-                End If
-
-                Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
-                yuzdesat = 1
-                For kze1 As Integer = 1 To (AxMSFlexGrid4.Rows - 1)
-                    .TextMatrix(kze1, 1) = AxMSFlexGrid4.TextMatrix(kze1, 1)
-                    .TextMatrix(kze1, 2) = AxMSFlexGrid4.TextMatrix(kze1, 2)
-                    .TextMatrix(kze1, 3) = AxMSFlexGrid4.TextMatrix(kze1, 3)
-                    .TextMatrix(kze1, 4) = AxMSFlexGrid4.TextMatrix(kze1, 7)
-                    If Trim(AxMSFlexGrid4.TextMatrix(kze1, 7)) <> "" Then
-
-                        yuzdesat = kze1
-                    End If
-                Next
-
-                Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
-
-                .Rows = yuzdesat + 1
-
-                AxMSFlexGrid4.Clear()
-                AxMSFlexGrid4.Rows = 525
-                AxMSFlexGrid4.Cols = 9
-
-                tutar = ""
-
-                budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbransris.met"
-                If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
-                    FileOpen(133, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbransris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
-                    While Not EOF(133)
-                        Input(133, tutar)
-                    End While
-                    AxMSFlexGrid4.Col = 1
-                    AxMSFlexGrid4.Row = 1
-                    AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
-                    AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
-                    AxMSFlexGrid4.Clip = tutar
-                    FileClose(133)
-
-                End If
-
-
-                ' The 7 here points at the second input column that only this 9-column layout has.
-                Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 7)
-                .Visible = True
-                .TopRow = 1
+            Text1_yazibuyuk(textBox1, False)
+            tutar = ""
+            AxMSFlexGrid2.Clear()
+            AxMSFlexGrid2.Rows = 525
+            AxMSFlexGrid2.Cols = 9
+            AxMSFlexGrid4.Clear()
+            AxMSFlexGrid4.Rows = 525
+            AxMSFlexGrid4.Cols = 9
+            budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met"
+            If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
+                Err.Clear()
+                FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
+                While Not EOF(64)
+                    Input(64, tutar)
+                    If Err.Number <> 0 Then Exit While
+                End While
+                AxMSFlexGrid2.Col = 0
+                AxMSFlexGrid2.Row = 1
+                AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
+                AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
+                AxMSFlexGrid2.Clip = Sayi_Yazi(tutar)
+                FileClose(64)
             End If
+
+            Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
+            yuzdesat = 1
+            For kze1 As Integer = 1 To (AxMSFlexGrid4.Rows - 1)
+                .TextMatrix(kze1, 1) = AxMSFlexGrid4.TextMatrix(kze1, 1)
+                .TextMatrix(kze1, 2) = AxMSFlexGrid4.TextMatrix(kze1, 2)
+                .TextMatrix(kze1, 3) = AxMSFlexGrid4.TextMatrix(kze1, 3)
+                .TextMatrix(kze1, 4) = AxMSFlexGrid4.TextMatrix(kze1, 7)
+                If Trim(AxMSFlexGrid4.TextMatrix(kze1, 7)) <> "" Then
+
+                    yuzdesat = kze1
+                End If
+            Next
+
+            Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
+
+            .Rows = yuzdesat + 1
+
+            AxMSFlexGrid4.Clear()
+            AxMSFlexGrid4.Rows = 525
+            AxMSFlexGrid4.Cols = 9
+
+            tutar = ""
+
+            budosyayolu = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbransris.met"
+            If Dir(budosyayolu, FileAttribute.Normal) <> "" Then
+                FileOpen(133, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbransris.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
+                While Not EOF(133)
+                    Input(133, tutar)
+                End While
+                AxMSFlexGrid4.Col = 1
+                AxMSFlexGrid4.Row = 1
+                AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
+                AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
+                AxMSFlexGrid4.Clip = tutar
+                FileClose(133)
+
+            End If
+
+
+            ' The 7 here points at the second input column that only this 9-column layout has.
+            Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 7)
+            .Visible = True
+            .TopRow = 1
         End With
 
         Hesapihalbrans(AxMSFlexGrid1)

@@ -322,107 +322,102 @@ cık:
                 Dim bir3 As String = ""
                 Dim i As Integer
                 kze = 0
-                If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                    MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
+                Text1_yazibuyuk(textBox1, False)
 
-                Else
-                    Text1_yazibuyuk(textBox1, False)
+                bir3 = ""
+                AxMSFlexGrid2.Clear()
+                AxMSFlexGrid2.Rows = 525
+                AxMSFlexGrid2.Cols = 9
 
-                    bir3 = ""
-                    AxMSFlexGrid2.Clear()
-                    AxMSFlexGrid2.Rows = 525
-                    AxMSFlexGrid2.Cols = 9
-
-                    AxMSFlexGrid4.Clear()
-                    AxMSFlexGrid4.Rows = 525
-                    AxMSFlexGrid4.Cols = 9
-                    dosyano = 12
+                AxMSFlexGrid4.Clear()
+                AxMSFlexGrid4.Rows = 525
+                AxMSFlexGrid4.Cols = 9
+                dosyano = 12
 
 
-                    kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purtes.met"
-                    ' Dir$ returns an empty string when the file is missing. The grid then stays
-                    ' cleared, and every later step works on empty cells.
-                    If Dir$(kaynak) <> "" Then
-                        FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
-                        ' bir3 is overwritten on each pass, so only the last field read reaches
-                        ' the grid.
-                        Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
-                            Input(dosyano, bir3) 'giris matrise alınıor
-                        Loop
-                        ' Clip fills the selected range from row 1, column 0 onward. Tabs move to
-                        ' the next column and carriage returns to the next row, and text beyond
-                        ' the range is dropped.
-                        AxMSFlexGrid2.Col = 0
-                        AxMSFlexGrid2.Row = 1
-                        AxMSFlexGrid2.ColSel = (AxMSFlexGrid2.Cols - 1)
-                        AxMSFlexGrid2.RowSel = (AxMSFlexGrid2.Rows - 1)
-                        AxMSFlexGrid2.Clip = Sayi_Yazi(bir3)
-                        FileClose(dosyano)
-                    End If
-                    Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
-                    ' Starting at 1 keeps at least one data row even when no amount is found.
-                    yuzdesat = 1
-                    ' yuzdesat ends on the last row with a non-blank amount in column 7. For
-                    ' example, if rows 1 to 40 are filled, yuzdesat is 40 and the grid keeps 41
-                    ' rows including the header.
-                    For i = 1 To (AxMSFlexGrid4.Rows - 1)
-                        AxMSFlexGrid1.TextMatrix(i, 1) = AxMSFlexGrid4.TextMatrix(i, 1)
-                        AxMSFlexGrid1.TextMatrix(i, 2) = AxMSFlexGrid4.TextMatrix(i, 2)
-                        AxMSFlexGrid1.TextMatrix(i, 3) = AxMSFlexGrid4.TextMatrix(i, 3)
-                        ' The amount read from column 7 goes into the TUTARI column.
-                        AxMSFlexGrid1.TextMatrix(i, 4) = AxMSFlexGrid4.TextMatrix(i, 7)
-                        If Trim(AxMSFlexGrid4.TextMatrix(i, 7)) <> "" Then yuzdesat = i
-                    Next i
-                    Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
-                    With AxMSFlexGrid1
-                        ' This keeps the header plus rows 1 to yuzdesat. Anything below the last
-                        ' amount is dropped.
-                        .Rows = (yuzdesat + 1)
-
-                    End With
-                    ' Grid 4 is reused for the saved percentages, so the totals read above are
-                    ' cleared first.
-                    AxMSFlexGrid4.Clear()
-                    AxMSFlexGrid4.Rows = 525
-                    AxMSFlexGrid4.Cols = 7
-                    bir3 = ""
-
-                    kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihaltes.met"
-                    ' Each file number is closed before the next file is opened.
-                    dosyano = 129
-                    If Dir$(kaynak) <> "" Then
-                        FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
-                        Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
-                            Input(dosyano, bir3) 'giris matrise alınıor
-                        Loop
-                        ' This clip starts at column 1 and is taken as written, without Sayi_Yazi.
-                        AxMSFlexGrid4.Col = 1
-                        AxMSFlexGrid4.Row = 1
-                        AxMSFlexGrid4.ColSel = (AxMSFlexGrid4.Cols - 1)
-                        AxMSFlexGrid4.RowSel = (AxMSFlexGrid4.Rows - 1)
-                        AxMSFlexGrid4.Clip = bir3
-                        FileClose(dosyano)
-                    End If
-
-                    Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
-                    AxMSFlexGrid1.Visible = True
-                    AxMSFlexGrid1.TopRow = 1
-
-                    Hesapihal(AxMSFlexGrid1)
-
-
-
-                    ' After a run the menu item and the paging and editing tools are disabled, so
-                    ' the cost cannot be worked again on this grid until they are enabled
-                    ' elsewhere.
-                    If GeneleOranlaBulMenu.Enabled = True Then GeneleOranlaBulMenu.Enabled = False
-                    If Toolsayfageri.Enabled = True Then Toolsayfageri.Enabled = False
-                    If Toolsayfaileri.Enabled = True Then Toolsayfaileri.Enabled = False
-                    If Toolpozekle.Enabled = True Then Toolpozekle.Enabled = False
-                    If Toolgerial.Enabled = True Then Toolgerial.Enabled = False
-                    If Toolilerigit.Enabled = True Then Toolilerigit.Enabled = False
-                    WordBelgesineDonMenu.Enabled = False
+                kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purtes.met"
+                ' Dir$ returns an empty string when the file is missing. The grid then stays
+                ' cleared, and every later step works on empty cells.
+                If Dir$(kaynak) <> "" Then
+                    FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
+                    ' bir3 is overwritten on each pass, so only the last field read reaches
+                    ' the grid.
+                    Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
+                        Input(dosyano, bir3) 'giris matrise alınıor
+                    Loop
+                    ' Clip fills the selected range from row 1, column 0 onward. Tabs move to
+                    ' the next column and carriage returns to the next row, and text beyond
+                    ' the range is dropped.
+                    AxMSFlexGrid2.Col = 0
+                    AxMSFlexGrid2.Row = 1
+                    AxMSFlexGrid2.ColSel = (AxMSFlexGrid2.Cols - 1)
+                    AxMSFlexGrid2.RowSel = (AxMSFlexGrid2.Rows - 1)
+                    AxMSFlexGrid2.Clip = Sayi_Yazi(bir3)
+                    FileClose(dosyano)
                 End If
+                Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
+                ' Starting at 1 keeps at least one data row even when no amount is found.
+                yuzdesat = 1
+                ' yuzdesat ends on the last row with a non-blank amount in column 7. For
+                ' example, if rows 1 to 40 are filled, yuzdesat is 40 and the grid keeps 41
+                ' rows including the header.
+                For i = 1 To (AxMSFlexGrid4.Rows - 1)
+                    AxMSFlexGrid1.TextMatrix(i, 1) = AxMSFlexGrid4.TextMatrix(i, 1)
+                    AxMSFlexGrid1.TextMatrix(i, 2) = AxMSFlexGrid4.TextMatrix(i, 2)
+                    AxMSFlexGrid1.TextMatrix(i, 3) = AxMSFlexGrid4.TextMatrix(i, 3)
+                    ' The amount read from column 7 goes into the TUTARI column.
+                    AxMSFlexGrid1.TextMatrix(i, 4) = AxMSFlexGrid4.TextMatrix(i, 7)
+                    If Trim(AxMSFlexGrid4.TextMatrix(i, 7)) <> "" Then yuzdesat = i
+                Next i
+                Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
+                With AxMSFlexGrid1
+                    ' This keeps the header plus rows 1 to yuzdesat. Anything below the last
+                    ' amount is dropped.
+                    .Rows = (yuzdesat + 1)
+
+                End With
+                ' Grid 4 is reused for the saved percentages, so the totals read above are
+                ' cleared first.
+                AxMSFlexGrid4.Clear()
+                AxMSFlexGrid4.Rows = 525
+                AxMSFlexGrid4.Cols = 7
+                bir3 = ""
+
+                kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihaltes.met"
+                ' Each file number is closed before the next file is opened.
+                dosyano = 129
+                If Dir$(kaynak) <> "" Then
+                    FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
+                    Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
+                        Input(dosyano, bir3) 'giris matrise alınıor
+                    Loop
+                    ' This clip starts at column 1 and is taken as written, without Sayi_Yazi.
+                    AxMSFlexGrid4.Col = 1
+                    AxMSFlexGrid4.Row = 1
+                    AxMSFlexGrid4.ColSel = (AxMSFlexGrid4.Cols - 1)
+                    AxMSFlexGrid4.RowSel = (AxMSFlexGrid4.Rows - 1)
+                    AxMSFlexGrid4.Clip = bir3
+                    FileClose(dosyano)
+                End If
+
+                Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
+                AxMSFlexGrid1.Visible = True
+                AxMSFlexGrid1.TopRow = 1
+
+                Hesapihal(AxMSFlexGrid1)
+
+
+
+                ' After a run the menu item and the paging and editing tools are disabled, so
+                ' the cost cannot be worked again on this grid until they are enabled
+                ' elsewhere.
+                If GeneleOranlaBulMenu.Enabled = True Then GeneleOranlaBulMenu.Enabled = False
+                If Toolsayfageri.Enabled = True Then Toolsayfageri.Enabled = False
+                If Toolsayfaileri.Enabled = True Then Toolsayfaileri.Enabled = False
+                If Toolpozekle.Enabled = True Then Toolpozekle.Enabled = False
+                If Toolgerial.Enabled = True Then Toolgerial.Enabled = False
+                If Toolilerigit.Enabled = True Then Toolilerigit.Enabled = False
+                WordBelgesineDonMenu.Enabled = False
             End If
         End If
     End Sub
@@ -510,86 +505,82 @@ cık:
                 bir3 = ""
                 Dim i As Integer
                 kze = 0
-                If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                    MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
-                Else
-                    Text1_yazibuyuk(textBox1, False)
-                    bir3 = ""
+                Text1_yazibuyuk(textBox1, False)
+                bir3 = ""
 
-                    AxMSFlexGrid2.Clear()
-                    AxMSFlexGrid2.Rows = 525
-                    AxMSFlexGrid2.Cols = 9
-                    AxMSFlexGrid4.Clear()
-                    AxMSFlexGrid4.Rows = 525
-                    AxMSFlexGrid4.Cols = 9
-                    dosyano = 12
-                    kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purtes.met"
+                AxMSFlexGrid2.Clear()
+                AxMSFlexGrid2.Rows = 525
+                AxMSFlexGrid2.Cols = 9
+                AxMSFlexGrid4.Clear()
+                AxMSFlexGrid4.Rows = 525
+                AxMSFlexGrid4.Cols = 9
+                dosyano = 12
+                kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purtes.met"
 
 
-                    If Dir$(kaynak) <> "" Then
-                        Err.Clear()
-                        FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
-                        Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
-                            Input(dosyano, bir3) 'giris matrise alınıor
-                            If Err.Number <> 0 Then Exit Do
-                        Loop
-                        AxMSFlexGrid2.Col = 0
-                        AxMSFlexGrid2.Row = 1
-                        AxMSFlexGrid2.ColSel = (AxMSFlexGrid2.Cols - 1)
-                        AxMSFlexGrid2.RowSel = (AxMSFlexGrid2.Rows - 1)
-                        AxMSFlexGrid2.Clip = Sayi_Yazi(bir3)
-                        FileClose(dosyano)
-                    End If
-                    Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
-                    yuzdesat = 1
-                    For i = 1 To (AxMSFlexGrid4.Rows - 1)
-                        AxMSFlexGrid1.TextMatrix(i, 1) = AxMSFlexGrid4.TextMatrix(i, 1)
-                        AxMSFlexGrid1.TextMatrix(i, 2) = AxMSFlexGrid4.TextMatrix(i, 2)
-                        AxMSFlexGrid1.TextMatrix(i, 3) = AxMSFlexGrid4.TextMatrix(i, 3)
-                        AxMSFlexGrid1.TextMatrix(i, 4) = AxMSFlexGrid4.TextMatrix(i, 7)
-                        If Trim(AxMSFlexGrid4.TextMatrix(i, 7)) <> "" Then yuzdesat = i
-                    Next i
-                    Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
-                    With AxMSFlexGrid1
-                        .Rows = yuzdesat + 1
-
-                    End With
-                    AxMSFlexGrid4.Clear()
-                    AxMSFlexGrid4.Rows = 525
-                    ' Here grid 4 keeps 9 columns, because the per-trade percentage file carries
-                    ' the two extra columns.
-                    AxMSFlexGrid4.Cols = 9
-                    bir3 = ""
-                    kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbranstes.met"
-                    dosyano = 130
-                    If Dir$(kaynak) <> "" Then
-                        FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
-                        Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
-                            Input(dosyano, bir3) 'giris matrise alınıor
-                        Loop
-                        AxMSFlexGrid4.Col = 1
-                        AxMSFlexGrid4.Row = 1
-                        AxMSFlexGrid4.ColSel = (AxMSFlexGrid4.Cols - 1)
-                        AxMSFlexGrid4.RowSel = (AxMSFlexGrid4.Rows - 1)
-                        AxMSFlexGrid4.Clip = bir3
-                        FileClose(dosyano)
-                    End If
-                    ' The per-trade version passes 7 where the general one passes 0.
-                    Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 7)
-                    AxMSFlexGrid1.Visible = True
-                    AxMSFlexGrid1.TopRow = 1
-
-                    Hesapihalbrans(AxMSFlexGrid1)
-
-
-                    If slereOranlaBulMenu.Enabled = True Then slereOranlaBulMenu.Enabled = False
-                    If Toolsayfageri.Enabled = True Then Toolsayfageri.Enabled = False
-                    If Toolsayfaileri.Enabled = True Then Toolsayfaileri.Enabled = False
-                    If Toolpozekle.Enabled = True Then Toolpozekle.Enabled = False
-                    If Toolgerial.Enabled = True Then Toolgerial.Enabled = False
-                    If Toolilerigit.Enabled = True Then Toolilerigit.Enabled = False
-                    WordBelgesineDonMenu.Enabled = False
+                If Dir$(kaynak) <> "" Then
+                    Err.Clear()
+                    FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
+                    Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
+                        Input(dosyano, bir3) 'giris matrise alınıor
+                        If Err.Number <> 0 Then Exit Do
+                    Loop
+                    AxMSFlexGrid2.Col = 0
+                    AxMSFlexGrid2.Row = 1
+                    AxMSFlexGrid2.ColSel = (AxMSFlexGrid2.Cols - 1)
+                    AxMSFlexGrid2.RowSel = (AxMSFlexGrid2.Rows - 1)
+                    AxMSFlexGrid2.Clip = Sayi_Yazi(bir3)
+                    FileClose(dosyano)
                 End If
+                Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2)
+                yuzdesat = 1
+                For i = 1 To (AxMSFlexGrid4.Rows - 1)
+                    AxMSFlexGrid1.TextMatrix(i, 1) = AxMSFlexGrid4.TextMatrix(i, 1)
+                    AxMSFlexGrid1.TextMatrix(i, 2) = AxMSFlexGrid4.TextMatrix(i, 2)
+                    AxMSFlexGrid1.TextMatrix(i, 3) = AxMSFlexGrid4.TextMatrix(i, 3)
+                    AxMSFlexGrid1.TextMatrix(i, 4) = AxMSFlexGrid4.TextMatrix(i, 7)
+                    If Trim(AxMSFlexGrid4.TextMatrix(i, 7)) <> "" Then yuzdesat = i
+                Next i
+                Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
+                With AxMSFlexGrid1
+                    .Rows = yuzdesat + 1
+
+                End With
+                AxMSFlexGrid4.Clear()
+                AxMSFlexGrid4.Rows = 525
+                ' Here grid 4 keeps 9 columns, because the per-trade percentage file carries
+                ' the two extra columns.
+                AxMSFlexGrid4.Cols = 9
+                bir3 = ""
+                kaynak = galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbranstes.met"
+                dosyano = 130
+                If Dir$(kaynak) <> "" Then
+                    FileOpen(dosyano, kaynak, OpenMode.Input, OpenAccess.Read)
+                    Do While Not EOF(dosyano) 'dosyanın sonuna kadar devam et
+                        Input(dosyano, bir3) 'giris matrise alınıor
+                    Loop
+                    AxMSFlexGrid4.Col = 1
+                    AxMSFlexGrid4.Row = 1
+                    AxMSFlexGrid4.ColSel = (AxMSFlexGrid4.Cols - 1)
+                    AxMSFlexGrid4.RowSel = (AxMSFlexGrid4.Rows - 1)
+                    AxMSFlexGrid4.Clip = bir3
+                    FileClose(dosyano)
+                End If
+                ' The per-trade version passes 7 where the general one passes 0.
+                Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 7)
+                AxMSFlexGrid1.Visible = True
+                AxMSFlexGrid1.TopRow = 1
+
+                Hesapihalbrans(AxMSFlexGrid1)
+
+
+                If slereOranlaBulMenu.Enabled = True Then slereOranlaBulMenu.Enabled = False
+                If Toolsayfageri.Enabled = True Then Toolsayfageri.Enabled = False
+                If Toolsayfaileri.Enabled = True Then Toolsayfaileri.Enabled = False
+                If Toolpozekle.Enabled = True Then Toolpozekle.Enabled = False
+                If Toolgerial.Enabled = True Then Toolgerial.Enabled = False
+                If Toolilerigit.Enabled = True Then Toolilerigit.Enabled = False
+                WordBelgesineDonMenu.Enabled = False
             End If
         End If
     End Sub

@@ -87,104 +87,100 @@ Partial Public Class Tesisat_metraj
                     Dim veri1 As String = ""
 
                     kze = 0
-                    If Mukayeseli.Visible = True Or Birimfiyatmukayeseli.Visible = True Then
-                        MsgBox("'MUKAYESELİ' de çalışıyorsunuz. İhale Bedeli bulunmuş zaten. ", MsgBoxStyle.Information, "Bilgi")
-                    Else
-                        Text1_yazibuyuk(textBox1, False)
-                        veri1 = ""
-                        AxMSFlexGrid2.Clear()
-                        AxMSFlexGrid2.Rows = 525
-                        AxMSFlexGrid2.Cols = 9
+                    Text1_yazibuyuk(textBox1, False)
+                    veri1 = ""
+                    AxMSFlexGrid2.Clear()
+                    AxMSFlexGrid2.Rows = 525
+                    AxMSFlexGrid2.Cols = 9
 
-                        AxMSFlexGrid4.Clear()
-                        AxMSFlexGrid4.Rows = 525
-                        AxMSFlexGrid4.Cols = 9
+                    AxMSFlexGrid4.Clear()
+                    AxMSFlexGrid4.Rows = 525
+                    AxMSFlexGrid4.Cols = 9
 
-                        If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtes.met", FileAttribute.Normal) <> "" Then
-                            Err.Clear()
-                            FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtes.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
-                            ' Input overwrites veri1 on every pass, so only the last field in the
-                            ' file survives and is pasted into the grid below.
-                            While Not EOF(12)
-                                Input(12, veri1)
-                                If Err.Number <> 0 Then Exit While
-                            End While
-                            ' The selection runs from row 1, column 0 to the last cell, so the
-                            ' Clip paste fills the grid from there and leaves the header row 0
-                            ' untouched.
-                            AxMSFlexGrid2.Col = 0
-                            AxMSFlexGrid2.Row = 1
-                            AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
-                            AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                            AxMSFlexGrid2.Clip = Sayi_Yazi(veri1)
-                            FileClose(12)
-                        End If
-
-                        Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2) ' Götürü Hesaplamalı Hale Aktarıyor veriyi
-
-                        ' yuzdesat ends as the last row whose column 7 amount is not blank. It
-                        ' starts at 1, so at least one data row stays when every amount is blank.
-                        yuzdesat = 1
-                        ' AxMSFlexGrid1 needs at least as many rows as AxMSFlexGrid4 (525 each),
-                        ' because both are indexed with the same row number.
-                        For i1 = 1 To AxMSFlexGrid4.Rows - 1
-                            .TextMatrix(i1, 1) = AxMSFlexGrid4.TextMatrix(i1, 1)
-                            .TextMatrix(i1, 2) = AxMSFlexGrid4.TextMatrix(i1, 2)
-                            .TextMatrix(i1, 3) = AxMSFlexGrid4.TextMatrix(i1, 3)
-                            .TextMatrix(i1, 4) = AxMSFlexGrid4.TextMatrix(i1, 7)
-                            If Trim(AxMSFlexGrid4.TextMatrix(i1, 7)) <> "" Then
-                                yuzdesat = i1
-                            End If
-                        Next
-
-
-                        Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
-                        ' Only rows with a poz number get 0 percent and 0 cost. Rows without one
-                        ' keep blank cells so they don't count as items.
-                        For d = 1 To .Rows - 1
-                            If Trim(.TextMatrix(d, 2)) <> "" Then
-                                .TextMatrix(d, 5) = 0
-                                .TextMatrix(d, 6) = 0
-                            End If
-                        Next
-                        ' This drops the rows after the last amount. For example, if the last
-                        ' amount is on row 40, Rows becomes 41: the header plus rows 1 to 40.
-                        .Rows = yuzdesat + 1
-                        ' AxMSFlexGrid4 is reused for the second file, so it is cleared and cut to
-                        ' 7 columns before the paste.
-                        AxMSFlexGrid4.Clear()
-                        AxMSFlexGrid4.Rows = 525
-                        AxMSFlexGrid4.Cols = 7
-                        veri1 = ""
-                        If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalisgrubtes.met", FileAttribute.Normal) <> "" Then
-                            FileOpen(131, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalisgrubtes.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
-                            While Not EOF(131)
-                                Input(131, veri1)
-                            End While
-                            ' This paste starts at column 1, not column 0 as with purtes.met, and
-                            ' the text goes in without the Sayi_Yazi pass.
-                            AxMSFlexGrid4.Col = 1
-                            AxMSFlexGrid4.Row = 1
-                            AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
-                            AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
-                            AxMSFlexGrid4.Clip = veri1
-                            FileClose(131)
-                        End If
-                        Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
-                        .Visible = True
-                        .TopRow = 1
-                        Hesapihalisgrub(AxMSFlexGrid1)
-
-                        ' Page scrolling, history, poz adding and Word export are switched off in
-                        ' this view, and this menu item too, so it can't be run a second time.
-                        GrubuOraniylaBulMenuI.Enabled = False
-                        Toolsayfageri.Enabled = False
-                        Toolsayfaileri.Enabled = False
-                        Toolpozekle.Enabled = False
-                        Toolgerial.Enabled = False
-                        Toolilerigit.Enabled = False
-                        WordBelgesineDonMenu.Enabled = False
+                    If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtes.met", FileAttribute.Normal) <> "" Then
+                        Err.Clear()
+                        FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtes.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
+                        ' Input overwrites veri1 on every pass, so only the last field in the
+                        ' file survives and is pasted into the grid below.
+                        While Not EOF(12)
+                            Input(12, veri1)
+                            If Err.Number <> 0 Then Exit While
+                        End While
+                        ' The selection runs from row 1, column 0 to the last cell, so the
+                        ' Clip paste fills the grid from there and leaves the header row 0
+                        ' untouched.
+                        AxMSFlexGrid2.Col = 0
+                        AxMSFlexGrid2.Row = 1
+                        AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
+                        AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
+                        AxMSFlexGrid2.Clip = Sayi_Yazi(veri1)
+                        FileClose(12)
                     End If
+
+                    Goturubirimyerles(AxMSFlexGrid4, AxMSFlexGrid2) ' Götürü Hesaplamalı Hale Aktarıyor veriyi
+
+                    ' yuzdesat ends as the last row whose column 7 amount is not blank. It
+                    ' starts at 1, so at least one data row stays when every amount is blank.
+                    yuzdesat = 1
+                    ' AxMSFlexGrid1 needs at least as many rows as AxMSFlexGrid4 (525 each),
+                    ' because both are indexed with the same row number.
+                    For i1 = 1 To AxMSFlexGrid4.Rows - 1
+                        .TextMatrix(i1, 1) = AxMSFlexGrid4.TextMatrix(i1, 1)
+                        .TextMatrix(i1, 2) = AxMSFlexGrid4.TextMatrix(i1, 2)
+                        .TextMatrix(i1, 3) = AxMSFlexGrid4.TextMatrix(i1, 3)
+                        .TextMatrix(i1, 4) = AxMSFlexGrid4.TextMatrix(i1, 7)
+                        If Trim(AxMSFlexGrid4.TextMatrix(i1, 7)) <> "" Then
+                            yuzdesat = i1
+                        End If
+                    Next
+
+
+                    Man_sirakoyilk(Me, AxMSFlexGrid1, TextBox2)
+                    ' Only rows with a poz number get 0 percent and 0 cost. Rows without one
+                    ' keep blank cells so they don't count as items.
+                    For d = 1 To .Rows - 1
+                        If Trim(.TextMatrix(d, 2)) <> "" Then
+                            .TextMatrix(d, 5) = 0
+                            .TextMatrix(d, 6) = 0
+                        End If
+                    Next
+                    ' This drops the rows after the last amount. For example, if the last
+                    ' amount is on row 40, Rows becomes 41: the header plus rows 1 to 40.
+                    .Rows = yuzdesat + 1
+                    ' AxMSFlexGrid4 is reused for the second file, so it is cleared and cut to
+                    ' 7 columns before the paste.
+                    AxMSFlexGrid4.Clear()
+                    AxMSFlexGrid4.Rows = 525
+                    AxMSFlexGrid4.Cols = 7
+                    veri1 = ""
+                    If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalisgrubtes.met", FileAttribute.Normal) <> "" Then
+                        FileOpen(131, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ihalisgrubtes.met", OpenMode.Input, OpenAccess.Read, OpenShare.Default)
+                        While Not EOF(131)
+                            Input(131, veri1)
+                        End While
+                        ' This paste starts at column 1, not column 0 as with purtes.met, and
+                        ' the text goes in without the Sayi_Yazi pass.
+                        AxMSFlexGrid4.Col = 1
+                        AxMSFlexGrid4.Row = 1
+                        AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
+                        AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
+                        AxMSFlexGrid4.Clip = veri1
+                        FileClose(131)
+                    End If
+                    Man_mahihal(AxMSFlexGrid1, AxMSFlexGrid4, 5, 0)
+                    .Visible = True
+                    .TopRow = 1
+                    Hesapihalisgrub(AxMSFlexGrid1)
+
+                    ' Page scrolling, history, poz adding and Word export are switched off in
+                    ' this view, and this menu item too, so it can't be run a second time.
+                    GrubuOraniylaBulMenuI.Enabled = False
+                    Toolsayfageri.Enabled = False
+                    Toolsayfaileri.Enabled = False
+                    Toolpozekle.Enabled = False
+                    Toolgerial.Enabled = False
+                    Toolilerigit.Enabled = False
+                    WordBelgesineDonMenu.Enabled = False
                 End With
             End If
         End If
