@@ -369,4 +369,30 @@ Public Class AnalizEditorTestleri
             Return kutu.Text.TrimEnd()
         End Using
     End Function
+
+    ' After a delete the title is empty; text typed then is saved under the name asked for, and
+    ' counts as saved only once written.
+    <Fact>
+    Public Sub Yazi_editoru_silinen_belgeden_sonra_yazilani_adi_sorularak_kaydeder()
+        Calistir(Sub()
+                     Dim n = YeniIs("silinen ")
+                     With Global.galrotia.My.MyProject.Forms
+                         Tikla(.Calisma_kitaplari, "Kabullerac")
+                         Tikla(.Kabuller, "Gecicikabul")
+                         Dim y = .Yazi_editoru
+                         Tikla(y, "KaydetMenu")
+                         Tikla(y, "DosyasilMenu")
+                         Assert.Equal("", y.Text)
+                         y.RtfText.Text = "Yeni tutanak " & n
+                         Yanitla("Yeni tutanak")
+                         Tikla(y, "KaydetMenu")
+                         Assert.Equal("Yeni tutanak " & n, DosyaMetni(Dosya("Yeni tutanak.rtf")))
+                         Mesajlar.Clear()
+                         Tikla(y, "CikisMenu")
+                         Assert.Empty(Mesajlar)
+                         .Kabuller.Close()
+                         .Calisma_kitaplari.Hide()
+                     End With
+                 End Sub)
+    End Sub
 End Class
