@@ -429,16 +429,6 @@ Public Class BaslangicTestleri
                  End Sub)
     End Sub
 
-    Private Shared Sub Giris(ad As String, sifre As String)
-        With Global.galrotia.My.MyProject.Forms
-            .Galrotia_giris.Show()
-            Yaz(.Galrotia_giris, "TextBox1", ad)
-            Yaz(.Galrotia_giris, "TextBox2", sifre)
-            Tikla(.Galrotia_giris, "Tamam")
-            .Galrotia_giris.Hide()
-        End With
-    End Sub
-
     <Fact>
     Public Sub Sifremi_unuttum_dogru_konu_ve_cevapla_ana_menuyu_acar()
         Calistir(Sub()

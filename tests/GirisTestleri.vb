@@ -83,13 +83,6 @@ Public Class GirisTestleri
         Calistir(Sub()
                      Basla()
                      With Global.galrotia.My.MyProject.Forms
-                         Dim giris = Sub(ad As String, sifre As String)
-                                         .Galrotia_giris.Show()
-                                         Yaz(.Galrotia_giris, "TextBox1", ad)
-                                         Yaz(.Galrotia_giris, "TextBox2", sifre)
-                                         Tikla(.Galrotia_giris, "Tamam")
-                                         .Galrotia_giris.Hide()
-                                     End Sub
                          .Galrotia.Show()
                          Tikla(.Galrotia, "Kullanici_bilgisi")
                          Dim ke = .Kullanici_ekle
@@ -98,7 +91,7 @@ Public Class GirisTestleri
                          Yaz(ke, "FYsifre", "a1") : Yaz(ke, "FTekrar", "a1") : Yaz(ke, "FHKonu", "İş") : Yaz(ke, "FHCevap", "taş")
                          Tikla(ke, "Tamam")
                          .Galrotia.Hide()
-                         giris("ali", "a1")
+                         Giris("ali", "a1")
                          Tikla(.Galrotia, "Kullanici_bilgisi")
                          ke = .Kullanici_ekle
                          Tikla(ke, "SifreToolStripMenuItem1")
@@ -111,15 +104,15 @@ Public Class GirisTestleri
                          Assert.False(ke.Visible)
                          .Galrotia.Hide()
                          Mesajlar.Clear()
-                         giris("ali", "a1")
+                         Giris("ali", "a1")
                          Assert.Equal({"Geçerli Kullanıcı Adı Değil!"}, Mesajlar.ToArray())
-                         giris("veli", "v1")
+                         Giris("veli", "v1")
                          Assert.True(.Galrotia.Visible)
                          Tikla(.Galrotia, "Kullanici_bilgisi")
                          Tikla(.Kullanici_ekle, "SilToolStripMenuItem")
                          Tikla(.Kullanici_ekle, "Tamam")
                          .Galrotia.Hide()
-                         giris("şükrü", "ığdır")
+                         Giris("şükrü", "ığdır")
                          .Galrotia.Hide()
                      End With
                  End Sub)

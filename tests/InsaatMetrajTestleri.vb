@@ -504,15 +504,7 @@ Public Class InsaatMetrajTestleri
                                       For Each sayfa In {"Metraj", "Metrajicmali", "Metraj"}
                                           Tikla(f, sayfa)
                                       Next
-                                      For Each menu In {"GeneleOranlaMenu", "slereOranlaMenu", "GrubuOraniylaBulMenu"}
-                                          Mesajlar.Clear()
-                                          Tikla(f, menu)
-                                          Assert.Contains(Mesajlar, Function(m) m.StartsWith("'MUKAYESELİ' de çalışıyorsunuz."))
-                                          ' The refusal leaves the Metraj page shown as it was.
-                                          Assert.True(Izgara(f).Visible, menu)
-                                          Assert.False(DirectCast(Uye(f, "Metraj"), Button).Enabled, menu)
-                                          Assert.Equal({"Kazı", "2", "Beton"}, {H(f, 1, 3), H(f, 2, 4), H(f, 3, 3)})
-                                      Next
+                                      OranMenuleriReddedilir(f, {"GeneleOranlaMenu", "slereOranlaMenu", "GrubuOraniylaBulMenu"}, {"Kazı", "2", "Beton"}, Function() {H(f, 1, 3), H(f, 2, 4), H(f, 3, 3)})
                                   End Sub)
     End Sub
 

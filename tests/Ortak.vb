@@ -126,6 +126,29 @@ Public Module Ortak
         DirectCast(Uye(form, ad), Control).Text = metin
     End Sub
 
+    ' Logs in on the login form, as the user does.
+    Public Sub Giris(ad As String, sifre As String)
+        With Global.galrotia.My.MyProject.Forms
+            .Galrotia_giris.Show()
+            Yaz(.Galrotia_giris, "TextBox1", ad)
+            Yaz(.Galrotia_giris, "TextBox2", sifre)
+            Tikla(.Galrotia_giris, "Tamam")
+            .Galrotia_giris.Hide()
+        End With
+    End Sub
+
+    ' In the comparison each ratio menu is refused, and the Metraj page stays shown as it was.
+    Public Sub OranMenuleriReddedilir(f As Object, menuler As String(), beklenen As String(), hucreler As Func(Of String()))
+        For Each menu In menuler
+            Mesajlar.Clear()
+            Tikla(f, menu)
+            Assert.Contains(Mesajlar, Function(m) m.StartsWith("'MUKAYESELİ' de çalışıyorsunuz."))
+            Assert.True(Izgara(f).Visible, menu)
+            Assert.False(DirectCast(Uye(f, "Metraj"), Button).Enabled, menu)
+            Assert.Equal(beklenen, hucreler())
+        Next
+    End Sub
+
     ' The grid of a form (the designers name it AxMSFlexGrid1) and the text of one of its cells.
     Public Function Izgara(f As Object) As AxMSFlexGridLib.AxMSFlexGrid
         Return Uye(f, "AxMSFlexGrid1")

@@ -503,15 +503,7 @@ Public Class TesisatElektrikTefrisTestleri
                          For Each sayfa In {"Metraj", "Metrajicmali", "Metraj"}
                              Tikla(f, sayfa)
                          Next
-                         For Each menu In {"GeneleOranlaBulMenu", "slereOranlaBulMenu"}
-                             Mesajlar.Clear()
-                             Tikla(f, menu)
-                             Assert.Contains(Mesajlar, Function(m) m.StartsWith("'MUKAYESELİ' de çalışıyorsunuz."))
-                             ' The refusal leaves the Metraj page shown as it was.
-                             Assert.True(Izgara(f).Visible, menu)
-                             Assert.False(DirectCast(Uye(f, "Metraj"), Button).Enabled, menu)
-                             Assert.Equal({"Boru", "Vana"}, {H(f, 1, 3), H(f, 3, 3)})
-                         Next
+                         OranMenuleriReddedilir(f, {"GeneleOranlaBulMenu", "slereOranlaBulMenu"}, {"Boru", "Vana"}, Function() {H(f, 1, 3), H(f, 3, 3)})
                          Kapat(d)
                      Next
                  End Sub)
