@@ -107,7 +107,7 @@ Public Class HakedisTestleri
                      Global.galrotia.My.MyProject.Forms.Form1.Hide()
                      Tikla(f, "OnizlemeMenu")
                      Assert.True(Global.galrotia.My.MyProject.Forms.On_izleme_grid.Visible)
-                     Global.galrotia.My.MyProject.Forms.On_izleme_grid.Hide()
+                     Global.galrotia.My.MyProject.Forms.On_izleme_grid.Close()
                      f.Close()
                      Assert.Equal({"1", "ARA"}, {Kayit(6), Kayit(8)})
                      Assert.Equal(120000, CDbl(Kayit(27)))

@@ -265,7 +265,7 @@ Public Class IcmalArtanTestleri
                      Tikla(f, "Icmalsayfa")
                      Tikla(f, "Toolonizleme")
                      Assert.True(Global.galrotia.My.MyProject.Forms.On_izleme_grid.Visible)
-                     Global.galrotia.My.MyProject.Forms.On_izleme_grid.Hide()
+                     Global.galrotia.My.MyProject.Forms.On_izleme_grid.Close()
                      Diyaloglar.Clear()
                      Tikla(f, "Toolyazdir")
                      Assert.Equal("Print", Diyaloglar.LastOrDefault())
