@@ -23,9 +23,9 @@ Partial Public Class Artan_imalat
         AxMSFlexGrid1.Font = TextBox5.Font
         ' The add order fixes the image indexes: 0 is TL, 1 is dollar and 2 is euro.
         ' Girissifre.simgesay in Anahtartes_artis_Click relies on these indexes.
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
         Dim OKUnESNE As String = ""
         ' The counter starts at 0 because the loop increments it before each FileGet, and
         ' random-access record numbers start at 1.
@@ -345,31 +345,31 @@ Partial Public Class Artan_imalat
             If Val(.TextMatrix(2, 3)) <> 0 Then
                 .Row = 2
                 .Col = 4
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter
             End If
             If Val(.TextMatrix(3, 3)) <> 0 Then
                 .Row = 3
                 .Col = 4
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter
             End If
             If Val(.TextMatrix(4, 3)) <> 0 Then
                 .Row = 4
                 .Col = 4
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter
             End If
             If Val(.TextMatrix(5, 3)) <> 0 Then
                 .Row = 5
                 .Col = 4
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter
             End If
             If Val(.TextMatrix(7, 3)) <> 0 Then
                 .Row = 7
                 .Col = 4
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter
             End If
             .RowHeightMin = 620

@@ -29,7 +29,7 @@ Partial Class Artan_imalat
     Friend WithEvents Ayricheck As System.Windows.Forms.CheckBox
     Friend WithEvents Bultext As System.Windows.Forms.TextBox
     Private WithEvents Artanimalatfiyatteklif As System.Windows.Forms.Button
-    Friend WithEvents mageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents imageList1 As System.Windows.Forms.ImageList
     Private WithEvents DuzenMenu As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents KesMenu As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents KopyalaMenu As System.Windows.Forms.ToolStripMenuItem

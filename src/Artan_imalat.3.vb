@@ -105,14 +105,14 @@ Partial Public Class Artan_imalat
                 .Row = 2
                 .Col = 4
 
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(3, 3)) <> 0 Then
                 .Row = 3
                 .Col = 4
 
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = 1
             End If
 
@@ -120,21 +120,21 @@ Partial Public Class Artan_imalat
                 .Row = 4
                 .Col = 4
 
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(5, 3)) <> 0 Then
                 .Row = 5
                 .Col = 4
 
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(7, 3)) <> 0 Then
                 .Row = 7
                 .Col = 4
 
-                .CellPicture = mageList1.Images(Girissifre.simgesay)
+                .CellPicture = imageList1.Images(Girissifre.simgesay)
                 .CellPictureAlignment = 1
             End If
 

@@ -95,7 +95,7 @@ Partial Class Artan_imalat
         Me.Ayricheck = New System.Windows.Forms.CheckBox()
         Me.Bultext = New System.Windows.Forms.TextBox()
         Me.textBox1 = New System.Windows.Forms.TextBox()
-        Me.mageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ToolStrip1.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
@@ -954,11 +954,11 @@ Partial Class Artan_imalat
         Me.textBox1.TabIndex = 8
         Me.textBox1.TabStop = False
         '
-        'mageList1
+        'imageList1
         '
-        Me.mageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
-        Me.mageList1.ImageSize = New System.Drawing.Size(20, 12)
-        Me.mageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.imageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
+        Me.imageList1.ImageSize = New System.Drawing.Size(20, 12)
+        Me.imageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Artan_imalat
         '

@@ -259,7 +259,7 @@ Partial Public Class Elektrik_metraj
                 ' The tender views are saved without recording a scroll position.
                 If GeneleOranlaBulMenu.Enabled = False Then
                     Kaydet_ihal()
-                ElseIf slereOranlaBulMenu.Enabled = False Then
+                ElseIf IslereOranlaBulMenu.Enabled = False Then
                     Kaydet_ihalbrans()
                 ElseIf GrubuOraniylaBulMenu.Enabled = False Then
                     Kaydet_ihalisgrub()

@@ -340,7 +340,7 @@ Partial Public Class Elektrik_metraj
             Menuhepsinisec.Enabled = True
             Menupozekle.Enabled = False
             Menuprofilekle.Enabled = False
-        ElseIf GeneleOranlaBulMenu.Enabled = False Or slereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
+        ElseIf GeneleOranlaBulMenu.Enabled = False Or IslereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
             Menukopyala.Enabled = True
             Menukes.Enabled = False
             Menuyapistir.Enabled = True
@@ -502,7 +502,7 @@ Partial Public Class Elektrik_metraj
                 ExelYapistirMenu.Enabled = False
             End If
 
-        ElseIf GeneleOranlaBulMenu.Enabled = False Or slereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
+        ElseIf GeneleOranlaBulMenu.Enabled = False Or IslereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
             KesMenu.Enabled = False
             SatirSilMenu.Enabled = False
             SatirEkleMenu.Enabled = False
@@ -574,7 +574,7 @@ Partial Public Class Elektrik_metraj
         If GeneleOranlaBulMenu.Enabled = False Then
             Kaydet_ihal()
         End If
-        If slereOranlaBulMenu.Enabled = False Then
+        If IslereOranlaBulMenu.Enabled = False Then
             Kaydet_ihalbrans()
         End If
         If GrubuOraniylaBulMenu.Enabled = False Then

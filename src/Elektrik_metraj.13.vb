@@ -106,7 +106,7 @@ Partial Public Class Elektrik_metraj
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 12, 0, 0)
         ElseIf GeneleOranlaBulMenu.Enabled = False Then
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 7, 0, 0)
-        ElseIf slereOranlaBulMenu.Enabled = False Then
+        ElseIf IslereOranlaBulMenu.Enabled = False Then
             dikeymi = False
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 9, 0, 0)
         ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -162,7 +162,7 @@ Partial Public Class Elektrik_metraj
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 12, 0, 0)
         ElseIf GeneleOranlaBulMenu.Enabled = False Then
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 7, 0, 0)
-        ElseIf slereOranlaBulMenu.Enabled = False Then
+        ElseIf IslereOranlaBulMenu.Enabled = False Then
             dikeymi = False
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 9, 0, 0)
         ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -304,7 +304,7 @@ Or Not Mukayeseli.Enabled Or Not Goturubedelicmal.Enabled Or Not Birimfiyatmukay
             ElseIf GeneleOranlaBulMenu.Enabled = False Then
                 Yazı_yapis(AxMSFlexGrid1, 5, 5, 1, .Rows - 1)
                 Hesapihal(AxMSFlexGrid1)
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
                 Yazı_yapis(AxMSFlexGrid1, 5, 7, 1, .Rows - 1)
                 Hesapihalbrans(AxMSFlexGrid1)
             ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -358,7 +358,7 @@ Or Not Mukayeseli.Enabled Or Not Goturubedelicmal.Enabled Or Not Birimfiyatmukay
             ElseIf GeneleOranlaBulMenu.Enabled = False Then
                 Yapisexel(AxMSFlexGrid1, AxMSFlexGrid2, 5, 5, 1, .Rows - 1)
                 Hesapihal(AxMSFlexGrid1)
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
                 Yapisexel(AxMSFlexGrid1, AxMSFlexGrid2, 5, 7, 1, .Rows - 1)
                 Hesapihalbrans(AxMSFlexGrid1)
             ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -396,7 +396,7 @@ Or Not Mukayeseli.Enabled Or Not Goturubedelicmal.Enabled Or Not Birimfiyatmukay
             ElseIf GeneleOranlaBulMenu.Enabled = False Then
                 Yazı_sil(AxMSFlexGrid1, 5, 5, 1, .Rows - 1)
                 Hesapihal(AxMSFlexGrid1)
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
                 Yazı_sil(AxMSFlexGrid1, 5, 7, 1, .Rows - 1)
                 Hesapihalbrans(AxMSFlexGrid1)
             ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -493,7 +493,7 @@ Or Not Mukayeseli.Enabled Or Not Goturubedelicmal.Enabled Or Not Birimfiyatmukay
             Hep_sec(AxMSFlexGrid1, 2)
         ElseIf Mukayeseli.Enabled = False Or Birimfiyatmukayeseli.Enabled = False Then
             Hep_sec(AxMSFlexGrid1, 11)
-        ElseIf GeneleOranlaBulMenu.Enabled = False Or slereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
+        ElseIf GeneleOranlaBulMenu.Enabled = False Or IslereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
             Hep_sec(AxMSFlexGrid1, AxMSFlexGrid1.Cols - 1)
         End If
     End Sub

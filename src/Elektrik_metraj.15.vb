@@ -381,7 +381,7 @@ Partial Public Class Elektrik_metraj
         Toolilerigit.Enabled = False
         WordBelgesineDonMenu.Enabled = False
     End Sub
-    Private Sub slereOranlaBulMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles slereOranlaBulMenu.Click
+    Private Sub IslereOranlaBulMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IslereOranlaBulMenu.Click
         Sonkaydet()
         If Fonksiyonlar.geridonus = True Then
             Fonksiyonlar.geridonus = False
@@ -521,7 +521,7 @@ Partial Public Class Elektrik_metraj
             .TopRow = 1
         End With
         hesaplamalar.Hesapihalbrans(AxMSFlexGrid1)
-        slereOranlaBulMenu.Enabled = False
+        IslereOranlaBulMenu.Enabled = False
         Toolsayfageri.Enabled = False
         Toolsayfaileri.Enabled = False
         Toolpozekle.Enabled = False

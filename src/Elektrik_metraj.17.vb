@@ -123,7 +123,7 @@ Partial Public Class Elektrik_metraj
                         Hesapihal(AxMSFlexGrid1)
                         TextBox5.Visible = False
                     End If
-                ElseIf slereOranlaBulMenu.Enabled = False Then
+                ElseIf IslereOranlaBulMenu.Enabled = False Then
                     If TextBox5.Visible = True Then
 
                         .Text = TextBox5.Text
@@ -196,7 +196,7 @@ Partial Public Class Elektrik_metraj
             End If
             ' And binds tighter than Or, so each view is paired with its own editable columns. For
             ' example, Metrajicmali allows only columns 5 and 6, and Mahal1 allows columns 1 to 3.
-            If (Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9 Or (Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6) Or Mahal1.Enabled = False And .Col < 4 Or Mahal2.Enabled = False And .Col = 4 Or Tarifler.Enabled = False And .Col = 2 Or GeneleOranlaBulMenu.Enabled = False And .Col = 5 Or slereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8 Or GrubuOraniylaBulMenu.Enabled = False And .Col = 5 Then
+            If (Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9 Or (Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6) Or Mahal1.Enabled = False And .Col < 4 Or Mahal2.Enabled = False And .Col = 4 Or Tarifler.Enabled = False And .Col = 2 Or GeneleOranlaBulMenu.Enabled = False And .Col = 5 Or IslereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8 Or GrubuOraniylaBulMenu.Enabled = False And .Col = 5 Then
 
                 Fonksiyonlar.GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                 ikidefa = True
@@ -254,7 +254,7 @@ Partial Public Class Elektrik_metraj
             Exit Sub
         End If
         With Me.AxMSFlexGrid1
-            If (Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9 Or (Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6) Or Mahal1.Enabled = False And .Col < 4 Or Mahal2.Enabled = False And .Col = 4 Or Tarifler.Enabled = False And .Col = 2 Or Mahal3.Enabled = False And .Row = 1 Or GeneleOranlaBulMenu.Enabled = False And .Col = 5 Or slereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8 Or GrubuOraniylaBulMenu.Enabled = False And .Col = 5 Then
+            If (Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9 Or (Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6) Or Mahal1.Enabled = False And .Col < 4 Or Mahal2.Enabled = False And .Col = 4 Or Tarifler.Enabled = False And .Col = 2 Or Mahal3.Enabled = False And .Row = 1 Or GeneleOranlaBulMenu.Enabled = False And .Col = 5 Or IslereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8 Or GrubuOraniylaBulMenu.Enabled = False And .Col = 5 Then
                 ' The old text is saved before the cell is cleared, so the undo step in LeaveCell
                 ' can restore it.
                 giridyazim = .Text
@@ -525,7 +525,7 @@ Partial Public Class Elektrik_metraj
         Birimfiyatmukayeseli.BackColor = Color.White
         Ekmetraj1.Enabled = True
         GeneleOranlaBulMenu.Enabled = True
-        slereOranlaBulMenu.Enabled = True
+        IslereOranlaBulMenu.Enabled = True
         GrubuOraniylaBulMenu.Enabled = True
         Toolgerial.Enabled = True
         Toolilerigit.Enabled = True

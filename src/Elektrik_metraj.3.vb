@@ -23,9 +23,9 @@ Partial Public Class Elektrik_metraj
         ' unreadable settings file do not stop the form.
         On Error Resume Next
 
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
 
         textBox1.Text = Sifre_reg.asisinadi
 

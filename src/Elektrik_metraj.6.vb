@@ -316,7 +316,7 @@ Partial Public Class Elektrik_metraj
                 If (Trim(.TextMatrix(ss, 1)) <> "" And Trim(.TextMatrix(ss, 2)) <> "") Or IsNumeric(.TextMatrix(ss, 7)) = True Then
                     .Row = ss
                     .Col = 8
-                    .CellPicture = mageList1.Images(Girissifre.simgesay)
+                    .CellPicture = imageList1.Images(Girissifre.simgesay)
                     .CellPictureAlignment() = 7
                 End If
             Next

@@ -81,9 +81,9 @@ Partial Class Elektrik_metraj
         Me.IcindekilerMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.HakkindaMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
-        Me.haleBedelBulmaMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IhaleBedelBulmaMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.GeneleOranlaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.slereOranlaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IslereOranlaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.GrubuOraniylaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.Menukes = New System.Windows.Forms.ToolStripMenuItem()
@@ -170,7 +170,7 @@ Partial Class Elektrik_metraj
         Me.Kaydet_birfiy = New System.Windows.Forms.Button()
         Me.ComboBox6 = New System.Windows.Forms.ComboBox()
         Me.AxMSFlexGrid4 = New AxMSFlexGridLib.AxMSFlexGrid()
-        Me.mageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ToolStrip1.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
@@ -309,7 +309,7 @@ Partial Class Elektrik_metraj
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DosyaMenu, Me.DuzenMenu, Me.AraclarMenu, Me.GorunumMenu, Me.YardimMenu, Me.haleBedelBulmaMenu})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DosyaMenu, Me.DuzenMenu, Me.AraclarMenu, Me.GorunumMenu, Me.YardimMenu, Me.IhaleBedelBulmaMenu})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1040, 24)
@@ -709,12 +709,12 @@ Partial Class Elektrik_metraj
         Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
         Me.ToolStripSeparator14.Size = New System.Drawing.Size(144, 6)
         '
-        'haleBedelBulmaMenu
+        'IhaleBedelBulmaMenu
         '
-        Me.haleBedelBulmaMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneleOranlaBulMenu, Me.slereOranlaBulMenu, Me.GrubuOraniylaBulMenu})
-        Me.haleBedelBulmaMenu.Name = "haleBedelBulmaMenu"
-        Me.haleBedelBulmaMenu.Size = New System.Drawing.Size(116, 20)
-        Me.haleBedelBulmaMenu.Text = "İhale Bedeli Bulma"
+        Me.IhaleBedelBulmaMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneleOranlaBulMenu, Me.IslereOranlaBulMenu, Me.GrubuOraniylaBulMenu})
+        Me.IhaleBedelBulmaMenu.Name = "IhaleBedelBulmaMenu"
+        Me.IhaleBedelBulmaMenu.Size = New System.Drawing.Size(116, 20)
+        Me.IhaleBedelBulmaMenu.Text = "İhale Bedeli Bulma"
         '
         'GeneleOranlaBulMenu
         '
@@ -722,11 +722,11 @@ Partial Class Elektrik_metraj
         Me.GeneleOranlaBulMenu.Size = New System.Drawing.Size(206, 22)
         Me.GeneleOranlaBulMenu.Text = "Tüm İşlere Oranıyla Bul"
         '
-        'slereOranlaBulMenu
+        'IslereOranlaBulMenu
         '
-        Me.slereOranlaBulMenu.Name = "slereOranlaBulMenu"
-        Me.slereOranlaBulMenu.Size = New System.Drawing.Size(206, 22)
-        Me.slereOranlaBulMenu.Text = "Elektrik İşleri Oranıyla Bul"
+        Me.IslereOranlaBulMenu.Name = "IslereOranlaBulMenu"
+        Me.IslereOranlaBulMenu.Size = New System.Drawing.Size(206, 22)
+        Me.IslereOranlaBulMenu.Text = "Elektrik İşleri Oranıyla Bul"
         '
         'GrubuOraniylaBulMenu
         '
@@ -1705,11 +1705,11 @@ Partial Class Elektrik_metraj
         Me.AxMSFlexGrid4.TabIndex = 88
         Me.AxMSFlexGrid4.Visible = False
         '
-        'mageList1
+        'imageList1
         '
-        Me.mageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
-        Me.mageList1.ImageSize = New System.Drawing.Size(20, 12)
-        Me.mageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.imageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
+        Me.imageList1.ImageSize = New System.Drawing.Size(20, 12)
+        Me.imageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Elektrik_metraj
         '

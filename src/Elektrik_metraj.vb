@@ -15,12 +15,12 @@ Partial Public Class Elektrik_metraj
     Friend WithEvents ComboBox5 As ComboBox
     Friend WithEvents ComboBox6 As ComboBox
     Friend WithEvents AxMSFlexGrid4 As AxMSFlexGridLib.AxMSFlexGrid
-    Friend WithEvents mageList1 As ImageList
+    Friend WithEvents imageList1 As ImageList
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
     Friend WithEvents Menuprofilekle As ToolStripMenuItem
-    Friend WithEvents haleBedelBulmaMenu As ToolStripMenuItem
-    Friend WithEvents slereOranlaBulMenu As ToolStripMenuItem
+    Friend WithEvents IhaleBedelBulmaMenu As ToolStripMenuItem
+    Friend WithEvents IslereOranlaBulMenu As ToolStripMenuItem
     Friend WithEvents GeneleOranlaBulMenu As ToolStripMenuItem
     Friend WithEvents GrubuOraniylaBulMenu As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As ToolStripSeparator

@@ -217,7 +217,7 @@ Partial Public Class Hakedis_kapak
                     If Val(.TextMatrix(r, 4)) <> 0 Then
                         .Row = r
                         .Col = 4
-                        .CellPicture = mageList1.Images(Girissifre.simgesay)
+                        .CellPicture = imageList1.Images(Girissifre.simgesay)
 
                         .CellPictureAlignment = 7
                     End If

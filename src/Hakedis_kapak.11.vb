@@ -231,7 +231,7 @@ Partial Public Class Hakedis_kapak
                     ' no currency image.
                     If Val(.TextMatrix(k, 4)) <> 0 Then
                         .Row = k : .Col = 4
-                        .CellPicture = mageList1.Images(Girissifre.simgesay)
+                        .CellPicture = imageList1.Images(Girissifre.simgesay)
                         .CellPictureAlignment = 7
                     End If
                 Next

@@ -225,7 +225,7 @@ Partial Public Class Hakedis_kapak
             If Val(.TextMatrix(.Row, 3)) <> 0 Then
                 .Row = .RowSel
                 .Col = 3
-                .CellPicture = mageList1.Images.Item(Girissifre.simgesay)
+                .CellPicture = imageList1.Images.Item(Girissifre.simgesay)
                 .CellPictureAlignment = 7
             End If
             End With

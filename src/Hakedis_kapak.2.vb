@@ -30,9 +30,9 @@ Partial Public Class Hakedis_kapak
         textBox1.Text = Sifre_reg.asisinadi
         ' Added in this order, the TL, dollar and euro icons take consecutive indexes, so a
         ' missing file shifts the later icons down one place.
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath + "/TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath + "/Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath + "/Eurosimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath + "/TLSimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath + "/Dolarsimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath + "/Eurosimge.gif"))
         DosyaMenu.Enabled = True
         DuzenMenu.Enabled = False
         AraclarMenu.Enabled = False

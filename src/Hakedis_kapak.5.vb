@@ -243,7 +243,7 @@ Partial Public Class Hakedis_kapak
                     ' it.
                     .Row = sira
                     .Col = 3
-                    .CellPicture = mageList1.Images(simgesay)
+                    .CellPicture = imageList1.Images(simgesay)
                     .CellPictureAlignment = MSFlexGridLib.PictureAlignmentSettings.flexPicAlignRightCenter
                 End If
             Next

@@ -229,7 +229,7 @@ Partial Public Class Hakedis_kapak
                     If Val(.get_TextMatrix(i, 4)) <> 0 Then
                         .Row = i
                         .Col = 4
-                        .CellPicture = mageList1.Images(CInt(Girissifre.simgesay))
+                        .CellPicture = imageList1.Images(CInt(Girissifre.simgesay))
                         .CellPictureAlignment = 7
                     End If
                 Next i

@@ -253,7 +253,7 @@ Partial Public Class Hakedis_kapak
                 If Val(.TextMatrix(j, 3)) <> 0 Then
                     .Row = j
                     .Col = 3
-                    .CellPicture = mageList1.Images(simgesay)
+                    .CellPicture = imageList1.Images(simgesay)
                     ' 7 puts the symbol at the right centre of the cell, while column 3 text
                     ' itself is centred (alignment 4).
                     .CellPictureAlignment = 7

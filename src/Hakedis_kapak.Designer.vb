@@ -89,7 +89,7 @@ Partial Class Hakedis_kapak
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.Kumulatifkesinhesap = New System.Windows.Forms.Button()
         Me.Kumalatifozet = New System.Windows.Forms.Button()
-        Me.mageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.toolStrip1.SuspendLayout()
         Me.menuStrip1.SuspendLayout()
         Me.panel1.SuspendLayout()
@@ -909,11 +909,11 @@ Partial Class Hakedis_kapak
         Me.Kumalatifozet.Text = "Kümülatif Hak. Özeti"
         Me.Kumalatifozet.UseVisualStyleBackColor = False
         '
-        'mageList1
+        'imageList1
         '
-        Me.mageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
-        Me.mageList1.ImageSize = New System.Drawing.Size(20, 12)
-        Me.mageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.imageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
+        Me.imageList1.ImageSize = New System.Drawing.Size(20, 12)
+        Me.imageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Hakedis_kapak
         '

@@ -13,7 +13,7 @@ Partial Public Class Hakedis_kapak
     Friend WithEvents FontDialog1 As FontDialog
     Friend WithEvents ColorDialog1 As ColorDialog
     Friend WithEvents AxMSFlexGrid4 As AxMSFlexGridLib.AxMSFlexGrid
-    Friend WithEvents mageList1 As ImageList
+    Friend WithEvents imageList1 As ImageList
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents TuikVerileriMenu As ToolStripMenuItem
     Friend WithEvents AkaryakitVerileriMenu As ToolStripMenuItem

@@ -35,9 +35,9 @@ Partial Public Class Icmal
         AxMSFlexGrid4.ForeColor = TextBox5.ForeColor
         AxMSFlexGrid4.Font = TextBox5.Font
         ' Images are indexed by add order: 0 for TL, 1 for dollar and 2 for euro.
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
         ComboBox1.Items.Add("GÜNLÜK")
         ComboBox1.Items.Add("7 GÜNLÜK")
         ComboBox1.Items.Add("14 GÜNLÜK")

@@ -137,19 +137,19 @@ Partial Public Class Icmal
             If Val(.TextMatrix(2, 3)) <> 0 Then
                 ' CellPicture applies to the current cell, so Row and Col must be set first.
                 ' Alignment 1 places the icon left-centred.
-                .Row = 2 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 2 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(3, 3)) <> 0 Then
-                .Row = 3 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 3 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(4, 3)) <> 0 Then
-                .Row = 4 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 4 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(5, 3)) <> 0 Then
-                .Row = 5 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 5 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(7, 3)) <> 0 Then
-                .Row = 7 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 7 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
 
             ' Sizes are in twips. Column 0 is shrunk to 10 so the fixed column is practically
@@ -244,19 +244,19 @@ Partial Public Class Icmal
             End If
 
             If Val(.TextMatrix(2, 3)) <> 0 Then
-                .Row = 2 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 2 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(3, 3)) <> 0 Then
-                .Row = 3 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 3 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(4, 3)) <> 0 Then
-                .Row = 4 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 4 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(5, 3)) <> 0 Then
-                .Row = 5 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 5 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(7, 3)) <> 0 Then
-                .Row = 7 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 7 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
 
             .RowHeightMin = 620 : .ColWidth(0) = 10 : .ColWidth(1) = 2780 : .ColWidth(2) = 2780 : .ColWidth(3) = 2780 : .ColWidth(4) = 2780
@@ -331,19 +331,19 @@ Partial Public Class Icmal
             End If
 
             If Val(.TextMatrix(2, 3)) <> 0 Then
-                .Row = 2 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 2 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(3, 3)) <> 0 Then
-                .Row = 3 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 3 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(4, 3)) <> 0 Then
-                .Row = 4 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 4 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(5, 3)) <> 0 Then
-                .Row = 5 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 5 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
             If Val(.TextMatrix(7, 3)) <> 0 Then
-                .Row = 7 : .Col = 4 : .CellPicture = mageList1.Images(simgesay) : .CellPictureAlignment = 1
+                .Row = 7 : .Col = 4 : .CellPicture = imageList1.Images(simgesay) : .CellPictureAlignment = 1
             End If
 
             .RowHeightMin = 620 : .ColWidth(0) = 10 : .ColWidth(1) = 2780 : .ColWidth(2) = 2780 : .ColWidth(3) = 2780 : .ColWidth(4) = 2780

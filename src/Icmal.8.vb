@@ -457,19 +457,19 @@ BASLA:
                 ' empty or non-numeric text, so those rows stay blank. Row 6 is neither cleared
                 ' nor set.
                 If Val(.TextMatrix(2, 3)) <> 0 Then
-                    .Row = 2 : .Col = 4 : .CellPicture = mageList1.Images(0) : .CellPictureAlignment = 1
+                    .Row = 2 : .Col = 4 : .CellPicture = imageList1.Images(0) : .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(3, 3)) <> 0 Then
-                    .Row = 3 : .Col = 4 : .CellPicture = mageList1.Images(0) : .CellPictureAlignment = 1
+                    .Row = 3 : .Col = 4 : .CellPicture = imageList1.Images(0) : .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(4, 3)) <> 0 Then
-                    .Row = 4 : .Col = 4 : .CellPicture = mageList1.Images(0) : .CellPictureAlignment = 1
+                    .Row = 4 : .Col = 4 : .CellPicture = imageList1.Images(0) : .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(5, 3)) <> 0 Then
-                    .Row = 5 : .Col = 4 : .CellPicture = mageList1.Images(0) : .CellPictureAlignment = 1
+                    .Row = 5 : .Col = 4 : .CellPicture = imageList1.Images(0) : .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(7, 3)) <> 0 Then
-                    .Row = 7 : .Col = 4 : .CellPicture = mageList1.Images(0) : .CellPictureAlignment = 1
+                    .Row = 7 : .Col = 4 : .CellPicture = imageList1.Images(0) : .CellPictureAlignment = 1
                 End If
             End With
         Catch

@@ -72,31 +72,31 @@ Partial Public Class Icmal
                     .Row = 2
                     .Col = 4
                     ' Image 1 is used for dollar here, and image 2 for euro in the euro handler.
-                    .CellPicture = mageList1.Images(1)
+                    .CellPicture = imageList1.Images(1)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(3, 3)) <> 0 Then
                     .Row = 3
                     .Col = 4
-                    .CellPicture = mageList1.Images(1)
+                    .CellPicture = imageList1.Images(1)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(4, 3)) <> 0 Then
                     .Row = 4
                     .Col = 4
-                    .CellPicture = mageList1.Images(1)
+                    .CellPicture = imageList1.Images(1)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(5, 3)) <> 0 Then
                     .Row = 5
                     .Col = 4
-                    .CellPicture = mageList1.Images(1)
+                    .CellPicture = imageList1.Images(1)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(7, 3)) <> 0 Then
                     .Row = 7
                     .Col = 4
-                    .CellPicture = mageList1.Images(1)
+                    .CellPicture = imageList1.Images(1)
                     .CellPictureAlignment = 1
                 End If
             End With
@@ -165,31 +165,31 @@ Partial Public Class Icmal
                 If Val(.TextMatrix(2, 3)) <> 0 Then
                     .Row = 2
                     .Col = 4
-                    .CellPicture = mageList1.Images(2)
+                    .CellPicture = imageList1.Images(2)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(3, 3)) <> 0 Then
                     .Row = 3
                     .Col = 4
-                    .CellPicture = mageList1.Images(2)
+                    .CellPicture = imageList1.Images(2)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(4, 3)) <> 0 Then
                     .Row = 4
                     .Col = 4
-                    .CellPicture = mageList1.Images(2)
+                    .CellPicture = imageList1.Images(2)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(5, 3)) <> 0 Then
                     .Row = 5
                     .Col = 4
-                    .CellPicture = mageList1.Images(2)
+                    .CellPicture = imageList1.Images(2)
                     .CellPictureAlignment = 1
                 End If
                 If Val(.TextMatrix(7, 3)) <> 0 Then
                     .Row = 7
                     .Col = 4
-                    .CellPicture = mageList1.Images(2)
+                    .CellPicture = imageList1.Images(2)
                     .CellPictureAlignment = 1
                 End If
             End With

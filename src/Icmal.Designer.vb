@@ -128,7 +128,7 @@ Partial Class Icmal
         Me.Ayricheck = New System.Windows.Forms.CheckBox()
         Me.Bultext = New System.Windows.Forms.TextBox()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
-        Me.mageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.TextBox5 = New System.Windows.Forms.TextBox()
         Me.ToolStrip1.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
@@ -1303,11 +1303,11 @@ Partial Class Icmal
         Me.TextBox1.TabIndex = 8
         Me.TextBox1.TabStop = False
         '
-        'mageList1
+        'imageList1
         '
-        Me.mageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
-        Me.mageList1.ImageSize = New System.Drawing.Size(20, 12)
-        Me.mageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.imageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
+        Me.imageList1.ImageSize = New System.Drawing.Size(20, 12)
+        Me.imageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'TextBox5
         '

@@ -37,7 +37,7 @@ Partial Public Class Icmal
     Friend WithEvents TLMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DolarMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EoroMenu As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents imageList1 As System.Windows.Forms.ImageList
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents YaklaMaliGuncelMenu As System.Windows.Forms.ToolStripMenuItem

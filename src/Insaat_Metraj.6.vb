@@ -366,7 +366,7 @@ Partial Public Class Insaat_metraj
                 ' SN still get the symbol.
                 If Trim(.get_TextMatrix(satir, 1)) <> "" And Trim(.get_TextMatrix(satir, 2)) <> "" Or IsNumeric(.get_TextMatrix(satir, 7)) = True Then
                     .Row = satir : .Col = 8
-                    .CellPicture = mageList1.Images(CInt(Girissifre.simgesay))
+                    .CellPicture = imageList1.Images(CInt(Girissifre.simgesay))
                     .CellPictureAlignment = 7
                 End If
             Next

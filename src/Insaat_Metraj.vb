@@ -20,12 +20,12 @@ Partial Public Class Insaat_metraj
     Friend WithEvents ComboBox5 As ComboBox
     Friend WithEvents ComboBox6 As ComboBox
     Friend WithEvents AxMSFlexGrid4 As AxMSFlexGridLib.AxMSFlexGrid
-    Friend WithEvents mageList1 As ImageList
+    Friend WithEvents imageList1 As ImageList
     Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents Menuprofilekle As ToolStripMenuItem
-    Friend WithEvents haleBedelBulmaMenu As ToolStripMenuItem
-    Friend WithEvents slereOranlaMenu As ToolStripMenuItem
+    Friend WithEvents IhaleBedelBulmaMenu As ToolStripMenuItem
+    Friend WithEvents IslereOranlaMenu As ToolStripMenuItem
     Friend WithEvents GeneleOranlaMenu As ToolStripMenuItem
     Friend WithEvents GrubuOraniylaBulMenu As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As ToolStripSeparator

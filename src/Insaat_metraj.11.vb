@@ -257,7 +257,7 @@ Partial Public Class Insaat_metraj
                 Kaydet_ihal() : GoTo cik
             End If
 
-            If slereOranlaMenu.Enabled = False Then
+            If IslereOranlaMenu.Enabled = False Then
                 Kaydet_ihalbrans() : GoTo cik
             End If
 

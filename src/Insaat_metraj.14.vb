@@ -263,7 +263,7 @@ Partial Public Class Insaat_metraj
             Menuhepsinisec.Enabled = False
             Menupozekle.Enabled = True
             Menuprofilekle.Enabled = False
-        ElseIf GeneleOranlaMenu.Enabled = False Or slereOranlaMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
+        ElseIf GeneleOranlaMenu.Enabled = False Or IslereOranlaMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
             Menukopyala.Enabled = True
             Menukes.Enabled = False
             Menuyapistir.Enabled = True
@@ -406,7 +406,7 @@ Partial Public Class Insaat_metraj
             PursantajOranMenu.Enabled = False
             GenPursantajGizMenu.Enabled = False
             If Mahal3.Enabled = False Then ExelYapistirMenu.Enabled = False
-        ElseIf GeneleOranlaMenu.Enabled = False Or slereOranlaMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
+        ElseIf GeneleOranlaMenu.Enabled = False Or IslereOranlaMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
             KesMenu.Enabled = False
             SatirSilMenu.Enabled = False
             SatirEkleMenu.Enabled = False
@@ -489,7 +489,7 @@ Partial Public Class Insaat_metraj
         If GeneleOranlaMenu.Enabled = False Then
             Kaydet_ihal()
         End If
-        If slereOranlaMenu.Enabled = False Then
+        If IslereOranlaMenu.Enabled = False Then
             Kaydet_ihalbrans()
         End If
         If GrubuOraniylaBulMenu.Enabled = False Then

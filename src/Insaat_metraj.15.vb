@@ -57,7 +57,7 @@ Partial Public Class Insaat_metraj
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 12, 0, 0)
         ElseIf GeneleOranlaMenu.Enabled = False Then
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 7, 0, 0)
-        ElseIf slereOranlaMenu.Enabled = False Then
+        ElseIf IslereOranlaMenu.Enabled = False Then
             dikeymi = False
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 9, 0, 0)
         ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -126,7 +126,7 @@ Partial Public Class Insaat_metraj
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 12, 0, 0)
         ElseIf GeneleOranlaMenu.Enabled = False Then
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 7, 0, 0)
-        ElseIf slereOranlaMenu.Enabled = False Then
+        ElseIf IslereOranlaMenu.Enabled = False Then
             dikeymi = False
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 9, 0, 0)
         ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -300,7 +300,7 @@ Partial Public Class Insaat_metraj
             ElseIf GeneleOranlaMenu.Enabled = False Then
                 Yazı_yapis(AxMSFlexGrid1, 5, 5, 1, .Rows - 1)
                 Hesapihal(AxMSFlexGrid1)
-            ElseIf slereOranlaMenu.Enabled = False Then
+            ElseIf IslereOranlaMenu.Enabled = False Then
                 Yazı_yapis(AxMSFlexGrid1, 5, 7, 1, .Rows - 1)
                 Hesapihalbrans(AxMSFlexGrid1)
             ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -369,7 +369,7 @@ Partial Public Class Insaat_metraj
             ElseIf GeneleOranlaMenu.Enabled = False Then
                 Yapisexel(AxMSFlexGrid1, AxMSFlexGrid2, 5, 5, 1, .Rows - 1)
                 Hesapihal(AxMSFlexGrid1)
-            ElseIf slereOranlaMenu.Enabled = False Then
+            ElseIf IslereOranlaMenu.Enabled = False Then
                 Yapisexel(AxMSFlexGrid1, AxMSFlexGrid2, 5, 7, 1, .Rows - 1)
                 Hesapihalbrans(AxMSFlexGrid1)
             ElseIf GrubuOraniylaBulMenu.Enabled = False Then
@@ -416,7 +416,7 @@ Partial Public Class Insaat_metraj
             ElseIf GeneleOranlaMenu.Enabled = False Then
                 Yazı_sil(AxMSFlexGrid1, 5, 5, 1, .Rows - 1)
                 Hesapihal(AxMSFlexGrid1)
-            ElseIf slereOranlaMenu.Enabled = False Then
+            ElseIf IslereOranlaMenu.Enabled = False Then
                 Yazı_sil(AxMSFlexGrid1, 5, 7, 1, .Rows - 1)
                 Hesapihalbrans(AxMSFlexGrid1)
             ElseIf GrubuOraniylaBulMenu.Enabled = False Then

@@ -91,7 +91,7 @@ Partial Public Class Insaat_metraj
             Hep_sec(AxMSFlexGrid1, 2)
         ElseIf Mukayeseli.Enabled = False Or Birimfiyatmukayeseli.Enabled = False Then
             Hep_sec(AxMSFlexGrid1, 11)
-        ElseIf GeneleOranlaMenu.Enabled = False Or slereOranlaMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
+        ElseIf GeneleOranlaMenu.Enabled = False Or IslereOranlaMenu.Enabled = False Or GrubuOraniylaBulMenu.Enabled = False Then
             Hep_sec(AxMSFlexGrid1, AxMSFlexGrid1.Cols - 1)
         End If
     End Sub

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Partial Public Class Insaat_metraj
     Inherits System.Windows.Forms.Form
 
-    Private Sub slereOranlaMenu_Click(sender As System.Object, e As System.EventArgs) Handles slereOranlaMenu.Click
+    Private Sub IslereOranlaMenu_Click(sender As System.Object, e As System.EventArgs) Handles IslereOranlaMenu.Click
         Sonkaydet()
         If geridonus = True Then
             geridonus = False
@@ -173,7 +173,7 @@ Partial Public Class Insaat_metraj
             ' Disabling this menu after a full run stops the grid rebuild and title append from
             ' repeating. It also turns off paging, poz add, undo/redo and Word export for this
             ' view.
-            slereOranlaMenu.Enabled = False
+            IslereOranlaMenu.Enabled = False
             Toolsayfageri.Enabled = False
             Toolsayfaileri.Enabled = False
             Toolpozekle.Enabled = False

@@ -186,7 +186,7 @@ Partial Public Class Insaat_metraj
                     If ComboBox6.Visible = True Then .Text = gotbedelsec : ComboBox6.Visible = False
                 ElseIf GeneleOranlaMenu.Enabled = False Then
                     If TextBox5.Visible = True Then .Text = TextBox5.Text : Hesapihal(AxMSFlexGrid1) : TextBox5.Visible = False
-                ElseIf slereOranlaMenu.Enabled = False Then
+                ElseIf IslereOranlaMenu.Enabled = False Then
                     If TextBox5.Visible = True Then .Text = TextBox5.Text : Hesapihalbrans(AxMSFlexGrid1) : TextBox5.Visible = False
                 ElseIf GrubuOraniylaBulMenu.Enabled = False Then
                     If TextBox5.Visible = True Then
@@ -295,7 +295,7 @@ Partial Public Class Insaat_metraj
                 Else
                     GoTo tab
                 End If
-            ElseIf slereOranlaMenu.Enabled = False Then
+            ElseIf IslereOranlaMenu.Enabled = False Then
                 If .Col > 4 And .Col < 8 Then
                     GridEditorta(Me, AxMSFlexGrid1, TextBox5) : ikidefa = True
                 Else

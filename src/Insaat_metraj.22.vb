@@ -246,7 +246,7 @@ Partial Public Class Insaat_metraj
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 7, 0, 0)
             Return
         End If
-        If slereOranlaMenu.Enabled = False Then
+        If IslereOranlaMenu.Enabled = False Then
             Flexyazdir.FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 9, 0, 0)
             Return
         End If

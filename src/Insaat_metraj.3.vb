@@ -22,9 +22,9 @@ Partial Public Class Insaat_metraj
         On Error Resume Next
 
         ' The icons are added in this order, so they take indexes 0, 1 and 2 in the image list.
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
 
         TextBox1.Text = asisinadi
         DuzenMenu.Enabled = False

@@ -105,9 +105,9 @@ Partial Class Insaat_metraj
         Me.IcindekilerMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.HakkindaMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
-        Me.haleBedelBulmaMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IhaleBedelBulmaMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.GeneleOranlaMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.slereOranlaMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IslereOranlaMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.GrubuOraniylaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.Menukes = New System.Windows.Forms.ToolStripMenuItem()
@@ -175,7 +175,7 @@ Partial Class Insaat_metraj
         Me.ComboBox6 = New System.Windows.Forms.ComboBox()
         Me.AxMSFlexGrid4 = New AxMSFlexGridLib.AxMSFlexGrid()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
-        Me.mageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.TextBox5 = New System.Windows.Forms.TextBox()
         Me.ComboBox1 = New System.Windows.Forms.ComboBox()
         Me.ComboBox7 = New System.Windows.Forms.ComboBox()
@@ -475,7 +475,7 @@ Partial Class Insaat_metraj
         resources.ApplyResources(Me.Toolsayfaileri, "Toolsayfaileri")
         Me.Toolsayfaileri.Name = "Toolsayfaileri"
         'MenuStrip1
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DosyaMenu, Me.DuzenMenu, Me.AraclarMenu, Me.GorunumMenu, Me.YardimMenu, Me.haleBedelBulmaMenu})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DosyaMenu, Me.DuzenMenu, Me.AraclarMenu, Me.GorunumMenu, Me.YardimMenu, Me.IhaleBedelBulmaMenu})
         resources.ApplyResources(Me.MenuStrip1, "MenuStrip1")
         Me.MenuStrip1.Name = "MenuStrip1"
         'DosyaMenu
@@ -698,16 +698,16 @@ Partial Class Insaat_metraj
         'ToolStripSeparator14
         Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
         resources.ApplyResources(Me.ToolStripSeparator14, "ToolStripSeparator14")
-        'haleBedelBulmaMenu
-        Me.haleBedelBulmaMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneleOranlaMenu, Me.slereOranlaMenu, Me.GrubuOraniylaBulMenu})
-        Me.haleBedelBulmaMenu.Name = "haleBedelBulmaMenu"
-        resources.ApplyResources(Me.haleBedelBulmaMenu, "haleBedelBulmaMenu")
+        'IhaleBedelBulmaMenu
+        Me.IhaleBedelBulmaMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneleOranlaMenu, Me.IslereOranlaMenu, Me.GrubuOraniylaBulMenu})
+        Me.IhaleBedelBulmaMenu.Name = "IhaleBedelBulmaMenu"
+        resources.ApplyResources(Me.IhaleBedelBulmaMenu, "IhaleBedelBulmaMenu")
         'GeneleOranlaMenu
         Me.GeneleOranlaMenu.Name = "GeneleOranlaMenu"
         resources.ApplyResources(Me.GeneleOranlaMenu, "GeneleOranlaMenu")
-        'slereOranlaMenu
-        Me.slereOranlaMenu.Name = "slereOranlaMenu"
-        resources.ApplyResources(Me.slereOranlaMenu, "slereOranlaMenu")
+        'IslereOranlaMenu
+        Me.IslereOranlaMenu.Name = "IslereOranlaMenu"
+        resources.ApplyResources(Me.IslereOranlaMenu, "IslereOranlaMenu")
         'GrubuOraniylaBulMenu
         Me.GrubuOraniylaBulMenu.Name = "GrubuOraniylaBulMenu"
         resources.ApplyResources(Me.GrubuOraniylaBulMenu, "GrubuOraniylaBulMenu")
@@ -1064,10 +1064,10 @@ Partial Class Insaat_metraj
         Me.TextBox1.ForeColor = System.Drawing.SystemColors.WindowText
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.TabStop = False
-        'mageList1
-        Me.mageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
-        resources.ApplyResources(Me.mageList1, "mageList1")
-        Me.mageList1.TransparentColor = System.Drawing.Color.Transparent
+        'imageList1
+        Me.imageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
+        resources.ApplyResources(Me.imageList1, "imageList1")
+        Me.imageList1.TransparentColor = System.Drawing.Color.Transparent
         'TextBox5
         resources.ApplyResources(Me.TextBox5, "TextBox5")
         Me.TextBox5.BackColor = System.Drawing.SystemColors.Window

@@ -316,7 +316,7 @@ Partial Public Class Tefris_metraj
 
             ElseIf GeneleOranlaBulMenu.Enabled = False Then
                 Call Kaydet_ihal()
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
                 Call Kaydet_ihalbrans()
             ElseIf GrubuOraniylaBulMenu.Enabled = False Then
                 Call Kaydet_ihalisgrub()

@@ -436,7 +436,7 @@ sonraki2:
         WordBelgesineDonMenu.Enabled = False
     End Sub
 
-    Private Sub slereOranlaBulMenu_Click(sender As Object, e As EventArgs) Handles slereOranlaBulMenu.Click
+    Private Sub IslereOranlaBulMenu_Click(sender As Object, e As EventArgs) Handles IslereOranlaBulMenu.Click
         Sonkaydet()
         If geridonus = True Then
             geridonus = False
@@ -588,7 +588,7 @@ sonraki2:
         End With
 
         Hesapihalbrans(AxMSFlexGrid1)
-        slereOranlaBulMenu.Enabled = False
+        IslereOranlaBulMenu.Enabled = False
         toolsayfageri.Enabled = False
         toolsayfaileri.Enabled = False
         toolpozekle.Enabled = False

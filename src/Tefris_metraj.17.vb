@@ -131,7 +131,7 @@ Partial Public Class Tefris_metraj
                         Hesapihal(Me.AxMSFlexGrid1)
                         Me.TextBox5.Visible = False
                     End If
-                ElseIf Me.slereOranlaBulMenu.Enabled = False Then
+                ElseIf Me.IslereOranlaBulMenu.Enabled = False Then
                     If Me.TextBox5.Visible = True Then
 
 
@@ -203,7 +203,7 @@ Partial Public Class Tefris_metraj
                 Exit Sub
             End If
 
-            If ((Me.Metraj.Enabled = False Or Me.Metrajform.Enabled = False Or Me.Ekmetraj1.Enabled = False) And .Col < 9) Or ((Me.Metrajicmali.Enabled = False Or Me.Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Me.Mahal1.Enabled = False And .Col < 4) Or (Me.Mahal2.Enabled = False And .Col = 4) Or (Me.Tarifler.Enabled = False And .Col = 2) Or (Me.GeneleOranlaBulMenu.Enabled = False And .Col = 5) Or ((Me.slereOranlaBulMenu.Enabled = False) And (.Col > 4 And .Col < 8)) Or (Me.GrubuOraniylaBulMenu.Enabled = False And .Col = 5) Then
+            If ((Me.Metraj.Enabled = False Or Me.Metrajform.Enabled = False Or Me.Ekmetraj1.Enabled = False) And .Col < 9) Or ((Me.Metrajicmali.Enabled = False Or Me.Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Me.Mahal1.Enabled = False And .Col < 4) Or (Me.Mahal2.Enabled = False And .Col = 4) Or (Me.Tarifler.Enabled = False And .Col = 2) Or (Me.GeneleOranlaBulMenu.Enabled = False And .Col = 5) Or ((Me.IslereOranlaBulMenu.Enabled = False) And (.Col > 4 And .Col < 8)) Or (Me.GrubuOraniylaBulMenu.Enabled = False And .Col = 5) Then
 
                 ' Only the editable columns of the active sheet open the text editor.
                 GridEditorta(Me, AxMSFlexGrid1, Me.TextBox5)
@@ -269,7 +269,7 @@ Partial Public Class Tefris_metraj
         With AxMSFlexGrid1
             ' VB's And binds tighter than Or, so the unparenthesized Mahal3, GeneleOranlaBulMenu
             ' and GrubuOraniylaBulMenu terms still pair each sheet with its own column test.
-            If ((Me.Metraj.Enabled = False Or Me.Metrajform.Enabled = False Or Me.Ekmetraj1.Enabled = False) And .Col < 9) Or ((Me.Metrajicmali.Enabled = False Or Me.Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Me.Mahal1.Enabled = False And .Col < 4) Or (Me.Mahal2.Enabled = False And .Col = 4) Or (Me.Tarifler.Enabled = False And .Col = 2) Or Me.Mahal3.Enabled = False And .Row = 1 Or Me.GeneleOranlaBulMenu.Enabled = False And .Col = 5 Or ((Me.slereOranlaBulMenu.Enabled = False) And (.Col > 4 And .Col < 8)) Or Me.GrubuOraniylaBulMenu.Enabled = False And .Col = 5 Then
+            If ((Me.Metraj.Enabled = False Or Me.Metrajform.Enabled = False Or Me.Ekmetraj1.Enabled = False) And .Col < 9) Or ((Me.Metrajicmali.Enabled = False Or Me.Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Me.Mahal1.Enabled = False And .Col < 4) Or (Me.Mahal2.Enabled = False And .Col = 4) Or (Me.Tarifler.Enabled = False And .Col = 2) Or Me.Mahal3.Enabled = False And .Row = 1 Or Me.GeneleOranlaBulMenu.Enabled = False And .Col = 5 Or ((Me.IslereOranlaBulMenu.Enabled = False) And (.Col > 4 And .Col < 8)) Or Me.GrubuOraniylaBulMenu.Enabled = False And .Col = 5 Then
                 giridyazim = .Text
 
                 If e.keyCode = 13 Then
@@ -562,7 +562,7 @@ Partial Public Class Tefris_metraj
         Me.Birimfiyatmukayeseli.BackColor = Color.White
 
         Me.GeneleOranlaBulMenu.Enabled = True
-        Me.slereOranlaBulMenu.Enabled = True
+        Me.IslereOranlaBulMenu.Enabled = True
         Me.GrubuOraniylaBulMenu.Enabled = True
         Me.toolgerial.Enabled = True
         Me.toolilerigit.Enabled = True

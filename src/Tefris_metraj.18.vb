@@ -137,7 +137,7 @@ Partial Public Class Tefris_metraj
             Exit Sub
         End If
 
-        If slereOranlaBulMenu.Enabled = False Then
+        If IslereOranlaBulMenu.Enabled = False Then
 
             FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, textBox1, 9, 0, 0)
 

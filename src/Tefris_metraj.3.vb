@@ -19,9 +19,9 @@ Partial Public Class Tefris_metraj
         ' A missing image file or any other failing statement below is skipped and loading
         ' continues.
         On Error Resume Next
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
         textBox1.Text = sifre_reg.asisinadi
         DuzenMenu.Enabled = False
         AraclarMenu.Enabled = False

@@ -328,7 +328,7 @@ Partial Public Class Tefris_metraj
             If Trim(bukmetraj.get_TextMatrix(pozu, 1)) <> "" And Trim(bukmetraj.get_TextMatrix(pozu, 2)) <> "" Or IsNumeric(bukmetraj.get_TextMatrix(pozu, 7)) Then
                 bukmetraj.Row = pozu
                 bukmetraj.Col = 8
-                bukmetraj.CellPicture = mageList1.Images(Girissifre.simgesay)
+                bukmetraj.CellPicture = imageList1.Images(Girissifre.simgesay)
                 ' Alignment 7 places the icon at the right, vertically centred.
                 bukmetraj.CellPictureAlignment = 7
             End If

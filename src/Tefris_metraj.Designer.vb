@@ -82,9 +82,9 @@ Partial Class Tefris_metraj
         Me.IcindekilerMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.HakkindaMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
-        Me.haleBedelBulmaMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IhaleBedelBulmaMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.GeneleOranlaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.slereOranlaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.IslereOranlaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.GrubuOraniylaBulMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.label1 = New System.Windows.Forms.Label()
         Me.panel2 = New System.Windows.Forms.Panel()
@@ -171,7 +171,7 @@ Partial Class Tefris_metraj
         Me.Kaydet_birfiy = New System.Windows.Forms.Button()
         Me.ComboBox6 = New System.Windows.Forms.ComboBox()
         Me.AxMSFlexGrid4 = New AxMSFlexGridLib.AxMSFlexGrid()
-        Me.mageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.imageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ToolStrip1.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
         Me.panel2.SuspendLayout()
@@ -310,7 +310,7 @@ Partial Class Tefris_metraj
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DosyaMenu, Me.DuzenMenu, Me.AraclarMenu, Me.GorunumMenu, Me.YardimMenu, Me.haleBedelBulmaMenu})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DosyaMenu, Me.DuzenMenu, Me.AraclarMenu, Me.GorunumMenu, Me.YardimMenu, Me.IhaleBedelBulmaMenu})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(1040, 24)
@@ -710,12 +710,12 @@ Partial Class Tefris_metraj
         Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
         Me.ToolStripSeparator14.Size = New System.Drawing.Size(144, 6)
         '
-        'haleBedelBulmaMenu
+        'IhaleBedelBulmaMenu
         '
-        Me.haleBedelBulmaMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneleOranlaBulMenu, Me.slereOranlaBulMenu, Me.GrubuOraniylaBulMenu})
-        Me.haleBedelBulmaMenu.Name = "haleBedelBulmaMenu"
-        Me.haleBedelBulmaMenu.Size = New System.Drawing.Size(116, 20)
-        Me.haleBedelBulmaMenu.Text = "İhale Bedeli Bulma"
+        Me.IhaleBedelBulmaMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneleOranlaBulMenu, Me.IslereOranlaBulMenu, Me.GrubuOraniylaBulMenu})
+        Me.IhaleBedelBulmaMenu.Name = "IhaleBedelBulmaMenu"
+        Me.IhaleBedelBulmaMenu.Size = New System.Drawing.Size(116, 20)
+        Me.IhaleBedelBulmaMenu.Text = "İhale Bedeli Bulma"
         '
         'GeneleOranlaBulMenu
         '
@@ -723,11 +723,11 @@ Partial Class Tefris_metraj
         Me.GeneleOranlaBulMenu.Size = New System.Drawing.Size(195, 22)
         Me.GeneleOranlaBulMenu.Text = "Tüm İşlere Oranıyla Bul"
         '
-        'slereOranlaBulMenu
+        'IslereOranlaBulMenu
         '
-        Me.slereOranlaBulMenu.Name = "slereOranlaBulMenu"
-        Me.slereOranlaBulMenu.Size = New System.Drawing.Size(195, 22)
-        Me.slereOranlaBulMenu.Text = "Tefriş İşleri Oranıyla Bul"
+        Me.IslereOranlaBulMenu.Name = "IslereOranlaBulMenu"
+        Me.IslereOranlaBulMenu.Size = New System.Drawing.Size(195, 22)
+        Me.IslereOranlaBulMenu.Text = "Tefriş İşleri Oranıyla Bul"
         '
         'GrubuOraniylaBulMenu
         '
@@ -1707,11 +1707,11 @@ Partial Class Tefris_metraj
         Me.AxMSFlexGrid4.TabIndex = 88
         Me.AxMSFlexGrid4.Visible = False
         '
-        'mageList1
+        'imageList1
         '
-        Me.mageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
-        Me.mageList1.ImageSize = New System.Drawing.Size(20, 12)
-        Me.mageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.imageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
+        Me.imageList1.ImageSize = New System.Drawing.Size(20, 12)
+        Me.imageList1.TransparentColor = System.Drawing.Color.Transparent
         '
         'Tefris_metraj
         '

@@ -10,12 +10,12 @@ Partial Public Class Tefris_metraj
     Friend WithEvents ComboBox5 As ComboBox
     Friend WithEvents ComboBox6 As ComboBox
     Friend WithEvents AxMSFlexGrid4 As AxMSFlexGridLib.AxMSFlexGrid
-    Friend WithEvents mageList1 As ImageList
+    Friend WithEvents imageList1 As ImageList
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
     Friend WithEvents Menuprofilekle As ToolStripMenuItem
-    Friend WithEvents haleBedelBulmaMenu As ToolStripMenuItem
-    Friend WithEvents slereOranlaBulMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IhaleBedelBulmaMenu As ToolStripMenuItem
+    Friend WithEvents IslereOranlaBulMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GeneleOranlaBulMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GrubuOraniylaBulMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator

@@ -177,7 +177,7 @@ Partial Public Class Tesisat_metraj
                 Kaydet_mukinskesbirim()
             ElseIf GeneleOranlaBulMenu.Enabled = False Then
                 Kaydet_ihal()
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
                 Kaydet_ihalbrans()
             ElseIf GrubuOraniylaBulMenuI.Enabled = False Then
                 Kaydet_ihalisgrub()

@@ -361,7 +361,7 @@ Partial Public Class Tesisat_metraj
             Menuhepsinisec.Enabled = True
             Menupozekle.Enabled = False
             Menuprofilekle.Enabled = False
-        ElseIf GeneleOranlaBulMenu.Enabled = False Or slereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenuI.Enabled = False Then
+        ElseIf GeneleOranlaBulMenu.Enabled = False Or IslereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenuI.Enabled = False Then
             Menukopyala.Enabled = True
             Menukes.Enabled = False
             Menuyapistir.Enabled = True
@@ -505,7 +505,7 @@ Partial Public Class Tesisat_metraj
             If Mahal3.Enabled = False Then
                 ExelYapistirMenu.Enabled = False
             End If
-        ElseIf GeneleOranlaBulMenu.Enabled = False Or slereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenuI.Enabled = False Then
+        ElseIf GeneleOranlaBulMenu.Enabled = False Or IslereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenuI.Enabled = False Then
             KesMenu.Enabled = False
             SatirSilMenu.Enabled = False
             SatirEkleMenu.Enabled = False
@@ -547,7 +547,7 @@ Partial Public Class Tesisat_metraj
         If Mukayeseli.Enabled = False Then Call Kaydet_mukinskes()
         If Birimfiyatmukayeseli.Enabled = False Then Call Kaydet_mukinskesbirim()
         If GeneleOranlaBulMenu.Enabled = False Then Call Kaydet_ihal()
-        If slereOranlaBulMenu.Enabled = False Then Call Kaydet_ihalbrans()
+        If IslereOranlaBulMenu.Enabled = False Then Call Kaydet_ihalbrans()
         If GrubuOraniylaBulMenuI.Enabled = False Then Call Kaydet_ihalisgrub()
     End Sub
 

@@ -142,7 +142,7 @@ aaa:
 
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 7, 0, 0)
 
-        ElseIf slereOranlaBulMenu.Enabled = False Then
+        ElseIf IslereOranlaBulMenu.Enabled = False Then
 
             dikeymi = False
             On_izleme_grid.Flexizle(Me, AxMSFlexGrid1, TextBox1, 9, 0, 0)
@@ -227,7 +227,7 @@ aaa:
 
             FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 7, 0, 0)
 
-        ElseIf slereOranlaBulMenu.Enabled = False Then
+        ElseIf IslereOranlaBulMenu.Enabled = False Then
 
             dikeymi = False
             FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, TextBox1, 9, 0, 0)
@@ -416,7 +416,7 @@ aaa:
                 Call Hesapihal(AxMSFlexGrid1)
 
 
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
 
                 Yazı_yapis(AxMSFlexGrid1, 5, 7, 1, .Rows - 1)
 
@@ -494,7 +494,7 @@ aaa:
                 Call Hesapihal(AxMSFlexGrid1)
 
 
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
 
                 Yapisexel(AxMSFlexGrid1, AxMSFlexGrid2, 5, 7, 1, .Rows - 1)
 
@@ -550,7 +550,7 @@ aaa:
                 Call Hesapihal(AxMSFlexGrid1)
 
 
-            ElseIf slereOranlaBulMenu.Enabled = False Then
+            ElseIf IslereOranlaBulMenu.Enabled = False Then
 
                 Yazı_sil(AxMSFlexGrid1, 5, 7, 1, .Rows - 1)
 
@@ -672,7 +672,7 @@ aaa:
             Call Hep_sec(AxMSFlexGrid1, 2)
         ElseIf Mukayeseli.Enabled = False Or Birimfiyatmukayeseli.Enabled = False Then
             Call Hep_sec(AxMSFlexGrid1, 11)
-        ElseIf GeneleOranlaBulMenu.Enabled = False Or slereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenuI.Enabled = False Then
+        ElseIf GeneleOranlaBulMenu.Enabled = False Or IslereOranlaBulMenu.Enabled = False Or GrubuOraniylaBulMenuI.Enabled = False Then
             Call Hep_sec(AxMSFlexGrid1, AxMSFlexGrid1.Cols - 1)
         End If
 

@@ -423,7 +423,7 @@ cık:
     End Sub
 
 
-    Private Sub slereOranlaBulMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles slereOranlaBulMenu.Click
+    Private Sub IslereOranlaBulMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IslereOranlaBulMenu.Click
         Dim dosyano As Integer
         Dim kaynak As String
         Sonkaydet()
@@ -574,7 +574,7 @@ cık:
                 Hesapihalbrans(AxMSFlexGrid1)
 
 
-                If slereOranlaBulMenu.Enabled = True Then slereOranlaBulMenu.Enabled = False
+                If IslereOranlaBulMenu.Enabled = True Then IslereOranlaBulMenu.Enabled = False
                 If Toolsayfageri.Enabled = True Then Toolsayfageri.Enabled = False
                 If Toolsayfaileri.Enabled = True Then Toolsayfaileri.Enabled = False
                 If Toolpozekle.Enabled = True Then Toolpozekle.Enabled = False

@@ -106,7 +106,7 @@ Partial Public Class Tesisat_metraj
                         Hesapihal(AxMSFlexGrid1)
                         TextBox5.Visible = False
                     End If
-                ElseIf slereOranlaBulMenu.Enabled = False Then
+                ElseIf IslereOranlaBulMenu.Enabled = False Then
                     If TextBox5.Visible Then
                         .Text = TextBox5.Text
                         Hesapihalbrans(AxMSFlexGrid1)
@@ -164,7 +164,7 @@ Partial Public Class Tesisat_metraj
             ' In this view only the header row 1 can be edited.
             If Mahal3.Enabled = False And .Row > 1 Then Exit Sub
             ' These column rules must match the ones in AxMSFlexGrid1_KeyDownEvent.
-            If ((Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9) Or ((Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Mahal1.Enabled = False And .Col < 4) Or (Mahal2.Enabled = False And .Col = 4) Or (Tarifler.Enabled = False And .Col = 2) Or (GeneleOranlaBulMenu.Enabled = False And .Col = 5) Or (slereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8) Or (GrubuOraniylaBulMenuI.Enabled = False And .Col = 5) Then
+            If ((Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9) Or ((Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Mahal1.Enabled = False And .Col < 4) Or (Mahal2.Enabled = False And .Col = 4) Or (Tarifler.Enabled = False And .Col = 2) Or (GeneleOranlaBulMenu.Enabled = False And .Col = 5) Or (IslereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8) Or (GrubuOraniylaBulMenuI.Enabled = False And .Col = 5) Then
                 Fonksiyonlar.GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                 ikidefa = True
             ElseIf Metrajicmali.Enabled = False And .Col = 8 And Trim(.get_TextMatrix(.Row, 2)) <> "" Then
@@ -217,7 +217,7 @@ Partial Public Class Tesisat_metraj
             Exit Sub
         End If
         With AxMSFlexGrid1
-            If ((Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9) Or ((Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Mahal1.Enabled = False And .Col < 4) Or (Mahal2.Enabled = False And .Col = 4) Or (Tarifler.Enabled = False And .Col = 2) Or (Mahal3.Enabled = False And .Row = 1) Or (GeneleOranlaBulMenu.Enabled = False And .Col = 5) Or (slereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8) Or (GrubuOraniylaBulMenuI.Enabled = False And .Col = 5) Then
+            If ((Metraj.Enabled = False Or Metrajform.Enabled = False Or Ekmetraj1.Enabled = False) And .Col < 9) Or ((Metrajicmali.Enabled = False Or Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Mahal1.Enabled = False And .Col < 4) Or (Mahal2.Enabled = False And .Col = 4) Or (Tarifler.Enabled = False And .Col = 2) Or (Mahal3.Enabled = False And .Row = 1) Or (GeneleOranlaBulMenu.Enabled = False And .Col = 5) Or (IslereOranlaBulMenu.Enabled = False And .Col > 4 And .Col < 8) Or (GrubuOraniylaBulMenuI.Enabled = False And .Col = 5) Then
                 ' The old text is captured here, before the cell is cleared below, so undo can
                 ' restore it.
                 giridyazim = .Text
@@ -401,7 +401,7 @@ Partial Public Class Tesisat_metraj
         Mahal3.Enabled = True : Mukayeseli.Enabled = True : Birimfiyatmukayeseli.Enabled = True : Ekmetraj1.Enabled = True : Metraj.BackColor = Color.White : Ekmetraj1.BackColor = Color.White
         Metrajform.BackColor = Color.White : Goturubedelicmal.BackColor = Color.White : Teklificmal.BackColor = Color.White : Metrajicmali.BackColor = Color.White : Pursantaj.BackColor = Color.White : Mahal1.BackColor = Color.White : Mahal2.BackColor = Color.White
         Mahal3.BackColor = Color.White : Metrajicmalbir.BackColor = Color.White : Tarifler.BackColor = Color.White : Mukayeseli.BackColor = Color.White : Birimfiyatmukayeseli.BackColor = Color.White : GeneleOranlaBulMenu.Enabled = True
-        slereOranlaBulMenu.Enabled = True : GrubuOraniylaBulMenuI.Enabled = True : Toolgerial.Enabled = True : Toolilerigit.Enabled = True : Toolpozekle.Enabled = True : Toolsayfageri.Enabled = True : Toolsayfaileri.Enabled = True : Verial.Enabled = False
+        IslereOranlaBulMenu.Enabled = True : GrubuOraniylaBulMenuI.Enabled = True : Toolgerial.Enabled = True : Toolilerigit.Enabled = True : Toolpozekle.Enabled = True : Toolsayfageri.Enabled = True : Toolsayfaileri.Enabled = True : Verial.Enabled = False
         WordBelgesineDonMenu.Enabled = True : AxMSFlexGrid1.MergeCells = MSFlexGridLib.MergeCellsSettings.flexMergeNever : textBox1.Clear() : textBox1.Text = Sifre_reg.asisinadi
     End Sub
 

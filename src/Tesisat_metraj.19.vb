@@ -79,7 +79,7 @@ Partial Public Class Tesisat_metraj
             FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, textBox1, 12, 0, 0)
         ElseIf GeneleOranlaBulMenu.Enabled = False Then
             FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, textBox1, 7, 0, 0)
-        ElseIf slereOranlaBulMenu.Enabled = False Then
+        ElseIf IslereOranlaBulMenu.Enabled = False Then
             FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, textBox1, 9, 0, 0)
         ElseIf GrubuOraniylaBulMenuI.Enabled = False Then
             FlexGridPrint(Me, AxMSFlexGrid1, AxMSFlexGrid3, textBox1, 7, 5, 0)

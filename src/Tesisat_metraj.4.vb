@@ -15,9 +15,9 @@ Partial Public Class Tesisat_metraj
         ' A failing statement, such as a missing image file, is skipped and the load goes on with
         ' the next one.
         On Error Resume Next
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
-        mageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/TLSimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Dolarsimge.gif"))
+        imageList1.Images.Add(Image.FromFile(Application.StartupPath & "/Eurosimge.gif"))
         TextBox1.Text = asisinadi
 
         DuzenMenu.Enabled = False

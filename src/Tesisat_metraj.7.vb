@@ -305,7 +305,7 @@ Partial Public Class Tesisat_metraj
                     Next
                 End If
                 ' "TL" or blank maps to image 0, "$" to 1 and "€" to 2. Any other value leaves
-                ' simgesay as it was. mageList1 must hold at least three images.
+                ' simgesay as it was. imageList1 must hold at least three images.
                 If semisye(1) = "TL" Or Trim(semisye(1)) = "" Then
                     Girissifre.simgesay = 0
                 ElseIf semisye(1) = "$" Then
@@ -319,7 +319,7 @@ Partial Public Class Tesisat_metraj
                     If Trim(.TextMatrix(r, 1)) <> "" And Trim(.TextMatrix(r, 2)) <> "" Or IsNumeric(.TextMatrix(r, 7)) Then
                         .Row = r
                         .Col = 8
-                        .CellPicture = mageList1.Images(CInt(Girissifre.simgesay))
+                        .CellPicture = imageList1.Images(CInt(Girissifre.simgesay))
                         ' 7 places the image right-centre in the cell.
                         .CellPictureAlignment = 7
                     End If

@@ -21,12 +21,12 @@ Partial Public Class Tesisat_metraj
     Friend WithEvents ComboBox5 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboBox6 As System.Windows.Forms.ComboBox
     Friend WithEvents AxMSFlexGrid4 As AxMSFlexGridLib.AxMSFlexGrid
-    Friend WithEvents mageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents imageList1 As System.Windows.Forms.ImageList
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menuprofilekle As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents haleBedelBulmaMenu As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents slereOranlaBulMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IhaleBedelBulmaMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IslereOranlaBulMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GeneleOranlaBulMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GrubuOraniylaBulMenuI As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator

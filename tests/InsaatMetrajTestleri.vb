@@ -257,7 +257,7 @@ Public Class InsaatMetrajTestleri
                                   Tikla(f, "GeneleOranlaMenu")
                                   Gir(f, 1, 5, "80") : Gir(f, 2, 5, "80")
                                   Assert.Equal({"60", "75", "200", "250"}, {H(f, 1, 4), H(f, 1, 6), H(f, 2, 4), H(f, 2, 6)})
-                                  Tikla(f, "slereOranlaMenu")
+                                  Tikla(f, "IslereOranlaMenu")
                                   Assert.True(File.Exists(Dosya("ihalins.met")))
                                   Gir(f, 1, 5, "80") : Gir(f, 1, 7, "90")
                                   Assert.Equal({"75", "83,33"}, {H(f, 1, 6), H(f, 1, 8)})
@@ -504,7 +504,7 @@ Public Class InsaatMetrajTestleri
                                       For Each sayfa In {"Metraj", "Metrajicmali", "Metraj"}
                                           Tikla(f, sayfa)
                                       Next
-                                      OranMenuleriReddedilir(f, {"GeneleOranlaMenu", "slereOranlaMenu", "GrubuOraniylaBulMenu"}, {"Kazı", "2", "Beton"}, Function() {H(f, 1, 3), H(f, 2, 4), H(f, 3, 3)})
+                                      OranMenuleriReddedilir(f, {"GeneleOranlaMenu", "IslereOranlaMenu", "GrubuOraniylaBulMenu"}, {"Kazı", "2", "Beton"}, Function() {H(f, 1, 3), H(f, 2, 4), H(f, 3, 3)})
                                   End Sub)
     End Sub
 

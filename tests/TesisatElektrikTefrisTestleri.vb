@@ -209,7 +209,7 @@ Public Class TesisatElektrikTefrisTestleri
                               Assert.Equal("20", H(f, 1, 4))
                               Gir(f, 1, 5, "80")
                               Assert.Equal("25", H(f, 1, 6))
-                              Tikla(f, "slereOranlaBulMenu")
+                              Tikla(f, "IslereOranlaBulMenu")
                               Gir(f, 1, 5, "40")
                               Assert.Equal("50", H(f, 1, 6))
                               Tikla(f, "GrubuOraniylaBulMenu" & If(d.Ad = "Tesisat", "I", ""))
@@ -219,7 +219,7 @@ Public Class TesisatElektrikTefrisTestleri
                               Assert.Equal("240", H(f, 2, 6))
                               Tikla(f, "GeneleOranlaBulMenu")
                               Assert.Equal("80", H(f, 1, 5))
-                              Tikla(f, "slereOranlaBulMenu")
+                              Tikla(f, "IslereOranlaBulMenu")
                               Assert.Equal("40", H(f, 1, 5))
                               For Each ad In {"ihal", "ihalbrans", "ihalisgrub"}
                                   Assert.True(File.Exists(Dosya(ad & d.Dosya & ".met")), ad & d.Dosya & ".met")
@@ -503,7 +503,7 @@ Public Class TesisatElektrikTefrisTestleri
                          For Each sayfa In {"Metraj", "Metrajicmali", "Metraj"}
                              Tikla(f, sayfa)
                          Next
-                         OranMenuleriReddedilir(f, {"GeneleOranlaBulMenu", "slereOranlaBulMenu"}, {"Boru", "Vana"}, Function() {H(f, 1, 3), H(f, 3, 3)})
+                         OranMenuleriReddedilir(f, {"GeneleOranlaBulMenu", "IslereOranlaBulMenu"}, {"Boru", "Vana"}, Function() {H(f, 1, 3), H(f, 3, 3)})
                          Kapat(d)
                      Next
                  End Sub)
