@@ -459,9 +459,7 @@ Partial Public Class Insaat_metraj
         Call Ortatekerim(AxMSFlexGrid1, e.Delta)
     End Sub
     Private Sub ComboBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ComboBox1.KeyDown
-        ' Keys here is a local that holds Escape, so the test is e.KeyCode = Escape.
-        Dim Keys As Keys = Keys.Escape
-        If e.KeyCode = Keys Then
+        If e.KeyCode = Keys.Escape Then
             ' Escape hides every edit drop-down and save button, not only this combo. The same
             ' list is repeated in the ComboBox1–5 and 7 handlers and has to be kept in step.
             ComboBox10.Visible = False
@@ -480,8 +478,7 @@ Partial Public Class Insaat_metraj
         End If
     End Sub
     Private Sub ComboBox2_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ComboBox2.KeyDown
-        Dim Keys As Keys = Keys.Escape
-        If e.KeyCode = Keys Then
+        If e.KeyCode = Keys.Escape Then
             ComboBox10.Visible = False
             Kaydet_birfiy1.Visible = False
             ComboBox1.Visible = False
@@ -498,8 +495,7 @@ Partial Public Class Insaat_metraj
         End If
     End Sub
     Private Sub ComboBox3_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ComboBox3.KeyDown
-        Dim Keys As Keys = Keys.Escape
-        If e.KeyCode = Keys Then
+        If e.KeyCode = Keys.Escape Then
             ComboBox10.Visible = False
             Kaydet_birfiy1.Visible = False
             ComboBox1.Visible = False
@@ -516,8 +512,7 @@ Partial Public Class Insaat_metraj
         End If
     End Sub
     Private Sub ComboBox4_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ComboBox4.KeyDown
-        Dim Keys As Keys = Keys.Escape
-        If e.KeyCode = Keys Then
+        If e.KeyCode = Keys.Escape Then
             ComboBox10.Visible = False
             Kaydet_birfiy1.Visible = False
             ComboBox1.Visible = False
@@ -534,8 +529,7 @@ Partial Public Class Insaat_metraj
         End If
     End Sub
     Private Sub ComboBox5_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ComboBox5.KeyDown
-        Dim Keys As Keys = Keys.Escape
-        If e.KeyCode = Keys Then
+        If e.KeyCode = Keys.Escape Then
             ComboBox10.Visible = False
             Kaydet_birfiy1.Visible = False
             ComboBox1.Visible = False
@@ -565,8 +559,7 @@ Partial Public Class Insaat_metraj
         Call AxMSFlexGrid1_LeaveCell(sender, e)
     End Sub
     Private Sub ComboBox7_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ComboBox7.KeyDown
-        Dim Keys As Keys = Keys.Escape
-        If e.KeyCode = Keys Then
+        If e.KeyCode = Keys.Escape Then
             ComboBox10.Visible = False
             Kaydet_birfiy1.Visible = False
             ComboBox1.Visible = False
