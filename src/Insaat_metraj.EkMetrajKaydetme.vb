@@ -34,11 +34,9 @@ Partial Public Class Insaat_metraj
             ' use Cols - 1.
             .ColSel = .Cols - 2
             .RowSel = .Rows - 1
-            Dim Metbilgi As Object
             ' Clip returns the selected cells as tab- and line-separated text. Output mode
             ' replaces the whole file.
-            Metbilgi = .Clip
-            Write(69, Metbilgi)
+            Write(69, .Clip)
             FileClose(69)
 
             KayitNo = 0
@@ -130,9 +128,7 @@ Partial Public Class Insaat_metraj
             .Row = 1
             .ColSel = .Cols - 2
             .RowSel = .Rows - 1
-            Dim Metbilgi As Object
-            Metbilgi = .Clip
-            Write(72, Metbilgi)
+            Write(72, .Clip)
             FileClose(72)
 
             KayitNo = 0
@@ -193,7 +189,6 @@ Partial Public Class Insaat_metraj
     Sub Kaydet_mukinskes()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim Metbilgi As Object
         With AxMSFlexGrid1
             If bagyokdevam Then
                 ' Record length 200; only records 1 to 50 are copied into the replacement file.
@@ -237,8 +232,7 @@ Partial Public Class Insaat_metraj
             ' All columns after the fixed one are saved here.
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Metbilgi = .Clip
-            Write(91, Metbilgi)
+            Write(91, .Clip)
             FileClose(91)
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -246,15 +240,13 @@ Partial Public Class Insaat_metraj
     Sub Kaydet_mukinskesbirim()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim Metbilgi As Object
         With AxMSFlexGrid1
             FileOpen(45, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\mukayesebirimins.met", OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Metbilgi = .Clip
-            Write(45, Metbilgi)
+            Write(45, .Clip)
             FileClose(45)
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -262,15 +254,13 @@ Partial Public Class Insaat_metraj
     Sub Kaydet_ihal()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim Metbilgi As Object
         With AxMSFlexGrid1
             FileOpen(123, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\ihalins.met", OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Metbilgi = .Clip
-            Write(123, Metbilgi)
+            Write(123, .Clip)
             FileClose(123)
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -278,15 +268,13 @@ Partial Public Class Insaat_metraj
     Sub Kaydet_ihalbrans()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim Metbilgi As Object
         With AxMSFlexGrid1
             FileOpen(124, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\ihalbransins.met", OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Metbilgi = .Clip
-            Write(124, Metbilgi)
+            Write(124, .Clip)
             FileClose(124)
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -294,15 +282,13 @@ Partial Public Class Insaat_metraj
     Sub Kaydet_ihalisgrub()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim Metbilgi As Object
         With AxMSFlexGrid1
             FileOpen(125, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\ihalisgrubins.met", OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Metbilgi = .Clip
-            Write(125, Metbilgi)
+            Write(125, .Clip)
             FileClose(125)
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -310,7 +296,7 @@ Partial Public Class Insaat_metraj
     Sub Kaydet_naklihesap()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim Metbilgi As Object, Metadi As String
+        Dim Metadi As String
         ' Comparison mode saves the transport-cost grid to a separate file.
         If Mukayeseli.Visible Then
             Metadi = "nakliyehesapmuk.met"
@@ -323,8 +309,7 @@ Partial Public Class Insaat_metraj
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Metbilgi = .Clip
-            Write(135, Metbilgi)
+            Write(135, .Clip)
             FileClose(135)
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1

@@ -281,7 +281,6 @@ cik:
         ' An early exit here skips the reset of galrotiadosyayolu at the end.
         If Baglantinasil() < 3 Then Exit Sub
         Dim Karsiladeg As Boolean = False
-        Dim iss As Object
         Dim isok As String
         On Error Resume Next
         Dim Numara As Integer
@@ -297,7 +296,7 @@ cik:
             FileOpen(1, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadi2, OpenMode.Output, OpenAccess.Write, OpenShare.Default)
             ' Columns 1 through Cols-2 are saved, so the last grid column is not written to this
             ' file.
-            .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1 : iss = .Clip : Write(1, iss) : FileClose(1)
+            .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1 : Write(1, .Clip) : FileClose(1)
 
             Numara = 0
             Err.Clear()
@@ -369,7 +368,6 @@ cik:
     Public Sub Kaydet_Kesif()
 
         If Baglantinasil() < 3 Then Exit Sub
-        Dim iss As Object
         Dim dosyadi2 As String
         On Error Resume Next
         With AxMSFlexGrid1
@@ -381,7 +379,7 @@ cik:
             End If
             FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyadi2, OpenMode.Output, OpenAccess.Write, OpenShare.Default)
             ' Unlike Kaydet_metraj, this saves from column 0 through the last column.
-            .Col = 0 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1 : iss = .Clip : Write(4, Yazi_Sayi(iss)) : FileClose(4)
+            .Col = 0 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1 : Write(4, Yazi_Sayi(.Clip)) : FileClose(4)
             Dim Toplamson As Double
             ' The totals file is rewritten only when bagyokdevam is set.
             If bagyokdevam Then

@@ -25,8 +25,7 @@ Partial Public Class Insaat_metraj
             ' with tabs and rows with carriage returns.
             .ColSel = .Cols - 2
             .RowSel = .Rows - 1
-            Dim Temp = .Clip
-            Write(111, Yazi_Sayi(CStr(Temp)))
+            Write(111, Yazi_Sayi(.Clip))
             FileClose(111)
 
             Dim genelduz As Double
@@ -109,8 +108,7 @@ Partial Public Class Insaat_metraj
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Dim Temp = .Clip
-            Write(5, Temp)
+            Write(5, .Clip)
             FileClose(5)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -129,8 +127,7 @@ Partial Public Class Insaat_metraj
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Dim Temp = .Clip
-            Write(6, Temp)
+            Write(6, .Clip)
             FileClose(6)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -165,8 +162,7 @@ Partial Public Class Insaat_metraj
             .Row = 0
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Dim Temp = .Clip
-            Write(21, Temp)
+            Write(21, .Clip)
             FileClose(21)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -195,8 +191,7 @@ Partial Public Class Insaat_metraj
             .Row = 1
             .ColSel = .Cols - 2
             .RowSel = .Rows - 1
-            Dim Temp = .Clip
-            Write(13, Temp)
+            Write(13, .Clip)
             FileClose(13)
             i = 0
             Err.Clear()
@@ -298,8 +293,7 @@ Partial Public Class Insaat_metraj
             .Row = 1
             .ColSel = .Cols - 2
             .RowSel = .Rows - 1
-            Dim Temp = .Clip
-            Write(7, Temp)
+            Write(7, .Clip)
             FileClose(7)
             i = 0
             Err.Clear()
@@ -373,8 +367,7 @@ Partial Public Class Insaat_metraj
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Dim Temp = .Clip
-            Write(3, Temp)
+            Write(3, .Clip)
             FileClose(3)
         End With
         galrotiadosyayolu = galrotiadosya1
