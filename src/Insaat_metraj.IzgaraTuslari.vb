@@ -27,11 +27,11 @@ Partial Class Insaat_metraj
             If artimiki = True Then artimiki = False : Exit Sub
             artimiki = True
         End If
-        ' Ctrl, Backspace (8), Shift (16), Caps Lock (20), Tab (9) and the Page, End, Home and
-        ' arrow keys (33 to 40) never open the editor.
-        If e.keyCode = System.Windows.Forms.Keys.ControlKey Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Then Exit Sub
-        ' Escape (27) hides every lookup box and save button that floats over the grid.
-        If e.keyCode = 27 Then
+        ' Ctrl, Backspace, Shift, Caps Lock, Tab and the Page, End, Home and arrow keys (Page Up
+        ' to Down) never open the editor.
+        If e.keyCode = System.Windows.Forms.Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Or e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Then Exit Sub
+        ' Escape hides every lookup box and save button that floats over the grid.
+        If e.keyCode = Keys.Escape Then
             ComboBox1.Visible = False : ComboBox2.Visible = False : ComboBox3.Visible = False : ComboBox4.Visible = False : ComboBox5.Visible = False : ComboBox6.Visible = False
             ComboBox7.Visible = False : ComboBox10.Visible = False : Kaydet_birfiy1.Visible = False
             Kaydet_birfiy.Visible = False : Kaydet_prf.Visible = False : Kaydetyukbos.Visible = False : Rayicyuk.Visible = False : Pozyuk.Visible = False
@@ -66,34 +66,34 @@ Partial Class Insaat_metraj
                     If (e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58) Then
                         TextBox5.Text = Chr(e.keyCode)
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 96 Then
+                    ElseIf e.keyCode = Keys.NumPad0 Then
                         TextBox5.Text = 0
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 97 Then
+                    ElseIf e.keyCode = Keys.NumPad1 Then
                         TextBox5.Text = 1
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 98 Then
+                    ElseIf e.keyCode = Keys.NumPad2 Then
                         TextBox5.Text = 2
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 99 Then
+                    ElseIf e.keyCode = Keys.NumPad3 Then
                         TextBox5.Text = 3
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 100 Then
+                    ElseIf e.keyCode = Keys.NumPad4 Then
                         TextBox5.Text = 4
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 101 Then
+                    ElseIf e.keyCode = Keys.NumPad5 Then
                         TextBox5.Text = 5
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 102 Then
+                    ElseIf e.keyCode = Keys.NumPad6 Then
                         TextBox5.Text = 6
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 103 Then
+                    ElseIf e.keyCode = Keys.NumPad7 Then
                         TextBox5.Text = 7
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 104 Then
+                    ElseIf e.keyCode = Keys.NumPad8 Then
                         TextBox5.Text = 8
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 105 Then
+                    ElseIf e.keyCode = Keys.NumPad9 Then
                         TextBox5.Text = 9
                         TextBox5.SelectionStart = Len(TextBox5.Text)
 
