@@ -173,9 +173,9 @@ Partial Public Class Insaat_metraj
                     ElseIf veriadiana = "VeribankasiKitaplaritefris" Then
                         ks = "Veribankasitefris"
                     End If
-                    ' State 0 is Closed. The connection is opened only if it is closed, and it is
-                    ' closed again after the fill.
-                    If baglanti.State = 0 Then baglanti.Open()
+                    ' The connection is opened only if it is closed, and it is closed again after
+                    ' the fill.
+                    If baglanti.State = ConnectionState.Closed Then baglanti.Open()
                     ' A table name cannot be a parameter, so it is joined into the text; here it
                     ' is one of the literals chosen above. The book number is bound as text
                     ' through @sira.
@@ -231,7 +231,7 @@ Partial Public Class Insaat_metraj
                 Dim veriyol As Integer = ComboBox4.FindString(My.Settings.prfkitap)
                 If veriyol < 0 Then veriyol = 0
                 ComboBox4.SelectedIndex = veriyol
-                If prfbaglanti.State = 0 Then prfbaglanti.Open()
+                If prfbaglanti.State = ConnectionState.Closed Then prfbaglanti.Open()
                 adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiprofil WHERE Poz_No <> '' AND Poz_Adi <> '' AND Poz_Kitaplik_Sirasi=@sira", baglanti)
                 adaptor.SelectCommand.Parameters.AddWithValue("@sira", veriprfno(veriyol).ToString)
                 table.Clear()
@@ -282,7 +282,7 @@ Partial Public Class Insaat_metraj
                 veriadiana = "VeribankasiKitaplaritefris"
 
             End If
-            If baglanti.State = 0 Then baglanti.Open()
+            If baglanti.State = ConnectionState.Closed Then baglanti.Open()
             adaptor.SelectCommand = New SQLiteCommand("Select * FROM " & veriadiana, baglanti)
             table.Clear()
             adaptor.Fill(table)
@@ -319,7 +319,7 @@ Partial Public Class Insaat_metraj
             Kaydet_prf.Visible = False
             Rayicyuk.Visible = False
             Pozyuk.Visible = False
-            If prfbaglanti.State = 0 Then prfbaglanti.Open()
+            If prfbaglanti.State = ConnectionState.Closed Then prfbaglanti.Open()
             adaptor.SelectCommand = New SQLiteCommand("Select * FROM VeribankasiKitaplariprofil", prfbaglanti)
             table.Clear()
             adaptor.Fill(table)

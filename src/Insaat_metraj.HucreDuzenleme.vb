@@ -53,8 +53,7 @@ Partial Public Class Insaat_metraj
             ' listing that book's items.
             If ComboBox2.Visible = True And ComboBox3.Visible = False Then
                 mesaj = MsgBox(ComboBox2.Text & " ... VARSAYILAN KİTAP OLACAKTIR, DEVAM ETMAK İSTİYORMUSUNUZ?", vbQuestion + vbYesNo, "KİTAP SEÇİMİ")
-                ' 6 is the Yes answer of vbYesNo.
-                If mesaj = 6 Then
+                If mesaj = vbYes Then
                     My.Settings.branssec = ComboBox1.Text : My.Settings.Save() : My.Settings.pkitapsec = ComboBox2.Text : My.Settings.Save() : kitapsecins = ComboBox2.Text
                     ComboBox1.Visible = False : ComboBox2.Visible = False : kitapdegistimi = True
                 End If
@@ -89,7 +88,7 @@ Partial Public Class Insaat_metraj
         Try : Dim kayitno As Integer
             If ComboBox4.Visible = True And ComboBox5.Visible = False Then
                 mesaj = MsgBox(ComboBox4.Text & " ... VARSAYILAN KİTAP OLACAKTIR, DEVAM ETMAK İSTİYORMUSUNUZ?", vbQuestion + vbYesNo, "KİTAP SEÇİMİ")
-                If mesaj = 6 Then My.Settings.prfkitap = ComboBox4.Text : My.Settings.Save() : ComboBox4.Visible = False : prfkitapdegistimi = True
+                If mesaj = vbYes Then My.Settings.prfkitap = ComboBox4.Text : My.Settings.Save() : ComboBox4.Visible = False : prfkitapdegistimi = True
             ElseIf ComboBox4.Visible = True And ComboBox5.Visible = True Then
                 ' These locals shadow the shared adaptor and table. FindString returns the first
                 ' item starting with the text, or -1.

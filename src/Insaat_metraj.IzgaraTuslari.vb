@@ -157,7 +157,7 @@ Partial Class Insaat_metraj
         ' quotes.
         If e.KeyChar = vbLf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
-        If e.KeyChar = Chr(34) Then e.KeyChar = "'"
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
     Private Sub TextBox5_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
@@ -173,7 +173,7 @@ Partial Class Insaat_metraj
         On Error Resume Next
         If e.KeyChar = vbLf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
-        If e.KeyChar = Chr(34) Then e.KeyChar = "'"
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
     Private Sub TextBox5_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyDown
         On Error Resume Next
