@@ -9,7 +9,7 @@ Partial Public Class Insaat_metraj
     ''' </summary>
     Sub Kaydet_ekmetraj1()
         Dim Kayitliyok As Boolean = False
-        Dim Metindi, metraj, metmiktar, metkesindi, metkesmetraj, metkesmiktar As String
+        Dim Metindi, metraj, bosluksuzpoz, metkesindi, metkesmetraj, metkesmiktar As String
         ' Nothing is written unless Baglantinasil() returns 3 or more. This early exit also skips
         ' restoring galrotiadosyayolu at the end.
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
@@ -58,19 +58,20 @@ Partial Public Class Insaat_metraj
                     Sifre_reg.Karsilasma = ""
                     KayitNo = KayitNo + 1
                     If Not EOF(71) Then FileGet(71, Sifre_reg.Karsilasma, KayitNo)
-                    ' An empty quantity is stored as one space, and stored values are compared
+                    ' An empty POZ NO is stored as one space, and stored values are compared
                     ' against it.
-                    metmiktar = " "
+                    bosluksuzpoz = " "
                     If Trim(.TextMatrix(I, 2)) <> "" Then
-                        metmiktar = ""
-                        ' Removes inner spaces from the quantity, e.g. "1 250,5" becomes "1250,5".
+                        bosluksuzpoz = ""
+                        ' Removes inner spaces from the POZ NO, e.g. "15.150.1 001" becomes
+                        ' "15.150.1001".
                         ' The Byte counter limits this to 255 characters.
                         For K As Byte = 1 To Len(Trim(.TextMatrix(I, 2)))
-                            If Mid(Trim(.TextMatrix(I, 2)), K, 1) <> " " Then metmiktar = metmiktar & Mid(Trim(.TextMatrix(I, 2)), K, 1)
+                            If Mid(Trim(.TextMatrix(I, 2)), K, 1) <> " " Then bosluksuzpoz = bosluksuzpoz & Mid(Trim(.TextMatrix(I, 2)), K, 1)
                         Next K
                     End If
-                    FilePut(72, metmiktar, KayitNo)
-                    If Sifre_reg.Karsilasma <> metmiktar Then Kayitliyok = True
+                    FilePut(72, bosluksuzpoz, KayitNo)
+                    If Sifre_reg.Karsilasma <> bosluksuzpoz Then Kayitliyok = True
 
                     Sifre_reg.Karsilasma = ""
                     KayitNo = KayitNo + 1
@@ -111,7 +112,7 @@ Partial Public Class Insaat_metraj
     ''' </summary>
     Sub Kaydet_ekmetraj2()
         Dim Kayitliyok As Boolean = False
-        Dim Metindi, metraj, metmiktar, metkesindi, metkesmetraj, metkesmiktar As String
+        Dim Metindi, metraj, bosluksuzpoz, metkesindi, metkesmetraj, metkesmiktar As String
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
         Dim KayitNo As Integer
@@ -146,15 +147,15 @@ Partial Public Class Insaat_metraj
                     Sifre_reg.Karsilasma = ""
                     KayitNo = KayitNo + 1
                     If Not EOF(73) Then FileGet(73, Sifre_reg.Karsilasma, KayitNo)
-                    metmiktar = " "
+                    bosluksuzpoz = " "
                     If Trim(.TextMatrix(I, 2)) <> "" Then
-                        metmiktar = ""
+                        bosluksuzpoz = ""
                         For K As Byte = 1 To Len(Trim(.TextMatrix(I, 2)))
-                            If Mid(Trim(.TextMatrix(I, 2)), K, 1) <> " " Then metmiktar = metmiktar & Mid(Trim(.TextMatrix(I, 2)), K, 1)
+                            If Mid(Trim(.TextMatrix(I, 2)), K, 1) <> " " Then bosluksuzpoz = bosluksuzpoz & Mid(Trim(.TextMatrix(I, 2)), K, 1)
                         Next K
                     End If
-                    FilePut(74, metmiktar, KayitNo)
-                    If Sifre_reg.Karsilasma <> metmiktar Then Kayitliyok = True
+                    FilePut(74, bosluksuzpoz, KayitNo)
+                    If Sifre_reg.Karsilasma <> bosluksuzpoz Then Kayitliyok = True
 
                     Sifre_reg.Karsilasma = ""
                     KayitNo = KayitNo + 1

@@ -281,7 +281,7 @@ cik:
         ' An early exit here skips the reset of galrotiadosyayolu at the end.
         If Baglantinasil() < 3 Then Exit Sub
         Dim Karsiladeg As Boolean = False
-        Dim isok As String
+        Dim bosluksuzpoz As String
         On Error Resume Next
         Dim Numara As Integer
         With AxMSFlexGrid1
@@ -317,17 +317,17 @@ cik:
                     Karsilasma = ""
                     Numara = Numara + 1
                     If Not EOF(2) Then FileGet(2, Karsilasma, Numara)
-                    isok = " "
+                    bosluksuzpoz = " "
                     If Trim(.get_TextMatrix(kser, 2)) <> "" Then
-                        isok = ""
+                        bosluksuzpoz = ""
                         For kitk As Byte = 1 To Len(Trim(.get_TextMatrix(kser, 2)))
                             If Mid(Trim(.get_TextMatrix(kser, 2)), kitk, 1) <> " " Then
-                                isok = isok + Mid(Trim(.get_TextMatrix(kser, 2)), kitk, 1)
+                                bosluksuzpoz = bosluksuzpoz + Mid(Trim(.get_TextMatrix(kser, 2)), kitk, 1)
                             End If
                         Next kitk
                     End If
-                    FilePut(3, isok, Numara)
-                    If Karsilasma <> isok Then Karsiladeg = True
+                    FilePut(3, bosluksuzpoz, Numara)
+                    If Karsilasma <> bosluksuzpoz Then Karsiladeg = True
                     Karsilasma = ""
                     Numara = Numara + 1
                     If Not EOF(2) Then FileGet(2, Karsilasma, Numara)

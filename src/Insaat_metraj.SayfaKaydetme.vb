@@ -212,19 +212,19 @@ Partial Public Class Insaat_metraj
                     Karsilasma = ""
                     i = i + 1
                     If EOF(8) = False Then FileGet(8, Karsilasma, i, False)
-                    Dim eski As String = " "
+                    Dim bosluksuzpoz As String = " "
                     If Trim(.TextMatrix(x, 2)) <> "" Then
-                        eski = ""
+                        bosluksuzpoz = ""
                         ' Every space is dropped, not only the outer ones, so "A + B" and "A+B"
                         ' compare equal. An empty cell is stored as a single space.
                         For konu As Byte = 1 To Len(Trim(.TextMatrix(x, 2)))
                             If Mid(Trim(.TextMatrix(x, 2)), konu, 1) <> " " Then
-                                eski = eski + Mid(Trim(.TextMatrix(x, 2)), konu, 1)
+                                bosluksuzpoz = bosluksuzpoz + Mid(Trim(.TextMatrix(x, 2)), konu, 1)
                             End If
                         Next konu
                     End If
-                    FilePut(9, eski, i, False)
-                    If Karsilasma <> eski Then ferdedegisti = True
+                    FilePut(9, bosluksuzpoz, i, False)
+                    If Karsilasma <> bosluksuzpoz Then ferdedegisti = True
                     Karsilasma = ""
                     i = i + 1
                     If EOF(8) = False Then FileGet(8, Karsilasma, i, False)
@@ -309,17 +309,17 @@ Partial Public Class Insaat_metraj
                     Karsilasma = ""
                     i = i + 1
                     If EOF(9) = False Then FileGet(9, Karsilasma, i, False)
-                    Dim eski As String = " "
+                    Dim bosluksuzpoz As String = " "
                     If Trim(.TextMatrix(x, 2)) <> "" Then
-                        eski = ""
+                        bosluksuzpoz = ""
                         For konu As Byte = 1 To Len(Trim(.TextMatrix(x, 2)))
                             If Mid(Trim(.TextMatrix(x, 2)), konu, 1) <> " " Then
-                                eski = eski + Mid(Trim(.TextMatrix(x, 2)), konu, 1)
+                                bosluksuzpoz = bosluksuzpoz + Mid(Trim(.TextMatrix(x, 2)), konu, 1)
                             End If
                         Next konu
                     End If
-                    FilePut(10, eski, i, False)
-                    If Karsilasma <> eski Then formdegisti = True
+                    FilePut(10, bosluksuzpoz, i, False)
+                    If Karsilasma <> bosluksuzpoz Then formdegisti = True
                     Karsilasma = ""
                     i = i + 1
                     If EOF(9) = False Then FileGet(9, Karsilasma, i, False)
