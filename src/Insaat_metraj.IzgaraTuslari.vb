@@ -316,9 +316,9 @@ Partial Class Insaat_metraj
                 sb.Insert(8, " ", 1)
                 .TextMatrix(pozyolu, 2) = sb.ToString
             Else
-                .TextMatrix(pozyolu, 2) = Trim(Mid(ComboBox3.Text, 1, ornk).ToString)
+                .TextMatrix(pozyolu, 2) = Trim(Mid(ComboBox3.Text, 1, ornk))
             End If
-            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox3.Text, ornk + 3).ToString)
+            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox3.Text, ornk + 3))
             .RowHeight(pozyolu) = 500
             ' TextBox2 is used to measure the text. At column 3's width in pixels it wraps the
             ' description the same way, and the index of the last line gives the line count.
@@ -356,12 +356,12 @@ Partial Class Insaat_metraj
             Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
             ' The part before " _ " goes to column 3. With no separator, p is 0, so column 3 is
             ' set empty and the value is the text from its third character on.
-            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox5.Text, 1, p).ToString)
+            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox5.Text, 1, p))
             ' On the rebar sheet the value goes to column 5; on other sheets it goes to column 4.
             If Demirmetraj.Enabled = False Then
-                .TextMatrix(pozyolu, 5) = Trim(Mid(ComboBox5.Text, p + 3).ToString)
+                .TextMatrix(pozyolu, 5) = Trim(Mid(ComboBox5.Text, p + 3))
             Else
-                .TextMatrix(pozyolu, 4) = Trim(Mid(ComboBox5.Text, p + 3).ToString)
+                .TextMatrix(pozyolu, 4) = Trim(Mid(ComboBox5.Text, p + 3))
             End If
             ComboBox4.Visible = False : ComboBox5.Visible = False : Kaydet_prf.Visible = False
         End With

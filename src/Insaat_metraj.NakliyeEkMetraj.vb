@@ -226,7 +226,7 @@ Partial Public Class Insaat_metraj
                     ' Rows whose unit in column 4 is "sa" or "saat", in any case, are left out of
                     ' the material list, as are rows with an empty column 2. Each item joins
                     ' columns 2, 3, 4 and 6 with " - ".
-                    If String.Compare(Trim(AxMSFlexGrid4.TextMatrix(satir, 4).ToString), "sa", StringComparison.CurrentCultureIgnoreCase) = 0 Or String.Compare(Trim(AxMSFlexGrid4.TextMatrix(satir, 4).ToString), "saat", StringComparison.CurrentCultureIgnoreCase) = 0 Then
+                    If String.Compare(Trim(AxMSFlexGrid4.TextMatrix(satir, 4)), "sa", StringComparison.CurrentCultureIgnoreCase) = 0 Or String.Compare(Trim(AxMSFlexGrid4.TextMatrix(satir, 4)), "saat", StringComparison.CurrentCultureIgnoreCase) = 0 Then
                         GoTo atlaa
                     Else
                         ComboBox10.Items.Add(AxMSFlexGrid4.TextMatrix(satir, 2) & " - " & AxMSFlexGrid4.TextMatrix(satir, 3) & " - " & AxMSFlexGrid4.TextMatrix(satir, 4) & " - " & AxMSFlexGrid4.TextMatrix(satir, 6))

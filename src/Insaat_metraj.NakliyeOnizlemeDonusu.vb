@@ -143,7 +143,7 @@ Partial Public Class Insaat_metraj
                 ' The item code is the text before " = " in row i+8 column 2. If there is no " =
                 ' ", pst is 0 and pses is empty, so the two-thirds reduction never applies.
                 Dim pst As Integer = InStr(1, .TextMatrix(i + 8, 2), " = ", CompareMethod.Text)
-                pses = Trim(Mid(.TextMatrix(i + 8, 2), 1, pst).ToString)
+                pses = Trim(Mid(.TextMatrix(i + 8, 2), 1, pst))
                 If .TextMatrix(i + 4, 4) = "Fabrikadan" And (Trim(pses) = "15.100.1001" Or Trim(pses) = "15.100.1004") Then
                     If IsNumeric(.TextMatrix(i + 8, 4)) Then
                         ' Only for "Fabrikadan" with these two codes is row i+8 column 4 taken at

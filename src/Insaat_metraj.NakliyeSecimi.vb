@@ -84,16 +84,16 @@ Partial Public Class Insaat_metraj
                 ' M=13, giving "AB", "CD", "m3" and "5". Only the last field may itself contain "
                 ' - ", because it takes the whole rest of the text.
                 K = InStr(1, ComboBox7.Text, " - ", CompareMethod.Text)
-                A = Trim(Mid(ComboBox7.Text, 1, K).ToString)
+                A = Trim(Mid(ComboBox7.Text, 1, K))
                 S = InStr(K + 3, ComboBox7.Text, " - ", CompareMethod.Text)
-                L = Trim(Mid(ComboBox7.Text, K + 3, S - (K + 3)).ToString)
+                L = Trim(Mid(ComboBox7.Text, K + 3, S - (K + 3)))
                 ' Column 2 combines the first two fields as "first = second".
                 .TextMatrix(pozyolu, 2) = A + " = " + L
                 Dim M As Integer
                 M = InStr(S + 3, ComboBox7.Text, " - ", CompareMethod.Text)
-                L = Trim(Mid(ComboBox7.Text, S + 3, M - (S + 3)).ToString)
+                L = Trim(Mid(ComboBox7.Text, S + 3, M - (S + 3)))
                 .TextMatrix(pozyolu, 3) = L
-                L = Trim(Mid(ComboBox7.Text, M + 3).ToString)
+                L = Trim(Mid(ComboBox7.Text, M + 3))
                 .TextMatrix(pozyolu, 4) = L
                 ComboBox3.Visible = False
                 ComboBox4.Visible = False
@@ -221,17 +221,17 @@ Partial Public Class Insaat_metraj
                 ' in column 2 and "m3" in column 4. Row pozyolu+1 gets "C1" in column 2 and "12.5"
                 ' in column 4.
                 K = InStr(1, ComboBox10.Text, " - ", CompareMethod.Text)
-                A = Trim(Mid(ComboBox10.Text, 1, K).ToString)
+                A = Trim(Mid(ComboBox10.Text, 1, K))
                 S = InStr(K + 3, ComboBox10.Text, " - ", CompareMethod.Text)
-                L = Trim(Mid(ComboBox10.Text, K + 3, S - (K + 3)).ToString)
+                L = Trim(Mid(ComboBox10.Text, K + 3, S - (K + 3)))
                 .TextMatrix(pozyolu, 2) = L
                 additem = A
                 .TextMatrix(pozyolu + 1, 2) = additem
                 Dim M As Integer
                 M = InStr(S + 3, ComboBox10.Text, " - ", CompareMethod.Text)
-                L = Trim(Mid(ComboBox10.Text, S + 3, M - (S + 3)).ToString)
+                L = Trim(Mid(ComboBox10.Text, S + 3, M - (S + 3)))
                 .TextMatrix(pozyolu, 4) = L
-                additem = Trim(Mid(ComboBox10.Text, M + 3).ToString)
+                additem = Trim(Mid(ComboBox10.Text, M + 3))
                 .TextMatrix(pozyolu + 1, 4) = additem
             End With
             ComboBox3.Visible = False
@@ -263,7 +263,7 @@ Partial Public Class Insaat_metraj
             For I = 1 To .Rows - 1
                 Dim tempi As String
                 If Trim(AxMSFlexGrid4.TextMatrix(I, 2)) <> "" Then
-                    tempi = Trim(.TextMatrix(I, 4).ToString)
+                    tempi = Trim(.TextMatrix(I, 4))
                     ' Rows whose column 4 is "sa" or "saat", in any letter case, are left out.
                     If (String.Compare(tempi, "sa", StringComparison.CurrentCultureIgnoreCase) = 0 Or String.Compare(tempi, "saat", StringComparison.CurrentCultureIgnoreCase) = 0) Then
                     Else

@@ -172,7 +172,7 @@ Partial Public Class Insaat_metraj
                         ' Fill adds to the table, so it is cleared for each item. Otherwise an
                         ' earlier item's description would be written again.
                         table.Clear()
-                        poz_no_yaz = (Trim(.TextMatrix(j, 1).ToString()))
+                        poz_no_yaz = (Trim(.TextMatrix(j, 1)))
                         ' LIKE gets the number with no added wildcards. UNION drops rows that are
                         ' the same in both tables. If several descriptions remain, the last one
                         ' written wins.

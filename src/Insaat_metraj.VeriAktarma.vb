@@ -58,7 +58,7 @@ Partial Public Class Insaat_metraj
                             ' any % or _ in the grid text acts as a wildcard. The year is compared
                             ' as the trimmed text the user typed.
                             adaptor.SelectCommand() = New SQLiteCommand("SELECT Poz_No, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Fiyat_Tarihi FROM Veribankasiinsaat WHERE Poz_No Like @Pozno AND Poz_Fiyat_Tarihi=@Yil UNION Select Poz_No, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Fiyat_Tarihi FROM Veribankasiinsaat2 WHERE Poz_No Like @Pozno AND Poz_Fiyat_Tarihi=@Yil", baglanti)
-                            adaptor.SelectCommand.Parameters.AddWithValue("@Pozno", Trim(.TextMatrix(i, 2).ToString()))
+                            adaptor.SelectCommand.Parameters.AddWithValue("@Pozno", Trim(.TextMatrix(i, 2)))
                             adaptor.SelectCommand.Parameters.AddWithValue("@Yil", Trim(Yilsecimi))
                             adaptor.Fill(table)
                             ' When both tables, or several wildcard matches, return rows, each one
@@ -92,7 +92,7 @@ Partial Public Class Insaat_metraj
                                 adaptor.SelectCommand() = New SQLiteCommand("SELECT Poz_No, Poz_Tarifi FROM Veribankasiinsaat WHERE Poz_No Like @Pozno AND Poz_Tarifi <> '' UNION Select Poz_No, Poz_Tarifi FROM Veribankasiinsaat2 WHERE Poz_No Like @Pozno AND Poz_Tarifi <> ''", baglanti)
                                 ' This mode reads the item number from column 1, while the price
                                 ' mode reads column 2.
-                                adaptor.SelectCommand.Parameters.AddWithValue("@Pozno", Trim(.TextMatrix(i, 1).ToString()))
+                                adaptor.SelectCommand.Parameters.AddWithValue("@Pozno", Trim(.TextMatrix(i, 1)))
                                 adaptor.Fill(table)
 
                                 For Each drw As DataRow In table.Rows
