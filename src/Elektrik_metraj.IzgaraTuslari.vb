@@ -395,16 +395,16 @@ Partial Public Class Elektrik_metraj
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles textBox1.KeyPress
         On Error Resume Next
         ' Every typed character is swallowed, so textBox1 cannot be changed from the keyboard.
-        e.KeyChar = Chr(0)
+        e.KeyChar = ControlChars.NullChar
     End Sub
 
     Private Sub TextBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
         On Error Resume Next
-        If e.KeyChar = Chr(10) Then e.KeyChar = Chr(0)          'ALt-Gr ile satýrda yazmaya engel olmak için 
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar          'ALt-Gr ile satýrda yazmaya engel olmak için 
         ' Chr(22) is Ctrl+V, so a paste keystroke is dropped.
-        If e.KeyChar = Chr(22) Then e.KeyChar = Chr(0)
+        If e.KeyChar = Chr(22) Then e.KeyChar = ControlChars.NullChar
         ' Double quotes are stored as single quotes.
-        If e.KeyChar = Chr(34) Then e.KeyChar = Chr(39)
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = Chr(39)
     End Sub
 
 
@@ -425,9 +425,9 @@ Partial Public Class Elektrik_metraj
     End Sub
     Private Sub Degistext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Degistext.KeyPress
         On Error Resume Next
-        If e.KeyChar = Chr(10) Then e.KeyChar = Chr(0)          'ALt-Gr ile satýrda yazmaya engel olmak için 
-        If e.KeyChar = Chr(22) Then e.KeyChar = Chr(0)
-        If e.KeyChar = Chr(34) Then e.KeyChar = Chr(39)
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar          'ALt-Gr ile satýrda yazmaya engel olmak için 
+        If e.KeyChar = Chr(22) Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = Chr(39)
     End Sub
     Private Sub TextBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
         On Error Resume Next
