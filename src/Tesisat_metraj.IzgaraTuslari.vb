@@ -330,15 +330,15 @@ Partial Public Class Tesisat_metraj
         On Error Resume Next
         ' Every typed character is dropped, so this box changes only through code, as in
         ' Dugme_Kullan.
-        e.KeyChar = Chr(0)
+        e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub TextBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
         On Error Resume Next
         ' Line feeds and Chr(22), the character Ctrl+V produces, are discarded, and a double quote
         ' is stored as a single quote.
-        If e.KeyChar = Chr(10) Then e.KeyChar = Chr(0)
-        If e.KeyChar = Chr(22) Then e.KeyChar = Chr(0)
-        If e.KeyChar = Chr(34) Then e.KeyChar = Chr(39)
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = Chr(22) Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = Chr(39)
     End Sub
     Private Sub TextBox5_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
@@ -353,9 +353,9 @@ Partial Public Class Tesisat_metraj
     End Sub
     Private Sub Degistext_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Degistext.KeyPress
         On Error Resume Next
-        If e.KeyChar = Chr(10) Then e.KeyChar = Chr(0)
-        If e.KeyChar = Chr(22) Then e.KeyChar = Chr(0)
-        If e.KeyChar = Chr(34) Then e.KeyChar = Chr(39)
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = Chr(22) Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = Chr(39)
     End Sub
     Private Sub TextBox5_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
         On Error Resume Next
