@@ -583,11 +583,11 @@ Partial Public Class Elektrik_metraj
                 sb.Insert(8, " ", 1)
                 .TextMatrix(pozyolu, 2) = sb.ToString
             Else
-                .TextMatrix(pozyolu, 2) = Trim(Mid(ComboBox3.Text, 1, bos).ToString)
+                .TextMatrix(pozyolu, 2) = Trim(Mid(ComboBox3.Text, 1, bos))
             End If
 
             ' Skips the three characters of " - " to take the description.
-            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox3.Text, bos + 3).ToString)
+            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox3.Text, bos + 3))
             ' The row height follows the same wrapping rule as in LeaveCell.
             .RowHeight(pozyolu) = 500
             TextBox2.Width = ConvertTwipsToPixel(Me, AxMSFlexGrid1.ColWidth(3), True)

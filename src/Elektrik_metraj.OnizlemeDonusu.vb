@@ -37,8 +37,8 @@ Partial Public Class Elektrik_metraj
             Top_R(Geri_Al_Sayac) = .TopRow
             Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
             '-----------------
-            .set_TextMatrix(pozyolu, 3, Trim(Mid(ComboBox5.Text, 1, karakter).ToString))
-            .set_TextMatrix(pozyolu, 4, Trim(Mid(ComboBox5.Text, karakter + 3).ToString))
+            .set_TextMatrix(pozyolu, 3, Trim(Mid(ComboBox5.Text, 1, karakter)))
+            .set_TextMatrix(pozyolu, 4, Trim(Mid(ComboBox5.Text, karakter + 3)))
             ' The picker closes only after the row is written. With On Error Resume Next, a failed
             ' step above still reaches this line.
             ComboBox4.Visible = False

@@ -150,7 +150,7 @@ Partial Public Class Elektrik_metraj
                         ' LIKE makes % or _ in a code act as wildcards. UNION drops rows that are
                         ' duplicated across the two tables.
                         Dim pozKomut As New SQLiteCommand("SELECT Poz_No, Poz_Tarifi FROM Veribankasielektrik WHERE Poz_No Like @PozNo AND Poz_Tarifi <> '' UNION Select Poz_No, Poz_Tarifi FROM Veribankasielektrik2 WHERE Poz_No Like @PozNo AND Poz_Tarifi <> ''", baglanti)
-                        pozKomut.Parameters.AddWithValue("@PozNo", Trim(.TextMatrix(satir, 1).ToString))
+                        pozKomut.Parameters.AddWithValue("@PozNo", Trim(.TextMatrix(satir, 1)))
                         adaptor.SelectCommand = pozKomut
                         adaptor.Fill(table)
                         For Each dr As DataRow In table.Rows

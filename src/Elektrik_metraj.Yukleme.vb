@@ -205,19 +205,19 @@ Partial Public Class Elektrik_metraj
                             ' Olcuno is a Byte, so a code longer than 255 characters overflows and
                             ' goes to the Catch. A code shorter than 2 characters has no
                             ' suffix and is looked up as it is.
-                            Olcuno = Len(Trim(.TextMatrix(Satir, 2).ToString))
+                            Olcuno = Len(Trim(.TextMatrix(Satir, 2)))
                             ' A code suffix picks the price. "/M" or "/m" takes the installation
                             ' price, "/D" or "/d" takes the removal price, and no suffix takes the
                             ' unit price. The suffix is dropped before lookup, so "X/M" looks up
                             ' "X".
-                            If Olcuno > 1 AndAlso (Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/M" Or Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/m") Then
-                                pozkod = Mid(Trim(.TextMatrix(Satir, 2).ToString), 1, Olcuno - 2)
+                            If Olcuno > 1 AndAlso (Mid(Trim(.TextMatrix(Satir, 2)), Olcuno - 1, 2) = "/M" Or Mid(Trim(.TextMatrix(Satir, 2)), Olcuno - 1, 2) = "/m") Then
+                                pozkod = Mid(Trim(.TextMatrix(Satir, 2)), 1, Olcuno - 2)
                                 birimfiyatmontajno = 1
-                            ElseIf Olcuno > 1 AndAlso (Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/D" Or Mid(Trim(.TextMatrix(Satir, 2).ToString), Olcuno - 1, 2).ToString = "/d") Then
-                                pozkod = Mid(Trim(.TextMatrix(Satir, 2).ToString), 1, Olcuno - 2)
+                            ElseIf Olcuno > 1 AndAlso (Mid(Trim(.TextMatrix(Satir, 2)), Olcuno - 1, 2) = "/D" Or Mid(Trim(.TextMatrix(Satir, 2)), Olcuno - 1, 2) = "/d") Then
+                                pozkod = Mid(Trim(.TextMatrix(Satir, 2)), 1, Olcuno - 2)
                                 birimfiyatmontajno = 2
                             Else
-                                pozkod = Trim(.TextMatrix(Satir, 2).ToString)
+                                pozkod = Trim(.TextMatrix(Satir, 2))
                                 birimfiyatmontajno = 3
                             End If
                             table.Clear()
@@ -289,7 +289,7 @@ Partial Public Class Elektrik_metraj
                             ' Empty descriptions are excluded so they cannot overwrite the cell
                             ' with a blank.
                             adaptor.SelectCommand = New SQLiteCommand("SELECT Poz_No, Poz_Tarifi FROM Veribankasielektrik WHERE Poz_No Like @pozno AND Poz_Tarifi <> ''" & " UNION Select Poz_No, Poz_Tarifi FROM Veribankasielektrik2 WHERE Poz_No Like @pozno AND Poz_Tarifi <> ''", baglanti)
-                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(Satir, 1).ToString))
+                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(Satir, 1)))
 
                             adaptor.Fill(table)
                             Dim suro As DataRow
