@@ -443,9 +443,9 @@ Partial Public Class Tesisat_metraj
                     sb.Insert(8, " ", 1)
                     .set_TextMatrix(pozyolu, 2, sb.ToString)
                 Else
-                    .set_TextMatrix(pozyolu, 2, Trim(Mid(ComboBox3.Text, 1, kodboslugu).ToString))
+                    .set_TextMatrix(pozyolu, 2, Trim(Mid(ComboBox3.Text, 1, kodboslugu)))
                 End If
-                .set_TextMatrix(pozyolu, 3, Trim(Mid(ComboBox3.Text, kodboslugu + 3).ToString))
+                .set_TextMatrix(pozyolu, 3, Trim(Mid(ComboBox3.Text, kodboslugu + 3)))
                 ' This uses the same row-height rule as in LeaveCell, applied to pozyolu.
                 .set_RowHeight(pozyolu, 500)
                 TextBox2.Width = ConvertTwipsToPixel(Me, AxMSFlexGrid1.get_ColWidth(3), True)

@@ -40,8 +40,8 @@ Partial Public Class Tesisat_metraj
 
             ' Code is the text before " _ ", description the text after it; "ABC _ Pipe" gives
             ' d=4, "ABC" and "Pipe" (from position 7).
-            .set_TextMatrix(pozyolu, 3, (Trim(Mid(ComboBox5.Text, 1, d).ToString)))
-            .set_TextMatrix(pozyolu, 4, (Trim(Mid(ComboBox5.Text, d + 3).ToString)))
+            .set_TextMatrix(pozyolu, 3, (Trim(Mid(ComboBox5.Text, 1, d))))
+            .set_TextMatrix(pozyolu, 4, (Trim(Mid(ComboBox5.Text, d + 3))))
         End With
 
         ComboBox4.Visible = False

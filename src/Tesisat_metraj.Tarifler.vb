@@ -151,7 +151,7 @@ Partial Public Class Tesisat_metraj
                         ' rows repeated across both tables. If several descriptions still match,
                         ' each overwrites the last, so the final row wins.
                         adaptor.SelectCommand = New SQLiteCommand("SELECT Poz_No, Poz_Tarifi FROM Veribankasitesisat WHERE Poz_No Like @poz AND Poz_Tarifi <> '' UNION Select Poz_No, Poz_Tarifi FROM Veribankasitesisat2 WHERE Poz_No Like @poz AND Poz_Tarifi <> ''", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@poz", Trim(.get_TextMatrix(a, 1).ToString))
+                        adaptor.SelectCommand.Parameters.AddWithValue("@poz", Trim(.get_TextMatrix(a, 1)))
                         adaptor.Fill(table)
                         For Each row As DataRow In table.Rows
                             .set_TextMatrix(a + 1, 2, row("Poz_Tarifi").ToString)

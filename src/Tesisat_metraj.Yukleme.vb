@@ -196,14 +196,14 @@ Partial Public Class Tesisat_metraj
                         ' demontaj price. Any other item number takes the unit price. The suffix
                         ' is cut off before the lookup: "15.140.1001/M" is looked up as
                         ' "15.140.1001".
-                        poz_no_uzunlugu = Len(Trim(msf4t.TextMatrix(grupno, 2).ToString))
-                        If poz_no_uzunlugu > 1 AndAlso (Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/M" Or Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/m") Then
-                            gelenpozno = Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), 1, poz_no_uzunlugu - 2) : veribank_grupno = 1
+                        poz_no_uzunlugu = Len(Trim(msf4t.TextMatrix(grupno, 2)))
+                        If poz_no_uzunlugu > 1 AndAlso (Mid(Trim(msf4t.TextMatrix(grupno, 2)), poz_no_uzunlugu - 1, 2) = "/M" Or Mid(Trim(msf4t.TextMatrix(grupno, 2)), poz_no_uzunlugu - 1, 2) = "/m") Then
+                            gelenpozno = Mid(Trim(msf4t.TextMatrix(grupno, 2)), 1, poz_no_uzunlugu - 2) : veribank_grupno = 1
 
-                        ElseIf poz_no_uzunlugu > 1 AndAlso (Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/D" Or Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), poz_no_uzunlugu - 1, 2).ToString = "/d") Then
-                            gelenpozno = Mid(Trim(msf4t.TextMatrix(grupno, 2).ToString), 1, poz_no_uzunlugu - 2) : veribank_grupno = 2
+                        ElseIf poz_no_uzunlugu > 1 AndAlso (Mid(Trim(msf4t.TextMatrix(grupno, 2)), poz_no_uzunlugu - 1, 2) = "/D" Or Mid(Trim(msf4t.TextMatrix(grupno, 2)), poz_no_uzunlugu - 1, 2) = "/d") Then
+                            gelenpozno = Mid(Trim(msf4t.TextMatrix(grupno, 2)), 1, poz_no_uzunlugu - 2) : veribank_grupno = 2
 
-                        Else : gelenpozno = Trim(msf4t.TextMatrix(grupno, 2).ToString) : veribank_grupno = 3
+                        Else : gelenpozno = Trim(msf4t.TextMatrix(grupno, 2)) : veribank_grupno = 3
 
                         End If
 
@@ -266,7 +266,7 @@ Partial Public Class Tesisat_metraj
                         If Trim(msf4t.TextMatrix(grupno, 1)) <> "" And Trim(msf4t.TextMatrix(grupno + 1, 2)) = "" Then
                             table.Clear()
                             adaptor.SelectCommand = New SQLiteCommand("SELECT Poz_No, Poz_Tarifi FROM Veribankasitesisat WHERE Poz_No Like @pozno AND " & "Poz_Tarifi <> ''" & " UNION Select Poz_No, Poz_Tarifi FROM Veribankasitesisat2 WHERE Poz_No Like @pozno AND " & "Poz_Tarifi <> ''", baglanti)
-                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(msf4t.TextMatrix(grupno, 1).ToString))
+                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(msf4t.TextMatrix(grupno, 1)))
                             adaptor.Fill(table)
                             For Each row As DataRow In table.Rows
                                 msf4t.TextMatrix(grupno + 1, 2) = row("Poz_Tarifi").ToString
