@@ -269,7 +269,7 @@ Partial Public Class Elektrik_metraj
     End Sub
     Sub Kaydet_metraj()
         Dim Dugmekilit As Object
-        Dim Satirkilit As Boolean = False
+        Dim Karsiladeg As Boolean = False
         If Baglantinasil() < 3 Then Return
         On Error Resume Next
         With AxMSFlexGrid1
@@ -310,7 +310,7 @@ Partial Public Class Elektrik_metraj
                     ' as a change.
                     If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
                     FilePut(42, Trim(.TextMatrix(satirsay, 1)), Sonmesaj)
-                    If Karsilasma <> Trim(.TextMatrix(satirsay, 1)) Then Satirkilit = True
+                    If Karsilasma <> Trim(.TextMatrix(satirsay, 1)) Then Karsiladeg = True
                     Karsilasma = ""
                     Sonmesaj = Sonmesaj + 1
                     If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
@@ -327,30 +327,30 @@ Partial Public Class Elektrik_metraj
                     End If
                     FilePut(42, Poskon, Sonmesaj)
 
-                    If Karsilasma <> Poskon Then Satirkilit = True
+                    If Karsilasma <> Poskon Then Karsiladeg = True
                     Karsilasma = ""
                     Sonmesaj = Sonmesaj + 1
                     If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
                     FilePut(42, Trim(.TextMatrix(satirsay, 3)), Sonmesaj)
-                    If Karsilasma <> Trim(.TextMatrix(satirsay, 3)) Then Satirkilit = True
+                    If Karsilasma <> Trim(.TextMatrix(satirsay, 3)) Then Karsiladeg = True
                     Sonmesaj = Sonmesaj + 1
                 End If
                 If Trim(.TextMatrix(satirsay, 11)) <> "" Then
                     Karsilasma = ""
                     If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
                     FilePut(42, Trim(.TextMatrix(satirsay, 11)), Sonmesaj)
-                    If Karsilasma <> Trim(.TextMatrix(satirsay, 11)) Then Satirkilit = True
+                    If Karsilasma <> Trim(.TextMatrix(satirsay, 11)) Then Karsiladeg = True
                 End If
             Next satirsay
             ' Records left in the old file beyond the last one written mean rows were removed.
-            If LOF(41) > CLng(Sonmesaj) * 1500 Then Satirkilit = True
+            If LOF(41) > CLng(Sonmesaj) * 1500 Then Karsiladeg = True
             FileClose(41)
             FileClose(42)
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
             End If
-            If Satirkilit = True And bagyokdevam = True Then kesifguncel = True
+            If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
         End With
         ' The path is reset to galrotiadosya1 after every completed save.
         galrotiadosyayolu = galrotiadosya1

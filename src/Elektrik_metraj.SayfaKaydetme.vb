@@ -167,7 +167,7 @@ Partial Public Class Elektrik_metraj
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Public Sub Kaydet_form()
-        Dim kurt As Boolean = False
+        Dim Karsiladeg As Boolean = False
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
         Dim tarifsiyah As String, metiselsiya As String, formsiyah As String, YEDEK As Object, ke As Integer
@@ -200,9 +200,9 @@ Partial Public Class Elektrik_metraj
                     ke = ke + 1
                     If EOF(46) = False Then FileGet(46, Karsilasma, ke)
                     FilePut(47, Trim(.TextMatrix(kze, 1)), ke)
-                    ' kurt becomes True when any new record differs from the record at the same
+                    ' Karsiladeg becomes True when any new record differs from the record at the same
                     ' position in the old file, or when the old file goes on past the new end.
-                    If Karsilasma <> Trim(.TextMatrix(kze, 1)) Then kurt = True
+                    If Karsilasma <> Trim(.TextMatrix(kze, 1)) Then Karsiladeg = True
                     Karsilasma = ""
                     ke = ke + 1
                     If EOF(46) = False Then FileGet(46, Karsilasma, ke)
@@ -214,12 +214,12 @@ Partial Public Class Elektrik_metraj
                         Next
                     End If
                     FilePut(47, tarifsiyah, ke)
-                    If Karsilasma <> tarifsiyah Then kurt = True
+                    If Karsilasma <> tarifsiyah Then Karsiladeg = True
                     Karsilasma = ""
                     ke = ke + 1
                     If EOF(46) = False Then FileGet(46, Karsilasma, ke)
                     FilePut(47, Trim(.TextMatrix(kze, 3)), ke)
-                    If Karsilasma <> Trim(.TextMatrix(kze, 3)) Then kurt = True
+                    If Karsilasma <> Trim(.TextMatrix(kze, 3)) Then Karsiladeg = True
                     ke = ke + 1
                 End If
                 ' Column 11 fills the current ke slot, which is the reserved fourth slot of the
@@ -228,10 +228,10 @@ Partial Public Class Elektrik_metraj
                     Karsilasma = ""
                     If EOF(46) = False Then FileGet(46, Karsilasma, ke)
                     FilePut(47, Trim(.TextMatrix(kze, 11)), ke)
-                    If Karsilasma <> Trim(.TextMatrix(kze, 11)) Then kurt = True
+                    If Karsilasma <> Trim(.TextMatrix(kze, 11)) Then Karsiladeg = True
                 End If
             Next
-            If LOF(46) > CLng(ke) * 1500 Then kurt = True
+            If LOF(46) > CLng(ke) * 1500 Then Karsiladeg = True
             FileClose(46)
             FileClose(47)
             If Err.Number = 0 Then
@@ -240,7 +240,7 @@ Partial Public Class Elektrik_metraj
             End If
 
             ' The estimate is only ever flagged as outdated here; it is never reset to False.
-            If kurt = True And bagyokdevam = True Then kesifguncel = True
+            If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
 
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -269,7 +269,7 @@ Partial Public Class Elektrik_metraj
 
     Public Sub Kaydet_ekmetraj1()
 
-        Dim kurt As Boolean = False
+        Dim Karsiladeg As Boolean = False
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
         Dim tarifsiyah As String, metiselsiya As String, formsiyah As String, YEDEK As Object, ke As Integer
@@ -300,7 +300,7 @@ Partial Public Class Elektrik_metraj
                     ke = ke + 1
                     If EOF(80) = False Then FileGet(80, Karsilasma, ke)
                     FilePut(81, Trim(.TextMatrix(kze, 1)), ke)
-                    If Karsilasma <> Trim(.TextMatrix(kze, 1)) Then kurt = True
+                    If Karsilasma <> Trim(.TextMatrix(kze, 1)) Then Karsiladeg = True
 
                     Karsilasma = ""
                     ke = ke + 1
@@ -313,12 +313,12 @@ Partial Public Class Elektrik_metraj
                         Next
                     End If
                     FilePut(81, tarifsiyah, ke)
-                    If Karsilasma <> tarifsiyah Then kurt = True
+                    If Karsilasma <> tarifsiyah Then Karsiladeg = True
                     Karsilasma = ""
                     ke = ke + 1
                     If EOF(80) = False Then FileGet(80, Karsilasma, ke)
                     FilePut(81, Trim(.TextMatrix(kze, 3)), ke)
-                    If Karsilasma <> Trim(.TextMatrix(kze, 3)) Then kurt = True
+                    If Karsilasma <> Trim(.TextMatrix(kze, 3)) Then Karsiladeg = True
                     ke = ke + 1
 
                 End If
@@ -326,10 +326,10 @@ Partial Public Class Elektrik_metraj
                     Karsilasma = ""
                     If EOF(80) = False Then FileGet(80, Karsilasma, ke)
                     FilePut(81, Trim(.TextMatrix(kze, 11)), ke)
-                    If Karsilasma <> Trim(.TextMatrix(kze, 11)) Then kurt = True
+                    If Karsilasma <> Trim(.TextMatrix(kze, 11)) Then Karsiladeg = True
                 End If
             Next
-            If LOF(80) > CLng(ke) * 1500 Then kurt = True
+            If LOF(80) > CLng(ke) * 1500 Then Karsiladeg = True
             FileClose(80)
             FileClose(81)
             If Err.Number = 0 Then
@@ -338,7 +338,7 @@ Partial Public Class Elektrik_metraj
             End If
 
             ' kesifguncel is only set to True, and only when bagyokdevam is also True.
-            If kurt = True And bagyokdevam = True Then kesifguncel = True
+            If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
 
 
         End With
