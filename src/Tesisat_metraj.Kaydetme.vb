@@ -187,7 +187,7 @@ Partial Public Class Tesisat_metraj
     Sub Kaydet_metraj()
         Dim ddd
         Dim rww As String, kesdosya As String
-        Dim kayitbul As Boolean = False
+        Dim Karsiladeg As Boolean = False
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
         With AxMSFlexGrid1
@@ -218,7 +218,7 @@ Partial Public Class Tesisat_metraj
                     ' changes.
                     sayi1 += 1 : If Not EOF(11) Then FileGet(11, Karsilasma, sayi1)
                     FilePut(12, Trim(.get_TextMatrix(kze, 1)), sayi1)
-                    If Karsilasma <> Trim(.get_TextMatrix(kze, 1)) Then kayitbul = True
+                    If Karsilasma <> Trim(.get_TextMatrix(kze, 1)) Then Karsiladeg = True
                     Karsilasma = ""
                     sayi1 += 1 : If Not EOF(11) Then FileGet(11, Karsilasma, sayi1)
                     msd = " "
@@ -228,19 +228,19 @@ Partial Public Class Tesisat_metraj
                         msd = "" : For i As Integer = 1 To Len(Trim(.get_TextMatrix(kze, 2))) : If Mid(Trim(.get_TextMatrix(kze, 2)), i, 1) <> " " Then msd = msd + Mid(Trim(.get_TextMatrix(kze, 2)), i, 1)
                         Next
                     End If
-                    FilePut(12, msd, sayi1) : If Karsilasma <> msd Then kayitbul = True
+                    FilePut(12, msd, sayi1) : If Karsilasma <> msd Then Karsiladeg = True
                     Karsilasma = ""
                     sayi1 += 1 : If Not EOF(11) Then FileGet(11, Karsilasma, sayi1)
-                    FilePut(12, Trim(.get_TextMatrix(kze, 3)), sayi1) : If Karsilasma <> Trim(.get_TextMatrix(kze, 3)) Then kayitbul = True
+                    FilePut(12, Trim(.get_TextMatrix(kze, 3)), sayi1) : If Karsilasma <> Trim(.get_TextMatrix(kze, 3)) Then Karsiladeg = True
                     sayi1 += 1
                 End If
                 If Trim(.get_TextMatrix(kze, 11)) <> "" Then
                     Karsilasma = ""
                     If Not EOF(11) Then FileGet(11, Karsilasma, sayi1)
-                    FilePut(12, Trim(.get_TextMatrix(kze, 11)), sayi1) : If Karsilasma <> Trim(.get_TextMatrix(kze, 11)) Then kayitbul = True
+                    FilePut(12, Trim(.get_TextMatrix(kze, 11)), sayi1) : If Karsilasma <> Trim(.get_TextMatrix(kze, 11)) Then Karsiladeg = True
                 End If
             Next
-            If LOF(11) > CLng(sayi1) * 1500 Then kayitbul = True
+            If LOF(11) > CLng(sayi1) * 1500 Then Karsiladeg = True
             FileClose(11)
             FileClose(12)
             ' The new file replaces the old one only after both are closed, because the old
@@ -250,7 +250,7 @@ Partial Public Class Tesisat_metraj
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya)
             End If
             ' This flag is what blocks the comparison view in Birimfiyatmukayeseli_Click.
-            If kayitbul And bagyokdevam Then kesifguncel = True
+            If Karsiladeg And bagyokdevam Then kesifguncel = True
         End With
         ' The path is reset on every save that gets past the Baglantinasil check.
         galrotiadosyayolu = galrotiadosya1

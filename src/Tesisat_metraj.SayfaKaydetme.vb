@@ -169,9 +169,9 @@ Partial Public Class Tesisat_metraj
     Public Sub Kaydet_form()
         Dim s1 As Object
         Dim okunan As String
-        Dim kaydedilenler As Boolean
+        Dim Karsiladeg As Boolean
 
-        kaydedilenler = False
+        Karsiladeg = False
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
         With AxMSFlexGrid1
@@ -206,7 +206,7 @@ Partial Public Class Tesisat_metraj
                     ' Each new value is compared with the record at the same number in the
                     ' previous file. Any difference, including a record the old file did not have,
                     ' marks the save as changed.
-                    If Karsilasma <> Trim(.TextMatrix(i, 1)) Then kaydedilenler = True
+                    If Karsilasma <> Trim(.TextMatrix(i, 1)) Then Karsiladeg = True
                     Karsilasma = ""
                     kayitno = kayitno + 1
                     If Not EOF(27) Then FileGet(27, Karsilasma, kayitno)
@@ -221,12 +221,12 @@ Partial Public Class Tesisat_metraj
                         Next i4
                     End If
                     FilePut(28, okunan, kayitno)
-                    If Karsilasma <> okunan Then kaydedilenler = True
+                    If Karsilasma <> okunan Then Karsiladeg = True
                     Karsilasma = ""
                     kayitno = kayitno + 1
                     If Not EOF(27) Then FileGet(27, Karsilasma, kayitno)
                     FilePut(28, Trim(.TextMatrix(i, 3)), kayitno)
-                    If Karsilasma <> Trim(.TextMatrix(i, 3)) Then kaydedilenler = True
+                    If Karsilasma <> Trim(.TextMatrix(i, 3)) Then Karsiladeg = True
                     kayitno = kayitno + 1
                 End If
                 ' Column 11 is written only when it is not blank, at the current kayitno, which is
@@ -235,10 +235,10 @@ Partial Public Class Tesisat_metraj
                     Karsilasma = ""
                     If Not EOF(27) Then FileGet(27, Karsilasma, kayitno)
                     FilePut(28, Trim(.TextMatrix(i, 11)), kayitno)
-                    If Karsilasma <> Trim(.TextMatrix(i, 11)) Then kaydedilenler = True
+                    If Karsilasma <> Trim(.TextMatrix(i, 11)) Then Karsiladeg = True
                 End If
             Next i
-            If LOF(27) > CLng(kayitno) * 1500 Then kaydedilenler = True
+            If LOF(27) > CLng(kayitno) * 1500 Then Karsiladeg = True
             FileClose(27)
             FileClose(28)
             If Err.Number = 0 Then
@@ -247,7 +247,7 @@ Partial Public Class Tesisat_metraj
             End If
             ' The estimate is flagged out of date only when something changed and bagyokdevam is
             ' set. Nothing here ever clears kesifguncel.
-            If kaydedilenler = True And bagyokdevam = True Then kesifguncel = True
+            If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -278,9 +278,9 @@ Partial Public Class Tesisat_metraj
     Public Sub Kaydet_ekmetraj1()
         Dim s1 As Object
         Dim okunan As String
-        Dim kaydedilenler As Boolean
+        Dim Karsiladeg As Boolean
 
-        kaydedilenler = False
+        Karsiladeg = False
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
         With AxMSFlexGrid1
@@ -307,7 +307,7 @@ Partial Public Class Tesisat_metraj
                     kayitno = kayitno + 1
                     If Not EOF(76) Then FileGet(76, Karsilasma, kayitno)
                     FilePut(77, Trim(.TextMatrix(i, 1)), kayitno)
-                    If Karsilasma <> Trim(.TextMatrix(i, 1)) Then kaydedilenler = True
+                    If Karsilasma <> Trim(.TextMatrix(i, 1)) Then Karsiladeg = True
                     Karsilasma = ""
                     kayitno = kayitno + 1
                     If Not EOF(76) Then FileGet(76, Karsilasma, kayitno)
@@ -321,29 +321,29 @@ Partial Public Class Tesisat_metraj
                         Next i4
                     End If
                     FilePut(77, okunan, kayitno)
-                    If Karsilasma <> okunan Then kaydedilenler = True
+                    If Karsilasma <> okunan Then Karsiladeg = True
                     Karsilasma = ""
                     kayitno = kayitno + 1
                     If Not EOF(76) Then FileGet(76, Karsilasma, kayitno)
                     FilePut(77, Trim(.TextMatrix(i, 3)), kayitno)
-                    If Karsilasma <> Trim(.TextMatrix(i, 3)) Then kaydedilenler = True
+                    If Karsilasma <> Trim(.TextMatrix(i, 3)) Then Karsiladeg = True
                     kayitno = kayitno + 1
                 End If
                 If Trim(.TextMatrix(i, 11)) <> "" Then
                     Karsilasma = ""
                     If Not EOF(76) Then FileGet(76, Karsilasma, kayitno)
                     FilePut(77, Trim(.TextMatrix(i, 11)), kayitno)
-                    If Karsilasma <> Trim(.TextMatrix(i, 11)) Then kaydedilenler = True
+                    If Karsilasma <> Trim(.TextMatrix(i, 11)) Then Karsiladeg = True
                 End If
             Next i
-            If LOF(76) > CLng(kayitno) * 1500 Then kaydedilenler = True
+            If LOF(76) > CLng(kayitno) * 1500 Then Karsiladeg = True
             FileClose(76)
             FileClose(77)
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
             End If
-            If kaydedilenler = True And bagyokdevam = True Then kesifguncel = True
+            If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
