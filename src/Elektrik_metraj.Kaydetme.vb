@@ -268,12 +268,12 @@ Partial Public Class Elektrik_metraj
         End If
     End Sub
     Sub Kaydet_metraj()
-        Dim Dugmekilit As Object
+        Dim secimyazisi As Object
         Dim Karsiladeg As Boolean = False
         If Baglantinasil() < 3 Then Return
         On Error Resume Next
         With AxMSFlexGrid1
-            Dim Sonmesaj, satirsay As Integer
+            Dim kayitsirasi, satirsay As Integer
             Dim Dosyadi1, Dosyadi2 As String
             ' The comparison view keeps its own pair of files.
             If Mukayeseli.Visible Then
@@ -289,10 +289,10 @@ Partial Public Class Elektrik_metraj
             ' The last column is left out of the text save.
             .ColSel = .Cols - 2
             .RowSel = .Rows - 1
-            Dugmekilit = .Clip
-            Write(39, Dugmekilit)
+            secimyazisi = .Clip
+            Write(39, secimyazisi)
             FileClose(39)
-            Sonmesaj = 0
+            kayitsirasi = 0
             ' The old file is read while a new one is written beside it with the suffix "1". Only
             ' after both are closed, and when no step failed, is the old one deleted and the new
             ' one renamed into its place.
@@ -305,15 +305,15 @@ Partial Public Class Elektrik_metraj
             For satirsay = 1 To .Rows - 1
                 If Trim(.TextMatrix(satirsay, 1)) <> "" Then
                     Karsilasma = ""
-                    Sonmesaj = Sonmesaj + 1
+                    kayitsirasi = kayitsirasi + 1
                     ' When the old file is shorter, Karsilasma stays empty, so any new row counts
                     ' as a change.
-                    If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
-                    FilePut(42, Trim(.TextMatrix(satirsay, 1)), Sonmesaj)
+                    If Not EOF(41) Then FileGet(41, Karsilasma, kayitsirasi)
+                    FilePut(42, Trim(.TextMatrix(satirsay, 1)), kayitsirasi)
                     If Karsilasma <> Trim(.TextMatrix(satirsay, 1)) Then Karsiladeg = True
                     Karsilasma = ""
-                    Sonmesaj = Sonmesaj + 1
-                    If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
+                    kayitsirasi = kayitsirasi + 1
+                    If Not EOF(41) Then FileGet(41, Karsilasma, kayitsirasi)
                     ' An empty POZ NO is stored as a single space. Otherwise every space is
                     ' removed, so "A 1 2" is stored as "A12".
                     Dim Poskon As String = " "
@@ -325,25 +325,25 @@ Partial Public Class Elektrik_metraj
                             End If
                         Next
                     End If
-                    FilePut(42, Poskon, Sonmesaj)
+                    FilePut(42, Poskon, kayitsirasi)
 
                     If Karsilasma <> Poskon Then Karsiladeg = True
                     Karsilasma = ""
-                    Sonmesaj = Sonmesaj + 1
-                    If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
-                    FilePut(42, Trim(.TextMatrix(satirsay, 3)), Sonmesaj)
+                    kayitsirasi = kayitsirasi + 1
+                    If Not EOF(41) Then FileGet(41, Karsilasma, kayitsirasi)
+                    FilePut(42, Trim(.TextMatrix(satirsay, 3)), kayitsirasi)
                     If Karsilasma <> Trim(.TextMatrix(satirsay, 3)) Then Karsiladeg = True
-                    Sonmesaj = Sonmesaj + 1
+                    kayitsirasi = kayitsirasi + 1
                 End If
                 If Trim(.TextMatrix(satirsay, 11)) <> "" Then
                     Karsilasma = ""
-                    If Not EOF(41) Then FileGet(41, Karsilasma, Sonmesaj)
-                    FilePut(42, Trim(.TextMatrix(satirsay, 11)), Sonmesaj)
+                    If Not EOF(41) Then FileGet(41, Karsilasma, kayitsirasi)
+                    FilePut(42, Trim(.TextMatrix(satirsay, 11)), kayitsirasi)
                     If Karsilasma <> Trim(.TextMatrix(satirsay, 11)) Then Karsiladeg = True
                 End If
             Next satirsay
             ' Records left in the old file beyond the last one written mean rows were removed.
-            If LOF(41) > CLng(Sonmesaj) * 1500 Then Karsiladeg = True
+            If LOF(41) > CLng(kayitsirasi) * 1500 Then Karsiladeg = True
             FileClose(41)
             FileClose(42)
             If Err.Number = 0 Then
@@ -356,7 +356,7 @@ Partial Public Class Elektrik_metraj
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Sub Kaydet_Kesif()
-        Dim Dugmekilit As Object
+        Dim secimyazisi As Object
         If Baglantinasil() < 3 Then Return
         On Error Resume Next
         With AxMSFlexGrid1
@@ -375,8 +375,8 @@ Partial Public Class Elektrik_metraj
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            Dugmekilit = .Clip
-            Write(40, Yazi_Sayi(Dugmekilit))
+            secimyazisi = .Clip
+            Write(40, Yazi_Sayi(secimyazisi))
             FileClose(40)
             If bagyokdevam = True Then
                 ' All 50 records of 200 bytes are copied unchanged, except the totals in records 5
