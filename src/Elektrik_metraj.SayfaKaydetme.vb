@@ -170,18 +170,18 @@ Partial Public Class Elektrik_metraj
         Dim Karsiladeg As Boolean = False
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim tarifsiyah As String, metiselsiya As String, formsiyah As String, YEDEK As Object, ke As Integer
+        Dim Poskon As String, Dosyadi2 As String, Dosyadi1 As String, YEDEK As Object, ke As Integer
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
-                formsiyah = "metelkmuk.met"
-                metiselsiya = "metiselkmuk.met"
+                Dosyadi1 = "metelkmuk.met"
+                Dosyadi2 = "metiselkmuk.met"
             Else
-                formsiyah = "metelk.met"
-                metiselsiya = "metiselk.met"
+                Dosyadi1 = "metelk.met"
+                Dosyadi2 = "metiselk.met"
             End If
 
             ' Column Cols - 1 is left out of this grid dump.
-            FileOpen(48, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & formsiyah, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
+            FileOpen(48, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi1, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
             YEDEK = .Clip
             Write(48, YEDEK)
@@ -192,8 +192,8 @@ Partial Public Class Elektrik_metraj
             ' reserved fourth slot. For example, "12", "a b", "m", "x" go to records 1 to 4, and
             ' the next row starts at record 5.
             Err.Clear()
-            FileOpen(46, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
-            FileOpen(47, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
+            FileOpen(46, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
+            FileOpen(47, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             For kze = 1 To .Rows - 1
                 If Trim(.TextMatrix(kze, 1)) <> "" Then
                     Karsilasma = ""
@@ -206,15 +206,15 @@ Partial Public Class Elektrik_metraj
                     Karsilasma = ""
                     ke = ke + 1
                     If EOF(46) = False Then FileGet(46, Karsilasma, ke)
-                    tarifsiyah = " "
+                    Poskon = " "
                     If Trim(.TextMatrix(kze, 2)) <> "" Then
-                        tarifsiyah = ""
+                        Poskon = ""
                         For i As Integer = 1 To Len(Trim(.TextMatrix(kze, 2)))
-                            If Mid(Trim(.TextMatrix(kze, 2)), i, 1) <> " " Then tarifsiyah = tarifsiyah & Mid(Trim(.TextMatrix(kze, 2)), i, 1)
+                            If Mid(Trim(.TextMatrix(kze, 2)), i, 1) <> " " Then Poskon = Poskon & Mid(Trim(.TextMatrix(kze, 2)), i, 1)
                         Next
                     End If
-                    FilePut(47, tarifsiyah, ke)
-                    If Karsilasma <> tarifsiyah Then Karsiladeg = True
+                    FilePut(47, Poskon, ke)
+                    If Karsilasma <> Poskon Then Karsiladeg = True
                     Karsilasma = ""
                     ke = ke + 1
                     If EOF(46) = False Then FileGet(46, Karsilasma, ke)
@@ -235,8 +235,8 @@ Partial Public Class Elektrik_metraj
             FileClose(46)
             FileClose(47)
             If Err.Number = 0 Then
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
             End If
 
             ' The estimate is only ever flagged as outdated here; it is never reset to False.
@@ -272,26 +272,26 @@ Partial Public Class Elektrik_metraj
         Dim Karsiladeg As Boolean = False
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim tarifsiyah As String, metiselsiya As String, formsiyah As String, YEDEK As Object, ke As Integer
+        Dim Poskon As String, Dosyadi2 As String, Dosyadi1 As String, YEDEK As Object, ke As Integer
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
-                formsiyah = "ek1elkmuk.met"
-                metiselsiya = "ek1keselkmuk.met"
+                Dosyadi1 = "ek1elkmuk.met"
+                Dosyadi2 = "ek1keselkmuk.met"
             Else
-                formsiyah = "ek1elk.met"
-                metiselsiya = "ek1keselk.met"
+                Dosyadi1 = "ek1elk.met"
+                Dosyadi2 = "ek1keselk.met"
             End If
 
             ' This follows the same layout and comparison as Kaydet_form, but for the ek1 files.
-            FileOpen(77, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & formsiyah, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
+            FileOpen(77, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi1, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
             YEDEK = .Clip
             Write(77, YEDEK)
             FileClose(77)
             ke = 0
             Err.Clear()
-            FileOpen(80, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
-            FileOpen(81, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
+            FileOpen(80, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
+            FileOpen(81, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             ' Each row with text in column 1 writes three records plus a reserved slot, and column
             ' 11 goes into that slot.
             For kze = 1 To .Rows - 1
@@ -305,15 +305,15 @@ Partial Public Class Elektrik_metraj
                     Karsilasma = ""
                     ke = ke + 1
                     If EOF(80) = False Then FileGet(80, Karsilasma, ke)
-                    tarifsiyah = " "
+                    Poskon = " "
                     If Trim(.TextMatrix(kze, 2)) <> "" Then
-                        tarifsiyah = ""
+                        Poskon = ""
                         For i As Integer = 1 To Len(Trim(.TextMatrix(kze, 2)))
-                            If Mid(Trim(.TextMatrix(kze, 2)), i, 1) <> " " Then tarifsiyah = tarifsiyah & Mid(Trim(.TextMatrix(kze, 2)), i, 1)
+                            If Mid(Trim(.TextMatrix(kze, 2)), i, 1) <> " " Then Poskon = Poskon & Mid(Trim(.TextMatrix(kze, 2)), i, 1)
                         Next
                     End If
-                    FilePut(81, tarifsiyah, ke)
-                    If Karsilasma <> tarifsiyah Then Karsiladeg = True
+                    FilePut(81, Poskon, ke)
+                    If Karsilasma <> Poskon Then Karsiladeg = True
                     Karsilasma = ""
                     ke = ke + 1
                     If EOF(80) = False Then FileGet(80, Karsilasma, ke)
@@ -333,8 +333,8 @@ Partial Public Class Elektrik_metraj
             FileClose(80)
             FileClose(81)
             If Err.Number = 0 Then
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metiselsiya)
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
             End If
 
             ' kesifguncel is only set to True, and only when bagyokdevam is also True.
