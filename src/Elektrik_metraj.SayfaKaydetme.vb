@@ -16,18 +16,18 @@ Partial Public Class Elektrik_metraj
         ' and Rename that follow run only when no step since the files were opened failed.
         On Error Resume Next
 
-        Dim g As Object, f As Integer, kesifsiyah As String, GENELTOPLAM As Double
+        Dim g As Object, f As Integer, Dosyadi As String, GENELTOPLAM As Double
 
         With AxMSFlexGrid1
             ' When Mukayeseli is visible, the "muk" file names are used, so the two variants are
             ' kept in separate files.
             If Mukayeseli.Visible = True Then
-                kesifsiyah = "purelkbirmuk.met"
+                Dosyadi = "purelkbirmuk.met"
             Else
-                kesifsiyah = "purelkbir.met"
+                Dosyadi = "purelkbir.met"
             End If
 
-            FileOpen(59, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesifsiyah, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
+            FileOpen(59, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             ' Clip returns the selected cells with tabs between columns and carriage returns
             ' between rows.
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
@@ -95,16 +95,16 @@ Partial Public Class Elektrik_metraj
     Public Sub Kaydet_mahal()
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim mahalsiyah As String, YEDEK As Object
+        Dim Dosyadi As String, YEDEK As Object
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
-                mahalsiyah = "mahelkmuk.met"
+                Dosyadi = "mahelkmuk.met"
             Else
-                mahalsiyah = "mahelk.met"
+                Dosyadi = "mahelk.met"
             End If
 
-            FileOpen(43, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & mahalsiyah, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
+            FileOpen(43, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             YEDEK = .Clip
             Write(43, YEDEK)
@@ -117,16 +117,16 @@ Partial Public Class Elektrik_metraj
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim mahal2siyah As String, YEDEK As Object
+        Dim Dosyadi As String, YEDEK As Object
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
-                mahal2siyah = "mahalelkmuk.met"
+                Dosyadi = "mahalelkmuk.met"
             Else
-                mahal2siyah = "mahalelk.met"
+                Dosyadi = "mahalelk.met"
             End If
 
-            FileOpen(44, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & mahal2siyah, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
+            FileOpen(44, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             YEDEK = .Clip
             Write(44, YEDEK)
@@ -139,13 +139,13 @@ Partial Public Class Elektrik_metraj
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim mahal3siyah As String, YEDEK As Object
+        Dim Dosyadi As String, YEDEK As Object
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
-                mahal3siyah = "mahal3elkmuk.met"
+                Dosyadi = "mahal3elkmuk.met"
             Else
-                mahal3siyah = "mahal3elk.met"
+                Dosyadi = "mahal3elk.met"
             End If
             ' Starting at row 2, only the first space in the trimmed column 2 text is removed, and
             ' the result is written back into the grid. For example, "A B C" becomes "AB C".
@@ -155,7 +155,7 @@ Partial Public Class Elektrik_metraj
                 sb.Append(Trim(.TextMatrix(kze, 2)))
                 If i > 0 Then sb.Remove(i - 1, 1) : .TextMatrix(kze, 2) = sb.ToString()
             Next
-            FileOpen(54, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & mahal3siyah, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
+            FileOpen(54, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             ' This selection starts at row 0, so unlike the other saves this file includes the
             ' header row.
             .Col = 1 : .Row = 0 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
@@ -249,16 +249,16 @@ Partial Public Class Elektrik_metraj
     Public Sub Kaydet_tarif()
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim dortuncusiyah As String, YEDEK As Object
+        Dim Dosyadi As String, YEDEK As Object
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
-                dortuncusiyah = "tarifelkmuk.met"
+                Dosyadi = "tarifelkmuk.met"
             Else
-                dortuncusiyah = "tarifelk.met"
+                Dosyadi = "tarifelk.met"
             End If
 
-            FileOpen(42, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dortuncusiyah, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
+            FileOpen(42, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             YEDEK = .Clip
             Write(42, YEDEK)
