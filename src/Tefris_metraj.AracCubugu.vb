@@ -359,8 +359,7 @@ Partial Public Class Tefris_metraj
             If ComboBox2.Visible = True And ComboBox3.Visible = False Then
 
                 mesaj = MsgBox(ComboBox2.Text & " ... VARSAYILAN KİTAP OLACAKTIR, DEVAM ETMAK İSTİYORMUSUNUZ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "KİTAP SEÇİMİ")
-                ' 6 is the Yes answer of MsgBox.
-                If mesaj = 6 Then
+                If mesaj = vbYes Then
 
                     ' Each setting is saved right after it is set.
                     My.Settings.tefrisbrans = ComboBox1.Text
@@ -432,7 +431,7 @@ Partial Public Class Tefris_metraj
             If ComboBox4.Visible = True And ComboBox5.Visible = False Then
 
                 mesaj = MsgBox(ComboBox4.Text & " ... VARSAYILAN KİTAP OLACAKTIR, DEVAM ETMAK İSTİYORMUSUNUZ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "KİTAP SEÇİMİ")
-                If mesaj = 6 Then
+                If mesaj = vbYes Then
 
                     My.Settings.prfkitap = ComboBox4.Text
                     My.Settings.Save()

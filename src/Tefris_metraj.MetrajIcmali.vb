@@ -243,12 +243,12 @@ Partial Public Class Tefris_metraj
                         AxMSFlexGrid1.ColSel = 2
                         AxMSFlexGrid1.TopRow = kx
                         AxMSFlexGrid1.Focus()
-                        mesaj = MsgBox("Aynı Pozu Bir Daha Kullanmışsınız. Birleştirilsinmi?", 4 + 32, "BİRLEŞTİRME")
-                        If mesaj = 6 Then
+                        mesaj = MsgBox("Aynı Pozu Bir Daha Kullanmışsınız. Birleştirilsinmi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "BİRLEŞTİRME")
+                        If mesaj = vbYes Then
                             Err.Clear()
                             AxMSFlexGrid1.set_TextMatrix(kayit, 4, CDbl(AxMSFlexGrid1.get_TextMatrix(kayit, 4)) + CDbl(AxMSFlexGrid1.get_TextMatrix(kx, 4)))
                         End If
-                        If mesaj = 6 And Err.Number = 0 Then
+                        If mesaj = vbYes And Err.Number = 0 Then
                             ' The approved poz goes into the first empty column 0 cell and into
                             ' al, so later duplicates of it merge without asking again.
                             For d = 1 To AxMSFlexGrid1.Rows - 1
