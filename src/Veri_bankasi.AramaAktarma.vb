@@ -297,8 +297,7 @@ Partial Public Class Veri_bankasi
     ''' It only runs after the user confirms.
     ''' </summary>
     Private Sub PozlarınHepsiniSilMenu_Click(sender As Object, e As EventArgs) Handles PozlarınHepsiniSilMenu.Click
-        ' 36 is vbYesNo (4) plus vbQuestion (32).
-        Sifre_reg.mesaj = MsgBox(ComboBox2.Text & " KİTABI POZLARI KALICI ŞEKİLDE SİLİNECEKTİR, DEVAM ETMAK İSTİYORMUSUNUZ?", 36, "SİL")
+        Sifre_reg.mesaj = MsgBox(ComboBox2.Text & " KİTABI POZLARI KALICI ŞEKİLDE SİLİNECEKTİR, DEVAM ETMAK İSTİYORMUSUNUZ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "SİL")
         If Sifre_reg.mesaj = vbYes Then
             Try
                 If baglanti.State = ConnectionState.Closed Then baglanti.Open() 'eğer bağlatının kapalıysa açıyoruz ilk önce açıyoruz

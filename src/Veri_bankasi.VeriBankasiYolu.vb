@@ -22,8 +22,7 @@ Partial Public Class Veri_bankasi
         If Button1.Text = "ANA BİLGİSAYAR VERİLERİ" Then
             dosyavar = False
             mesaj = MsgBox("ANA BİLGİSAYAR VERİLERİNDEN ÇIKIP KENDİ VERİLERİNiZE BAĞLANACAKSINIZ, DEVAM ETSİNMİ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-            ' 6 is Yes and 7 is No.
-            If mesaj = 6 Then
+            If mesaj = vbYes Then
                 Button1.Text = "KENDİ VERİLERİNİZ"
                 Veribank_gonder.Text = "Diğer Veri Bankasına Gönder"
                 DegerYaz("Veri Bankası Yolu", "KENDİVERİ")
@@ -38,11 +37,11 @@ Partial Public Class Veri_bankasi
                 ComboBox1.SelectedIndex = -1
                 AxMSFlexGrid1.Clear()
                 ComboBox4.Enabled = True
-            ElseIf mesaj = 7 Then
+            ElseIf mesaj = vbNo Then
             End If
         ElseIf Button1.Text = "KENDİ VERİLERİNİZ" Then
             mesaj = MsgBox("KENDİ VERİLERİNİZDEN ÇIKIP ANA BİLGİSAYAR VERİLERİNE BAĞLANACAKSINIZ, DEVAM ETSİNMİ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo)
-            If mesaj = 6 Then
+            If mesaj = vbYes Then
                 If Dir$(galrotiadosyayolu & "\verionarim.met") <> "" Then
                     FileOpen(1, (galrotiadosyayolu & "\verionarim.met"), OpenMode.Input, OpenAccess.Read)
                     ' Only the last date in the file counts. An empty file leaves mgun at the
@@ -106,7 +105,7 @@ Partial Public Class Veri_bankasi
                 Kitabi_komple_sil.Enabled = False
                 ComboBox1.SelectedIndex = -1
                 AxMSFlexGrid1.Clear()
-            ElseIf mesaj = 7 Then
+            ElseIf mesaj = vbNo Then
             End If
         End If
     End Sub

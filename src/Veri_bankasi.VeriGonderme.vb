@@ -18,8 +18,8 @@ Partial Public Class Veri_bankasi
         ' any prompt or database work.
         If Trim(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 2)) = "" Then Exit Sub
         mesaj = MsgBox(AxMSFlexGrid1.TextMatrix(AxMSFlexGrid1.Row, 2).ToString + " POZU DİĞER VERİ BANKASINA GÖNDERİLECEKTİR, DEVAM ETMAK İSTİYORMUSUNUZ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "GÖNDER")
-        ' 6 is the Yes result of a MsgBox, so answering No sends nothing.
-        If mesaj = 6 Then
+        ' Answering No sends nothing.
+        If mesaj = vbYes Then
             ' The plain and "2" names of an electrical, construction or plumbing catalogue both
             ' send to the "2" table and use its breakdown table. Profile and tefris catalogues,
             ' and any other name, send to a table of their own name.
