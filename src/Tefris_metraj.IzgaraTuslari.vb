@@ -398,21 +398,21 @@ Partial Public Class Tefris_metraj
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textBox1.KeyPress
         On Error Resume Next
         ' Every typed character is discarded, so textBox1 cannot be changed from the keyboard.
-        e.KeyChar = Chr(0)
+        e.KeyChar = vbNullChar
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
         On Error Resume Next
         ' Line feed (Ctrl+Enter) and the Ctrl+V control character are discarded. Double quotes are
         ' stored as apostrophes.
-        If e.KeyChar = Chr(10) Then
-            e.KeyChar = Chr(0)
+        If e.KeyChar = vbLf Then
+            e.KeyChar = vbNullChar
         End If
         If e.KeyChar = Chr(22) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = vbNullChar
         End If
 
-        If (e.KeyChar) = Chr(34) Then
+        If (e.KeyChar) = ControlChars.Quote Then
             e.KeyChar = Chr(39)
         End If
 
@@ -441,14 +441,14 @@ Partial Public Class Tefris_metraj
 
     Private Sub Degistext_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Degistext.KeyPress
         On Error Resume Next
-        If e.KeyChar = Chr(10) Then
-            e.KeyChar = Chr(0)
+        If e.KeyChar = vbLf Then
+            e.KeyChar = vbNullChar
         End If
         If e.KeyChar = Chr(22) Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = vbNullChar
         End If
 
-        If (e.KeyChar) = Chr(34) Then
+        If (e.KeyChar) = ControlChars.Quote Then
             e.KeyChar = Chr(39)
         End If
 
