@@ -244,7 +244,7 @@ Partial Public Class Tefris_metraj
         On Error Resume Next
         If Me.Pursantaj.Enabled = False Or Me.Mukayeseli.Enabled = False Or Me.Goturubedelicmal.Enabled = False Or Me.Birimfiyatmukayeseli.Enabled = False Or Me.Teklificmal.Enabled = False Then Exit Sub
         ' artimiki flips on every Ctrl press. Both branches end at the Ctrl exit below.
-        If e.keyCode = 17 Then
+        If e.keyCode = Keys.ControlKey Then
             If artimiki = True Then
                 artimiki = False
                 Exit Sub
@@ -253,8 +253,8 @@ Partial Public Class Tefris_metraj
             End If
         End If
         ' Ctrl, Backspace, Shift and Caps Lock never open the editor.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then Exit Sub
-        If e.keyCode = 27 Then
+        If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Then Exit Sub
+        If e.keyCode = Keys.Escape Then
             Me.ComboBox1.Visible = False
             Me.ComboBox2.Visible = False
             Me.ComboBox3.Visible = False
@@ -272,7 +272,7 @@ Partial Public Class Tefris_metraj
             If ((Me.Metraj.Enabled = False Or Me.Metrajform.Enabled = False Or Me.Ekmetraj1.Enabled = False) And .Col < 9) Or ((Me.Metrajicmali.Enabled = False Or Me.Metrajicmalbir.Enabled = False) And (.Col = 5 Or .Col = 6)) Or (Me.Mahal1.Enabled = False And .Col < 4) Or (Me.Mahal2.Enabled = False And .Col = 4) Or (Me.Tarifler.Enabled = False And .Col = 2) Or Me.Mahal3.Enabled = False And .Row = 1 Or Me.GeneleOranlaBulMenu.Enabled = False And .Col = 5 Or ((Me.IslereOranlaBulMenu.Enabled = False) And (.Col > 4 And .Col < 8)) Or Me.GrubuOraniylaBulMenu.Enabled = False And .Col = 5 Then
                 giridyazim = .Text
 
-                If e.keyCode = 13 Then
+                If e.keyCode = Keys.Enter Then
                     If Me.Mahal3.Enabled = False Then
 
                         If .Row = 1 Then
@@ -284,9 +284,8 @@ Partial Public Class Tefris_metraj
                     ikidefa = True
                     Exit Sub
                 End If
-                ' The Page, End, Home and arrow keys (33-40), Tab (9), Delete (46) and F1-F24
-                ' (112-135) leave the cell as it is.
-                If (e.keyCode >= 33 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then Exit Sub
+                ' The Page, End, Home and arrow keys, Tab, Delete and F1-F24 leave the cell as it is.
+                If (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Or e.keyCode = Keys.Tab Or e.keyCode = Keys.Delete Or (e.keyCode >= Keys.F1 And e.keyCode <= Keys.F24) Then Exit Sub
                 ' Typing on an editable cell overwrites it: the cell is emptied and the editor
                 ' opens seeded with the pressed key.
                 .set_TextMatrix(.Row, .Col, "")
@@ -300,38 +299,38 @@ Partial Public Class Tefris_metraj
                 If (e.keyCode > Asc("A") - 1 And e.keyCode < Asc("Z") + 1) Or (e.keyCode > Asc("0") - 1 And e.keyCode < Asc("9") + 1) Then
                     Me.TextBox5.Text = Chr(e.keyCode)
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 96 Then
+                ElseIf e.keyCode = Keys.NumPad0 Then
                     Me.TextBox5.Text = 0
                     TextBox5.SelectionStart = Len(TextBox5.Text)
 
-                ElseIf e.keyCode = 97 Then
+                ElseIf e.keyCode = Keys.NumPad1 Then
                     Me.TextBox5.Text = 1
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 98 Then
+                ElseIf e.keyCode = Keys.NumPad2 Then
                     Me.TextBox5.Text = 2
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 99 Then
+                ElseIf e.keyCode = Keys.NumPad3 Then
                     Me.TextBox5.Text = 3
                     TextBox5.SelectionStart = Len(TextBox5.Text)
 
-                ElseIf e.keyCode = 100 Then
+                ElseIf e.keyCode = Keys.NumPad4 Then
                     Me.TextBox5.Text = 4
                     TextBox5.SelectionStart = Len(TextBox5.Text)
 
-                ElseIf e.keyCode = 101 Then
+                ElseIf e.keyCode = Keys.NumPad5 Then
                     Me.TextBox5.Text = 5
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 102 Then
+                ElseIf e.keyCode = Keys.NumPad6 Then
                     Me.TextBox5.Text = 6
                     TextBox5.SelectionStart = Len(TextBox5.Text)
 
-                ElseIf e.keyCode = 103 Then
+                ElseIf e.keyCode = Keys.NumPad7 Then
                     Me.TextBox5.Text = 7
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 104 Then
+                ElseIf e.keyCode = Keys.NumPad8 Then
                     Me.TextBox5.Text = 8
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 105 Then
+                ElseIf e.keyCode = Keys.NumPad9 Then
                     Me.TextBox5.Text = 9
                     TextBox5.SelectionStart = Len(TextBox5.Text)
                 ElseIf e.keyCode = 186 Then
