@@ -938,9 +938,9 @@ Public Class Veribank_analiz
         ikidefa = True
     End Sub
     Private Sub AxMSFlexGrid1_KeyDownEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent) Handles AxMSFlexGrid1.KeyDownEvent
-        ' Ctrl (17) toggles artimiki, which Menusatirkopyala passes on; the press that turns it
+        ' Ctrl toggles artimiki, which Menusatirkopyala passes on; the press that turns it
         ' off returns at once.
-        If e.keyCode = 17 Then
+        If e.keyCode = Keys.ControlKey Then
             If artimiki Then
                 artimiki = False
                 Exit Sub
@@ -948,57 +948,57 @@ Public Class Veribank_analiz
                 artimiki = True
             End If
         End If
-        ' Ctrl, Backspace (8), Shift (16), Caps Lock (20), Tab (9) and the Page, End, Home and
-        ' arrow keys (33 to 40) never open the editor.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Then Exit Sub
+        ' Ctrl, Backspace, Shift, Caps Lock, Tab and the Page, End, Home and arrow keys never
+        ' open the editor.
+        If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Or e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Then Exit Sub
         On Error Resume Next
-        ' Delete (46) goes through the Sil menu item, so it recalculates just as the menu does.
-        If e.keyCode = 46 Then
+        ' Delete goes through the Sil menu item, so it recalculates just as the menu does.
+        If e.keyCode = Keys.Delete Then
             Menusil.PerformClick()
         Else
             giridyazim = AxMSFlexGrid1.Text
             ' Enter opens the editor on the existing text. Any other key first empties the cell,
             ' so typing replaces its content.
-            If e.keyCode = 13 Then
+            If e.keyCode = Keys.Enter Then
                 GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                 ikidefa = True
             Else
                 AxMSFlexGrid1.set_TextMatrix(AxMSFlexGrid1.Row, AxMSFlexGrid1.Col, "") ' COMMENT OUT IF YOU DON'T WANT DATA DELETED
                 GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                 ' Letter and digit key codes equal their uppercase ASCII codes, so Chr gives an
-                ' uppercase letter. Numpad codes 96 to 105 become 0 to 9, and the OEM codes 186 to
+                ' uppercase letter. The numpad keys become 0 to 9, and the OEM codes 186 to
                 ' 222 become fixed characters. Any other key opens the editor empty.
                 If e.keyCode > 64 And e.keyCode < 91 Or e.keyCode > 47 And e.keyCode < 58 Then
                     TextBox5.Text = Chr(e.keyCode)
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 96 Then
+                ElseIf e.keyCode = Keys.NumPad0 Then
                     TextBox5.Text = 0
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 97 Then
+                ElseIf e.keyCode = Keys.NumPad1 Then
                     TextBox5.Text = 1
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 98 Then
+                ElseIf e.keyCode = Keys.NumPad2 Then
                     TextBox5.Text = 2
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 99 Then
+                ElseIf e.keyCode = Keys.NumPad3 Then
                     TextBox5.Text = 3
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 100 Then
+                ElseIf e.keyCode = Keys.NumPad4 Then
                     TextBox5.Text = 4
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 101 Then
+                ElseIf e.keyCode = Keys.NumPad5 Then
                     TextBox5.Text = 5
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 102 Then
+                ElseIf e.keyCode = Keys.NumPad6 Then
                     TextBox5.Text = 6
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 103 Then
+                ElseIf e.keyCode = Keys.NumPad7 Then
                     TextBox5.Text = 7
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 104 Then
+                ElseIf e.keyCode = Keys.NumPad8 Then
                     TextBox5.Text = 8
                     TextBox5.SelectionStart = Len(TextBox5.Text)
-                ElseIf e.keyCode = 105 Then
+                ElseIf e.keyCode = Keys.NumPad9 Then
                     TextBox5.Text = 9
                     TextBox5.SelectionStart = Len(TextBox5.Text)
                 ElseIf e.keyCode = 186 Then
