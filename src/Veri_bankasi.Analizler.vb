@@ -44,7 +44,7 @@ Partial Public Class Veri_bankasi
                         ' progress bar.
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate.Parameters.Clear()
-                            cmdupdate.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
+                            cmdupdate.Parameters.AddWithValue("@Rayic_No", .get_TextMatrix(i, 2))
                             ' Column 5, the book's unit price, is rounded to 2 decimals after
                             ' conversion to Single, so "12.3456" is written as 12.35. A non-numeric
                             ' cell writes 0 into every matching analysis row.
@@ -70,7 +70,7 @@ Partial Public Class Veri_bankasi
                     For i = 1 To .Rows - 1
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate2.Parameters.Clear()
-                            cmdupdate2.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
+                            cmdupdate2.Parameters.AddWithValue("@Rayic_No", .get_TextMatrix(i, 2))
                             If IsNumeric(.get_TextMatrix(i, 5)) Then
                                 cmdupdate2.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
@@ -93,7 +93,7 @@ Partial Public Class Veri_bankasi
                     For i = 1 To .Rows - 1
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate3.Parameters.Clear()
-                            cmdupdate3.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
+                            cmdupdate3.Parameters.AddWithValue("@Rayic_No", .get_TextMatrix(i, 2))
                             If IsNumeric(.get_TextMatrix(i, 5)) Then
                                 cmdupdate3.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
@@ -114,7 +114,7 @@ Partial Public Class Veri_bankasi
                     For i = 1 To .Rows - 1
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate4.Parameters.Clear()
-                            cmdupdate4.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
+                            cmdupdate4.Parameters.AddWithValue("@Rayic_No", .get_TextMatrix(i, 2))
                             If IsNumeric(.get_TextMatrix(i, 5)) Then
                                 cmdupdate4.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
@@ -135,7 +135,7 @@ Partial Public Class Veri_bankasi
                     For i = 1 To .Rows - 1
                         If Trim(.get_TextMatrix(i, 2)) <> "" Then
                             cmdupdate5.Parameters.Clear()
-                            cmdupdate5.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
+                            cmdupdate5.Parameters.AddWithValue("@Rayic_No", .get_TextMatrix(i, 2))
                             If IsNumeric(.get_TextMatrix(i, 5)) Then
                                 cmdupdate5.Parameters.AddWithValue("@Rayic_Birim_Fiyat1", Math.Round(CSng(.get_TextMatrix(i, 5)), 2))
                             Else
@@ -331,10 +331,10 @@ Partial Public Class Veri_bankasi
                         ' insert the same row twice.
                         .set_TextMatrix(i, 1, "")
 
-                        cmdinsert.Parameters.AddWithValue("@Rayic_No", CType(.get_TextMatrix(i, 2).ToString, String))
+                        cmdinsert.Parameters.AddWithValue("@Rayic_No", .get_TextMatrix(i, 2))
                         .set_TextMatrix(i, 2, "")
 
-                        cmdinsert.Parameters.AddWithValue("@Rayic_Adi", CType(.get_TextMatrix(i, 3).ToString, String))
+                        cmdinsert.Parameters.AddWithValue("@Rayic_Adi", .get_TextMatrix(i, 3))
                         .set_TextMatrix(i, 3, "")
 
                         ' Numeric cells are cleared once stored. A non-numeric quantity or price
@@ -346,7 +346,7 @@ Partial Public Class Veri_bankasi
                             cmdinsert.Parameters.AddWithValue("@Rayic_Miktar", 0)
                         End If
 
-                        cmdinsert.Parameters.AddWithValue("@Rayic_Olcu_Birimi", CType(.get_TextMatrix(i, 5).ToString, String))
+                        cmdinsert.Parameters.AddWithValue("@Rayic_Olcu_Birimi", .get_TextMatrix(i, 5))
                         .set_TextMatrix(i, 5, "")
 
                         If IsNumeric(.get_TextMatrix(i, 6)) Then

@@ -194,10 +194,10 @@ ilerle:
             ' the fifth to seventh arguments and column 6 is passed last.
             If ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
                 tesisatmi = False
-                Veribank_analiz.Aktar(.TextMatrix(.Row, 2).ToString, .TextMatrix(.Row, 3).ToString, .TextMatrix(.Row, 4).ToString, .TextMatrix(.Row, 5).ToString, .TextMatrix(.Row, 6).ToString, .TextMatrix(.Row, 7).ToString, .TextMatrix(.Row, 8).ToString)
+                Veribank_analiz.Aktar(.TextMatrix(.Row, 2), .TextMatrix(.Row, 3), .TextMatrix(.Row, 4), .TextMatrix(.Row, 5), .TextMatrix(.Row, 6), .TextMatrix(.Row, 7), .TextMatrix(.Row, 8))
             ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
                 tesisatmi = True
-                Veribank_analiz.Aktar(.TextMatrix(.Row, 2).ToString, .TextMatrix(.Row, 3).ToString, .TextMatrix(.Row, 4).ToString, .TextMatrix(.Row, 5).ToString, .TextMatrix(.Row, 7).ToString, .TextMatrix(.Row, 8).ToString, .TextMatrix(.Row, 9).ToString, .TextMatrix(.Row, 6).ToString)
+                Veribank_analiz.Aktar(.TextMatrix(.Row, 2), .TextMatrix(.Row, 3), .TextMatrix(.Row, 4), .TextMatrix(.Row, 5), .TextMatrix(.Row, 7), .TextMatrix(.Row, 8), .TextMatrix(.Row, 9), .TextMatrix(.Row, 6))
             End If
         End With
     End Sub

@@ -125,29 +125,29 @@ Partial Public Class Veri_bankasi
                         sorgu.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo)
                         ' The untrimmed cell text is bound, so surrounding spaces must match the
                         ' stored Poz_No.
-                        sorgu.Parameters.AddWithValue("@Poz_No", .TextMatrix(Satir, 2).ToString)
+                        sorgu.Parameters.AddWithValue("@Poz_No", .TextMatrix(Satir, 2))
                         ' A parameter is added only when its cell is non-empty (and numeric for number
                         ' columns), the same rule that put its SET clause into SatirDb. Change both together.
-                        If Trim(.TextMatrix(Satir, 3)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(Satir, 3).ToString)
+                        If Trim(.TextMatrix(Satir, 3)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(Satir, 3))
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
                             ' IsNumeric and CSng use the current culture. Under a comma-decimal
                             ' culture "12,5" is read as 12.5.
                             If Trim(.TextMatrix(Satir, 4)) <> "" And IsNumeric(.TextMatrix(Satir, 4)) = True Then sorgu.Parameters.AddWithValue("@Profil_Agirligi", Math.Round(CSng(.TextMatrix(Satir, 4)), 4))
                         ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
-                            If Trim(.TextMatrix(Satir, 4)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4).ToString)
+                            If Trim(.TextMatrix(Satir, 4)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4))
                             ' Prices are rounded to 2 decimals and profile weights to 4. For
                             ' example 12.3456 is stored as 12.35, and a weight of 3.14159 as
                             ' 3.1416.
                             If Trim(.TextMatrix(Satir, 5)) <> "" And IsNumeric(.TextMatrix(Satir, 5)) = True Then sorgu.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
-                            If Trim(.TextMatrix(Satir, 6)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 6).ToString)
+                            If Trim(.TextMatrix(Satir, 6)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 6))
                             ' CInt rounds halves to even, so "12.5" is stored as 12.
                             If Trim(.TextMatrix(Satir, 7)) <> "" And IsNumeric(.TextMatrix(Satir, 7)) = True Then sorgu.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 7)))
                             If Trim(.TextMatrix(Satir, 8)) <> "" And IsNumeric(.TextMatrix(Satir, 8)) = True Then sorgu.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(Satir, 8)))
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
-                            If Trim(.TextMatrix(Satir, 4)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4).ToString)
+                            If Trim(.TextMatrix(Satir, 4)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4))
                             If Trim(.TextMatrix(Satir, 5)) <> "" And IsNumeric(.TextMatrix(Satir, 5)) = True Then sorgu.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
                             If Trim(.TextMatrix(Satir, 6)) <> "" And IsNumeric(.TextMatrix(Satir, 6)) = True Then sorgu.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 6)), 2))
-                            If Trim(.TextMatrix(Satir, 7)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 7).ToString)
+                            If Trim(.TextMatrix(Satir, 7)) <> "" Then sorgu.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 7))
                             If IsNumeric(.TextMatrix(Satir, 8)) Then sorgu.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 8)))
                             If IsNumeric(.TextMatrix(Satir, 9)) Then sorgu.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(Satir, 9)))
                         End If
@@ -198,8 +198,8 @@ Partial Public Class Veri_bankasi
                         sorgu0.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo)
                         ' The cells stay until the book is reloaded after the commit, so a failed
                         ' insert leaves every row to be saved again.
-                        sorgu0.Parameters.AddWithValue("@Poz_No", .TextMatrix(Satir, 2).ToString)
-                        sorgu0.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(Satir, 3).ToString)
+                        sorgu0.Parameters.AddWithValue("@Poz_No", .TextMatrix(Satir, 2))
+                        sorgu0.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(Satir, 3))
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
                             If IsNumeric(.TextMatrix(Satir, 4)) Then
                                 sorgu0.Parameters.AddWithValue("@Profil_Agirligi", Math.Round(CSng(.TextMatrix(Satir, 4)), 4))
@@ -208,13 +208,13 @@ Partial Public Class Veri_bankasi
                                 sorgu0.Parameters.AddWithValue("@Profil_Agirligi", 0)
                             End If
                         ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
-                            sorgu0.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4).ToString)
+                            sorgu0.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4))
                             If IsNumeric(.TextMatrix(Satir, 5)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
                             Else
                                 sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", 0)
                             End If
-                            sorgu0.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 6).ToString)
+                            sorgu0.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 6))
                             If IsNumeric(.TextMatrix(Satir, 7)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 7)))
                             Else
@@ -229,7 +229,7 @@ Partial Public Class Veri_bankasi
                                 sorgu0.Parameters.AddWithValue("@Poz_Kar_Yuz", 0)
                             End If
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
-                            sorgu0.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4).ToString)
+                            sorgu0.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(Satir, 4))
                             If IsNumeric(.TextMatrix(Satir, 5)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(Satir, 5)), 2))
                             Else
@@ -240,7 +240,7 @@ Partial Public Class Veri_bankasi
                             Else
                                 sorgu0.Parameters.AddWithValue("@Poz_Montaj_Fiyati", 0)
                             End If
-                            sorgu0.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 7).ToString)
+                            sorgu0.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(Satir, 7))
                             If IsNumeric(.TextMatrix(Satir, 8)) Then
                                 sorgu0.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(Satir, 8)))
                             Else

@@ -158,9 +158,9 @@ Partial Public Class Veri_bankasi
                         ' saytablo limits the match to the current book, so equal codes in other
                         ' books are untouched.
                         Komut.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo)
-                        Komut.Parameters.AddWithValue("@Poz_No", .TextMatrix(i, 2).ToString)
+                        Komut.Parameters.AddWithValue("@Poz_No", .TextMatrix(i, 2))
 
-                        If Trim(.TextMatrix(i, 3)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(i, 3).ToString)
+                        If Trim(.TextMatrix(i, 3)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Adi", .TextMatrix(i, 3))
 
                         If ComboBox1.Text = "PROFİL KİTAPLARI" Then
 
@@ -170,18 +170,18 @@ Partial Public Class Veri_bankasi
 
                         ElseIf ComboBox1.Text = "İNŞAAT İŞLERİ" Or ComboBox1.Text = "TEFRİŞ-PEYZAJ İŞLERİ" Then
 
-                            If Trim(.TextMatrix(i, 4)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4).ToString)
+                            If Trim(.TextMatrix(i, 4)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4))
                             If Trim(.TextMatrix(i, 5)) <> "" And IsNumeric(.TextMatrix(i, 5)) Then Komut.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(i, 5)), 2))
-                            If Trim(.TextMatrix(i, 6)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 6).ToString)
+                            If Trim(.TextMatrix(i, 6)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 6))
                             If Trim(.TextMatrix(i, 7)) <> "" And IsNumeric(.TextMatrix(i, 7)) Then Komut.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(i, 7)))
                             If Trim(.TextMatrix(i, 8)) <> "" And IsNumeric(.TextMatrix(i, 8)) Then Komut.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(i, 8)))
 
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
 
-                            If Trim(.TextMatrix(i, 4)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4).ToString)
+                            If Trim(.TextMatrix(i, 4)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Olcu_Birimi", .TextMatrix(i, 4))
                             If Trim(.TextMatrix(i, 5)) <> "" And IsNumeric(.TextMatrix(i, 5)) Then Komut.Parameters.AddWithValue("@Poz_Birim_Fiyati", Math.Round(CDbl(.TextMatrix(i, 5)), 2))
                             If Trim(.TextMatrix(i, 6)) <> "" And IsNumeric(.TextMatrix(i, 6)) Then Komut.Parameters.AddWithValue("@Poz_Montaj_Fiyati", Math.Round(CDbl(.TextMatrix(i, 6)), 2))
-                            If Trim(.TextMatrix(i, 7)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 7).ToString)
+                            If Trim(.TextMatrix(i, 7)) <> "" Then Komut.Parameters.AddWithValue("@Poz_Tarifi", .TextMatrix(i, 7))
                             If IsNumeric(.TextMatrix(i, 8)) Then Komut.Parameters.AddWithValue("@Poz_Fiyat_Tarihi", CInt(.TextMatrix(i, 8)))
                             If IsNumeric(.TextMatrix(i, 9)) Then Komut.Parameters.AddWithValue("@Poz_Kar_Yuz", CInt(.TextMatrix(i, 9)))
 
