@@ -619,12 +619,12 @@ Partial Public Class Tefris_metraj
                 sb.Insert(8, " ", 1)
                 .set_TextMatrix(pozyolu, 2, sb.ToString)
             Else
-                .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, 1, bosluk).ToString))
+                .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, 1, bosluk)))
             End If
             ' The description starts after the three-character separator. With no separator,
             ' bosluk is 0: column 2 gets empty text and column 3 the text from its third character
             ' on.
-            .set_TextMatrix(pozyolu, 3, Trim(Mid(Me.ComboBox3.Text, bosluk + 3).ToString))
+            .set_TextMatrix(pozyolu, 3, Trim(Mid(Me.ComboBox3.Text, bosluk + 3)))
             ' Same row-height fit as in LeaveCell.
             .set_RowHeight(pozyolu, 500)
             TextBox2.Width = ConvertTwipsToPixel(Me, AxMSFlexGrid1.get_ColWidth(3), True)

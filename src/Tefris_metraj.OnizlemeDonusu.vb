@@ -44,8 +44,8 @@ Partial Public Class Tefris_metraj
             Top_R(Geri_Al_Sayac) = .TopRow
             Geri_Al_Yazi(Geri_Al_Sayac) = .Clip
 
-            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox5.Text, 1, ikinciic).ToString)
-            .TextMatrix(pozyolu, 4) = Trim(Mid(ComboBox5.Text, ikinciic + 3).ToString)
+            .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox5.Text, 1, ikinciic))
+            .TextMatrix(pozyolu, 4) = Trim(Mid(ComboBox5.Text, ikinciic + 3))
 
             ComboBox4.Visible = False
             ComboBox5.Visible = False

@@ -170,7 +170,7 @@ Partial Public Class Tefris_metraj
                     adaptor.SelectCommand = New SQLiteCommand("SELECT Poz_No, Poz_Tarifi FROM Veribankasiinsaat WHERE Poz_No Like @pozno" _
                         & " AND Poz_Tarifi <> '' UNION Select Poz_No, Poz_Tarifi FROM Veribankasiinsaat2 WHERE Poz_No Like @pozno" _
                         & " AND Poz_Tarifi <> '' UNION Select Poz_No, Poz_Tarifi FROM Veribankasitefris WHERE Poz_No Like @pozno AND Poz_Tarifi <> ''", baglanti)
-                    adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid1.TextMatrix(sayac, 1).ToString))
+                    adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid1.TextMatrix(sayac, 1)))
                     adaptor.Fill(table)
                     ' When several rows match, each one overwrites the last, so the final row
                     ' returned decides the description.

@@ -187,7 +187,7 @@ Partial Public Class Tefris_metraj
                         Dim fiyatkomut As New SQLiteCommand("SELECT Poz_No, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Fiyat_Tarihi FROM Veribankasiinsaat WHERE Poz_No Like @pozno AND Poz_Fiyat_Tarihi=@yil UNION " & _
                                                             "Select Poz_No, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Fiyat_Tarihi FROM Veribankasiinsaat2 WHERE Poz_No Like @pozno AND Poz_Fiyat_Tarihi=@yil UNION " & _
                                                             "Select Poz_No, Poz_Olcu_Birimi, Poz_Birim_Fiyati, Poz_Fiyat_Tarihi FROM Veribankasitefris WHERE Poz_No Like @pozno AND Poz_Fiyat_Tarihi=@yil", baglanti)
-                        fiyatkomut.Parameters.AddWithValue("@pozno", Trim(Mg.TextMatrix(kno, 2).ToString))
+                        fiyatkomut.Parameters.AddWithValue("@pozno", Trim(Mg.TextMatrix(kno, 2)))
                         fiyatkomut.Parameters.AddWithValue("@yil", Trim(yil))
                         adaptor.SelectCommand = fiyatkomut
                         adaptor.Fill(table)
@@ -216,7 +216,7 @@ Partial Public Class Tefris_metraj
                             Dim tarifkomut As New SQLiteCommand("SELECT Poz_No, Poz_Tarifi FROM Veribankasiinsaat WHERE Poz_No Like @pozno AND Poz_Tarifi <> '' UNION " & _
                                                                 "Select Poz_No, Poz_Tarifi FROM Veribankasiinsaat2 WHERE Poz_No Like @pozno AND Poz_Tarifi <> '' UNION " & _
                                                                 "Select Poz_No, Poz_Tarifi FROM Veribankasitefris WHERE Poz_No Like @pozno AND Poz_Tarifi <> ''", baglanti)
-                            tarifkomut.Parameters.AddWithValue("@pozno", Trim(Mg.TextMatrix(kno, 1).ToString))
+                            tarifkomut.Parameters.AddWithValue("@pozno", Trim(Mg.TextMatrix(kno, 1)))
                             adaptor.SelectCommand = tarifkomut
                             adaptor.Fill(table)
                             For Each row As DataRow In table.Rows
