@@ -96,11 +96,9 @@ Partial Public Class Veri_bankasi
 
                             If alanbos = False Then Continue For
 
-                            Dim Knk2 As Integer
-                            Knk2 = Len(sorgu)
                             ' Drops the trailing ", " of the last assignment, e.g. "Set Poz_Adi =
                             ' @Poz_Adi, " becomes "Set Poz_Adi = @Poz_Adi".
-                            sorgu = Mid(sorgu, 1, Knk2 - 2)
+                            sorgu = Mid(sorgu, 1, Len(sorgu) - 2)
                             sorgu = sorgu & " WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
 
                         ElseIf ComboBox1.Text = "TESİSAT İŞLERİ" Or ComboBox1.Text = "ELEKTRİK İŞLERİ" Then
@@ -145,9 +143,7 @@ Partial Public Class Veri_bankasi
 
                             If alanbos2 = False Then Continue For
 
-                            Dim Knk2 As Integer
-                            Knk2 = Len(sorgu)
-                            sorgu = Mid(sorgu, 1, Knk2 - 2)
+                            sorgu = Mid(sorgu, 1, Len(sorgu) - 2)
                             sorgu = sorgu & " WHERE (Poz_Kitaplik_Sirasi = @Poz_Kitaplik_Sirasi And Poz_No <> '' And Poz_No = @Poz_No)"
 
                         End If
