@@ -36,7 +36,7 @@ Partial Public Class Tefris_metraj
         On Error Resume Next
 
         Dim L As Integer
-        Dim Sayfano, Sayakzc As Integer
+        Dim Sayfano, Sayac As Integer
         Dim Txt1 As TextBox
         Dim A As AxMSFlexGrid
 
@@ -179,10 +179,10 @@ Partial Public Class Tefris_metraj
                     Sayfano = Val(.get_TextMatrix(kze, 1))
                 End If
 
-                For Sayakzc = 1 To .Rows - 1
-                    If Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) <> "" And Trim(.get_TextMatrix(Sayakzc, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
-                        .set_TextMatrix(Sayakzc, 8, AxMSFlexGrid4.get_TextMatrix(kze, 4))
-                        .set_TextMatrix(Sayakzc, 9, AxMSFlexGrid4.get_TextMatrix(kze, 7))
+                For Sayac = 1 To .Rows - 1
+                    If Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) <> "" And Trim(.get_TextMatrix(Sayac, 2)) = Trim(AxMSFlexGrid4.get_TextMatrix(kze, 2)) Then
+                        .set_TextMatrix(Sayac, 8, AxMSFlexGrid4.get_TextMatrix(kze, 4))
+                        .set_TextMatrix(Sayac, 9, AxMSFlexGrid4.get_TextMatrix(kze, 7))
 
                         AxMSFlexGrid4.set_TextMatrix(kze, 1, "")
                         AxMSFlexGrid4.set_TextMatrix(kze, 2, "")
