@@ -43,7 +43,7 @@ Partial Public Class Anahtar_hakedis
                         For i As Byte = 1 To anaka
                             comboBox1.Items.Add(i.ToString)
                         Next
-                        comboBox1.Text = okunanlar.ToString
+                        comboBox1.Text = okunanlar
                         ' hakno follows the current selection and changes when the user picks
                         ' another number. hakno11 keeps the saved number for the ARA/KESİN rule.
                         hakno = Val(okunanlar)

@@ -36,7 +36,7 @@ Partial Public Class Birimfiy_teklifhakedis
                         For i As Byte = 1 To Val(okunanveri) + 1
                             comboBox1.Items.Add(i.ToString)
                         Next
-                        comboBox1.Text = okunanveri.ToString
+                        comboBox1.Text = okunanveri
                         ' hakno follows the payment shown in the grid. hakno11 keeps the number
                         ' stored in the settings file.
                         hakno = Val(okunanveri)

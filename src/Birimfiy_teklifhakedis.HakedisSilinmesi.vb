@@ -79,7 +79,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     ' hakno11 at 0 the record falls through to the Else branch and is copied
                     ' unchanged.
                     If kayitno = 12 And hakno11 > 0 Then
-                        FilePut(24, CStr(hakno11 - 1).ToString, kayitno)
+                        FilePut(24, CStr(hakno11 - 1), kayitno)
                     ElseIf kayitno = 14 Then
                         ' Deleting payment 1 blanks the payment type. Deleting a later one marks
                         ' the new last payment as "ARA". With hakno11 at 0 neither branch writes

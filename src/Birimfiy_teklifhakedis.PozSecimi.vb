@@ -46,14 +46,14 @@ Partial Public Class Birimfiy_teklifhakedis
                 ' contains " - " shifts every later column. A missing separator gives Mid a
                 ' negative length, and that write is skipped.
                 Dim first As Integer = InStr(1, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, 1, first).ToString))
+                .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, 1, first)))
                 Dim third As Integer = InStr(first + 3, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                .set_TextMatrix(pozyolu, 3, Trim(Mid(Me.ComboBox3.Text, first + 3, third - (first + 3)).ToString))
+                .set_TextMatrix(pozyolu, 3, Trim(Mid(Me.ComboBox3.Text, first + 3, third - (first + 3))))
                 Dim fourth As Integer = InStr(third + 3, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                .set_TextMatrix(pozyolu, 4, Trim(Mid(Me.ComboBox3.Text, third + 3, fourth - (third + 3)).ToString))
+                .set_TextMatrix(pozyolu, 4, Trim(Mid(Me.ComboBox3.Text, third + 3, fourth - (third + 3))))
                 Dim five As Integer = InStr(fourth + 3, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                .set_TextMatrix(pozyolu, 5, Trim(Mid(Me.ComboBox3.Text, fourth + 3, five - (fourth + 3)).ToString))
-                .set_TextMatrix(pozyolu, 6, Trim(Mid(Me.ComboBox3.Text, five + 3).ToString))
+                .set_TextMatrix(pozyolu, 5, Trim(Mid(Me.ComboBox3.Text, fourth + 3, five - (fourth + 3))))
+                .set_TextMatrix(pozyolu, 6, Trim(Mid(Me.ComboBox3.Text, five + 3)))
             ElseIf Me.Nakliyeler.Enabled = False Then
                 .Row = pozyolu
                 .Col = 4
@@ -146,13 +146,13 @@ Partial Public Class Birimfiy_teklifhakedis
                 ' the code on the row below. Column 4 gets the column 6 value on the row below and
                 ' the unit on this row.
                 Dim first As Integer = InStr(1, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                karmasa = Trim(Mid(Me.ComboBox3.Text, 1, first).ToString)
+                karmasa = Trim(Mid(Me.ComboBox3.Text, 1, first))
                 Dim second As Integer = InStr(first + 3, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, first + 3, second - (first + 3)).ToString))
+                .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, first + 3, second - (first + 3))))
                 .set_TextMatrix(pozyolu + 1, 2, karmasa)
                 Dim five As Integer = InStr(second + 3, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                .set_TextMatrix(pozyolu + 1, 4, Trim(Mid(Me.ComboBox3.Text, second + 3, five - (second + 3)).ToString))
-                .set_TextMatrix(pozyolu, 4, Trim(Mid(Me.ComboBox3.Text, five + 3).ToString))
+                .set_TextMatrix(pozyolu + 1, 4, Trim(Mid(Me.ComboBox3.Text, second + 3, five - (second + 3))))
+                .set_TextMatrix(pozyolu, 4, Trim(Mid(Me.ComboBox3.Text, five + 3)))
                 Nakliyehesap()
 
             ElseIf metrajiylabir.Checked = False Then
@@ -178,14 +178,14 @@ Partial Public Class Birimfiy_teklifhakedis
                     .set_TextMatrix(pozyolu, 2, sb.ToString)
                 Else
 
-                    .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, 1, ayracYeri).ToString))
+                    .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, 1, ayracYeri)))
 
                 End If
 
 
                 ' Column 3 receives everything after the first separator, including any later " -
                 ' " parts.
-                .set_TextMatrix(pozyolu, 3, Trim(Mid(Me.ComboBox3.Text, ayracYeri + 3).ToString))
+                .set_TextMatrix(pozyolu, 3, Trim(Mid(Me.ComboBox3.Text, ayracYeri + 3)))
             ElseIf metrajiylabir.Checked = True Then
                 .Row = pozyolu
                 .Col = 2

@@ -69,12 +69,12 @@ Partial Public Class Birimfiy_teklifhakedis
         ' ilkpoz=4, kaclinci=15, ilkpoz1=20. Column 2 gets "A.1 = Concrete", column 3 gets "m3",
         ' and column 4 gets "100".
         ilkpoz = InStr(1, ComboBox7.Text, " - ", CompareMethod.Text)
-        poztuzutut = Trim(Mid(ComboBox7.Text, 1, ilkpoz).ToString)
+        poztuzutut = Trim(Mid(ComboBox7.Text, 1, ilkpoz))
         kaclinci = InStr(ilkpoz + 3, ComboBox7.Text, " - ", CompareMethod.Text)
-        .TextMatrix(pozyolu, 2) = poztuzutut & " = " & Trim(Mid(ComboBox7.Text, ilkpoz + 3, kaclinci - (ilkpoz + 3)).ToString)
+        .TextMatrix(pozyolu, 2) = poztuzutut & " = " & Trim(Mid(ComboBox7.Text, ilkpoz + 3, kaclinci - (ilkpoz + 3)))
         ilkpoz1 = InStr(kaclinci + 3, ComboBox7.Text, " - ", CompareMethod.Text)
-        .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox7.Text, kaclinci + 3, ilkpoz1 - (kaclinci + 3)).ToString)
-        .TextMatrix(pozyolu, 4) = Trim(Mid(ComboBox7.Text, ilkpoz1 + 3).ToString)
+        .TextMatrix(pozyolu, 3) = Trim(Mid(ComboBox7.Text, kaclinci + 3, ilkpoz1 - (kaclinci + 3)))
+        .TextMatrix(pozyolu, 4) = Trim(Mid(ComboBox7.Text, ilkpoz1 + 3))
 
             ' Hides the item picker controls after the row is written.
             ComboBox3.Visible = False
