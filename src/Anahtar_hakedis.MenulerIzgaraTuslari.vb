@@ -355,7 +355,7 @@ Partial Public Class Anahtar_hakedis
         ' Pasting with Ctrl+V is blocked in the editor, and a double quote is stored as a single
         ' quote.
         If e.KeyChar = Chr(22) Then e.KeyChar = ""  ' Ctrl+v
-        If e.KeyChar = Chr(34) Then e.KeyChar = "'"  ' tırnak
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"  ' tırnak
     End Sub
 
     Private Sub TextBox5_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyUp

@@ -183,12 +183,12 @@ Partial Public Class Birimfiy_teklifhakedis
     End Sub
     Private Sub textBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textBox1.KeyPress
         ' On Error Resume Next
-        e.KeyChar = ChrW(0)
+        e.KeyChar = ControlChars.NullChar
     End Sub
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
         ' On Error Resume Next
-        If e.KeyChar = ChrW(10) Then e.KeyChar = ChrW(0)
-        If e.KeyChar = ChrW(22) Then e.KeyChar = ChrW(0)
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = ChrW(22) Then e.KeyChar = ControlChars.NullChar
         If e.KeyChar = """"c Then e.KeyChar = "'"c
     End Sub
 
@@ -209,8 +209,8 @@ Partial Public Class Birimfiy_teklifhakedis
     End Sub
     Private Sub Degistext_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Degistext.KeyPress
         ' On Error Resume Next
-        If e.KeyChar = ChrW(10) Then e.KeyChar = ChrW(0)
-        If e.KeyChar = ChrW(22) Then e.KeyChar = ChrW(0)
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = ChrW(22) Then e.KeyChar = ControlChars.NullChar
         If e.KeyChar = """"c Then e.KeyChar = "'"c
     End Sub
     Private Sub TextBox5_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyDown
