@@ -247,15 +247,15 @@ Partial Public Class Anahtar_hakedis
                 ' Each Ctrl press toggles artimiki and then leaves. The first press exits through
                 ' the key list below, and the second exits here. Ctrl therefore never opens the
                 ' editor.
-                If e.keyCode = 17 Then
+                If e.keyCode = Keys.ControlKey Then
                     If artimiki Then artimiki = False : Exit Sub
                     artimiki = True
                 End If
-                ' Modifier keys, Tab, Page Up/Down, End, Home, arrow keys and Backspace (17 Ctrl, 8 Backspace, 16 Shift, 20 Caps
-                ' Lock, 18 Alt, 9 Tab, 33 to 40 Page, End, Home and arrows) must not start an edit or clear the cell.
-                If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 18 Or e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Then Exit Sub
+                ' Modifier keys (Keys.Menu is Alt), Tab, Page Up/Down, End, Home, arrow keys and Backspace
+                ' must not start an edit or clear the cell.
+                If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Or e.keyCode = Keys.Menu Or e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Then Exit Sub
                 ' Enter opens the editor over the existing text and keeps the cell unchanged.
-                If e.keyCode = 13 Then
+                If e.keyCode = Keys.Enter Then
                     GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                     giridyazim = .Text
                     ikidefa = True
@@ -272,34 +272,34 @@ Partial Public Class Anahtar_hakedis
                     If (e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58) Then
                         TextBox5.Text = Chr(e.keyCode)
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 96 Then
+                    ElseIf e.keyCode = Keys.NumPad0 Then
                         TextBox5.Text = 0
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 97 Then
+                    ElseIf e.keyCode = Keys.NumPad1 Then
                         TextBox5.Text = 1
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 98 Then
+                    ElseIf e.keyCode = Keys.NumPad2 Then
                         TextBox5.Text = 2
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 99 Then
+                    ElseIf e.keyCode = Keys.NumPad3 Then
                         TextBox5.Text = 3
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 100 Then
+                    ElseIf e.keyCode = Keys.NumPad4 Then
                         TextBox5.Text = 4
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 101 Then
+                    ElseIf e.keyCode = Keys.NumPad5 Then
                         TextBox5.Text = 5
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 102 Then
+                    ElseIf e.keyCode = Keys.NumPad6 Then
                         TextBox5.Text = 6
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 103 Then
+                    ElseIf e.keyCode = Keys.NumPad7 Then
                         TextBox5.Text = 7
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 104 Then
+                    ElseIf e.keyCode = Keys.NumPad8 Then
                         TextBox5.Text = 8
                         TextBox5.SelectionStart = Len(TextBox5.Text)
-                    ElseIf e.keyCode = 105 Then
+                    ElseIf e.keyCode = Keys.NumPad9 Then
                         TextBox5.Text = 9
                         TextBox5.SelectionStart = Len(TextBox5.Text)
                     ElseIf e.keyCode = 186 Then 'ş
