@@ -129,19 +129,19 @@ Partial Public Class Birimfiy_teklifhakedis
                 End If
             End If
         End If
-        Dim mytext As Double
+        Dim sozbedel As Double
         ' birmiki decides which contract amount goes in the title, ilksozbed for the base files
         ' and sonsozbed for the "muk" files.
         If birmiki = False Then
-            mytext = ilksozbed
+            sozbedel = ilksozbed
         Else
-            mytext = sonsozbed
+            sozbedel = sonsozbed
         End If
         With textBox1
             ' This appends to the existing title. The button is disabled at the end, so the suffix
             ' is added once per build. Example: 1234567.5 shows as 1,234,567.5, with separators
             ' from the current culture.
-            .Text &= " /" & comboBox1.Text & " ve " & comboBox2.Text & " elektrik hakediş metraj formu /sözleşme bedeli:" & mytext.ToString("###,###,##0.##")
+            .Text &= " /" & comboBox1.Text & " ve " & comboBox2.Text & " elektrik hakediş metraj formu /sözleşme bedeli:" & sozbedel.ToString("###,###,##0.##")
             Text1_yazibuyuk(textBox1, True)
         End With
         With AxMSFlexGrid2

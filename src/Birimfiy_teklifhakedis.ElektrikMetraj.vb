@@ -34,7 +34,7 @@ Partial Public Class Birimfiy_teklifhakedis
         ' From here on any runtime error skips to the next statement, so a missing or unreadable
         ' file leaves the affected grid as it was and the load carries on.
         On Error Resume Next
-        Dim satir As Integer, sonsutun, luzunluk As Byte, okunandeger, okunandeger1, dosyaad, dosyaad1, dosyaad2 As String, ymh As Double
+        Dim satir As Integer, sonsutun, luzunluk As Byte, okunandeger, okunandeger1, dosyaad, dosyaad1, dosyaad2 As String, sozbedel As Double
         Width = 1060
         panel1.Left = 827
         Panel2.Left = 723
@@ -145,12 +145,12 @@ Partial Public Class Birimfiy_teklifhakedis
         ' The contract price shown matches the chosen file set: sonsozbed for comparison files and
         ' ilksozbed otherwise.
         If birmiki = False Then
-            ymh = ilksozbed
+            sozbedel = ilksozbed
         Else
-            ymh = sonsozbed
+            sozbedel = sonsozbed
         End If
 
-        textBox1.Text = textBox1.Text & " /" & comboBox1.Text & " ve " & comboBox2.Text & " elektrik hakediş metrajı /sözleşme bedeli:" & ymh.ToString("###,###,##0.##")
+        textBox1.Text = textBox1.Text & " /" & comboBox1.Text & " ve " & comboBox2.Text & " elektrik hakediş metrajı /sözleşme bedeli:" & sozbedel.ToString("###,###,##0.##")
         Fonksiyonlar.Text1_yazibuyuk(textBox1, True)
 
         ''*****************  FLEXGRİD2 METRAJ FLEXGRİDİ  *******************************************

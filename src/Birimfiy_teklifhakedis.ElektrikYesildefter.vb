@@ -21,7 +21,7 @@ Partial Public Class Birimfiy_teklifhakedis
         Panel2.Left = 723
         calis_kitap.Left = 829
         Ana_sayfaam.Left = 940
-        Dim teltop As Double
+        Dim sozbedel As Double
         With AxMSFlexGrid1
             .Clear()
             .Cols = 8
@@ -101,13 +101,13 @@ Partial Public Class Birimfiy_teklifhakedis
                 End If
             End If
             If birmiki = False Then
-                teltop = ilksozbed
+                sozbedel = ilksozbed
             Else
-                teltop = sonsozbed
+                sozbedel = sonsozbed
             End If
             ' Shown with group separators and at most two decimals. For example, 1234567.5 becomes
             ' 1,234,567.5 under an English culture.
-            textBox1.Text += " /" + comboBox1.Text + " ve " + comboBox2.Text + " elektrik hakediş metraj icmali(birim fiyat) /sözleşme bedeli:" + teltop.ToString("###,###,##0.##")
+            textBox1.Text += " /" + comboBox1.Text + " ve " + comboBox2.Text + " elektrik hakediş metraj icmali(birim fiyat) /sözleşme bedeli:" + sozbedel.ToString("###,###,##0.##")
             Text1_yazibuyuk(textBox1, True)
 
             AxMSFlexGrid3.Clear()

@@ -27,7 +27,7 @@ Partial Public Class Birimfiy_teklifhakedis
         Panel2.Left = 969
         calis_kitap.Left = 1075
         Ana_sayfaam.Left = 1186
-        Dim imdusayi As Double
+        Dim sozbedel As Double
 
         With AxMSFlexGrid1
             .Clear()
@@ -142,14 +142,14 @@ Partial Public Class Birimfiy_teklifhakedis
 
             'yapılan sözleşme bedeli bir önceki hakedis, katsayı olmadan
             If birmiki = False Then
-                imdusayi = ilksozbed
+                sozbedel = ilksozbed
             Else
-                imdusayi = sonsozbed
+                sozbedel = sonsozbed
             End If
 
             ' This appends to textBox1 rather than replacing it. The format shows 1234567.891 as
             ' 1,234,567.89 with the current culture's separators, and 0 as "0".
-            textBox1.Text &= " /" & comboBox1.Text & " ve " & comboBox2.Text & " tefriş-peyzaj hakediş metraj icmali(birim fiyat) /sözleşme bedeli:" & imdusayi.ToString("###,###,##0.##")
+            textBox1.Text &= " /" & comboBox1.Text & " ve " & comboBox2.Text & " tefriş-peyzaj hakediş metraj icmali(birim fiyat) /sözleşme bedeli:" & sozbedel.ToString("###,###,##0.##")
             Text1_yazibuyuk(textBox1, True)
             AxMSFlexGrid3.Clear()
             ' The 1050 rows hold two blocks of 525: the previous main records from row 1, and the

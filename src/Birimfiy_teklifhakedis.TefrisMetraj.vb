@@ -33,7 +33,7 @@ Partial Public Class Birimfiy_teklifhakedis
         calis_kitap.Left = 829
         Ana_sayfaam.Left = 940
 
-        Dim sonsuz As Double
+        Dim sozbedel As Double
 
         With AxMSFlexGrid1
 
@@ -150,12 +150,12 @@ Partial Public Class Birimfiy_teklifhakedis
 
 
         If birmiki = False Then
-            sonsuz = ilksozbed
+            sozbedel = ilksozbed
         Else
-            sonsuz = sonsozbed
+            sozbedel = sonsozbed
         End If
 
-        textBox1.Text += " /" + comboBox1.Text + " ve " + comboBox2.Text + " tefriş-peyzaj hakediş metrajı" + " /" + "sözleşme bedeli:" + ((sonsuz).ToString("###,###,##0.##"))
+        textBox1.Text += " /" + comboBox1.Text + " ve " + comboBox2.Text + " tefriş-peyzaj hakediş metrajı" + " /" + "sözleşme bedeli:" + ((sozbedel).ToString("###,###,##0.##"))
 
         Text1_yazibuyuk(textBox1, True)
 

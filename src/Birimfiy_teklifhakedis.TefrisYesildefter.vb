@@ -25,7 +25,7 @@ Partial Public Class Birimfiy_teklifhakedis
         Ana_sayfaam.Left = 940
 
 
-        Dim birimfiyat As Double
+        Dim sozbedel As Double
         With AxMSFlexGrid1
             .Clear()
             .Cols = 8
@@ -114,15 +114,15 @@ Partial Public Class Birimfiy_teklifhakedis
             ' file, sonsozbed for the muk file.
             If (birmiki) = False Then
 
-                birimfiyat = ilksozbed
+                sozbedel = ilksozbed
             Else
-                birimfiyat = sonsozbed
+                sozbedel = sonsozbed
             End If
 
             ' Appends to the existing header text, so each load adds one more segment. The format
             ' groups thousands and keeps at most two decimals, e.g. 1234567.5 shows as 1,234,567.5
             ' under the current culture's separators.
-            textBox1.Text &= " /" & comboBox1.Text & " ve " & comboBox2.Text & " tefriş-peyzaj hakediş metraj icmali(birim fiyat) /sözleşme bedeli:" & birimfiyat.ToString("###,###,##0.##")
+            textBox1.Text &= " /" & comboBox1.Text & " ve " & comboBox2.Text & " tefriş-peyzaj hakediş metraj icmali(birim fiyat) /sözleşme bedeli:" & sozbedel.ToString("###,###,##0.##")
             Text1_yazibuyuk(textBox1, True)
             AxMSFlexGrid3.Clear()
             AxMSFlexGrid3.Rows = 1050
