@@ -175,9 +175,9 @@ Partial Public Class Anahtar_hakedis
             ' shown instead, e.g. period 4 falls back to goturuhakris3. Period 1 has no earlier
             ' file to fall back on.
             If Trim(kitapad) = "" And Val(comboBox1.Text) > 1 Then
-                Dim isim As Byte = CByte(Val(comboBox1.Text) - 1)
-                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\goturuhakris" & isim.ToString) <> "" Then
-                    FileOpen(20, galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\goturuhakris" & isim.ToString, OpenMode.Input, OpenAccess.Read)
+                Dim onceki As Byte = CByte(Val(comboBox1.Text) - 1)
+                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\goturuhakris" & onceki.ToString) <> "" Then
+                    FileOpen(20, galrotiadosyayolu & "\Galrotia Dosyalar" & "\" & DosyaAdlari & "\" & isinadi & "\goturuhakris" & onceki.ToString, OpenMode.Input, OpenAccess.Read)
                     Do Until EOF(20)
                         Input(20, kitapad)
                     Loop

@@ -260,9 +260,9 @@ birdahi:
             ' form is loaded instead. Example: payment 3 reads teklifhakelkform2. Only one step
             ' back is tried.
             If Trim(gecici2) = "" And Val(comboBox1.Text) > 1 Then
-                Dim Mukn As Byte = CType(Val(comboBox1.Text) - 1, Byte)
-                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & Mukn.ToString, FileAttribute.Normal) <> "" Then
-                    FileOpen(35, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & Mukn.ToString, OpenMode.Input, OpenAccess.Read)
+                Dim onceki As Byte = CType(Val(comboBox1.Text) - 1, Byte)
+                If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & onceki.ToString, FileAttribute.Normal) <> "" Then
+                    FileOpen(35, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & onceki.ToString, OpenMode.Input, OpenAccess.Read)
                     While Not EOF(35)
                         Input(35, gecici2)
 

@@ -285,11 +285,11 @@ dolusatir2:
         ' When the current payment's file is missing or empty, the previous payment's table is
         ' loaded instead. For example, payment 3 reads teklifhakelk2.
         If Trim(okunandeger) = "" And Val(comboBox1.Text) > 1 Then
-            Dim handeksa As Byte
-            handeksa = Val(comboBox1.Text) - 1
+            Dim onceki As Byte
+            onceki = Val(comboBox1.Text) - 1
 
-            If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & handeksa.ToString, FileAttribute.Normal) <> "" Then
-                FileOpen(34, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & handeksa.ToString, OpenMode.Input, OpenAccess.Read)
+            If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & onceki.ToString, FileAttribute.Normal) <> "" Then
+                FileOpen(34, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & onceki.ToString, OpenMode.Input, OpenAccess.Read)
                 Do Until EOF(34)
                     Input(34, okunandeger)
                 Loop

@@ -606,10 +606,10 @@ Partial Public Class Birimfiy_teklifhakedis
         ' The fallback loads the previous period's sheet as it is, with no copy into "previous"
         ' columns.
         If Trim(satir) = "" And Val(comboBox1.Text) > 1 Then
-            Dim bir As Byte
-            bir = Val(comboBox1.Text) - 1
-            If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + bir.ToString, FileAttribute.Normal) <> "" Then
-                FileOpen(30, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + bir.ToString, OpenMode.Input, OpenAccess.Read)
+            Dim onceki As Byte
+            onceki = Val(comboBox1.Text) - 1
+            If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + onceki.ToString, FileAttribute.Normal) <> "" Then
+                FileOpen(30, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + onceki.ToString, OpenMode.Input, OpenAccess.Read)
 
                 Do While Not EOF(30)
                     Input(30, satir)
