@@ -7,7 +7,7 @@ Partial Public Class Birimfiy_teklifhakedis
         On Error Resume Next
         Dim r As Integer
         If ComboBox3.Text = "" Then Exit Sub
-        Dim karmasa As String
+        Dim pozno As String
         With Me.AxMSFlexGrid1
             ' A new edit drops the redo history and takes the next undo slot.
             Fonksiyonlar.ileri_Sayac = -1
@@ -146,10 +146,10 @@ Partial Public Class Birimfiy_teklifhakedis
                 ' the code on the row below. Column 4 gets the column 6 value on the row below and
                 ' the unit on this row.
                 Dim first As Integer = InStr(1, Me.ComboBox3.Text, " - ", CompareMethod.Text)
-                karmasa = Trim(Mid(Me.ComboBox3.Text, 1, first))
+                pozno = Trim(Mid(Me.ComboBox3.Text, 1, first))
                 Dim second As Integer = InStr(first + 3, Me.ComboBox3.Text, " - ", CompareMethod.Text)
                 .set_TextMatrix(pozyolu, 2, Trim(Mid(Me.ComboBox3.Text, first + 3, second - (first + 3))))
-                .set_TextMatrix(pozyolu + 1, 2, karmasa)
+                .set_TextMatrix(pozyolu + 1, 2, pozno)
                 Dim five As Integer = InStr(second + 3, Me.ComboBox3.Text, " - ", CompareMethod.Text)
                 .set_TextMatrix(pozyolu + 1, 4, Trim(Mid(Me.ComboBox3.Text, second + 3, five - (second + 3))))
                 .set_TextMatrix(pozyolu, 4, Trim(Mid(Me.ComboBox3.Text, five + 3)))
