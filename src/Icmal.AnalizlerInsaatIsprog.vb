@@ -109,7 +109,7 @@ Partial Public Class Icmal
                         .TextMatrix(ACC, 2) = AxMSFlexGrid2.TextMatrix(ARR, 2)
                         ' The source supplies the rate number in column 2, the quantity in column
                         ' 5 and the unit price in column 6.
-                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2)).ToString
+                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2))
                         .TextMatrix(ACC, 3) = AxMSFlexGrid2.TextMatrix(ARR, 3)
                         .TextMatrix(ACC, 4) = AxMSFlexGrid2.TextMatrix(ARR, 4)
                         .TextMatrix(ACC, 5) = AxMSFlexGrid2.TextMatrix(ARR, 6)
@@ -132,7 +132,7 @@ Partial Public Class Icmal
                             ' VTF keeps the first row's number trimmed, as later rows are
                             ' trimmed before comparing, so a later row merges when the trimmed
                             ' texts match.
-                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)).ToString = VTF Then
+                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)) = VTF Then
                                 If Trim(AxMSFlexGrid2.TextMatrix(k, 5)) <> "" Then
                                     TOF = TOF + Convert.ToDouble(AxMSFlexGrid2.TextMatrix(k, 5))
                                     .TextMatrix(ACC, 6) = TOF.ToString
@@ -155,7 +155,7 @@ Partial Public Class Icmal
                         TOF = 0
                         .TextMatrix(ACC, 1) = ACC
                         .TextMatrix(ACC, 2) = AxMSFlexGrid2.TextMatrix(ARR, 2)
-                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2)).ToString
+                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2))
                         .TextMatrix(ACC, 3) = AxMSFlexGrid2.TextMatrix(ARR, 3)
                         .TextMatrix(ACC, 4) = AxMSFlexGrid2.TextMatrix(ARR, 4)
                         .TextMatrix(ACC, 5) = AxMSFlexGrid2.TextMatrix(ARR, 6)
@@ -176,7 +176,7 @@ Partial Public Class Icmal
                         AxMSFlexGrid2.TextMatrix(ARR, 8) = ""
                         AxMSFlexGrid2.TextMatrix(ARR, 9) = ""
                         For k As Integer = ARR + 1 To AxMSFlexGrid2.Rows - 1
-                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenil- miyecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)).ToString = VTF Then
+                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenil- miyecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)) = VTF Then
                                 If Trim(AxMSFlexGrid2.TextMatrix(k, 5)) <> "" Then
                                     TOF = TOF + Convert.ToDouble(AxMSFlexGrid2.TextMatrix(k, 5))
                                     .TextMatrix(ACC, 6) = TOF.ToString

@@ -53,7 +53,7 @@ Partial Public Class Icmal
                         ' a non-blank Rayic_No. UNION also drops duplicate rows between the two
                         ' tables.
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Analizler WHERE Poz_No LIKE @pozno UNION SELECT * FROM Analizler2 WHERE Poz_No LIKE @pozno", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2).ToString))
+                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2)))
                         adaptor.Fill(table)
                         For Each row As DataRow In table.Rows
                             ' Rows with a blank Rayic_No are not listed and do not count as found.
@@ -96,7 +96,7 @@ Partial Public Class Icmal
                         If veribulundu = False Then
                             table.Clear()
                             adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Analizlertefris WHERE Poz_No LIKE @pozno UNION SELECT * FROM Analizlertesisat WHERE Poz_No LIKE @pozno", baglanti)
-                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2).ToString))
+                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2)))
                             adaptor.Fill(table)
                             For Each row As DataRow In table.Rows
                                 If Trim(row("Rayic_No")) <> "" Then
@@ -130,7 +130,7 @@ Partial Public Class Icmal
                         If veribulundu = False Then
                             table.Clear()
                             adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Analizlerelektrik WHERE Poz_No LIKE @pozno", baglanti)
-                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2).ToString))
+                            adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2)))
                             adaptor.Fill(table)
                             For Each row As DataRow In table.Rows
                                 If Trim(row("Rayic_No")) <> "" Then

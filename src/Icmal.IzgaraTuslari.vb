@@ -140,7 +140,7 @@ Partial Public Class Icmal
                         ' A % or _ inside the position number would still act as a wildcard. UNION
                         ' removes rows that are identical in both tables.
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiinsaat WHERE Poz_No LIKE @pozno" + " UNION SELECT * FROM Veribankasiinsaat2 WHERE Poz_No LIKE @pozno", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2).ToString()))
+                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2)))
                         adaptor.Fill(table)
                         tesisatmi = False
                         table11.Clear()
@@ -166,7 +166,7 @@ Partial Public Class Icmal
                             ' The order of the array items is what Aktar reads. The building and
                             ' furnishing books pass 7 items, while plumbing and electrical append
                             ' Poz_Montaj_Fiyati as an eighth.
-                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6).ToString, row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString})
+                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6), row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString})
                         Next
                         ' If no position matched, the grid row's own values are used as a private
                         ' position. They go into book 1 of the "2" table with "25" in the
@@ -176,13 +176,13 @@ Partial Public Class Icmal
                             yenipozmi = True
                             Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
                             veriadi = "Veribankasiinsaat2"
-                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2).ToString, .TextMatrix(.Row, 3).ToString, .TextMatrix(.Row, 4).ToString, .TextMatrix(.Row, 6).ToString, " ", DosyaAdlari, "25"})
+                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2), .TextMatrix(.Row, 3), .TextMatrix(.Row, 4), .TextMatrix(.Row, 6), " ", DosyaAdlari, "25"})
                         End If
 
                     ElseIf .TextMatrix(.Row, 11) = "tes" Then
                         table.Clear()
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasitesisat WHERE Poz_No LIKE @pozno" + " UNION SELECT * FROM Veribankasitesisat2 WHERE Poz_No LIKE @pozno", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2).ToString()))
+                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2)))
                         adaptor.Fill(table)
                         ' tesisatmi is True for plumbing and electrical and False for building and
                         ' furnishing, matching the 8- and 7-item arrays.
@@ -204,20 +204,20 @@ Partial Public Class Icmal
                             For Each row11 As DataRow In table11.Rows
                                 Veribank_analiz.Text = "VERİ BANKASI ANALİZ /" & row11("Kitaplar").ToString
                             Next
-                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6).ToString, row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString, row("Poz_Montaj_Fiyati").ToString})
+                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6), row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString, row("Poz_Montaj_Fiyati").ToString})
                         Next
                         If Not sartisleniyor Then
                            saytablo = 1
                            yenipozmi = True
                             Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
                             veriadi = "Veribankasitesisat2"
-                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2).ToString, .TextMatrix(.Row, 3).ToString, .TextMatrix(.Row, 4).ToString, .TextMatrix(.Row, 6).ToString, " ", DosyaAdlari, "25", " "})
+                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2), .TextMatrix(.Row, 3), .TextMatrix(.Row, 4), .TextMatrix(.Row, 6), " ", DosyaAdlari, "25", " "})
                         End If
 
                     ElseIf .TextMatrix(.Row, 11) = "elk" Then
                         table.Clear()
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasielektrik WHERE Poz_No LIKE @pozno" + " UNION SELECT * FROM Veribankasielektrik2 WHERE Poz_No LIKE @pozno", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2).ToString()))
+                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2)))
                         adaptor.Fill(table)
                         tesisatmi = True
                         table11.Clear()
@@ -237,14 +237,14 @@ Partial Public Class Icmal
                             For Each row11 As DataRow In table11.Rows
                                 Veribank_analiz.Text = "VERİ BANKASI ANALİZ /" & row11("Kitaplar").ToString
                             Next
-                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6).ToString, row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString, row("Poz_Montaj_Fiyati").ToString})
+                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6), row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString, row("Poz_Montaj_Fiyati").ToString})
                         Next
                         If Not sartisleniyor Then
                            saytablo = 1
                            yenipozmi = True
                             Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
                             veriadi = "Veribankasielektrik2"
-                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2).ToString, .TextMatrix(.Row, 3).ToString, .TextMatrix(.Row, 4).ToString, .TextMatrix(.Row, 6).ToString, " ", DosyaAdlari, "25", " "})
+                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2), .TextMatrix(.Row, 3), .TextMatrix(.Row, 4), .TextMatrix(.Row, 6), " ", DosyaAdlari, "25", " "})
                         End If
 
                     ElseIf .TextMatrix(.Row, 11) = "ris" Then
@@ -252,7 +252,7 @@ Partial Public Class Icmal
                         ' The furnishing book has a single table, so there is no UNION and no
                         ' odd/even split.
                         adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasitefris WHERE Poz_No LIKE @pozno", baglanti)
-                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2).ToString()))
+                        adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(.Row, 2)))
                         adaptor.Fill(table)
                         tesisatmi = False
                         table11.Clear()
@@ -268,14 +268,14 @@ Partial Public Class Icmal
                             For Each row11 As DataRow In table11.Rows
                                 Veribank_analiz.Text = "VERİ BANKASI ANALİZ /" & row11("Kitaplar").ToString
                             Next
-                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6).ToString, row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString})
+                            Veribank_analiz.Aktar(New String() {row("Poz_No").ToString, row("Poz_Adi").ToString, row("Poz_Olcu_Birimi").ToString, .TextMatrix(.Row, 6), row("Poz_Tarifi").ToString, DosyaAdlari, row("Poz_Kar_Yuz").ToString})
                         Next
                         If Not sartisleniyor Then
                             saytablo = 1
                             yenipozmi = True
                             Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
                             veriadi = "Veribankasitefris"
-                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2).ToString, .TextMatrix(.Row, 3).ToString, .TextMatrix(.Row, 4).ToString, .TextMatrix(.Row, 6).ToString, " ", DosyaAdlari, "25"})
+                            Veribank_analiz.Aktar(New String() {.TextMatrix(.Row, 2), .TextMatrix(.Row, 3), .TextMatrix(.Row, 4), .TextMatrix(.Row, 6), " ", DosyaAdlari, "25"})
                         End If
                     End If
                 Catch ex As Exception
