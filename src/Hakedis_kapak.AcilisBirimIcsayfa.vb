@@ -42,7 +42,7 @@ Partial Public Class Hakedis_kapak
                         For k = 1 To j
                             ComboBox3.Items.Add(k.ToString)
                         Next
-                        ComboBox3.Text = str.ToString
+                        ComboBox3.Text = str
                         ' hakno follows the current selection, while hakno11 keeps the saved
                         ' number that the ARA/KESİN rule compares against.
                         hakno = Val(str)
