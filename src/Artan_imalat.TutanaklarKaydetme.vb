@@ -497,14 +497,14 @@ Partial Public Class Artan_imalat
                         If Not EOF(23) Then FileGet(23, Karsilasma, kayitno, False)
                         If kayitno = 27 Then
                             If Trim(.TextMatrix(11, 3)) <> "" Then
-                                FilePut(24, Trim(.TextMatrix(11, 3)).ToString, kayitno, False)
+                                FilePut(24, Trim(.TextMatrix(11, 3)), kayitno, False)
                                 ilksozbed = Trim(.TextMatrix(11, 3))
                             Else
                                 FilePut(24, 0.ToString, kayitno, False)
                             End If
                         ElseIf kayitno = 32 Then
                             If Trim(.TextMatrix(10, 3)) <> "" Then
-                                FilePut(24, .TextMatrix(10, 3).ToString, kayitno, False)
+                                FilePut(24, .TextMatrix(10, 3), kayitno, False)
                             Else
                                 FilePut(24, 0.ToString, kayitno, False)
                             End If
