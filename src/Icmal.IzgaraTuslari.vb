@@ -421,16 +421,16 @@ Partial Public Class Icmal
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
         On Error Resume Next
         ' Every typed character is discarded, so TextBox1 cannot be typed into.
-        e.KeyChar = ChrW(0)
+        e.KeyChar = vbNullChar
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
         On Error Resume Next
-        ' ChrW(10) (Ctrl+Enter) and ChrW(22) (the Ctrl+V control character) are swallowed. A
+        ' vbLf (Ctrl+Enter) and ChrW(22) (the Ctrl+V control character) are swallowed. A
         ' double quote is stored as a single quote.
-        If e.KeyChar = ChrW(10) Then e.KeyChar = ChrW(0)
-        If e.KeyChar = ChrW(22) Then e.KeyChar = ChrW(0)
-        If e.KeyChar = ChrW(34) Then e.KeyChar = ChrW(39)
+        If e.KeyChar = vbLf Then e.KeyChar = vbNullChar
+        If e.KeyChar = ChrW(22) Then e.KeyChar = vbNullChar
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = ChrW(39)
     End Sub
 
     Private Sub TextBox5_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyUp
