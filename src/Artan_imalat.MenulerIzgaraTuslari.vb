@@ -523,11 +523,11 @@ Partial Public Class Artan_imalat
 
         ' Line feeds and character 22, which Ctrl+V produces, are dropped, and double quotes
         ' become single quotes.
-        If e.KeyChar = Chr(10) Then e.KeyChar = ""
+        If e.KeyChar = vbLf Then e.KeyChar = ""
 
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
 
-        If e.KeyChar = Chr(34) Then e.KeyChar = Chr(39)
+        If e.KeyChar = ControlChars.Quote Then e.KeyChar = Chr(39)
     End Sub
 
 
