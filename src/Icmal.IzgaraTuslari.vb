@@ -291,11 +291,11 @@ Partial Public Class Icmal
     Private Sub AxMSFlexGrid1_KeyDownEvent(sender As Object, e As AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent) Handles AxMSFlexGrid1.KeyDownEvent
         On Error Resume Next
         ' Escape hides the calendar even when editing is blocked.
-        If (e.keyCode = 27) Then MonthCalendar1.Visible = False 
+        If (e.keyCode = Keys.Escape) Then MonthCalendar1.Visible = False 
         If not Siraliiskalem.Enabled or Not Siralianalizlis.Enabled Or Not Siralianaliztab.Enabled Or not Bosanalizformat.Enabled Then
             Return
         End If
-        If ( e.keyCode = 17 ) Then
+        If ( e.keyCode = Keys.ControlKey ) Then
             If (artimiki) Then
                 artimiki = False
             Else
@@ -304,7 +304,7 @@ Partial Public Class Icmal
         End If
         ' Ctrl, Backspace, Shift, Caps Lock, Tab, Escape, Page Up/Down, End, Home and the arrow keys open no editor. Ctrl
         ' also toggles artimiki first.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Or e.keyCode = 9 Or e.keyCode = 27 Or (e.keyCode >= 33 And e.keyCode <= 40) Then
+        If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.Capital Or e.keyCode = Keys.Tab Or e.keyCode = Keys.Escape Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Then
             Return 
         End If
 
@@ -315,7 +315,7 @@ Partial Public Class Icmal
             giridyazim = .Text
             ' Enter opens the editor on the existing text. Any other key clears the cell and seeds
             ' the editor with the typed character.
-            If e.keyCode = 13 Then
+            If e.keyCode = Keys.Enter Then
                 GridEditorta(Me,AxMSFlexGrid1,TextBox5)
                 ikidefa = True
             Else
