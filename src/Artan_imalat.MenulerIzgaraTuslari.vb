@@ -393,9 +393,9 @@ Partial Public Class Artan_imalat
         If Artanimalat_tablo.Enabled = False Or Artanimalatfiyatteklif.Enabled = False Then Exit Sub
 
         ' Ctrl, Backspace, Shift and Caps Lock (virtual keys 17, 8, 16, 20) don't start an edit.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then Exit Sub
+        If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.Capital Then Exit Sub
         ' Tab, Page Up/Down, End, Home, the arrow keys, Delete and F1 to F12 (virtual keys 9, 33 to 40, 46, 112 to 123) don't start an edit either.
-        If e.keyCode = 9 Or (e.keyCode >= 33 And e.keyCode <= 40) Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 123) Then Exit Sub
+        If e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Or e.keyCode = Keys.Delete Or (e.keyCode >= Keys.F1 And e.keyCode <= Keys.F12) Then Exit Sub
 
         With AxMSFlexGrid1
 
@@ -421,7 +421,7 @@ Partial Public Class Artan_imalat
 
                 ' Enter opens the editor on the current text. Every other key first empties the
                 ' cell and opens the editor with the typed character.
-                If e.keyCode = 13 Then
+                If e.keyCode = Keys.Enter Then
                     GridEditorta(Me, AxMSFlexGrid1, TextBox5)
                     ikidefa = True
                     Exit Sub
