@@ -401,7 +401,7 @@ Partial Public Class Icmal
             .TextMatrix(4, 4) = "GÜN"
             .RowHeight(0) = 10
             Dim CC As Integer
-            Dim IGRAFK, strrr As String
+            Dim dosya, dosyatext As String
             For CC = 1 To .Rows - 1
                 If CC < 6 Then
                     .RowHeight(CC) = 330
@@ -426,16 +426,16 @@ Partial Public Class Icmal
             Next
             ' purinsmuk.met is used when it exists; otherwise the view falls back to purins.met.
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purinsmuk.met") <> "" Then
-                IGRAFK = "purinsmuk.met"
+                dosya = "purinsmuk.met"
             Else
-                IGRAFK = "purins.met"
+                dosya = "purins.met"
             End If
-            strrr = ""
-            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & IGRAFK) <> "" Then
+            dosyatext = ""
+            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya) <> "" Then
                 Err.Clear()
-                FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & IGRAFK, OpenMode.Input, OpenAccess.Read)
+                FileOpen(4, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya, OpenMode.Input, OpenAccess.Read)
                 While Err.Number = 0 AndAlso Not EOF(4)
-                    Input(4, strrr)
+                    Input(4, dosyatext)
                 End While
                 .Col = 0
                 .Row = 6
@@ -445,7 +445,7 @@ Partial Public Class Icmal
                 .RowSel = .Rows - 1
                 ' Data from purinsmuk.met or purins.met passes through Sifre_reg.Sayi_Yazi before
                 ' it is pasted, while isprog.met below is pasted exactly as read.
-                .Clip = Sifre_reg.Sayi_Yazi(strrr)
+                .Clip = Sifre_reg.Sayi_Yazi(dosyatext)
                 FileClose(4)
             End If
             ' Each loaded row has its unit in column 5; moving it into the BİRİM column 4 clears
@@ -454,12 +454,12 @@ Partial Public Class Icmal
                 .TextMatrix(CC, 4) = .TextMatrix(CC, 5)
                 .TextMatrix(CC, 5) = ""
             Next
-            strrr = ""
+            dosyatext = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\isprog.met") <> "" Then
                 Err.Clear()
                 FileOpen(83, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\isprog.met", OpenMode.Input, OpenAccess.Read)
                 While Err.Number = 0 AndAlso Not EOF(83)
-                    Input(83, strrr)
+                    Input(83, dosyatext)
                 End While
                 ' isprog.met is pasted from row 1, so it fills the header rows as well as the body
                 ' of the time-slice columns 5 to 100.
@@ -467,7 +467,7 @@ Partial Public Class Icmal
                 .Row = 1
                 .ColSel = .Cols - 1
                 .RowSel = .Rows - 1
-                .Clip = strrr
+                .Clip = dosyatext
                 FileClose(83)
             End If
             ' Header rows 1 to 4 are copied into AxMSFlexGrid4, shifted 5 columns left, so grid

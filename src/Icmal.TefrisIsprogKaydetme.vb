@@ -102,7 +102,7 @@ Partial Public Class Icmal
             .RowHeight(0) = 10
 
             Dim satir, sutun As Integer
-            Dim Sutunyazi, dosyatext As String
+            Dim dosya, dosyatext As String
 
             For satir = 1 To .Rows - 1
                 If satir < 6 Then .RowHeight(satir) = 330
@@ -134,16 +134,16 @@ Partial Public Class Icmal
 
             ' purrismuk.met is used when it exists; otherwise purris.met is used.
             If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purrismuk.met", FileAttribute.Normal) <> "" Then
-                Sutunyazi = "purrismuk.met"
+                dosya = "purrismuk.met"
             Else
-                Sutunyazi = "purris.met"
+                dosya = "purris.met"
             End If
 
             dosyatext = ""
             ' When the file is missing, the data area stays empty after the Clear above.
-            If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Sutunyazi, FileAttribute.Normal) <> "" Then
+            If Dir$(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya, FileAttribute.Normal) <> "" Then
                 Err.Clear()
-                FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Sutunyazi, OpenMode.Input, OpenAccess.Read)
+                FileOpen(64, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya, OpenMode.Input, OpenAccess.Read)
                 ' The file is written as a single Write field, so the last field read holds the
                 ' whole saved block.
                 While Err.Number = 0 AndAlso Not EOF(64)

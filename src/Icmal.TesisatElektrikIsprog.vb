@@ -123,21 +123,21 @@ Partial Public Class Icmal
                 AxMSFlexGrid4.ColWidth(i - 5) = 330
                 AxMSFlexGrid4.ColAlignment(i - 5) = 4
             Next i
-            Dim DET, YOLYER As String
+            Dim dosya, dosyatext As String
             ' The purtesmuk.met quantity list is used when it exists, otherwise purtes.met.
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purtesmuk.met", vbNormal) <> "" Then
-                DET = "purtesmuk.met"
+                dosya = "purtesmuk.met"
             Else
-                DET = "purtes.met"
+                dosya = "purtes.met"
             End If
-            YOLYER = ""
-            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, vbNormal) <> "" Then
+            dosyatext = ""
+            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya, vbNormal) <> "" Then
                 Err.Clear()
-                FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, OpenMode.Input, OpenAccess.Read)
-                ' Each Input overwrites YOLYER, so only the last field read from the file is used;
+                FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya, OpenMode.Input, OpenAccess.Read)
+                ' Each Input overwrites dosyatext, so only the last field read from the file is used;
                 ' the whole clip must therefore be saved as a single field.
                 Do While Err.Number = 0 AndAlso Not EOF(12)
-                    Input(12, YOLYER)
+                    Input(12, dosyatext)
                 Loop
                 .Col = 0
                 .Row = 6
@@ -145,7 +145,7 @@ Partial Public Class Icmal
                 ' to right from column 0.
                 .ColSel = .Cols - 96
                 .RowSel = .Rows - 1
-                .Clip = Sayi_Yazi(YOLYER)
+                .Clip = Sayi_Yazi(dosyatext)
                 FileClose(12)
             End If
             ' The file's sixth field lands in column 5, the first schedule column; it is moved
@@ -154,20 +154,20 @@ Partial Public Class Icmal
                 .TextMatrix(i, 4) = .TextMatrix(i, 5)
                 .TextMatrix(i, 5) = ""
             Next
-            YOLYER = ""
+            dosyatext = ""
             ' The saved schedule is pasted as-is from row 1, column 5, so it restores the year,
             ' month, week and day header rows as well as the bars.
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tesprog.met", vbNormal) <> "" Then
                 Err.Clear()
                 FileOpen(85, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\tesprog.met", OpenMode.Input, OpenAccess.Read)
                 Do While Err.Number = 0 AndAlso Not EOF(85)
-                    Input(85, YOLYER)
+                    Input(85, dosyatext)
                 Loop
                 .Col = 5
                 .Row = 1
                 .ColSel = .Cols - 1
                 .RowSel = .Rows - 1
-                .Clip = YOLYER
+                .Clip = dosyatext
                 FileClose(85)
             End If
 
@@ -363,46 +363,46 @@ Partial Public Class Icmal
                 AxMSFlexGrid4.ColWidth(i - 5) = 330
                 AxMSFlexGrid4.ColAlignment(i - 5) = 4
             Next i
-            Dim DET, YOLYER As String
+            Dim dosya, dosyatext As String
             ' The purelkmuk.met quantity list is used when it exists, otherwise purelk.met.
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\purelkmuk.met", vbNormal) <> "" Then
-                DET = "purelkmuk.met"
+                dosya = "purelkmuk.met"
             Else
-                DET = "purelk.met"
+                dosya = "purelk.met"
             End If
-            YOLYER = ""
-            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, vbNormal) <> "" Then
+            dosyatext = ""
+            If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya, vbNormal) <> "" Then
                 Err.Clear()
-                FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & DET, OpenMode.Input, OpenAccess.Read)
+                FileOpen(40, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya, OpenMode.Input, OpenAccess.Read)
                 ' Only the last field read survives, so the file must hold the whole clip as a
                 ' single field.
                 Do While Err.Number = 0 AndAlso Not EOF(40)
-                    Input(40, YOLYER)
+                    Input(40, dosyatext)
                 Loop
                 .Col = 0
                 .Row = 6
                 ' 101 - 96 = 5, so the paste covers columns 0 to 5 of rows 6 to 529.
                 .ColSel = .Cols - 96
                 .RowSel = .Rows - 1
-                .Clip = Sayi_Yazi(YOLYER)
+                .Clip = Sayi_Yazi(dosyatext)
                 FileClose(40)
             End If
             For i = 6 To .Rows - 1
                 .TextMatrix(i, 4) = .TextMatrix(i, 5)
                 .TextMatrix(i, 5) = ""
             Next
-            YOLYER = ""
+            dosyatext = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\elkprog.met", vbNormal) <> "" Then
                 Err.Clear()
                 FileOpen(87, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\elkprog.met", OpenMode.Input, OpenAccess.Read)
                 Do While Err.Number = 0 AndAlso Not EOF(87)
-                    Input(87, YOLYER)
+                    Input(87, dosyatext)
                 Loop
                 .Col = 5
                 .Row = 1
                 .ColSel = .Cols - 1
                 .RowSel = .Rows - 1
-                .Clip = YOLYER
+                .Clip = dosyatext
                 FileClose(87)
             End If
 
