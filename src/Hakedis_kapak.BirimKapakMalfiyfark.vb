@@ -152,8 +152,8 @@ Partial Public Class Hakedis_kapak
             .Clear()
             .Cols = 5
             .Rows = 29
-            Dim tgx As String
-            tgx = ""
+            Dim dosyatext As String
+            dosyatext = ""
             Dim birimkapaksayfa As String
             birimkapaksayfa = "birimkapak"
             ' The file name is "birimkapak" plus the payment number, e.g. payment 3 reads
@@ -161,10 +161,10 @@ Partial Public Class Hakedis_kapak
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimkapaksayfa & comboBox1.Text) <> "" Then
                 Err.Clear()
                 FileOpen(56, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimkapaksayfa & comboBox1.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
-                ' Input reads delimited fields, and each pass overwrites tgx, so only the last
+                ' Input reads delimited fields, and each pass overwrites dosyatext, so only the last
                 ' field in the file is kept.
                 While Not EOF(56)
-                    Input(56, tgx)
+                    Input(56, dosyatext)
                     If Err.Number <> 0 Then Exit While
                 End While
                 ' The selection must span (1,1) to the last cell before Clip is set. Clip pastes
@@ -173,13 +173,13 @@ Partial Public Class Hakedis_kapak
                 AxMSFlexGrid2.Row = 1
                 AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
                 AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                AxMSFlexGrid2.Clip = tgx
+                AxMSFlexGrid2.Clip = dosyatext
                 ' File number 56 is closed here so the fallback branch below can open it again.
                 FileClose(56)
                 Call Hakbirimkapaksayfam()
             End If
             ' Fallback: payment 3 with no page of its own reads "birimkapak2".
-            If Trim(tgx) = "" And Val(comboBox1.Text) > 1 Then
+            If Trim(dosyatext) = "" And Val(comboBox1.Text) > 1 Then
 
                 ' ilay is a Byte, so this branch covers payment numbers 2 to 256.
                 Dim ilay As Byte = Val(comboBox1.Text) - 1
@@ -188,14 +188,14 @@ Partial Public Class Hakedis_kapak
                     Err.Clear()
                     FileOpen(56, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimkapaksayfa & ilay.ToString, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                     While Not EOF(56)
-                        Input(56, tgx)
+                        Input(56, dosyatext)
                         If Err.Number <> 0 Then Exit While
                     End While
                     AxMSFlexGrid2.Col = 1
                     AxMSFlexGrid2.Row = 1
                     AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
                     AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                    AxMSFlexGrid2.Clip = tgx
+                    AxMSFlexGrid2.Clip = dosyatext
                     FileClose(56)
                     Call Hakbirimkapaksayfam()
 
@@ -211,7 +211,7 @@ Partial Public Class Hakedis_kapak
             ' No saved page was found for this payment or the previous one, so the form fields
             ' fill the defaults. Each value is written to columns 2-4 so the merged row shows it
             ' once.
-            If Trim(tgx) = "" Then
+            If Trim(dosyatext) = "" Then
                 AxMSFlexGrid1.set_TextMatrix(2, 3, comboBox1.Text & " ve " & comboBox2.Text)
                 AxMSFlexGrid1.set_TextMatrix(3, 3, Year(Now).ToString)
                 AxMSFlexGrid1.set_TextMatrix(4, 2, asisinadi)
@@ -430,19 +430,19 @@ Partial Public Class Hakedis_kapak
             .Clear()
             .Cols = 6
             .Rows = 22
-            Dim tgx As String
-            tgx = ""
+            Dim dosyatext As String
+            dosyatext = ""
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\birimicsayfa" & comboBox1.Text) <> "" Then
                 FileOpen(47, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\birimicsayfa" & comboBox1.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                 While Not EOF(47)
-                    Input(47, tgx)
+                    Input(47, dosyatext)
                 End While
                 AxMSFlexGrid2.Col = 1
                 AxMSFlexGrid2.Row = 1
                 AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
                 AxMSFlexGrid2.RowSel = AxMSFlexGrid2.Rows - 1
-                AxMSFlexGrid2.Clip = tgx
+                AxMSFlexGrid2.Clip = dosyatext
                 FileClose(47)
             End If
         End With
@@ -457,38 +457,38 @@ Partial Public Class Hakedis_kapak
             .Clear()
             .Cols = 5
             .Rows = 22
-            Dim tgx As String
-            tgx = ""
+            Dim dosyatext As String
+            dosyatext = ""
             Dim birimfiyatfark As String
             birimfiyatfark = "birimfiyatfark"
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimfiyatfark & comboBox1.Text) <> "" Then
                 FileOpen(110, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimfiyatfark & comboBox1.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                 While Not EOF(110)
-                    Input(110, tgx)
+                    Input(110, dosyatext)
                 End While
                 AxMSFlexGrid4.Col = 1
                 AxMSFlexGrid4.Row = 1
                 AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
                 AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
-                AxMSFlexGrid4.Clip = tgx
+                AxMSFlexGrid4.Clip = dosyatext
                 FileClose(110)
                 ' True marks a page saved for this payment. The fallback below passes False for a
                 ' page carried over from the previous payment.
                 Call Hakbirimmalfarksayfam(True)
             End If
-            If Trim(tgx) = "" And Val(comboBox1.Text) > 1 Then
+            If Trim(dosyatext) = "" And Val(comboBox1.Text) > 1 Then
                 ' As on the cover page, the Byte limits this fallback to payment numbers 2 to 256.
                 Dim ilay As Byte = Val(comboBox1.Text) - 1
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimfiyatfark & ilay.ToString) <> "" Then
                     FileOpen(110, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & birimfiyatfark & ilay.ToString, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
                     While Not EOF(110)
-                        Input(110, tgx)
+                        Input(110, dosyatext)
                     End While
                     AxMSFlexGrid4.Col = 1
                     AxMSFlexGrid4.Row = 1
                     AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
                     AxMSFlexGrid4.RowSel = AxMSFlexGrid4.Rows - 1
-                    AxMSFlexGrid4.Clip = tgx
+                    AxMSFlexGrid4.Clip = dosyatext
                     FileClose(110)
                     Call Hakbirimmalfarksayfam(False)
                 End If

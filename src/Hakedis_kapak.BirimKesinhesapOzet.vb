@@ -135,17 +135,17 @@ Partial Public Class Hakedis_kapak
         ' the grid shows only the labels.
         If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\birimarkasayfa" & comboBox1.Text) <> "" Then
 
-            Dim Facil As String = ""
+            Dim dosyatext As String = ""
             ' Sized 6 x 21 like AxMSFlexGrid1, so the saved slip text maps onto it cell for cell.
             AxMSFlexGrid3.Clear()
             AxMSFlexGrid3.Cols = 6
             AxMSFlexGrid3.Rows = 21
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\birimkesinhesap") <> "" Then
                 FileOpen(113, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\birimkesinhesap", OpenMode.Input, OpenAccess.Read)
-                ' Each Input call overwrites Facil, so only the last comma-delimited field in the
+                ' Each Input call overwrites dosyatext, so only the last comma-delimited field in the
                 ' file is kept; the file must hold the whole grid text as one field.
                 While Not EOF(113)
-                    Input(113, Facil)
+                    Input(113, dosyatext)
                 End While
                 ' Clip pastes tab-separated columns and CR-separated rows into the selection
                 ' starting at cell (1,1), so the fixed row 0 and column 0 keep their contents.
@@ -153,14 +153,14 @@ Partial Public Class Hakedis_kapak
                 AxMSFlexGrid3.Row = 1
                 AxMSFlexGrid3.ColSel = AxMSFlexGrid3.Cols - 1
                 AxMSFlexGrid3.RowSel = AxMSFlexGrid3.Rows - 1
-                AxMSFlexGrid3.Clip = Facil
+                AxMSFlexGrid3.Clip = dosyatext
                 FileClose(113)
                 Hakbirimkesfissayfames()
             End If
 
-            ' An empty Facil means no saved slip was loaded, so the project name and the cover
+            ' An empty dosyatext means no saved slip was loaded, so the project name and the cover
             ' file for this payment are used instead.
-            If Trim(Facil) = "" Then
+            If Trim(dosyatext) = "" Then
                 AxMSFlexGrid1.set_TextMatrix(1, 2, Sifre_reg.asisinadi)
 
                 With AxMSFlexGrid2
@@ -205,7 +205,7 @@ Partial Public Class Hakedis_kapak
 
             ' True marks the case where the slip is built from the cover and back-page data rather
             ' than from a saved slip.
-            If Trim(Facil) = "" Then
+            If Trim(dosyatext) = "" Then
                 Hakbirimkesfissayfam(True)
             Else
                 Hakbirimkesfissayfam(False)
