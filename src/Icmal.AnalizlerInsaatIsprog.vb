@@ -19,7 +19,7 @@ Partial Public Class Icmal
             End If
         End If
 
-        ' From here on, a failing statement is skipped. A bad number, for example, leaves TOF at
+        ' From here on, a failing statement is skipped. A bad number, for example, leaves miktar at
         ' its previous value, and entries past row 999 are not written.
         On Error Resume Next
         TextBox1.Text = TextBox1.Text + " /sıralı analiz girdileri(rayiçler) listesi"
@@ -65,8 +65,8 @@ Partial Public Class Icmal
             .ColWidth(7) = 1450
             .ColAlignment(7) = 4
             Dim CC, ACC, ARR As Integer
-            Dim VTF As String
-            Dim TOF As Double
+            Dim pozno As String
+            Dim miktar As Double
             ' Row height follows TextBox5's font size, while the grid font is taken from TextBox1.
             If TextBox5.Font.Size <= 10 Then
                 For CC = 1 To .Rows - 1
@@ -104,19 +104,19 @@ Partial Public Class Icmal
                 For ARR = 1 To AxMSFlexGrid2.Rows - 1
                     If AxMSFlexGrid2.TextMatrix(ARR, 9) = "İstenecek" Then
                         ACC = ACC + 1
-                        TOF = 0
+                        miktar = 0
                         .TextMatrix(ACC, 1) = ACC
                         .TextMatrix(ACC, 2) = AxMSFlexGrid2.TextMatrix(ARR, 2)
                         ' The source supplies the rate number in column 2, the quantity in column
                         ' 5 and the unit price in column 6.
-                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2))
+                        pozno = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2))
                         .TextMatrix(ACC, 3) = AxMSFlexGrid2.TextMatrix(ARR, 3)
                         .TextMatrix(ACC, 4) = AxMSFlexGrid2.TextMatrix(ARR, 4)
                         .TextMatrix(ACC, 5) = AxMSFlexGrid2.TextMatrix(ARR, 6)
                         If Trim(AxMSFlexGrid2.TextMatrix(ARR, 5)) <> "" Then
-                            TOF = Convert.ToDouble(AxMSFlexGrid2.TextMatrix(ARR, 5))
+                            miktar = Convert.ToDouble(AxMSFlexGrid2.TextMatrix(ARR, 5))
                         End If
-                        .TextMatrix(ACC, 6) = TOF.ToString
+                        .TextMatrix(ACC, 6) = miktar.ToString
                         .TextMatrix(ACC, 7) = AxMSFlexGrid2.TextMatrix(ARR, 9)
                         ' The rows already used are blanked, column 9 included, so the outer loop
                         ' never lists them again.
@@ -129,13 +129,13 @@ Partial Public Class Icmal
                         AxMSFlexGrid2.TextMatrix(ARR, 8) = ""
                         AxMSFlexGrid2.TextMatrix(ARR, 9) = ""
                         For k As Integer = ARR + 1 To AxMSFlexGrid2.Rows - 1
-                            ' VTF keeps the first row's number trimmed, as later rows are
+                            ' pozno keeps the first row's number trimmed, as later rows are
                             ' trimmed before comparing, so a later row merges when the trimmed
                             ' texts match.
-                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)) = VTF Then
+                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)) = pozno Then
                                 If Trim(AxMSFlexGrid2.TextMatrix(k, 5)) <> "" Then
-                                    TOF = TOF + Convert.ToDouble(AxMSFlexGrid2.TextMatrix(k, 5))
-                                    .TextMatrix(ACC, 6) = TOF.ToString
+                                    miktar = miktar + Convert.ToDouble(AxMSFlexGrid2.TextMatrix(k, 5))
+                                    .TextMatrix(ACC, 6) = miktar.ToString
                                 End If
                                 AxMSFlexGrid2.TextMatrix(k, 2) = ""
                                 AxMSFlexGrid2.TextMatrix(k, 3) = ""
@@ -152,19 +152,19 @@ Partial Public Class Icmal
                 For ARR = 1 To AxMSFlexGrid2.Rows - 1
                     If AxMSFlexGrid2.TextMatrix(ARR, 9) = "İstenil- miyecek" Then
                         ACC = ACC + 1
-                        TOF = 0
+                        miktar = 0
                         .TextMatrix(ACC, 1) = ACC
                         .TextMatrix(ACC, 2) = AxMSFlexGrid2.TextMatrix(ARR, 2)
-                        VTF = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2))
+                        pozno = Trim(AxMSFlexGrid2.TextMatrix(ARR, 2))
                         .TextMatrix(ACC, 3) = AxMSFlexGrid2.TextMatrix(ARR, 3)
                         .TextMatrix(ACC, 4) = AxMSFlexGrid2.TextMatrix(ARR, 4)
                         .TextMatrix(ACC, 5) = AxMSFlexGrid2.TextMatrix(ARR, 6)
                         ' In this pass a non-numeric quantity in the first row leaves the total at
                         ' 0, whereas the first pass only checks for blank text.
                         If IsNumeric(AxMSFlexGrid2.TextMatrix(ARR, 5)) Then
-                            TOF = Convert.ToDouble(AxMSFlexGrid2.TextMatrix(ARR, 5))
+                            miktar = Convert.ToDouble(AxMSFlexGrid2.TextMatrix(ARR, 5))
                         End If
-                        .TextMatrix(ACC, 6) = TOF.ToString
+                        .TextMatrix(ACC, 6) = miktar.ToString
                         ' The status is shown without the hyphen that the stored value carries.
                         .TextMatrix(ACC, 7) = "İstenilmiyecek"
                         AxMSFlexGrid2.TextMatrix(ARR, 2) = ""
@@ -176,10 +176,10 @@ Partial Public Class Icmal
                         AxMSFlexGrid2.TextMatrix(ARR, 8) = ""
                         AxMSFlexGrid2.TextMatrix(ARR, 9) = ""
                         For k As Integer = ARR + 1 To AxMSFlexGrid2.Rows - 1
-                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenil- miyecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)) = VTF Then
+                            If AxMSFlexGrid2.TextMatrix(k, 9) = "İstenil- miyecek" And Trim(AxMSFlexGrid2.TextMatrix(k, 2)) = pozno Then
                                 If Trim(AxMSFlexGrid2.TextMatrix(k, 5)) <> "" Then
-                                    TOF = TOF + Convert.ToDouble(AxMSFlexGrid2.TextMatrix(k, 5))
-                                    .TextMatrix(ACC, 6) = TOF.ToString
+                                    miktar = miktar + Convert.ToDouble(AxMSFlexGrid2.TextMatrix(k, 5))
+                                    .TextMatrix(ACC, 6) = miktar.ToString
                                 End If
                                 AxMSFlexGrid2.TextMatrix(k, 2) = ""
                                 AxMSFlexGrid2.TextMatrix(k, 3) = ""
