@@ -16,9 +16,7 @@ Partial Public Class Hakedis_kapak
             Agbag()
             If bagyokdevam = False Then Exit Sub
         End If
-        Dim Bak As Byte
-        Bak = Gorsifirla()
-        If Bak > 0 Then mukayeselimi = True
+        If Gorsifirla() > 0 Then mukayeselimi = True
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met") <> Nothing Then
             ' This is a random-access file with 200-byte records, so the position in the file
             ' alone decides which field a record holds.
