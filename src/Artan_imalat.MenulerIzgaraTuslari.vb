@@ -5,14 +5,11 @@ Partial Public Class Artan_imalat
         On Error Resume Next
 
         Dim i As Integer
-        Dim Flex0 As Integer
-
-        Flex0 = AxMSFlexGrid1.FixedRows
 
         ' This scan walks up from the last row to the last row with any non-blank cell in columns
         ' 1 and beyond. If every row is blank, yz1 ends at FixedRows - 1. yz1 is not local, and
         ' Onizyazdir reads the same value.
-        For yz1 = AxMSFlexGrid1.Rows - 1 To Flex0 Step -1
+        For yz1 = AxMSFlexGrid1.Rows - 1 To AxMSFlexGrid1.FixedRows Step -1
             For i = 1 To AxMSFlexGrid1.Cols - 1
                 If Trim(AxMSFlexGrid1.TextMatrix(yz1, i)) <> "" Then Exit For
             Next i
