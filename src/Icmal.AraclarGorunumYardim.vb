@@ -251,13 +251,11 @@ Partial Public Class Icmal
     ''' </summary>
     Private Sub WordBelgesineDonMenu_Click(sender As Object, e As EventArgs) Handles WordBelgesineDonMenu.Click
         On Error Resume Next
-        Dim yk As Integer, j As Integer, ys As Integer, ysira As Integer
+        Dim j As Integer, ys As Integer
         ' Scans upward from the bottom row to the last row with any non-blank cell in columns 1
         ' onward. yz1 is left on that row. If every row is blank, it ends one above the first
         ' non-fixed row.
-        yk = AxMSFlexGrid1.Rows - 1
-        ysira = AxMSFlexGrid1.FixedRows
-        For yz1 = yk To ysira Step -1
+        For yz1 = AxMSFlexGrid1.Rows - 1 To AxMSFlexGrid1.FixedRows Step -1
             ys = AxMSFlexGrid1.Cols - 1
             For j = 1 To ys
                 If Trim(AxMSFlexGrid1.TextMatrix(yz1, j)) <> "" Then
