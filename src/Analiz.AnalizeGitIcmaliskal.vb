@@ -52,7 +52,7 @@ Partial Public Class Analiz
                     ' ASCII letters case-insensitively and treats % and _ inside the value as
                     ' wildcards. UNION drops rows that are identical in both tables.
                     adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiinsaat WHERE Poz_No Like @PozNo AND Poz_Fiyat_Tarihi=@Tarih UNION SELECT * FROM Veribankasiinsaat2 WHERE Poz_No Like @PozNo AND Poz_Fiyat_Tarihi=@Tarih", baglanti)
-                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2).ToString))
+                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2)))
                     ' If() substitutes an empty string only when the array slot is Nothing. An
                     ' index past the end of yenitarih throws, and the Catch below reports it in a
                     ' message box.
@@ -102,7 +102,7 @@ Partial Public Class Analiz
                         yenipozmi = True
                         veriadi = "Veribankasiinsaat2"
                         Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
-                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2).ToString, .get_TextMatrix(.Row, 3).ToString, .get_TextMatrix(.Row, 4).ToString, .get_TextMatrix(.Row, 6).ToString, " ", yenitarih(sutun), "25"})
+                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2), .get_TextMatrix(.Row, 3), .get_TextMatrix(.Row, 4), .get_TextMatrix(.Row, 6), " ", yenitarih(sutun), "25"})
                     End If
 
                 ElseIf Tesisat.Enabled = 0 Then
@@ -119,7 +119,7 @@ Partial Public Class Analiz
 
                     table.Clear()
                     adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasitesisat WHERE Poz_No Like @PozNo AND Poz_Fiyat_Tarihi=@Tarih UNION SELECT * FROM Veribankasitesisat2 WHERE Poz_No Like @PozNo AND Poz_Fiyat_Tarihi=@Tarih", baglanti)
-                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2).ToString))
+                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2)))
                     adaptor.SelectCommand.Parameters.AddWithValue("@Tarih", If(yenitarih(sutun), ""))
                     adaptor.Fill(table)
                     tesisatmi = True
@@ -150,7 +150,7 @@ Partial Public Class Analiz
                         yenipozmi = True
                         Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
                         veriadi = "Veribankasitesisat2"
-                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2).ToString, .get_TextMatrix(.Row, 3).ToString, .get_TextMatrix(.Row, 4).ToString, .get_TextMatrix(.Row, 6).ToString, " ", yenitarih(sutun), "25", " "})
+                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2), .get_TextMatrix(.Row, 3), .get_TextMatrix(.Row, 4), .get_TextMatrix(.Row, 6), " ", yenitarih(sutun), "25", " "})
                     End If
 
 
@@ -168,7 +168,7 @@ Partial Public Class Analiz
 
                     table.Clear()
                     adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasielektrik WHERE Poz_No Like @PozNo AND Poz_Fiyat_Tarihi=@Tarih UNION SELECT * FROM Veribankasielektrik2 WHERE Poz_No Like @PozNo AND Poz_Fiyat_Tarihi=@Tarih", baglanti)
-                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2).ToString))
+                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2)))
                     adaptor.SelectCommand.Parameters.AddWithValue("@Tarih", If(yenitarih(sutun), ""))
                     adaptor.Fill(table)
                     tesisatmi = True
@@ -196,7 +196,7 @@ Partial Public Class Analiz
                         yenipozmi = True
                         Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
                         veriadi = "Veribankasielektrik2"
-                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2).ToString, .get_TextMatrix(.Row, 3).ToString, .get_TextMatrix(.Row, 4).ToString, .get_TextMatrix(.Row, 6).ToString, " ", yenitarih(sutun), "25", " "})
+                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2), .get_TextMatrix(.Row, 3), .get_TextMatrix(.Row, 4), .get_TextMatrix(.Row, 6), " ", yenitarih(sutun), "25", " "})
                     End If
 
                 ElseIf Tefris.Enabled = 0 Then
@@ -214,7 +214,7 @@ Partial Public Class Analiz
                     ' Furnishing reads a single table, so veriadi is always Veribankasitefris
                     ' whatever the Poz_Kitaplik_Sirasi value.
                     adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasitefris WHERE Poz_No Like @PozNo AND Poz_Fiyat_Tarihi=@Tarih", baglanti)
-                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2).ToString))
+                    adaptor.SelectCommand.Parameters.AddWithValue("@PozNo", Trim(.get_TextMatrix(.Row, 2)))
                     adaptor.SelectCommand.Parameters.AddWithValue("@Tarih", If(yenitarih(sutun), ""))
                     adaptor.Fill(table)
                     tesisatmi = False
@@ -241,7 +241,7 @@ Partial Public Class Analiz
                         yenipozmi = True
                         Veribank_analiz.Text = "VERİ BANKASI ANALİZ /ÖZEL POZLARINIZ"
                         veriadi = "Veribankasitefris"
-                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2).ToString, .get_TextMatrix(.Row, 3).ToString, .get_TextMatrix(.Row, 4).ToString, .get_TextMatrix(.Row, 6).ToString, " ", yenitarih(sutun), "25"})
+                        Veribank_analiz.Aktar(New String() {.get_TextMatrix(.Row, 2), .get_TextMatrix(.Row, 3), .get_TextMatrix(.Row, 4), .get_TextMatrix(.Row, 6), " ", yenitarih(sutun), "25"})
                     End If
                 End If
                 ' Saving is disabled once the current year is more than three years past yilad.

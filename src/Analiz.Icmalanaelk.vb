@@ -47,7 +47,7 @@ Partial Public Class Analiz
 
                 ' UNION searches both data banks and drops duplicate rows.
                 adaptor22.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasielektrik WHERE Poz_No=@pozno AND Poz_Birim_Fiyati=@pozfiyat UNION SELECT * FROM Veribankasielektrik2 WHERE Poz_No=@pozno AND Poz_Birim_Fiyati=@pozfiyat", baglanti)
-                adaptor22.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(x, 2).ToString))
+                adaptor22.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(x, 2)))
                 adaptor22.SelectCommand.Parameters.AddWithValue("@pozfiyat", pozfiyat)
                 adaptor22.Fill(table22)
 
@@ -65,7 +65,7 @@ Partial Public Class Analiz
                 ' No wildcards are added, but a % or _ inside the code itself still acts as a LIKE
                 ' wildcard.
                 adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Analizlerelektrik WHERE Poz_No LIKE @pozno", baglanti) 'ANALIZLER
-                adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(x, 2).ToString))
+                adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(x, 2)))
                 adaptor.Fill(table)
                 For Each r As DataRow In table.Rows
                     If Trim(r.Item("Rayic_No")) <> "" Then
@@ -105,7 +105,7 @@ Partial Public Class Analiz
                         ' Each analysed material is looked up as an item code in the same table. A
                         ' hit means it has its own analysis. Only one level is expanded.
                         adaptor11.SelectCommand = New SQLiteCommand("SELECT * FROM Analizlerelektrik WHERE Poz_No LIKE @pozno", baglanti)
-                        adaptor11.SelectCommand.Parameters.AddWithValue("@pozno", Trim(sonuc.TextMatrix(satir, 2).ToString))
+                        adaptor11.SelectCommand.Parameters.AddWithValue("@pozno", Trim(sonuc.TextMatrix(satir, 2)))
                         adaptor11.Fill(table11)
 
                         ilkdongu = True

@@ -45,7 +45,7 @@ Partial Public Class Analiz
 
                 table22.Clear()
                 adaptor22.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasitefris WHERE Poz_No=@pozno AND Poz_Birim_Fiyati=@fiyat", baglanti)
-                adaptor22.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(n, 2).ToString))
+                adaptor22.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(n, 2)))
                 adaptor22.SelectCommand.Parameters.AddWithValue("@fiyat", Rayic_Birim_Fiyati)
                 adaptor22.Fill(table22)
                 ' If several rows match, the last row's date wins.
@@ -60,7 +60,7 @@ Partial Public Class Analiz
                 ' LIKE without wildcards matches like =, but ignores ASCII case. A % or _ in a poz
                 ' number acts as a wildcard.
                 adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Analizlertefris WHERE Poz_No LIKE @pozno", baglanti)
-                adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(n, 2).ToString))
+                adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(n, 2)))
                 adaptor.Fill(table)
                 Dim dr As DataRow
                 For Each dr In table.Rows
@@ -110,7 +110,7 @@ Partial Public Class Analiz
                         ' subcomponents are not looked up again.
                         table11.Clear()
                         adaptor11.SelectCommand = New SQLiteCommand("SELECT * FROM Analizlertefris WHERE Poz_No LIKE @pozno", baglanti)
-                        adaptor11.SelectCommand.Parameters.AddWithValue("@pozno", Trim(msf.TextMatrix(her, 2).ToString))
+                        adaptor11.SelectCommand.Parameters.AddWithValue("@pozno", Trim(msf.TextMatrix(her, 2)))
                         adaptor11.Fill(table11)
                         ' fiyatat makes sure the component's own amount is taken off the total
                         ' only once, before its subcomponents are added.

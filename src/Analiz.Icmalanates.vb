@@ -47,7 +47,7 @@ Partial Public Class Analiz
                 ' Cleared before each Fill so rows from the previous item are not kept.
                 table22.Clear()
                 Dim komut22 As New SQLiteCommand("SELECT * FROM Veribankasitesisat WHERE Poz_No=@PozNo AND Poz_Birim_Fiyati=@PozFiyat UNION SELECT * FROM Veribankasitesisat2 WHERE Poz_No=@PozNo AND Poz_Birim_Fiyati=@PozFiyat", baglanti)
-                komut22.Parameters.AddWithValue("@PozNo", Trim(AxMSFlexGrid2.TextMatrix(i, 2).ToString))
+                komut22.Parameters.AddWithValue("@PozNo", Trim(AxMSFlexGrid2.TextMatrix(i, 2)))
                 komut22.Parameters.AddWithValue("@PozFiyat", pozfiyat)
                 adaptor22.SelectCommand = komut22
                 adaptor22.Fill(table22)
@@ -64,7 +64,7 @@ Partial Public Class Analiz
                 table.Clear()
                 ' LIKE without wildcards matches the whole value, ignoring ASCII case in SQLite.
                 Dim komut As New SQLiteCommand("SELECT * FROM Analizlertesisat WHERE Poz_No Like @PozNo", baglanti)
-                komut.Parameters.AddWithValue("@PozNo", Trim(AxMSFlexGrid2.TextMatrix(i, 2).ToString))
+                komut.Parameters.AddWithValue("@PozNo", Trim(AxMSFlexGrid2.TextMatrix(i, 2)))
                 adaptor.SelectCommand = komut
                 adaptor.Fill(table)
 
@@ -110,7 +110,7 @@ Partial Public Class Analiz
                         ' A component that has rows of its own in Analizlertesisat is expanded one
                         ' level further; sub-components are not expanded again.
                         Dim komut11 As New SQLiteCommand("SELECT * FROM Analizlertesisat WHERE Poz_No LIKE @PozNo", baglanti)
-                        komut11.Parameters.AddWithValue("@PozNo", Trim(msflexgrid2.TextMatrix(satirsay, 2).ToString))
+                        komut11.Parameters.AddWithValue("@PozNo", Trim(msflexgrid2.TextMatrix(satirsay, 2)))
                         adaptor11.SelectCommand = komut11
                         adaptor11.Fill(table11)
                         ' This flag makes the component's own amount leave the total once, however

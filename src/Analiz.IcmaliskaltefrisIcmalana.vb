@@ -89,7 +89,7 @@ Partial Public Class Analiz
                     fiyat = Trim(AxMSFlexGrid2.TextMatrix(i, 6)).Replace(",", ".")
                     table22.Clear()
                     adaptor22.SelectCommand = New SQLiteCommand("SELECT * FROM Veribankasiinsaat WHERE Poz_No=@pozno AND Poz_Birim_Fiyati=@fiyat UNION SELECT * FROM Veribankasiinsaat2 WHERE Poz_No=@pozno AND Poz_Birim_Fiyati=@fiyat", baglanti)
-                    adaptor22.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2).ToString()))
+                    adaptor22.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2)))
                     adaptor22.SelectCommand.Parameters.AddWithValue("@fiyat", fiyat)
                     adaptor22.Fill(table22)
                     For Each drow As DataRow In table22.Rows
@@ -103,7 +103,7 @@ Partial Public Class Analiz
                     'aynipoz göstermek için
                     table.Clear()
                     adaptor.SelectCommand = New SQLiteCommand("SELECT * FROM Analizler WHERE Poz_No LIKE @pozno UNION SELECT * FROM Analizler2 WHERE Poz_No LIKE @pozno", baglanti)
-                    adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2).ToString()))
+                    adaptor.SelectCommand.Parameters.AddWithValue("@pozno", Trim(AxMSFlexGrid2.TextMatrix(i, 2)))
                     adaptor.Fill(table)
                     For Each drow As DataRow In table.Rows
                         If Trim(drow("Rayic_No")) = "" Then
@@ -144,7 +144,7 @@ Partial Public Class Analiz
 
                             table11.Clear()
                             adaptor11.SelectCommand = New SQLiteCommand("SELECT * FROM Analizler WHERE Poz_No LIKE @pozno UNION SELECT * FROM Analizler2 WHERE Poz_No LIKE @pozno", baglanti)
-                            adaptor11.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(satir, 2).ToString()))
+                            adaptor11.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(satir, 2)))
                             adaptor11.Fill(table11)
                             birbaskapoz = True
                             ' The parent amount is taken now, because satir moves on to the child
@@ -195,7 +195,7 @@ Partial Public Class Analiz
 
                                     table33.Clear()
                                     adaptor33.SelectCommand = New SQLiteCommand("SELECT * FROM Analizler WHERE Poz_No LIKE @pozno UNION SELECT * FROM Analizler2 WHERE Poz_No LIKE @pozno", baglanti)
-                                    adaptor33.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(satir, 2).ToString()))
+                                    adaptor33.SelectCommand.Parameters.AddWithValue("@pozno", Trim(.TextMatrix(satir, 2)))
                                     adaptor33.Fill(table33)
                                     birbaskapoz2 = True
                                     ' Same capture as circetKat, one level deeper. Rows at this
