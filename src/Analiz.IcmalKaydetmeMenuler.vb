@@ -226,7 +226,6 @@ Partial Class Analiz
         ' the end is skipped too.
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim txtbox As Object
         With AxMSFlexGrid1
             ' Output mode replaces any earlier analizins.met. Each summary file uses its own file
             ' number, 136 to 139.
@@ -239,9 +238,8 @@ Partial Class Analiz
             .RowSel = .Rows - 1
             ' Clip returns the selected cells as one string, with tabs between columns and
             ' carriage returns between rows.
-            txtbox = .Clip
             ' Write stores the text in quotes, as one field.
-            Write(136, txtbox) ' Yaz dosyaya
+            Write(136, .Clip) ' Yaz dosyaya
             FileClose(136) ' Close file.
         End With
         ' The folder path is set back to galrotiadosya1 after every save attempt, including a
@@ -252,15 +250,13 @@ Partial Class Analiz
     Public Sub Kaydet_tesisatanaliz()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim txtbox As Object
         With AxMSFlexGrid1
             FileOpen(137, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\analiztes.met", OpenMode.Output, OpenAccess.Write) ' Open file.
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1     ' Extend selection.
             .RowSel = .Rows - 1
-            txtbox = .Clip
-            Write(137, txtbox) ' Write to file.
+            Write(137, .Clip) ' Write to file.
             FileClose(137) ' Close file.
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -269,15 +265,13 @@ Partial Class Analiz
     Public Sub Kaydet_elkanaliz()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim txtbox As Object
         With AxMSFlexGrid1
             FileOpen(138, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\analizelk.met", OpenMode.Output, OpenAccess.Write) ' Open file.
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1     ' Extend selection.
             .RowSel = .Rows - 1
-            txtbox = .Clip
-            Write(138, txtbox) ' Write to file.
+            Write(138, .Clip) ' Write to file.
             FileClose(138) ' Close file.
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -286,15 +280,13 @@ Partial Class Analiz
     Public Sub Kaydet_tefanaliz()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim txtbox As Object
         With AxMSFlexGrid1
             FileOpen(139, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\analizris.met", OpenMode.Output, OpenAccess.Write) ' Open file.
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1     ' Extend selection.
             .RowSel = .Rows - 1
-            txtbox = .Clip
-            Write(139, txtbox) ' Write to file.
+            Write(139, .Clip) ' Write to file.
             FileClose(139) ' Close file.
         End With
         galrotiadosyayolu = galrotiadosya1
