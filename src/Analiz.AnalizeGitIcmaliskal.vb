@@ -23,8 +23,8 @@ Partial Public Class Analiz
 
                 ' The data bank form is closed before the analysis form is shown and filled.
                 Veri_bankasi.Close()
-                ' State 0 is ConnectionState.Closed. An already open connection is reused.
-                If baglanti.State = 0 Then baglanti.Open()
+                ' An already open connection is reused.
+                If baglanti.State = ConnectionState.Closed Then baglanti.Open()
                 ' The shared DataSet is emptied before each lookup so rows from the previous
                 ' double-click do not carry over.
                 ds.Clear()

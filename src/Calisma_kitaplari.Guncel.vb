@@ -65,9 +65,8 @@ Partial Public Class Calisma_kitaplari
             ' missing, nothing is copied and no message appears, but the Finally still vacuums the
             ' local database and records its date.
             If Dir(Application.StartupPath & "\" & karsilas.Substring(71, 13) & ".s3db") <> "" Then
-                ' State 0 is ConnectionState.Closed; the check avoids opening an already open
-                ' connection.
-                If baglanti1.State = 0 Then
+                ' The check avoids opening an already open connection.
+                If baglanti1.State = ConnectionState.Closed Then
                     baglanti1.Open()
                 End If
                 tablo_ismi = "VeriBenkasiKitaplari"
@@ -146,7 +145,7 @@ Partial Public Class Calisma_kitaplari
 
                 ' The local database is opened only after all five bundled listings are in memory.
                 ' Each listing is then compared with its local table, one group at a time.
-                If baglanti2.State = 0 Then
+                If baglanti2.State = ConnectionState.Closed Then
                     baglanti2.Open()
                 End If
                 tablo_ismi = "VeriBankasiKitaplari"
