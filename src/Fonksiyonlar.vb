@@ -1367,7 +1367,7 @@ Module Fonksiyonlar
                                 kar = Mid(Trim(msflex.TextMatrix(r1, c1)), sayi, 1)
                                 ' A double quote becomes two apostrophes, CR and LF are removed,
                                 ' and the result is trimmed.
-                                If kar = Chr(34) Then
+                                If kar = ControlChars.Quote Then
                                     artistr = artistr & "''"
                                 ElseIf kar = vbLf Or kar = vbCr Then
                                     kar = ""
@@ -1692,7 +1692,7 @@ Module Fonksiyonlar
                                 kar = Mid(Trim(.TextMatrix(r1, c1)), sayi, 1)
                                 ' A double quote becomes two apostrophes, so 5" is stored as 5''.
                                 ' Line breaks inside a cell are removed.
-                                If kar = Chr(34) Then
+                                If kar = ControlChars.Quote Then
                                     artistr = artistr & "''"
                                 ElseIf kar = vbLf Or kar = vbLf Or kar = vbCr Then
                                     kar = ""
@@ -1785,7 +1785,7 @@ Module Fonksiyonlar
                             For sayi = 1 To uz
 
                                 kar = Mid(Trim(.TextMatrix(r1, c1)), sayi, 1)
-                                If kar = Chr(34) Then
+                                If kar = ControlChars.Quote Then
                                     artistr = artistr & "''"
                                 ElseIf kar = vbLf Or kar = vbLf Or kar = vbCr Then
                                     kar = ""
@@ -1867,7 +1867,7 @@ Module Fonksiyonlar
                         If uz > 0 Then
                             For sayi = 1 To uz
                                 kar = Mid(Trim(.TextMatrix(r1, c1)), sayi, 1)
-                                If kar = Chr(34) Then
+                                If kar = ControlChars.Quote Then
                                     kar = ""
                                 ElseIf kar = vbLf Or kar = vbCr Then
                                     kar = ""
@@ -1964,7 +1964,7 @@ Module Fonksiyonlar
                         If uz > 0 Then
                             For sayi = 1 To uz
                                 kar = Mid(Trim(.TextMatrix(r1, c1)), sayi, 1)
-                                If kar = Chr(34) Then
+                                If kar = ControlChars.Quote Then
                                     kar = ""
                                 ElseIf kar = vbLf Or kar = vbCr Then
                                     ' A CR immediately followed by LF ends two pieces, so it
@@ -2033,7 +2033,7 @@ Module Fonksiyonlar
                         If uz > 0 Then
                             For sayi = 1 To uz
                                 kar = Mid(Trim(.TextMatrix(r1, c1)), sayi, 1)
-                                If kar = Chr(34) Then
+                                If kar = ControlChars.Quote Then
                                     kar = ""
                                 ElseIf kar = " " Then
                                     kar = ""

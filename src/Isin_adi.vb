@@ -49,7 +49,7 @@ Public Class Isin_adi
             End If
             ' Quote, apostrophe, slashes, colon, asterisk, question mark, angle brackets and pipe
             ' become dots, and CR LF pairs are removed, so the name is valid as a folder name.
-            belge = Replace(belge, Chr(34), ".") : belge = Replace(belge, Chr(39), ".") : belge = Replace(belge, Chr(92), ".") : belge = Replace(belge, Chr(47), ".") : belge = Replace(belge, Chr(58), ".") : belge = Replace(belge, Chr(42), ".") : belge = Replace(belge, Chr(63), ".") : belge = Replace(belge, Chr(60), ".") : belge = Replace(belge, Chr(62), ".") : belge = Replace(belge, Chr(124), ".") : belge = Replace(belge, vbCrLf, "")
+            belge = Replace(belge, ControlChars.Quote, ".") : belge = Replace(belge, Chr(39), ".") : belge = Replace(belge, Chr(92), ".") : belge = Replace(belge, Chr(47), ".") : belge = Replace(belge, Chr(58), ".") : belge = Replace(belge, Chr(42), ".") : belge = Replace(belge, Chr(63), ".") : belge = Replace(belge, Chr(60), ".") : belge = Replace(belge, Chr(62), ".") : belge = Replace(belge, Chr(124), ".") : belge = Replace(belge, vbCrLf, "")
             Dim filename As String
             ' The duplicate check compares the cut and cleaned name with each entry in the jobs
             ' folder, ignoring letter case.
@@ -112,7 +112,7 @@ Public Class Isin_adi
                 If Trim(TextBox1.Text) = filename AndAlso filename <> Sifre_reg.isinadi Then MsgBox("ZATEN AYNI ADI TAŞIYAN İŞ DOSYASI VAR LÜTFEN DEĞİŞTİRİN", vbOKOnly + MsgBoxStyle.Critical, "İş adı aynı") : TextBox1.Focus() : Exit Sub
                 filename = Dir()  ' Get next entry.
             Loop
-            belge = Replace(belge, Chr(34), ".") : belge = Replace(belge, Chr(39), ".") : belge = Replace(belge, Chr(92), ".") : belge = Replace(belge, Chr(47), ".") : belge = Replace(belge, Chr(58), ".") : belge = Replace(belge, Chr(42), ".") : belge = Replace(belge, Chr(63), ".") : belge = Replace(belge, Chr(60), ".") : belge = Replace(belge, Chr(62), ".") : belge = Replace(belge, Chr(124), ".") : belge = Replace(belge, vbCrLf, "")
+            belge = Replace(belge, ControlChars.Quote, ".") : belge = Replace(belge, Chr(39), ".") : belge = Replace(belge, Chr(92), ".") : belge = Replace(belge, Chr(47), ".") : belge = Replace(belge, Chr(58), ".") : belge = Replace(belge, Chr(42), ".") : belge = Replace(belge, Chr(63), ".") : belge = Replace(belge, Chr(60), ".") : belge = Replace(belge, Chr(62), ".") : belge = Replace(belge, Chr(124), ".") : belge = Replace(belge, vbCrLf, "")
             ' If the cleaned name is unchanged, nothing is renamed and the form just closes.
             If Sifre_reg.isinadi <> belge Then
                 inputmsg = ""
@@ -171,9 +171,9 @@ Public Class Isin_adi
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
         On Error Resume Next
         ' Line feeds and Ctrl+V are dropped, and a double quote is typed as an apostrophe.
-        If e.KeyChar = Chr(10) Then e.KeyChar = Chr(0)
-        If e.KeyChar = Chr(22) Then e.KeyChar = Chr(0)
-        If e.KeyChar = Chr(34) Then
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = Chr(22) Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = ControlChars.Quote Then
             e.KeyChar = "'"c
 
         End If
