@@ -55,8 +55,8 @@ Partial Public Class Calisma_kitaplari
             ' comparison page can be entered.
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icmal.met", FileAttribute.Normal) <> "" Or Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icmaltekliffiy.met", FileAttribute.Normal) <> "" Then
                 Sifre_reg.mesaj = CStr(MsgBox("MUKAYESELİ SAYFASINA GİRİŞ YAPMAK ÜZERESİNİZ. BUNDAN SONRA MUKAYESELİ SAYFASINDAN GİRİŞ YAPARAK ÇALIŞACAKSINIZ.", MsgBoxStyle.YesNo))
-                ' Answering No (7) leaves the user on this form.
-                If Sifre_reg.mesaj = 7 Then
+                ' Answering No leaves the user on this form.
+                If Sifre_reg.mesaj = vbNo Then
                     Exit Sub
                 End If
                 If Sifre_reg.dosyasifreonay = sifrekaydi Or Not Sifrevarmi Then
@@ -118,7 +118,7 @@ Partial Public Class Calisma_kitaplari
             End If
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icmal.met", FileAttribute.Normal) <> "" Or Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icmaltekliffiy.met", FileAttribute.Normal) <> "" Then
                 Sifre_reg.mesaj = CStr(MsgBox("MUKAYESELİ SAYFASINA GİRİŞ YAPMAK ÜZERESİNİZ. BUNDAN SONRA MUKAYESELİ SAYFASINDAN GİRİŞ YAPARAK ÇALIŞACAKSINIZ.", MsgBoxStyle.YesNo))
-                If Sifre_reg.mesaj = 7 Then
+                If Sifre_reg.mesaj = vbNo Then
                     Exit Sub
                 End If
                 If Sifre_reg.dosyasifreonay = sifrekaydi Or Not Sifrevarmi Then
@@ -157,8 +157,7 @@ Partial Public Class Calisma_kitaplari
         ElseIf Gorsifirla() = 1 Or Gorsifirla() = 5 Then
             If Sifre_reg.dosyasifreonay = sifrekaydi Or Not Sifrevarmi Then
                 Sifre_reg.mesaj = CStr(MsgBox("MUKAYESELİ VERİLERİNİZ SİLİNECEK DEVAM ETMEK İSTİYORMUSUNUZ ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "MUKAYESELİ SIFIRLA"))
-                ' MsgBox returns 6 for Yes and 7 for No.
-                If Sifre_reg.mesaj = 6 Then
+                If Sifre_reg.mesaj = vbYes Then
                     onaylandi = True
                 End If
             End If
@@ -170,7 +169,7 @@ Partial Public Class Calisma_kitaplari
                     Exit Sub
                 End If
                 Sifre_reg.mesaj = CStr(MsgBox("MUKAYESELİ VERİLERİNİZ SİLİNECEK DEVAM ETMEK İSTİYORMUSUNUZ ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "MUKAYESELİ SIFIRLA"))
-                If Sifre_reg.mesaj <> 6 Then
+                If Sifre_reg.mesaj <> vbYes Then
                     Exit Sub
                 End If
             End If

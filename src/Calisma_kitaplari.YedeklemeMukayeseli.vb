@@ -80,9 +80,8 @@ Partial Public Class Calisma_kitaplari
                     If dosyasifreonay <> sifrekaydi Then Exit Sub
                 End If
                 mesaj = MsgBox(isinadi & " İŞİNİ YEDEKLEMEK İSTİYORMUSUNUZ ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "YEDEK ALMA")
-                ' A MsgBox result of 7 is No and 6 is Yes.
-                If mesaj = 7 Then Exit Sub
-                If mesaj = 6 Then
+                If mesaj = vbNo Then Exit Sub
+                If mesaj = vbYes Then
                     Form1.Show()
                     ' The progress bar has two steps: 1 before the copy and 2 after it.
                     Form1.ProgressBar1.Maximum = 2
@@ -145,8 +144,8 @@ Partial Public Class Calisma_kitaplari
                 End If
                 ' The date shown is the creation time of the backup folder, not of the live job.
                 mesaj = MsgBox(My.Computer.FileSystem.GetFileInfo(Application.StartupPath & "\Yedek Veriler\" & DosyaAdlari & "\" & Combo2.Text).CreationTime & " Tarihinde Yedeklenen " & Combo2.Text & " İŞİNİ GERİ YÜKLEMEK İSTİYORMUSUNUZ ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "GERİ YÜKLEME")
-                If mesaj = 7 Then Exit Sub
-                If mesaj = 6 Then
+                If mesaj = vbNo Then Exit Sub
+                If mesaj = vbYes Then
                     Form1.Show()
                     Form1.ProgressBar1.Maximum = 2
                     Form1.ProgressBar1.Value = 1
@@ -173,8 +172,8 @@ Partial Public Class Calisma_kitaplari
             Yedekcik.BackColor = Color.White
             If Combo2.Text <> "" Then
                 mesaj = MsgBox("YEDEKTEKİ " & Combo2.Text & " İŞİNİ SİLMEK İSTİYORMUSUNUZ ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "GERİ YÜKLEME")
-                If mesaj = 7 Then Exit Sub
-                If mesaj = 6 Then
+                If mesaj = vbNo Then Exit Sub
+                If mesaj = vbYes Then
                     ' Deletion bypasses the Recycle Bin, so the backup cannot be recovered from
                     ' there.
                     My.Computer.FileSystem.DeleteDirectory(Application.StartupPath & "\Yedek Veriler\" & DosyaAdlari & "\" & Combo2.Text, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
@@ -259,7 +258,7 @@ Partial Public Class Calisma_kitaplari
                 ' Either summary file is enough to allow entry.
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icmal.met", FileAttribute.Normal) <> "" Or Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icmaltekliffiy.met", FileAttribute.Normal) <> "" Then
                     mesaj = MsgBox("MUKAYESELİ SAYFASINA GİRİŞ YAPMAK ÜZERESİNİZ. BUNDAN SONRA MUKAYESELİ SAYFASINDAN GİRİŞ YAPARAK ÇALIŞACAKSINIZ.", MsgBoxStyle.YesNo)
-                    If mesaj = 7 Then Exit Sub
+                    If mesaj = vbNo Then Exit Sub
                     If dosyasifreonay = sifrekaydi Or Sifrevarmi = False Then
                         Me.Close()
                         Insaat_metraj.Show()
@@ -307,7 +306,7 @@ Partial Public Class Calisma_kitaplari
                 If bilgisayar_sec = "KULLANICI" Then Agbag() : If bagyokdevam = False Then Exit Sub
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icmal.met", FileAttribute.Normal) <> "" Or Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icmaltekliffiy.met", FileAttribute.Normal) <> "" Then
                     mesaj = MsgBox("MUKAYESELİ SAYFASINA GİRİŞ YAPMAK ÜZERESİNİZ. BUNDAN SONRA MUKAYESELİ SAYFASINDAN GİRİŞ YAPARAK ÇALIŞACAKSINIZ.", MsgBoxStyle.YesNo)
-                    If mesaj = 7 Then Exit Sub
+                    If mesaj = vbNo Then Exit Sub
                     If dosyasifreonay = sifrekaydi Or Sifrevarmi = False Then
                         Me.Close()
                         Tesisat_metraj.Show()

@@ -75,9 +75,9 @@ Partial Module Girissifre
         ' Releasing the late-bound COM reference and collecting lets the Excel process exit.
         GC.Collect()
         If kayitHatasi = 0 Then
-            MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", 64, "Exel Belgesi Oluştur")
+            MsgBox("'Belgeler'in içindeki: " & isinadi & " Klasörü içine kaydedildi.", MsgBoxStyle.Information, "Exel Belgesi Oluştur")
         Else
-            MsgBox("Exel belgesi kaydedilemedi.", 16, "Exel Belgesi Oluştur")
+            MsgBox("Exel belgesi kaydedilemedi.", MsgBoxStyle.Critical, "Exel Belgesi Oluştur")
         End If
     End Sub
 End Module

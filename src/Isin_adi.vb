@@ -142,8 +142,7 @@ Public Class Isin_adi
             End If
         ElseIf Me.Text = "İŞİ SİL" Then
             Sifre_reg.mesaj = MsgBox("!DİKKAT İŞİNİZİ SİLMEK İSTİYORMUSUNUZ ?", vbQuestion + vbYesNo, "DOSYA SİLME")
-            ' 6 is the Yes result.
-            If Sifre_reg.mesaj = 6 Then
+            If Sifre_reg.mesaj = vbYes Then
                 If Ag_baglanti.bilgisayar_sec = "KULLANICI" Then
                     Ag_baglanti.Agbag()
                     If Ag_baglanti.bagyokdevam = False Then Exit Sub
