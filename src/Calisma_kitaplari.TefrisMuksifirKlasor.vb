@@ -99,7 +99,7 @@ mevcutkod:
                 Do
                     ' Reset each pass, so once EOF is reached on the source, the remaining records
                     ' are written as a single space.
-                    Sifre_reg.Karsilasma = CStr(" ")
+                    Sifre_reg.Karsilasma = " "
                     If Not EOF(23) Then FileGet(23, Sifre_reg.Karsilasma, Sifre_reg.kayitno)
                     If (sifirlama = True) And Sifre_reg.kayitno = 10 Then
                         FilePut(24, " ", Sifre_reg.kayitno)
