@@ -86,11 +86,11 @@ Partial Public Class Analiz
                             msf.TextMatrix(her, 6) = dr("Rayic_Birim_Fiyat3")
                         End If
 
-                        Dim deneme3 As Integer = Sifre_reg.yilad + 3
+                        Dim sonfiyatyili As Integer = Sifre_reg.yilad + 3
                         Dim yeniyil As Integer = Date.Now.Year 'yeni yıl
                         ' Prices are zeroed when yilad is more than three years behind the current
                         ' year.
-                        If deneme3 < yeniyil Then
+                        If sonfiyatyili < yeniyil Then
                             msf.TextMatrix(her, 6) = "0"
                         End If
 
@@ -146,9 +146,9 @@ Partial Public Class Analiz
                                     msf.TextMatrix(her, 6) = dr2("Rayic_Birim_Fiyat3")
                                 End If
 
-                                deneme3 = Sifre_reg.yilad + 3
+                                sonfiyatyili = Sifre_reg.yilad + 3
                                 yeniyil = Date.Now.Year 'yeni yıl
-                                If deneme3 < yeniyil Then
+                                If sonfiyatyili < yeniyil Then
                                     msf.TextMatrix(her, 6) = "0"
                                 End If
 
