@@ -55,7 +55,7 @@ Public Class Kullanici_ekle
 
     End Sub
     '***************************************************************************************************************************************
-    Private Sub Kullanici_ekle_Closed(sender As Object, e As EventArgs) Handles Me.FormClosing
+    Private Sub Kullanici_ekle_FormClosing(sender As Object, e As EventArgs) Handles Me.FormClosing
         On Error Resume Next
         If Sorgulama = "" Then
             mesaj = MsgBox("Kullanıcı bilgilerini girmediniz program sonlanacak, emin misiniz?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Kullanıcı Bilgileri Girilmedi")
