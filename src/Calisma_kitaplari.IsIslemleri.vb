@@ -37,8 +37,7 @@ Partial Public Class Calisma_kitaplari
 
             ' FindStringExact does a case-insensitive match on the whole of each item, so no folder
             ' is made if a shortcut already has the typed job name.
-            Dim yer As Integer = Combo2.FindStringExact(Combo1.Text)
-            If yer < 0 Then
+            If Combo2.FindStringExact(Combo1.Text) < 0 Then
                 ' Under On Error Resume Next, a failing MkDir (for example, the folder already
                 ' exists) does not stop the list below from being rebuilt.
                 MkDir(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Combo1.Text)
@@ -52,8 +51,7 @@ Partial Public Class Calisma_kitaplari
                 Dim Dirname$
                 Dirname$ = Dir(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\", FileAttribute.Directory)
                 Do While Dirname$ <> ""
-                    Dim m As Integer = Len(Dirname$)
-                    If m < 1 OrElse (GetAttr(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Dirname$) And FileAttribute.Directory) <> FileAttribute.Directory Then
+                    If Len(Dirname$) < 1 OrElse (GetAttr(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Dirname$) And FileAttribute.Directory) <> FileAttribute.Directory Then
                         Dirname$ = Dir()
                         Continue Do
                     End If
@@ -77,8 +75,7 @@ Partial Public Class Calisma_kitaplari
             Combo2.Items.Clear()
             Dirname$ = Dir(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\", FileAttribute.Directory)
             Do While Dirname$ <> ""
-                Dim m As Integer = Len(Dirname$)
-                If m < 1 OrElse (GetAttr(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Dirname$) And FileAttribute.Directory) <> FileAttribute.Directory Then
+                If Len(Dirname$) < 1 OrElse (GetAttr(Application.StartupPath + "\Veri\" + Sifre_reg.DosyaAdlari + "\" + Dirname$) And FileAttribute.Directory) <> FileAttribute.Directory Then
                     Dirname$ = Dir()
                     Continue Do
                 End If

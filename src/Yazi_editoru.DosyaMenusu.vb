@@ -43,8 +43,7 @@ Partial Public Class Yazi_editoru
         RtfText.Refresh()
         ' Example: "C:\a\b\X.rtf" gives 7 here, and Mid from 8 gives "X.rtf". A path with no
         ' backslash gives 0, so the whole string is kept.
-        Dim deger As Integer = InStrRev(sFilekaydet, "\", , CompareMethod.Text)
-        Me.Text = Mid(sFilekaydet, deger + 1)
+        Me.Text = Mid(sFilekaydet, InStrRev(sFilekaydet, "\", , CompareMethod.Text) + 1)
 
         ' After an open, the title is the bare file name. Saving then goes through the Text = bul
         ' branch and writes to the project folder under that name, whatever folder the dialog was
@@ -106,8 +105,7 @@ Partial Public Class Yazi_editoru
 
     Private Sub KaydetMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KaydetMenu.Click
         Dim bul As String
-        Dim deger As Integer = InStrRev(sFilekaydet, "\", , CompareMethod.Text)
-        bul = Mid(sFilekaydet, deger + 1)
+        bul = Mid(sFilekaydet, InStrRev(sFilekaydet, "\", , CompareMethod.Text) + 1)
 
         Try
             If bilgisayar_sec = "KULLANICI" Then Agbag()
