@@ -125,8 +125,7 @@ Public Class AnalizEditorTestleri
                          Mesajlar.Clear()
                          Tikla(.Analiz, "WordBelgesineDonMenu")
                          Assert.Contains("'Belgeler'in içindeki: analiz " & n & " Klasörü içine kaydedildi.", Mesajlar)
-                         Dim excel = IO.File.ReadAllLines(Belge("inşaat_analizi.xlsx"))
-                         Assert.Contains(vbTab & kum & vbTab & "Kum" & vbTab & "m3" & vbTab & "1,2" & vbTab & "50" & vbTab & "7,2" & vbTab & "360", excel)
+                         Assert.Contains(vbTab & kum & vbTab & "Kum" & vbTab & "m3" & vbTab & "1,2" & vbTab & "50" & vbTab & "7,2" & vbTab & "360", IO.File.ReadAllLines(Belge("inşaat_analizi.xlsx")))
 
                          ' The list: the analyses' inputs by Rayiç no, quantities and amounts summed.
                          Tikla(.Analiz, "Insaat_icmal")
@@ -282,8 +281,7 @@ Public Class AnalizEditorTestleri
                          Assert.True(y.RtfText.SelectionFont.Bold)
                          Tikla(y, "WordBelgesineDonMenu")
                          Assert.Contains("'Belgeler'in içindeki: yazı " & n & " Klasörü içine kaydedildi.", Mesajlar)
-                         Dim word = IO.File.ReadAllText(Belge("GEÇİCİ KABUL.docx"))
-                         Assert.StartsWith("Iğdır şantiyesi, Ş.Ğ.İ GEÇİCİ KABUL", word)
+                         Assert.StartsWith("Iğdır şantiyesi, Ş.Ğ.İ GEÇİCİ KABUL", IO.File.ReadAllText(Belge("GEÇİCİ KABUL.docx")))
                          ' A change not saved is asked about on closing.
                          y.RtfText.AppendText("ek")
                          Cevap = DialogResult.No
