@@ -8,7 +8,7 @@ Module Ag_baglanti
     Public bagyokdevam As Boolean
     Public Sub Agbag()
         If Dir(galrotiadosyayolu & "\" & "Galrotia Dosyalar\", FileAttribute.Directory) = "" Then
-            Shell("Net Use " & Tirnakla("\\" & anabiladi & "\" & "Share") & " /user:" & Tirnakla(kulad) & " " & Tirnakla(kulsifre), 0, True, 10000)
+            Shell("Net Use " & Tirnakla("\\" & anabiladi & "\" & "Share") & " /user:" & Tirnakla(kulad) & " " & Tirnakla(kulsifre), AppWinStyle.Hide, True, 10000)
         End If
         If Dir(galrotiadosyayolu & "\" & "Galrotia Dosyalar\", FileAttribute.Directory) <> "" Then
             bagyokdevam = True
