@@ -38,10 +38,7 @@ Public Class Anabil_bag
         If agbaglansoru = 1 Then
 
             If Not Anabilklasor.Text = "" Then
-                Dim dosyavarmi As Boolean
-                dosyavarmi = My.Computer.FileSystem.DirectoryExists(Trim(Anabilklasor.Text) & ":\Galrotia Veriler\Galrotia Dosyalar\")
-
-                If dosyavarmi = False Then
+                If My.Computer.FileSystem.DirectoryExists(Trim(Anabilklasor.Text) & ":\Galrotia Veriler\Galrotia Dosyalar\") = False Then
                     MsgBox("Bağlantı Sağlanamadı, Lütfen Kontrol Edin.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Hata Mesajı")
                     Exit Sub
                 Else
