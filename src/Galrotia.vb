@@ -121,9 +121,7 @@ Public Class Galrotia
         On Error Resume Next
         ' Reset first so Cancel at either question leaves 0 and no connection form opens.
         agbaglansoru = 0
-        ' OkCancel (1) plus AbortRetryIgnore (2) gives 3, the YesNoCancel style, so the answer is
-        ' Yes, No or Cancel.
-        mesaj = MsgBox("!DİKKAT  BİLGİSAYARINIZ AĞ ORTAMINDA ÇALIŞAN BİR BİLGİSAYARMI ?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore, "AĞ BAĞLANTISI, DÜZELTME")
+        mesaj = MsgBox("!DİKKAT  BİLGİSAYARINIZ AĞ ORTAMINDA ÇALIŞAN BİR BİLGİSAYARMI ?", MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, "AĞ BAĞLANTISI, DÜZELTME")
 
         If mesaj = MsgBoxResult.No Then
             DegerYaz("Galrotia Kullanıcı", "TEK")
@@ -139,8 +137,8 @@ Public Class Galrotia
         End If
 
 
-        ' Same Yes/No/Cancel style; DefaultButton2 makes No the default.
-        mesaj = MsgBox("!DİKKAT  BİLGİSAYARINIZ ANA(Host) BİLGİSAYARMI ?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore, "AĞ BAĞLANTISI, DÜZELTME")
+        ' DefaultButton2 makes No the default.
+        mesaj = MsgBox("!DİKKAT  BİLGİSAYARINIZ ANA(Host) BİLGİSAYARMI ?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNoCancel, "AĞ BAĞLANTISI, DÜZELTME")
         ' 1 marks the host, 2 a client; both open Anabil_bag.
         If mesaj = MsgBoxResult.Yes Then
             agbaglansoru = 1
