@@ -520,7 +520,7 @@ Partial Public Class Artan_imalat
 
         ' Line feeds and character 22, which Ctrl+V produces, are dropped, and double quotes
         ' become single quotes.
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
 
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
 

@@ -421,15 +421,15 @@ Partial Public Class Icmal
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
         On Error Resume Next
         ' Every typed character is discarded, so TextBox1 cannot be typed into.
-        e.KeyChar = vbNullChar
+        e.KeyChar = ControlChars.NullChar
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
         On Error Resume Next
-        ' vbLf (Ctrl+Enter) and ChrW(22) (the Ctrl+V control character) are swallowed. A
+        ' ControlChars.Lf (Ctrl+Enter) and ChrW(22) (the Ctrl+V control character) are swallowed. A
         ' double quote is stored as a single quote.
-        If e.KeyChar = vbLf Then e.KeyChar = vbNullChar
-        If e.KeyChar = ChrW(22) Then e.KeyChar = vbNullChar
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ControlChars.NullChar
+        If e.KeyChar = ChrW(22) Then e.KeyChar = ControlChars.NullChar
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = ChrW(39)
     End Sub
 

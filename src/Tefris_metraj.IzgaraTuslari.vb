@@ -397,18 +397,18 @@ Partial Public Class Tefris_metraj
     Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles textBox1.KeyPress
         On Error Resume Next
         ' Every typed character is discarded, so textBox1 cannot be changed from the keyboard.
-        e.KeyChar = vbNullChar
+        e.KeyChar = ControlChars.NullChar
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
         On Error Resume Next
         ' Line feed (Ctrl+Enter) and the Ctrl+V control character are discarded. Double quotes are
         ' stored as apostrophes.
-        If e.KeyChar = vbLf Then
-            e.KeyChar = vbNullChar
+        If e.KeyChar = ControlChars.Lf Then
+            e.KeyChar = ControlChars.NullChar
         End If
         If e.KeyChar = Chr(22) Then
-            e.KeyChar = vbNullChar
+            e.KeyChar = ControlChars.NullChar
         End If
 
         If (e.KeyChar) = ControlChars.Quote Then
@@ -440,11 +440,11 @@ Partial Public Class Tefris_metraj
 
     Private Sub Degistext_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Degistext.KeyPress
         On Error Resume Next
-        If e.KeyChar = vbLf Then
-            e.KeyChar = vbNullChar
+        If e.KeyChar = ControlChars.Lf Then
+            e.KeyChar = ControlChars.NullChar
         End If
         If e.KeyChar = Chr(22) Then
-            e.KeyChar = vbNullChar
+            e.KeyChar = ControlChars.NullChar
         End If
 
         If (e.KeyChar) = ControlChars.Quote Then

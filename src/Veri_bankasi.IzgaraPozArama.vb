@@ -247,10 +247,10 @@ ilerle:
         On Error Resume Next
         ' Ctrl+Enter (LF) and Ctrl+V (code 22) are dropped, and a double quote is turned into an
         ' apostrophe.
-        If e.KeyChar = vbLf Then
-            e.KeyChar = vbNullChar
+        If e.KeyChar = ControlChars.Lf Then
+            e.KeyChar = ControlChars.NullChar
         ElseIf e.KeyChar = ChrW(22) Then
-            e.KeyChar = vbNullChar
+            e.KeyChar = ControlChars.NullChar
         ElseIf e.KeyChar = """" Then
             e.KeyChar = ChrW(39)
         End If

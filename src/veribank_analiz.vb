@@ -1077,49 +1077,49 @@ Public Class Veribank_analiz
     Private Sub TextBox5_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
         ' Line feeds and Ctrl+V (22) are dropped, and a double quote becomes an apostrophe. The
         ' field boxes below use the same filter.
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
 
     Private Sub Poz__No_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Poz__No.KeyPress
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
 
     Private Sub Poz_Adi_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Poz_Adi.KeyPress
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
 
     Private Sub Olcu_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Olcu.KeyPress
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
 
     Private Sub Tarif_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tarif.KeyPress
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
 
     Private Sub Birim_Fiyat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Birim_Fiyat.KeyPress
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
 
     Private Sub Montaj_Fiyat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Montaj_Fiyat.KeyPress
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
 
     Private Sub Kar_Yuz_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Kar_Yuz.KeyPress
-        If e.KeyChar = vbLf Then e.KeyChar = ""
+        If e.KeyChar = ControlChars.Lf Then e.KeyChar = ""
         If e.KeyChar = Chr(22) Then e.KeyChar = ""
         If e.KeyChar = ControlChars.Quote Then e.KeyChar = "'"
     End Sub
