@@ -194,8 +194,8 @@ Partial Public Class Tesisat_metraj
     Private Sub AxMSFlexGrid1_KeyDownEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent) Handles AxMSFlexGrid1.KeyDownEvent
         On Error Resume Next
         If Pursantaj.Enabled = False Or Mukayeseli.Enabled = False Or Goturubedelicmal.Enabled = False Or Birimfiyatmukayeseli.Enabled = False Or Teklificmal.Enabled = False Then Exit Sub
-        ' Ctrl (17) flips artimiki on every press. The Ctrl key itself never opens an editor.
-        If e.keyCode = 17 Then
+        ' Ctrl flips artimiki on every press. The Ctrl key itself never opens an editor.
+        If e.keyCode = Keys.ControlKey Then
             If artimiki = True Then
                 artimiki = False
                 Exit Sub
@@ -203,10 +203,10 @@ Partial Public Class Tesisat_metraj
                 artimiki = True
             End If
         End If
-        ' Ctrl, Backspace (8), Shift (16) and Caps Lock (20) never start an edit.
-        If e.keyCode = 17 Or e.keyCode = 8 Or e.keyCode = 16 Or e.keyCode = 20 Then Exit Sub
-        ' Escape (27) hides the combo editors and both save buttons.
-        If e.keyCode = 27 Then
+        ' Ctrl, Backspace, Shift and Caps Lock never start an edit.
+        If e.keyCode = Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Then Exit Sub
+        ' Escape hides the combo editors and both save buttons.
+        If e.keyCode = Keys.Escape Then
             ComboBox1.Visible = False
             ComboBox2.Visible = False
             ComboBox3.Visible = False
@@ -221,7 +221,7 @@ Partial Public Class Tesisat_metraj
                 ' The old text is captured here, before the cell is cleared below, so undo can
                 ' restore it.
                 giridyazim = .Text
-                If e.keyCode = 13 Then
+                If e.keyCode = Keys.Enter Then
                     If Mahal3.Enabled = False Then
                         If .Row = 1 Then Fonksiyonlar.GridEditortamah3(Me, AxMSFlexGrid1, TextBox5)
                     Else
@@ -229,9 +229,8 @@ Partial Public Class Tesisat_metraj
                     End If
                     ikidefa = True
                     Exit Sub
-                ElseIf (e.keyCode >= 33 And e.keyCode <= 40) Or e.keyCode = 9 Or e.keyCode = 46 Or (e.keyCode >= 112 And e.keyCode <= 135) Then
-                    ' The Page, End, Home and arrow keys (33-40), Tab (9), Delete (46) and F1-F24
-                    ' (112-135) leave the cell as it is.
+                ElseIf (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Or e.keyCode = Keys.Tab Or e.keyCode = Keys.Delete Or (e.keyCode >= Keys.F1 And e.keyCode <= Keys.F24) Then
+                    ' The Page, End, Home and arrow keys, Tab, Delete and F1-F24 leave the cell as it is.
                     Exit Sub
                 Else
                     ' Any other key empties the cell first, so typing replaces its content instead
@@ -248,34 +247,34 @@ Partial Public Class Tesisat_metraj
                     If (e.keyCode > 64 And e.keyCode < 91) Or (e.keyCode > 47 And e.keyCode < 58) Then
                         TextBox5.Text = Chr(e.keyCode)
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 96 Then
+                    ElseIf e.keyCode = Keys.NumPad0 Then
                         TextBox5.Text = 0
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 97 Then
+                    ElseIf e.keyCode = Keys.NumPad1 Then
                         TextBox5.Text = 1
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 98 Then
+                    ElseIf e.keyCode = Keys.NumPad2 Then
                         TextBox5.Text = 2
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 99 Then
+                    ElseIf e.keyCode = Keys.NumPad3 Then
                         TextBox5.Text = 3
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 100 Then
+                    ElseIf e.keyCode = Keys.NumPad4 Then
                         TextBox5.Text = 4
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 101 Then
+                    ElseIf e.keyCode = Keys.NumPad5 Then
                         TextBox5.Text = 5
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 102 Then
+                    ElseIf e.keyCode = Keys.NumPad6 Then
                         TextBox5.Text = 6
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 103 Then
+                    ElseIf e.keyCode = Keys.NumPad7 Then
                         TextBox5.Text = 7
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 104 Then
+                    ElseIf e.keyCode = Keys.NumPad8 Then
                         TextBox5.Text = 8
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
-                    ElseIf e.keyCode = 105 Then
+                    ElseIf e.keyCode = Keys.NumPad9 Then
                         TextBox5.Text = 9
                         TextBox5.SelectionStart = Microsoft.VisualBasic.Len(TextBox5.Text)
                     ElseIf e.keyCode = 186 Then
