@@ -221,8 +221,7 @@ Partial Public Class Elektrik_metraj
 
     Private Sub PozlariSiralaMenu_Click(sender As Object, e As EventArgs) Handles PozlariSiralaMenu.Click
         Sifre_reg.mesaj = MsgBox("POZLAR KALICI ŞEKİLDE SIRALANACAKTIR, DEVAM ETMAK İSTİYORMUSUNUZ?", vbQuestion + vbYesNo, "SIRALAMA")
-        ' MsgBox returns 6 for Yes.
-        If Sifre_reg.mesaj = 6 Then
+        If Sifre_reg.mesaj = vbYes Then
             If Metraj.Enabled = False Or Ekmetraj1.Enabled = False Then
                 ' Mode 1 is used for Metraj and Ekmetraj1, and mode 2 for Metrajform. The sort is
                 ' followed by renumbering, recalculation and totals, in that order.

@@ -238,8 +238,7 @@ Partial Public Class Tesisat_metraj
 
     Private Sub PozlariSiralaMenu_Click(sender As Object, e As EventArgs) Handles PozlariSiralaMenu.Click
         mesaj = MsgBox("POZLAR KALICI ŞEKİLDE SIRALANACAKTIR, DEVAM ETMAK İSTİYORMUSUNUZ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "SIRALAMA")
-        ' 6 is the Yes result of MsgBox.
-        If mesaj = 6 Then
+        If mesaj = vbYes Then
             ' Sort mode 1 is used for the quantity and extra-quantity views, and mode 2 for the
             ' quantity-form view. In every other view the message appears but no sorting happens.
             If Metraj.Enabled = False Or Ekmetraj1.Enabled = False Then
