@@ -268,7 +268,6 @@ Partial Public Class Elektrik_metraj
         End If
     End Sub
     Sub Kaydet_metraj()
-        Dim secimyazisi As Object
         Dim Karsiladeg As Boolean = False
         If Baglantinasil() < 3 Then Return
         On Error Resume Next
@@ -289,8 +288,7 @@ Partial Public Class Elektrik_metraj
             ' The last column is left out of the text save.
             .ColSel = .Cols - 2
             .RowSel = .Rows - 1
-            secimyazisi = .Clip
-            Write(39, secimyazisi)
+            Write(39, .Clip)
             FileClose(39)
             kayitsirasi = 0
             ' The old file is read while a new one is written beside it with the suffix "1". Only
@@ -356,7 +354,6 @@ Partial Public Class Elektrik_metraj
         galrotiadosyayolu = galrotiadosya1
     End Sub
     Sub Kaydet_Kesif()
-        Dim secimyazisi As Object
         If Baglantinasil() < 3 Then Return
         On Error Resume Next
         With AxMSFlexGrid1
@@ -375,8 +372,7 @@ Partial Public Class Elektrik_metraj
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            secimyazisi = .Clip
-            Write(40, Yazi_Sayi(secimyazisi))
+            Write(40, Yazi_Sayi(.Clip))
             FileClose(40)
             If bagyokdevam = True Then
                 ' All 50 records of 200 bytes are copied unchanged, except the totals in records 5

@@ -11,7 +11,6 @@ Partial Public Class Elektrik_metraj
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         ' From here any failing statement is skipped and execution continues with the next one.
         On Error Resume Next
-        Dim eleman As Object
         Dim mfiyat As Double
 
         With AxMSFlexGrid1
@@ -65,9 +64,8 @@ Partial Public Class Elektrik_metraj
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            eleman = .Clip
             ' Output mode replaces any existing file, and Write stores the text in quotes.
-            Write(92, eleman)
+            Write(92, .Clip)
             FileClose(92)
 
         End With
@@ -82,15 +80,13 @@ Partial Public Class Elektrik_metraj
     Sub Kaydet_mukinskesbirim()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim eleman As Object
         With AxMSFlexGrid1
             FileOpen(50, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayeseelkbirim.met", OpenMode.Output, OpenAccess.Write)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            eleman = .Clip
-            Write(50, eleman)
+            Write(50, .Clip)
             FileClose(50)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -101,15 +97,13 @@ Partial Public Class Elektrik_metraj
     Sub Kaydet_ihal()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim eleman As Object
         With AxMSFlexGrid1
             FileOpen(126, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalelk.met", OpenMode.Output, OpenAccess.Write)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            eleman = .Clip
-            Write(126, eleman)
+            Write(126, .Clip)
             FileClose(126)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -117,15 +111,13 @@ Partial Public Class Elektrik_metraj
     Sub Kaydet_ihalbrans()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim eleman As Object
         With AxMSFlexGrid1
             FileOpen(127, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbranselk.met", OpenMode.Output, OpenAccess.Write)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            eleman = .Clip
-            Write(127, eleman)
+            Write(127, .Clip)
             FileClose(127)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -133,15 +125,13 @@ Partial Public Class Elektrik_metraj
     Sub Kaydet_ihalisgrub()
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim eleman As Object
         With AxMSFlexGrid1
             FileOpen(128, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalisgrubelk.met", OpenMode.Output, OpenAccess.Write)
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            eleman = .Clip
-            Write(128, eleman)
+            Write(128, .Clip)
             FileClose(128)
         End With
         galrotiadosyayolu = galrotiadosya1

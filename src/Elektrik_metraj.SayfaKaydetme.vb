@@ -16,7 +16,7 @@ Partial Public Class Elektrik_metraj
         ' and Rename that follow run only when no step since the files were opened failed.
         On Error Resume Next
 
-        Dim g As Object, f As Integer, Dosyadi As String, GENELTOPLAM As Double
+        Dim f As Integer, Dosyadi As String, GENELTOPLAM As Double
 
         With AxMSFlexGrid1
             ' When Mukayeseli is visible, the "muk" file names are used, so the two variants are
@@ -31,8 +31,7 @@ Partial Public Class Elektrik_metraj
             ' Clip returns the selected cells with tabs between columns and carriage returns
             ' between rows.
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
-            g = .Clip
-            Write(59, Yazi_Sayi(g))
+            Write(59, Yazi_Sayi(.Clip))
             FileClose(59)
 
             If bagyokdevam = True Then
@@ -95,7 +94,7 @@ Partial Public Class Elektrik_metraj
     Public Sub Kaydet_mahal()
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim Dosyadi As String, YEDEK As Object
+        Dim Dosyadi As String
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -106,8 +105,7 @@ Partial Public Class Elektrik_metraj
 
             FileOpen(43, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            YEDEK = .Clip
-            Write(43, YEDEK)
+            Write(43, .Clip)
             FileClose(43)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -117,7 +115,7 @@ Partial Public Class Elektrik_metraj
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim Dosyadi As String, YEDEK As Object
+        Dim Dosyadi As String
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -128,8 +126,7 @@ Partial Public Class Elektrik_metraj
 
             FileOpen(44, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            YEDEK = .Clip
-            Write(44, YEDEK)
+            Write(44, .Clip)
             FileClose(44)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -139,7 +136,7 @@ Partial Public Class Elektrik_metraj
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim Dosyadi As String, YEDEK As Object
+        Dim Dosyadi As String
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -159,8 +156,7 @@ Partial Public Class Elektrik_metraj
             ' This selection starts at row 0, so unlike the other saves this file includes the
             ' header row.
             .Col = 1 : .Row = 0 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            YEDEK = .Clip
-            Write(54, YEDEK)
+            Write(54, .Clip)
 
             FileClose(54)
         End With
@@ -170,7 +166,7 @@ Partial Public Class Elektrik_metraj
         Dim Karsiladeg As Boolean = False
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim Poskon As String, Dosyadi2 As String, Dosyadi1 As String, YEDEK As Object, ke As Integer
+        Dim Poskon As String, Dosyadi2 As String, Dosyadi1 As String, ke As Integer
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
                 Dosyadi1 = "metelkmuk.met"
@@ -183,8 +179,7 @@ Partial Public Class Elektrik_metraj
             ' Column Cols - 1 is left out of this grid dump.
             FileOpen(48, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi1, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
-            YEDEK = .Clip
-            Write(48, YEDEK)
+            Write(48, .Clip)
             FileClose(48)
             ke = 0
             ' Rebuilds the 1500-byte record file. Each row with text in column 1 gets four slots:
@@ -249,7 +244,7 @@ Partial Public Class Elektrik_metraj
     Public Sub Kaydet_tarif()
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim Dosyadi As String, YEDEK As Object
+        Dim Dosyadi As String
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -260,8 +255,7 @@ Partial Public Class Elektrik_metraj
 
             FileOpen(42, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            YEDEK = .Clip
-            Write(42, YEDEK)
+            Write(42, .Clip)
             FileClose(42)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -272,7 +266,7 @@ Partial Public Class Elektrik_metraj
         Dim Karsiladeg As Boolean = False
         If Ag_baglanti.Baglantinasil < 3 Then Exit Sub
         On Error Resume Next
-        Dim Poskon As String, Dosyadi2 As String, Dosyadi1 As String, YEDEK As Object, ke As Integer
+        Dim Poskon As String, Dosyadi2 As String, Dosyadi1 As String, ke As Integer
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
                 Dosyadi1 = "ek1elkmuk.met"
@@ -285,8 +279,7 @@ Partial Public Class Elektrik_metraj
             ' This follows the same layout and comparison as Kaydet_form, but for the ek1 files.
             FileOpen(77, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi1, OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
-            YEDEK = .Clip
-            Write(77, YEDEK)
+            Write(77, .Clip)
             FileClose(77)
             ke = 0
             Err.Clear()

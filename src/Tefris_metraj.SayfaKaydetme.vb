@@ -17,7 +17,7 @@ Partial Public Class Tefris_metraj
         ' the sub carries on, so a partial save raises no error. An old record file is deleted
         ' only when no step since its files were opened failed.
         On Error Resume Next
-        Dim m As Object, s As Integer, Dosyadi As String
+        Dim s As Integer, Dosyadi As String
 
         Dim Gen_top As Double
 
@@ -44,8 +44,7 @@ Partial Public Class Tefris_metraj
 
             ' The MSFlexGrid Clip returns the selection as one text, with cells separated by tabs
             ' and rows by carriage returns.
-            m = .Clip
-            Write(63, Yazi_Sayi(m))
+            Write(63, Yazi_Sayi(.Clip))
             FileClose(63)
 
         End With
@@ -154,7 +153,7 @@ Partial Public Class Tefris_metraj
 
         On Error Resume Next
 
-        Dim m As Object, Dsygeciciad As String
+        Dim Dsygeciciad As String
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -171,9 +170,7 @@ Partial Public Class Tefris_metraj
 
             .RowSel = .Rows - 1
 
-            m = .Clip
-
-            Write(65, m)
+            Write(65, .Clip)
             FileClose(65)
 
 
@@ -191,7 +188,7 @@ Partial Public Class Tefris_metraj
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim m As Object, Dsygeciciad As String
+        Dim Dsygeciciad As String
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -208,9 +205,7 @@ Partial Public Class Tefris_metraj
 
             .RowSel = .Rows - 1
 
-            m = .Clip
-
-            Write(66, m)
+            Write(66, .Clip)
             FileClose(66)
 
 
@@ -232,7 +227,7 @@ Partial Public Class Tefris_metraj
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim m As Object, Dsygeciciad As String
+        Dim Dsygeciciad As String
         Dim uzunluk As Byte
 
         With AxMSFlexGrid1
@@ -262,9 +257,7 @@ Partial Public Class Tefris_metraj
 
             .RowSel = .Rows - 1
 
-            m = .Clip
-
-            Write(74, m)
+            Write(74, .Clip)
             FileClose(74)
 
 
@@ -284,7 +277,7 @@ Partial Public Class Tefris_metraj
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim m As Object, Dsygeciciad, Formgeciciad As String
+        Dim Dsygeciciad, Formgeciciad As String
         Dim ver As Boolean
 
         ver = False
@@ -310,9 +303,7 @@ Partial Public Class Tefris_metraj
 
             .RowSel = .Rows - 1
 
-            m = .Clip
-
-            Write(70, m)
+            Write(70, .Clip)
             FileClose(70)
 
 
@@ -421,7 +412,7 @@ Partial Public Class Tefris_metraj
 
         On Error Resume Next
 
-        Dim m As Object, Tarifgeciciad As String
+        Dim Tarifgeciciad As String
 
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -440,9 +431,7 @@ Partial Public Class Tefris_metraj
 
             .RowSel = .Rows - 1
 
-            m = .Clip
-
-            Write(79, m)
+            Write(79, .Clip)
             FileClose(79)
 
 
@@ -460,7 +449,7 @@ Partial Public Class Tefris_metraj
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
 
-        Dim m As Object, Dsygeciciad, Ek1Kesgeciciad As String
+        Dim Dsygeciciad, Ek1Kesgeciciad As String
         Dim ver As Boolean
 
         ver = False
@@ -482,9 +471,7 @@ Partial Public Class Tefris_metraj
 
             .RowSel = .Rows - 1
 
-            m = .Clip
-
-            Write(82, m)
+            Write(82, .Clip)
             FileClose(82)
 
         End With

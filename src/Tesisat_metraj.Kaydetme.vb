@@ -185,7 +185,6 @@ Partial Public Class Tesisat_metraj
         End If
     End Sub
     Sub Kaydet_metraj()
-        Dim ddd
         Dim rww As String, kesdosya As String
         Dim Karsiladeg As Boolean = False
         If Baglantinasil() < 3 Then Exit Sub
@@ -197,8 +196,7 @@ Partial Public Class Tesisat_metraj
             FileOpen(10, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & rww, OpenMode.Output, OpenAccess.Write)
             ' The last grid column is left out of the saved clip.
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
-            ddd = .Clip
-            Write(10, ddd)
+            Write(10, .Clip)
             FileClose(10)
             Dim sayi1%
             sayi1 = 0
@@ -258,14 +256,13 @@ Partial Public Class Tesisat_metraj
     Sub Kaydet_Kesif()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim ddd As Object, rww As String, y As Integer
+        Dim rww As String, y As Integer
         With AxMSFlexGrid1
             If Mukayeseli.Visible Then rww = "purtesmuk.met" Else rww = "purtes.met"
             FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & rww, OpenMode.Output, OpenAccess.Write)
             ' Unlike the takeoff save, this clip starts at column 0.
             .Col = 0 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            ddd = .Clip
-            Write(12, Yazi_Sayi(ddd))
+            Write(12, Yazi_Sayi(.Clip))
             FileClose(12)
             If bagyokdevam Then
                 Dim tp As Double

@@ -64,7 +64,6 @@ Partial Public Class Tesisat_metraj
                 End If
             End If
             FileOpen(93, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayesetes.met", OpenMode.Output, OpenAccess.Write)
-            Dim u
             ' Selecting from row 1 and column 1 to the last cell leaves out row 0 and column 0.
             ' This also changes the selection the user sees on the grid.
             .Col = 1
@@ -73,9 +72,8 @@ Partial Public Class Tesisat_metraj
             .RowSel = .Rows - 1
             ' Clip returns the selected cells with tabs between columns and carriage returns
             ' between rows.
-            u = .Clip
             ' Write puts the text in quotes, so it has to be read back with Input.
-            Write(93, u)
+            Write(93, .Clip)
             FileClose(93)
         End With
         ' Every save sets galrotiadosyayolu back to galrotiadosya1 on exit, whichever path was
@@ -92,13 +90,11 @@ Partial Public Class Tesisat_metraj
         On Error Resume Next
         With AxMSFlexGrid1
             FileOpen(49, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "mukayesetesbirim.met", OpenMode.Output, OpenAccess.Write)
-            Dim u
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            u = .Clip
-            Write(49, u)
+            Write(49, .Clip)
             FileClose(49)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -113,13 +109,11 @@ Partial Public Class Tesisat_metraj
         On Error Resume Next
         With AxMSFlexGrid1
             FileOpen(129, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihaltes.met", OpenMode.Output, OpenAccess.Write)
-            Dim u
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            u = .Clip
-            Write(129, u)
+            Write(129, .Clip)
             FileClose(129)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -132,13 +126,11 @@ Partial Public Class Tesisat_metraj
         On Error Resume Next
         With AxMSFlexGrid1
             FileOpen(130, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalbranstes.met", OpenMode.Output, OpenAccess.Write)
-            Dim u
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            u = .Clip
-            Write(130, u)
+            Write(130, .Clip)
             FileClose(130)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -151,13 +143,11 @@ Partial Public Class Tesisat_metraj
         On Error Resume Next
         With AxMSFlexGrid1
             FileOpen(131, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "ihalisgrubtes.met", OpenMode.Output, OpenAccess.Write)
-            Dim u
             .Col = 1
             .Row = 1
             .ColSel = .Cols - 1
             .RowSel = .Rows - 1
-            u = .Clip
-            Write(131, u)
+            Write(131, .Clip)
             FileClose(131)
         End With
         galrotiadosyayolu = galrotiadosya1

@@ -12,7 +12,6 @@ Partial Public Class Tesisat_metraj
         ' From here on, any failing statement is skipped and the next one runs, so a missing or
         ' locked file does not stop the save.
         On Error Resume Next
-        Dim s1 As Object
         Dim i1 As Integer
         Dim Kesif_fiyat As Double
         With AxMSFlexGrid1
@@ -29,8 +28,7 @@ Partial Public Class Tesisat_metraj
             ' Clip returns the selected cells as tab-separated columns and
             ' carriage-return-separated rows.
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
-            s1 = .Clip
-            Write(37, Yazi_Sayi(s1))
+            Write(37, Yazi_Sayi(.Clip))
             FileClose(37)
             'kesif
             If bagyokdevam = True Then
@@ -92,7 +90,6 @@ Partial Public Class Tesisat_metraj
     Public Sub Kaydet_mahal()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim s1 As Object
         With AxMSFlexGrid1
             Dim metdosya As String
             If Mukayeseli.Visible = True Then
@@ -103,8 +100,7 @@ Partial Public Class Tesisat_metraj
             FileOpen(15, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya, OpenMode.Output, OpenAccess.Write)
             ' Saves every column from 1 on, including the last, for all rows from 1.
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            s1 = .Clip
-            Write(15, s1)
+            Write(15, .Clip)
             FileClose(15)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -113,7 +109,6 @@ Partial Public Class Tesisat_metraj
     Public Sub Kaydet_mahal2()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim s1 As Object
         Dim metdosya As String
         With AxMSFlexGrid1
             If Mukayeseli.Visible = True Then
@@ -123,8 +118,7 @@ Partial Public Class Tesisat_metraj
             End If
             FileOpen(16, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya, OpenMode.Output, OpenAccess.Write)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            s1 = .Clip
-            Write(16, s1)
+            Write(16, .Clip)
             FileClose(16)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -134,7 +128,6 @@ Partial Public Class Tesisat_metraj
     Public Sub Kaydet_mahal3()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim s1 As Object
         With AxMSFlexGrid1
             Dim metdosya As String
             If Mukayeseli.Visible = True Then
@@ -158,8 +151,7 @@ Partial Public Class Tesisat_metraj
             FileOpen(33, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya, OpenMode.Output, OpenAccess.Write)
             ' Unlike the other saves, this one starts at row 0, so the header row is written too.
             .Col = 1 : .Row = 0 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            s1 = .Clip
-            Write(33, s1)
+            Write(33, .Clip)
             FileClose(33)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -167,7 +159,6 @@ Partial Public Class Tesisat_metraj
 
 
     Public Sub Kaydet_form()
-        Dim s1 As Object
         Dim okunan As String
         Dim Karsiladeg As Boolean
 
@@ -185,8 +176,7 @@ Partial Public Class Tesisat_metraj
             End If
             FileOpen(29, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya1, OpenMode.Output, OpenAccess.Write)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
-            s1 = .Clip
-            Write(29, s1)
+            Write(29, .Clip)
             FileClose(29)
             Dim kayitno As Integer = 0
             Err.Clear()
@@ -254,7 +244,6 @@ Partial Public Class Tesisat_metraj
     Public Sub Kaydet_tarif()
         If Baglantinasil() < 3 Then Exit Sub
         On Error Resume Next
-        Dim s1 As Object
         With AxMSFlexGrid1
             Dim metdosya As String
             If Mukayeseli.Visible = True Then
@@ -264,8 +253,7 @@ Partial Public Class Tesisat_metraj
             End If
             FileOpen(14, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya, OpenMode.Output, OpenAccess.Write)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
-            s1 = .Clip
-            Write(14, s1)
+            Write(14, .Clip)
             FileClose(14)
         End With
         galrotiadosyayolu = galrotiadosya1
@@ -276,7 +264,6 @@ Partial Public Class Tesisat_metraj
     ''' Same grid save, record layout and change check as Kaydet_form, but on the ek1 files.
     ''' </summary>
     Public Sub Kaydet_ekmetraj1()
-        Dim s1 As Object
         Dim okunan As String
         Dim Karsiladeg As Boolean
 
@@ -294,8 +281,7 @@ Partial Public Class Tesisat_metraj
             End If
             FileOpen(75, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya1, OpenMode.Output, OpenAccess.Write)
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
-            s1 = .Clip
-            Write(75, s1)
+            Write(75, .Clip)
             FileClose(75)
             Dim kayitno As Integer = 0
             Err.Clear()
