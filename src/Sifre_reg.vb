@@ -78,7 +78,7 @@ Module Sifre_reg
     Sub Dosya_olus()
         On Error Resume Next
         mesaj = MsgBox("Dikkat dosya okumada hata meydana geldi.Açmak istediğiniz dosya bozulmuş olabilir. YENİDEN DOSYA OLUŞTURULSUNMU?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Dosya Hatası")
-        If mesaj = 6 Then
+        If mesaj = vbYes Then
             Kill(dosyaadi)
             FileOpen(7, dosyaadi, OpenMode.Random, OpenAccess.Write, , 900)
             FileClose(7)
@@ -95,7 +95,7 @@ Module Sifre_reg
             DirInfo.SetAccessControl(FileSec)
             FileSec = Nothing
             DirInfo = Nothing
-        ElseIf mesaj = 7 Then
+        ElseIf mesaj = vbNo Then
             Exit Sub
         End If
 
@@ -144,7 +144,7 @@ Module Sifre_reg
         If Trim(Kelime).Length > 0 Then
             For i = 1 To Trim(Kelime).Length Step 1
                 s1 = Mid(Trim(Kelime), i, 1)
-                If s1 <> Chr(34) Then sonuc = sonuc & s1
+                If s1 <> ControlChars.Quote Then sonuc = sonuc & s1
             Next i
         End If
         Return sonuc
