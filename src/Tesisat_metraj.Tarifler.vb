@@ -131,8 +131,8 @@ Partial Public Class Tesisat_metraj
         ' rows still empty in AxMSFlexGrid1.
         Tarif_duzelt(AxMSFlexGrid1, AxMSFlexGrid2)
 
-        ' State 0 is Closed. An already open connection is reused.
-        If baglanti.State = 0 Then
+        ' An already open connection is reused.
+        If baglanti.State = ConnectionState.Closed Then
             baglanti.Open()
         End If
         ds.Clear()		 ' Tarifler Datadan yükleme --
