@@ -177,25 +177,25 @@ Partial Public Class Veri_bankasi
     ''' </summary>
     Private Sub AnalizleriSilMenu_Click(sender As Object, e As EventArgs) Handles AnalizleriSilMenu.Click
         Dim strsildeger As String
+        Dim tabloadi As String
 
         Try
 
             If baglanti.State = ConnectionState.Closed Then baglanti.Open()
             ds.Clear()
 
-            ' This overwrites the shared veriadi. The save handler chooses its target table from
-            ' veriadi and knows none of the "Analizler..." names, so saving afterwards finds no
-            ' table until veriadi is set again.
-            veriadi = "Analizler"
-            strsildeger = "DELETE FROM " & veriadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
+            ' The table name is kept in a local, so the shared veriadi still names the chosen
+            ' book's item table for the save and the other handlers.
+            tabloadi = "Analizler"
+            strsildeger = "DELETE FROM " & tabloadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
             Dim cmdsil As SQLiteCommand = New SQLiteCommand(strsildeger, baglanti)
             cmdsil.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo.ToString)
             ' No transaction spans the two deletes. If the second fails, the rows removed from
             ' Analizler stay removed.
             cmdsil.ExecuteNonQuery()
 
-            veriadi = "Analizler2"
-            strsildeger = "DELETE FROM " & veriadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
+            tabloadi = "Analizler2"
+            strsildeger = "DELETE FROM " & tabloadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
             Dim cmdsil2 As SQLiteCommand = New SQLiteCommand(strsildeger, baglanti)
             cmdsil2.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo.ToString)
             cmdsil2.ExecuteNonQuery()
@@ -217,15 +217,16 @@ Partial Public Class Veri_bankasi
 
     Private Sub TesAnalizleriSilMenu_Click(sender As Object, e As EventArgs) Handles TesAnalizleriSilMenu.Click
         Dim strsildeger As String
+        Dim tabloadi As String
 
         Try
 
             If baglanti.State = ConnectionState.Closed Then baglanti.Open()
             ds.Clear()
 
-            ' Overwrites the shared veriadi, just as the building delete does.
-            veriadi = "Analizlertesisat"
-            strsildeger = "DELETE FROM " & veriadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
+            ' A local, as in the building delete, so the shared veriadi is left as it is.
+            tabloadi = "Analizlertesisat"
+            strsildeger = "DELETE FROM " & tabloadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
             Dim cmdsil As SQLiteCommand = New SQLiteCommand(strsildeger, baglanti)
             cmdsil.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo.ToString)
             cmdsil.ExecuteNonQuery()
@@ -247,15 +248,16 @@ Partial Public Class Veri_bankasi
 
     Private Sub ElkAnalizleriSilMenu_Click(sender As Object, e As EventArgs) Handles ElkAnalizleriSilMenu.Click
         Dim strsildeger As String
+        Dim tabloadi As String
 
         Try
 
             If baglanti.State = ConnectionState.Closed Then baglanti.Open()
             ds.Clear()
 
-            ' Overwrites the shared veriadi, just as the building delete does.
-            veriadi = "Analizlerelektrik"
-            strsildeger = "DELETE FROM " & veriadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
+            ' A local, as in the building delete, so the shared veriadi is left as it is.
+            tabloadi = "Analizlerelektrik"
+            strsildeger = "DELETE FROM " & tabloadi & " WHERE Poz_Kitaplik_Sirasi=@Poz_Kitaplik_Sirasi"
             Dim cmdsil As SQLiteCommand = New SQLiteCommand(strsildeger, baglanti)
             cmdsil.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", saytablo.ToString)
             cmdsil.ExecuteNonQuery()

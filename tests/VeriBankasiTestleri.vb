@@ -479,4 +479,31 @@ Public Class VeriBankasiTestleri
                      Tikla(v, "Cik")
                  End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Analizler_silindikten_sonra_girilen_analiz_satiri_kaydedilir()
+        Calistir(Sub()
+                     Dim v = Ac()
+                     Dim kitap = "2025 ANALİZ SİL " & Ek, poz = "S" & Ek & ".001"
+                     KitapEkle(v, 0, kitap)
+                     Mesajlar.Clear()
+                     Tikla(v, "AnalizleriSilMenu")
+                     Assert.Contains("VERİLERİN TAMAMI SİLİNDİ", Mesajlar)
+                     ' A breakdown row typed into the emptied grid: item, rayiç, name, quantity, unit, price.
+                     Tikla(v, "TopluKayitlaraGirişMenu")
+                     Dim g = v.AxMSFlexGrid1
+                     g.TextMatrix(1, 1) = poz
+                     g.TextMatrix(1, 2) = "R1"
+                     g.TextMatrix(1, 3) = "Kum"
+                     g.TextMatrix(1, 4) = "2"
+                     g.TextMatrix(1, 5) = "m3"
+                     g.TextMatrix(1, 6) = "150"
+                     Tikla(v, "AnalizleriKaydetMenu")
+                     Assert.Contains("Yeni Kayıt Tamamlandı", Mesajlar)
+                     Assert.Equal(1, IkiTablodaSay("Analizler", poz))
+                     Tikla(v, "AnalizleriSilMenu")
+                     KitapSil(v, 0, kitap)
+                     Tikla(v, "Cik")
+                 End Sub)
+    End Sub
 End Class
