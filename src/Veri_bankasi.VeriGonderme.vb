@@ -10,9 +10,9 @@ Partial Public Class Veri_bankasi
         ' total is always 1, so every row sent is stored with Poz_Kitaplik_Sirasi = 1.
         Dim total As Byte
         Dim durum = False
-        ' With On Error Resume Next a failing statement is skipped and the next one runs. A failed
-        ' open, delete or insert therefore shows no error. If the main insert fails, durum stays
-        ' False and only "Gönderme Başarısız" reports it.
+        ' With On Error Resume Next a failing statement is skipped and the next one runs. Err is
+        ' checked before each commit, so a failed delete, value or insert is not committed and
+        ' "Gönderme Başarısız" reports it.
         On Error Resume Next
         ' Column 2 of the selected row holds Poz_No. A blank item number ends the handler before
         ' any prompt or database work.
@@ -62,6 +62,10 @@ Partial Public Class Veri_bankasi
                     Dim KayitEkle_Transaction As SQLiteTransaction
                     poz_sil = New SQLiteCommand(sorg4, baglanti)
                     poz_sil.Parameters.AddWithValue("@Poz_No", .TextMatrix(.Row, 2).ToString)
+                    ' The delete and the item insert share one transaction, so an item whose insert
+                    ' fails is not lost: closing the connection uncommitted undoes the delete.
+                    Err.Clear()
+                    KayitEkle_Transaction = baglanti.BeginTransaction()
                     poz_sil.ExecuteNonQuery()
                     Refresh()
                     If ComboBox1.Text = "PROFİL KİTAPLARI" Then
@@ -74,10 +78,6 @@ Partial Public Class Veri_bankasi
                     Dim KayitEkle As SQLiteCommand
                     KayitEkle = New SQLiteCommand(sorg4, baglanti)
 
-                    ' The item insert runs inside this transaction, but the delete above has
-                    ' already run outside it. A failed insert can therefore leave the item deleted
-                    ' and not re-added.
-                    KayitEkle_Transaction = baglanti.BeginTransaction()
                     KayitEkle.Parameters.Clear()
                     KayitEkle.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", total)
                     KayitEkle.Parameters.AddWithValue("@Poz_No", .TextMatrix(.Row, 2).ToString)
@@ -144,14 +144,14 @@ Partial Public Class Veri_bankasi
                         End If
                     End If
                     ' The message reports success only when the item insert affects exactly one
-                    ' row. The result of the breakdown inserts never changes it.
+                    ' row and no statement since the delete failed, nor a breakdown insert below.
                     If KayitEkle.ExecuteNonQuery() = 1 Then
                         durum = True
                     End If
                     ' The item transaction is committed before any breakdown row is written. A
                     ' later breakdown failure leaves the item row in place.
-                    KayitEkle_Transaction.Commit()
-                    If gelen1 <> "" Then
+                    If Err.Number <> 0 Then durum = False Else KayitEkle_Transaction.Commit()
+                    If gelen1 <> "" And durum = True Then
                         ' Breakdown rows are written on this side only when Aktar22 returns 0 and
                         ' Aktar11 returns 1. Both fill AxMSFlexGrid3, so the local check runs first
                         ' and the main computer's rows are left there to copy. No existing rows in
@@ -168,7 +168,8 @@ Partial Public Class Veri_bankasi
                             KayitEkle2 = New SQLiteCommand(sorg4, baglanti)
                             Dim KayitEkle_Transaction2 As SQLiteTransaction
                             ' All breakdown inserts share one transaction that is committed after
-                            ' the loop.
+                            ' the loop only when none of them failed.
+                            Err.Clear()
                             KayitEkle_Transaction2 = baglanti.BeginTransaction()
                             ' Row 0 of the breakdown grid is the header, so data starts at row 1.
                             For I = 1 To AxMSFlexGrid3.Rows - 1
@@ -212,7 +213,7 @@ Partial Public Class Veri_bankasi
                                     KayitEkle2.ExecuteNonQuery()
                                 End If
                             Next
-                            KayitEkle_Transaction2.Commit()
+                            If Err.Number <> 0 Then durum = False Else KayitEkle_Transaction2.Commit()
                         End If
                     End If
                     Refresh()
@@ -243,6 +244,10 @@ Partial Public Class Veri_bankasi
                     Dim poz_sil2 As OleDb.OleDbCommand
                     poz_sil2 = New OleDb.OleDbCommand(sorg4, baglanti11)
                     poz_sil2.Parameters.AddWithValue("@Poz_No", Trim(.TextMatrix(.Row, 2).ToString))
+                    ' As on the local side, the delete and the item insert share one transaction.
+                    Err.Clear()
+                    Dim KayitEkle_Transaction11 As OleDb.OleDbTransaction = baglanti11.BeginTransaction()
+                    poz_sil2.Transaction = KayitEkle_Transaction11
                     poz_sil2.ExecuteNonQuery()
                     Refresh()
                     If ComboBox1.Text = "PROFİL KİTAPLARI" Then
@@ -255,6 +260,7 @@ Partial Public Class Veri_bankasi
                     ds.Clear()
                     Dim KayitEkle11 As OleDb.OleDbCommand
                     KayitEkle11 = New OleDb.OleDbCommand(sorg4, baglanti11)
+                    KayitEkle11.Transaction = KayitEkle_Transaction11
                     KayitEkle11.CommandType = CommandType.Text
                     Adaptor11.InsertCommand = KayitEkle11
                     ' OLE DB binds these parameters by position, not by name. They must be added
@@ -312,12 +318,13 @@ Partial Public Class Veri_bankasi
                             KayitEkle11.Parameters.AddWithValue("@Poz_Kar_Yuz", 0)
                         End If
                     End If
-                    ' This check also covers the item row only. Breakdown inserts do not affect
-                    ' durum.
+                    ' This check also covers the item row, and a failed breakdown insert below
+                    ' turns durum back to False.
                     If KayitEkle11.ExecuteNonQuery() = 1 Then
                         durum = True
                     End If
-                    If gelen1 <> "" Then
+                    If Err.Number <> 0 Then durum = False Else KayitEkle_Transaction11.Commit()
+                    If gelen1 <> "" And durum = True Then
                         ' On the network side, breakdown rows are written only when Aktar22
                         ' returns 1. Existing rows in gelen1 for this Poz_No are removed first
                         ' only when Aktar11 also returns 1.
@@ -334,6 +341,7 @@ Partial Public Class Veri_bankasi
                             ' Aktar11 filled AxMSFlexGrid3 with the main computer's rows, so the local
                             ' ones are loaded again to be sent.
                             Aktar22(Trim(.TextMatrix(.Row, 2).ToString))
+                            Err.Clear()
 
                             ' baglanti11 is reopened here if it has closed, before the breakdown
                             ' inserts run.
@@ -383,6 +391,7 @@ Partial Public Class Veri_bankasi
                                     KayitEkle22.ExecuteNonQuery()
                                 End If
                             Next
+                            If Err.Number <> 0 Then durum = False
                         End If
                     End If
                     Refresh()
