@@ -842,15 +842,18 @@ Partial Public Class Calisma_kitaplari
                     Dim command_ekle10 = New SQLiteCommand(a, baglanti2)
                     Dim transaction10 As SQLiteTransaction = baglanti2.BeginTransaction()
 
-                    ' Copies every row of the bundled table with Poz_Kitaplik_Sirasi as stored
-                    ' there. Unlike item rows, these numbers are not mapped to local book numbers.
+                    ' Copies every row of the bundled table. As with item rows, the bundled book
+                    ' number is mapped to the local number of the same book, and the row goes to
+                    ' the table of that number: Analizler2 for odd, Analizler for even.
                     adapter.SelectCommand = New SQLiteCommand("Select * FROM " & b, baglanti1)
                     tablo.Clear()
                     adapter.Fill(tablo)
 
                     For Each verioku As DataRow In tablo.Rows()
+                        Dim sira_yerel = Yerel_sira(kitap, kitapsi, "VeriBankasiKitaplari", verioku.Item("Poz_Kitaplik_Sirasi"), baglanti2)
+                        command_ekle10.CommandText = Replace(a, "INSERT INTO " & b & " ", "INSERT INTO " & If(Val(sira_yerel) Mod 2 <> 0, "Analizler2", "Analizler") & " ")
                         command_ekle10.Parameters.Clear()
-                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", verioku.Item("Poz_Kitaplik_Sirasi"))
+                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", sira_yerel)
                         command_ekle10.Parameters.AddWithValue("@Poz_No", verioku.Item("Poz_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_No", verioku.Item("Rayic_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_Adi", verioku.Item("Rayic_Adi"))
@@ -881,8 +884,10 @@ Partial Public Class Calisma_kitaplari
                     adapter.Fill(tablo)
 
                     For Each verioku1 As DataRow In tablo.Rows()
+                        Dim sira_yerel = Yerel_sira(kitap, kitapsi, "VeriBankasiKitaplari", verioku1.Item("Poz_Kitaplik_Sirasi"), baglanti2)
+                        command_ekle1.CommandText = Replace(a, "INSERT INTO " & b & " ", "INSERT INTO " & If(Val(sira_yerel) Mod 2 <> 0, "Analizler2", "Analizler") & " ")
                         command_ekle1.Parameters.Clear()
-                        command_ekle1.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", verioku1.Item("Poz_Kitaplik_Sirasi"))
+                        command_ekle1.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", sira_yerel)
                         command_ekle1.Parameters.AddWithValue("@Poz_No", verioku1.Item("Poz_No"))
                         command_ekle1.Parameters.AddWithValue("@Rayic_No", verioku1.Item("Rayic_No"))
                         command_ekle1.Parameters.AddWithValue("@Rayic_Adi", verioku1.Item("Rayic_Adi"))
@@ -921,7 +926,7 @@ Partial Public Class Calisma_kitaplari
 
                     For Each verioku As DataRow In tablo.Rows()
                         command_ekle10.Parameters.Clear()
-                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", verioku.Item("Poz_Kitaplik_Sirasi"))
+                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", Yerel_sira(kitap2, kitapsi2, "VeriBankasiKitaplaritesisat", verioku.Item("Poz_Kitaplik_Sirasi"), baglanti2))
                         command_ekle10.Parameters.AddWithValue("@Poz_No", verioku.Item("Poz_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_No", verioku.Item("Rayic_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_Adi", verioku.Item("Rayic_Adi"))
@@ -957,7 +962,7 @@ Partial Public Class Calisma_kitaplari
 
                     For Each verioku As DataRow In tablo.Rows()
                         command_ekle10.Parameters.Clear()
-                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", verioku.Item("Poz_Kitaplik_Sirasi"))
+                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", Yerel_sira(kitap3, kitapsi3, "VeribankasiKitaplarielektrik", verioku.Item("Poz_Kitaplik_Sirasi"), baglanti2))
                         command_ekle10.Parameters.AddWithValue("@Poz_No", verioku.Item("Poz_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_No", verioku.Item("Rayic_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_Adi", verioku.Item("Rayic_Adi"))
@@ -992,7 +997,7 @@ Partial Public Class Calisma_kitaplari
 
                     For Each verioku As DataRow In tablo.Rows()
                         command_ekle10.Parameters.Clear()
-                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", verioku.Item("Poz_Kitaplik_Sirasi"))
+                        command_ekle10.Parameters.AddWithValue("@Poz_Kitaplik_Sirasi", Yerel_sira(kitap4, kitapsi4, "VeribankasiKitaplaritefris", verioku.Item("Poz_Kitaplik_Sirasi"), baglanti2))
                         command_ekle10.Parameters.AddWithValue("@Poz_No", verioku.Item("Poz_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_No", verioku.Item("Rayic_No"))
                         command_ekle10.Parameters.AddWithValue("@Rayic_Adi", verioku.Item("Rayic_Adi"))
@@ -1063,4 +1068,22 @@ Partial Public Class Calisma_kitaplari
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' The local number of the book numbered sira in a bundled listing (adlar and siralar, filled
+    ''' from slot 1 as in Guncel): the book of the same name in the local listing tablo_ismi, or for
+    ''' a correction book ("G" and the name) the book of the name without its "G". A number with
+    ''' no such book is returned as it is.
+    ''' </summary>
+    Private Function Yerel_sira(adlar() As String, siralar() As Integer, tablo_ismi As String, sira As Object, baglanti2 As SQLiteConnection) As Object
+        For j As Integer = 1 To adlar.Count() - 2
+            If siralar(j) = Val(sira) Then
+                Dim command_sira As New SQLiteCommand("SELECT Poz_Kitaplik_Sirasi FROM " & tablo_ismi & " WHERE Kitaplar=@Kitaplar OR 'G' || Kitaplar=@Kitaplar", baglanti2)
+                command_sira.Parameters.AddWithValue("@Kitaplar", adlar(j))
+                Dim yerel = command_sira.ExecuteScalar()
+                If yerel IsNot Nothing Then Return yerel
+            End If
+        Next
+        Return sira
+    End Function
 End Class
