@@ -81,9 +81,7 @@ SonrakiSatir:
     Private Sub KesMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KesMenu.Click
         On Error Resume Next
         System.Windows.Forms.Clipboard.Clear()
-        ' SendKeys goes to whichever control has focus, not necessarily RtfText.
-        SendKeys.Send("^c")
-        RtfText.SelectedText = ""
+        RtfText.Cut()
     End Sub
     Private Sub KopyalaMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopyalaMenu.Click
         On Error Resume Next

@@ -318,7 +318,12 @@ Public Class AnalizEditorTestleri
                          Dim y2 = .Yazi_editoru
                          Tikla(y2, "YeniMenu")
                          Assert.Equal("RAPOR", y2.Text)
-                         y2.RtfText.Text = "Rapor: şükrü çınar ile şükrü ağa"
+                         ' "Kes" leaves the cut words on the clipboard.
+                         y2.RtfText.Text = "Taslak Rapor: şükrü çınar ile şükrü ağa"
+                         y2.RtfText.Select(0, 7)
+                         Tikla(y2, "KesMenu")
+                         Assert.Equal("Rapor: şükrü çınar ile şükrü ağa", y2.RtfText.Text)
+                         Assert.Equal("Taslak ", Clipboard.GetText())
                          Tikla(y2, "BulMenu")
                          Yaz(y2, "Bultext", "şükrü")
                          ' A whole word (the box ticked): the word with its spaces, then the next.
