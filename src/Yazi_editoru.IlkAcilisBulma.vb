@@ -288,13 +288,13 @@ Partial Public Class Yazi_editoru
                 sonuc = RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None)
                 If sonuc > 0 Then
                     RtfText.Select(RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None), yazi.Length)
-                    RtfText.SelectedText = RtfText.SelectedText.Replace(yazi, replace)
+                    RtfText.SelectedText = replace
                 End If
             Else
                 sonuc = RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None)
                 If sonuc > 0 Then
                     RtfText.Select(RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None), Bultext.Text.Length)
-                    RtfText.SelectedText = RtfText.SelectedText.Replace(Bultext.Text, Degistext.Text)
+                    RtfText.SelectedText = Degistext.Text
                 End If
             End If
             If sonuc > 0 Then

@@ -319,10 +319,10 @@ Public Class AnalizEditorTestleri
                          Tikla(y2, "YeniMenu")
                          Assert.Equal("RAPOR", y2.Text)
                          ' "Kes" leaves the cut words on the clipboard.
-                         y2.RtfText.Text = "Taslak Rapor: şükrü çınar ile şükrü ağa"
+                         y2.RtfText.Text = "Taslak Rapor: şükrü çınar ile Şükrü ağa"
                          y2.RtfText.Select(0, 7)
                          Tikla(y2, "KesMenu")
-                         Assert.Equal("Rapor: şükrü çınar ile şükrü ağa", y2.RtfText.Text)
+                         Assert.Equal("Rapor: şükrü çınar ile Şükrü ağa", y2.RtfText.Text)
                          Assert.Equal("Taslak ", Clipboard.GetText())
                          Tikla(y2, "BulMenu")
                          Yaz(y2, "Bultext", "şükrü")
@@ -334,6 +334,7 @@ Public Class AnalizEditorTestleri
                          Assert.Equal(22, y2.RtfText.SelectionStart)
                          Tikla(y2, "Bulbutton")
                          Assert.Equal("", y2.RtfText.SelectedText)
+                         ' Replacing changes each word Find selects, whatever its letter case.
                          Yaz(y2, "Degistext", "Ömer")
                          Tikla(y2, "Degisbutton")
                          Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
