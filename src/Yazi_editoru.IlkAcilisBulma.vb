@@ -300,8 +300,10 @@ Partial Public Class Yazi_editoru
             If sonuc > 0 Then
                 ' After SelectedText is set, the caret sits at the end of the inserted text with a
                 ' zero-length selection. The next search therefore starts after the replacement
-                ' and does not find matches inside it again.
+                ' and does not find matches inside it again. The end follows the text as the
+                ' replacement changes its length.
                 ilkara = RtfText.SelectionStart + RtfText.SelectionLength
+                bitis = RtfText.TextLength
             End If
         Loop Until sonuc <= 0
     End Sub

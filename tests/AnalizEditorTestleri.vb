@@ -334,14 +334,15 @@ Public Class AnalizEditorTestleri
                          Assert.Equal(22, y2.RtfText.SelectionStart)
                          Tikla(y2, "Bulbutton")
                          Assert.Equal("", y2.RtfText.SelectedText)
-                         ' Replacing changes each word Find selects, whatever its letter case.
-                         Yaz(y2, "Degistext", "Ömer")
+                         ' Replacing changes each word Find selects, whatever its letter case, and the
+                         ' longer new text leaves none at the end behind.
+                         Yaz(y2, "Degistext", "Ömer Faruk")
                          Tikla(y2, "Degisbutton")
-                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text)
+                         Assert.Equal("Rapor: Ömer Faruk çınar ile Ömer Faruk ağa", y2.RtfText.Text)
                          Yanitla("Ağaç raporu")
                          Tikla(y2, "KaydetMenu")
                          Dim rapor = Dosya("Ağaç raporu.rtf")
-                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", DosyaMetni(rapor))
+                         Assert.Equal("Rapor: Ömer Faruk çınar ile Ömer Faruk ağa", DosyaMetni(rapor))
                          ' The new RAPOR's template text counts as unsaved: Aç asks to save it first.
                          Tikla(y2, "YeniMenu")
                          Yanitla("Ağaç raporu.rtf")
@@ -351,11 +352,11 @@ Public Class AnalizEditorTestleri
                          Cevap = DialogResult.Yes
                          Assert.Equal({"Yazınızı Kaydetmek İstiyormusunuz?"}, Mesajlar.ToArray())
                          Assert.Equal("Ağaç raporu.rtf", y2.Text)
-                         Assert.Equal("Rapor: Ömer çınar ile Ömer ağa", y2.RtfText.Text.TrimEnd())
+                         Assert.Equal("Rapor: Ömer Faruk çınar ile Ömer Faruk ağa", y2.RtfText.Text.TrimEnd())
                          y2.RtfText.SelectionStart = 0
                          y2.RtfText.SelectedText = "Işığında "
                          Tikla(y2, "KaydetMenu")
-                         Assert.Equal("Işığında Rapor: Ömer çınar ile Ömer ağa", DosyaMetni(rapor))
+                         Assert.Equal("Işığında Rapor: Ömer Faruk çınar ile Ömer Faruk ağa", DosyaMetni(rapor))
                          Tikla(y2, "DosyasilMenu")
                          Assert.False(IO.File.Exists(rapor))
                          Assert.Equal("", y2.Text)
