@@ -243,7 +243,7 @@ Partial Public Class Yazi_editoru
                 Exit Sub
             End If
         Else
-            If RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None) > 0 Then
+            If RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None) > 0 Then
                 RtfText.Select(RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None), Bultext.Text.Length)
             Else
                 ilkara = 1
@@ -291,7 +291,7 @@ Partial Public Class Yazi_editoru
                     RtfText.SelectedText = replace
                 End If
             Else
-                sonuc = RtfText.Find(yazi, ilkara, bitis, RichTextBoxFinds.None)
+                sonuc = RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None)
                 If sonuc > 0 Then
                     RtfText.Select(RtfText.Find(Bultext.Text, ilkara, bitis, RichTextBoxFinds.None), Bultext.Text.Length)
                     RtfText.SelectedText = Degistext.Text

@@ -318,6 +318,19 @@ Public Class AnalizEditorTestleri
                          Dim y2 = .Yazi_editoru
                          Tikla(y2, "YeniMenu")
                          Assert.Equal("RAPOR", y2.Text)
+                         ' Without "Kelime Arama" the term is found and replaced inside words too.
+                         Tikla(y2, "BulMenu")
+                         Dim kelime = DirectCast(Uye(y2, "Ayricheck"), CheckBox)
+                         kelime.Checked = False
+                         y2.RtfText.Text = "Raporlar ve rapor"
+                         Yaz(y2, "Bultext", "lar")
+                         Tikla(y2, "Bulbutton")
+                         Assert.Equal(5, y2.RtfText.SelectionStart)
+                         Yaz(y2, "Bultext", "apor")
+                         Yaz(y2, "Degistext", "APOR")
+                         Tikla(y2, "Degisbutton")
+                         Assert.Equal("RAPORlar ve rAPOR", y2.RtfText.Text)
+                         kelime.Checked = True
                          ' "Kes" leaves the cut words on the clipboard.
                          y2.RtfText.Text = "Taslak Rapor: şükrü çınar ile Şükrü ağa"
                          y2.RtfText.Select(0, 7)
