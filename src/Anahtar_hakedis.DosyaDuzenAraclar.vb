@@ -151,7 +151,8 @@ Partial Public Class Anahtar_hakedis
             Call Purkalemyeni()
         Catch
             ' Any failure from opening to renaming ends here, and this message is the only sign of
-            ' it.
+            ' it. The files are closed so that the next click can open them again.
+            FileClose(23) : FileClose(24)
             MsgBox("Dosyalara Bağlantı Sağlanamadı.!")
         End Try
     End Sub

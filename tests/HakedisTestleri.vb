@@ -301,6 +301,26 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Goturu_yuzde_bes_farki_yazilamayinca_dosyalar_kapanir_sonraki_tiklama_yazar()
+        Calistir(Sub()
+                     GoturuIs("Götürü fark")
+                     Dim f = GoturuIlkHakedis()
+                     ' the copy of the record file cannot be opened (a folder holds its name)
+                     Directory.CreateDirectory(Dosya("icsonins1.met"))
+                     Mesajlar.Clear()
+                     Tikla(f, "fark5Menu")
+                     Assert.Contains("Dosyalara Bağlantı Sağlanamadı.!", Mesajlar)
+                     Directory.Delete(Dosya("icsonins1.met"))
+                     Mesajlar.Clear()
+                     Tikla(f, "fark5Menu")
+                     Assert.Empty(Mesajlar)
+                     Assert.Equal("hayır", Kayit(37))
+                     f.Close()
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Birim_fiyat_hakedisi_oncekini_tasir_revize_eder_ve_son_hakedis_silinir()
         Calistir(Sub()
                      BirimIs("Birim devam")
