@@ -159,8 +159,9 @@ Partial Public Class Anahtar_hakedis
 
     Private Sub HakedisinsilinmesiMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HakedisinsilinmesiMenu.Click
         Dim hakno As String = hakno11.ToString
-        ' With On Error Resume Next, a failed deletion does not stop the rest. Each deletion is
-        ' also guarded by Dir, so absent files are skipped.
+        ' With On Error Resume Next, a failed deletion does not stop the other deletions; it only
+        ' keeps the counter file below as it is. Each deletion is also guarded by Dir, so absent
+        ' files are skipped.
         On Error Resume Next
         mesaj = MsgBox("!DİKKAT YAPTIĞINIZ " & hakno11.ToString & " NOLU HAKEDİŞ SİLİNECEK, EMİNMİSİNİZ ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "HAKEDİŞ SİLME")
         If mesaj = vbNo Then Exit Sub
@@ -212,12 +213,15 @@ Partial Public Class Anahtar_hakedis
                     kayitno = kayitno + 1
                 Loop Until kayitno > 50
                 FileClose(23) : FileClose(24)
+                ' A failed step above leaves the copy missing or partial, so the counter file is
+                ' kept and the form stays open.
+                If Err.Number <> 0 Then MsgBox("Dosyalara Bağlantı Sağlanamadı.!") : Exit Sub
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             End If
         End If
-        ' Reached after every Yes, even if the counter file was absent. silhakedis is set before
-        ' Close so it is already true while the form closes.
+        ' Reached after every Yes, even if the counter file was absent, unless its copy failed.
+        ' silhakedis is set before Close so it is already true while the form closes.
         silhakedis = True : Close()
     End Sub
 

@@ -321,6 +321,26 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Goturu_hakedis_silinirken_kayit_dosyasi_kopyalanamazsa_kayitlar_kalir()
+        Calistir(Sub()
+                     GoturuIs("Götürü sil kopya")
+                     GoturuIlkHakedis().Close()
+                     Directory.CreateDirectory(Dosya("icsonins1.met"))
+                     Mesajlar.Clear()
+                     Dim f = Ac("Anahtarhakedis")
+                     Tikla(f, "HakedisinsilinmesiMenu")
+                     Assert.Contains("Dosyalara Bağlantı Sağlanamadı.!", Mesajlar)
+                     Assert.Equal({"1", "ARA"}, {Kayit(6), Kayit(8)})
+                     ' once the copy can be written the deletion goes through
+                     Directory.Delete(Dosya("icsonins1.met"))
+                     Tikla(f, "HakedisinsilinmesiMenu")
+                     Assert.Equal("0", Kayit(6))
+                     Assert.False(File.Exists(Dosya("goturuhakins1")))
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Birim_fiyat_hakedisi_oncekini_tasir_revize_eder_ve_son_hakedis_silinir()
         Calistir(Sub()
                      BirimIs("Birim devam")
