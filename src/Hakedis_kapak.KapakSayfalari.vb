@@ -187,12 +187,11 @@ Partial Public Class Hakedis_kapak
                 End If
             Next
             .TextMatrix(21, 3) = ara6.ToString("###,###,##0.##")
-            ' If row 9 is not numeric, row 22 shows the deduction total itself. With ara6 = 0, row
-            ' 22 keeps its previous text.
-            If IsNumeric(.TextMatrix(9, 3)) And ara6 > 0 Then
+            ' Row 22 is G - H, row 9 less the deductions; a row 9 that is not numeric counts as 0.
+            If IsNumeric(.TextMatrix(9, 3)) Then
                 .TextMatrix(22, 3) = (CDbl(.TextMatrix(9, 3)) - ara6).ToString("###,###,##0.##")
-            ElseIf ara6 > 0 Then
-                .TextMatrix(22, 3) = ara6.ToString("###,###,##0.##")
+            Else
+                .TextMatrix(22, 3) = (0 - ara6).ToString("###,###,##0.##")
             End If
         End With
     End Sub

@@ -341,6 +341,25 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Goturu_arka_kapakta_kesinti_yoksa_odenecek_tutar_tahakkuk_tutaridir()
+        Calistir(Sub()
+                     GoturuIs("Götürü kesintisiz")
+                     Dim f = GoturuIlkHakedis()
+                     Tikla(f, "Insaatliste")
+                     f.Close()
+                     Dim k = Ac("Hakedissayfa")
+                     Tikla(k, "Gotur_Hakicsayfa")
+                     Tikla(k, "Gotur_hakarkakap")
+                     ' no stamp duty and no VAT withholding: H is 0, so G - H is G
+                     Gir(k, 12, 2, " Damga Vergisi: E x %")
+                     Gir(k, 13, 2, " KDV Tevkifatı: F x")
+                     Assert.Equal({"0", H(k, 9, 3)}, {H(k, 21, 3), H(k, 22, 3)})
+                     k.Close()
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Birim_fiyat_hakedisi_oncekini_tasir_revize_eder_ve_son_hakedis_silinir()
         Calistir(Sub()
                      BirimIs("Birim devam")
