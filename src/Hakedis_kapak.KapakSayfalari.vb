@@ -134,9 +134,9 @@ Partial Public Class Hakedis_kapak
             End If
             ' Percentage of ara1: an ara1 of 1000 at a rate of 18 gives 180.
             .TextMatrix(8, 3) = ((ara1 * ara2) / 100).ToString("###,###,##0.##")
-            If ara1 > 0 And IsNumeric(.TextMatrix(8, 3)) Then
+            If IsNumeric(.TextMatrix(8, 3)) Then
                 .TextMatrix(9, 3) = (ara1 + CDbl(.TextMatrix(8, 3))).ToString("###,###,##0.##")
-            ElseIf ara1 > 0 Then
+            Else
                 .TextMatrix(9, 3) = ara1.ToString("###,###,##0.##")
             End If
             durum = 1

@@ -354,6 +354,9 @@ Public Class HakedisTestleri
                      Gir(k, 12, 2, " Damga Vergisi: E x %")
                      Gir(k, 13, 2, " KDV Tevkifatı: F x")
                      Assert.Equal({"0", H(k, 9, 3)}, {H(k, 21, 3), H(k, 22, 3)})
+                     ' nothing done since the previous payment (D = C): E, F, G and G - H are 0
+                     Gir(k, 6, 3, H(k, 4, 3))
+                     Assert.Equal({"0", "0", "0", "0"}, {H(k, 7, 3), H(k, 8, 3), H(k, 9, 3), H(k, 22, 3)})
                      k.Close()
                      Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
                  End Sub)
