@@ -237,14 +237,16 @@ Partial Public Class Icmal
                     ' For example, semis(0)=25 and semis(8)=200 add 12.5 to the target.
                     calismanecek = calismanecek + semis(d - 2) / semis(8) * 100
                     If Math.Round(calismanecek, 4) > Math.Round(toplamoran, 4) Then
+                        deger = CDbl(.TextMatrix(d, 3))
                         Do Until Math.Round(calismanecek, 4) = Math.Round(toplamoran, 4)
-                            deger = CDbl(.TextMatrix(d, 3)) + 0.0001
+                            deger = deger + 0.0001
                             toplamoran = toplamoran + 0.0001
                         Loop
                         .TextMatrix(d, 3) = deger.ToString("#0.####")
                     ElseIf Math.Round(calismanecek, 4) < Math.Round(toplamoran, 4) Then
+                        deger = CDbl(.TextMatrix(d, 3))
                         Do Until Math.Round(calismanecek, 4) = Math.Round(toplamoran, 4)
-                            deger = CDbl(.TextMatrix(d, 3)) - 0.0001
+                            deger = deger - 0.0001
                             toplamoran = toplamoran - 0.0001
                         Loop
                         .TextMatrix(d, 3) = deger.ToString("#0.####")

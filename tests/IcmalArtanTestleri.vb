@@ -160,17 +160,29 @@ Public Class IcmalArtanTestleri
                  End Sub)
     End Sub
 
+    ' The percentages page of a new job whose branches' lump sums are records 1, 3, 5 and 7.
+    Private Shared Function PursantajAc(ParamArray tutarlar() As String) As Form
+        BaslangicTestleri.IsAc(CStr(Date.Now.Year), "pursantaj " & Date.Now.Ticks)
+        For i = 0 To tutarlar.Length - 1
+            Kayitlar(2 * i + 1, Y(tutarlar(i)))
+        Next
+        Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Icmalsay")
+        Dim f = Global.galrotia.My.MyProject.Forms.Icmal
+        Tikla(f, "Pursantajicmal")
+        Return f
+    End Function
+
     ' Each branch's share of the lump sum, rounded to 4 places; the rounding is carried so that
-    ' the shares add up to 100.
+    ' the shares add up to 100. A branch with a negative sum (shown 0) is carried to its share as
+    ' a whole.
     <Fact>
     Public Sub Pursantajlar_yuvarlanip_100e_tamamlanir()
         Calistir(Sub()
-                     BaslangicTestleri.IsAc(CStr(Date.Now.Year), "pursantaj " & Date.Now.Ticks)
-                     Kayitlar(1, Y("1"), 3, Y("1"), 5, Y("1"))
-                     Tikla(Global.galrotia.My.MyProject.Forms.Calisma_kitaplari, "Icmalsay")
-                     Dim f = Global.galrotia.My.MyProject.Forms.Icmal
-                     Tikla(f, "Pursantajicmal")
+                     Dim f = PursantajAc("1", "1", "1")
                      Assert.Equal({"33,3333", "33,3334", "33,3333", "0", "100"}, Sutun(f, 3, 2, 3, 4, 5, 7))
+                     Kapat(f, "Calismakitap")
+                     f = PursantajAc("100", "-20")
+                     Assert.Equal({"125", "-25", "0", "0", "100"}, Sutun(f, 3, 2, 3, 4, 5, 7))
                      Kapat(f, "Calismakitap")
                  End Sub)
     End Sub
