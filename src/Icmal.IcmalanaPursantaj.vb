@@ -224,9 +224,11 @@ Partial Public Class Icmal
     ''' on, an adjustment in one row carries into the next row's comparison.
     ''' </summary>
     Public Sub Pusantajkalemleri()
-        ' Any error, such as semis being too short or semis(8) zero, skips the failing statement
-        ' silently.
+        ' Any error, such as semis being too short, skips the failing statement silently. A zero
+        ' semis(8) raises none (the shares come out infinite and the steps below would never reach
+        ' them), so there are then no shares to carry.
         On Error Resume Next
+        If semis(8) = 0 Then Exit Sub
         Dim deger As Double
         Dim toplamoran As Double
         Dim calismanecek As Double

@@ -174,7 +174,7 @@ Public Class IcmalArtanTestleri
 
     ' Each branch's share of the lump sum, rounded to 4 places; the rounding is carried so that
     ' the shares add up to 100. A branch with a negative sum (shown 0) is carried to its share as
-    ' a whole.
+    ' a whole; with sums cancelling out to 0 there are no shares and nothing is carried.
     <Fact>
     Public Sub Pursantajlar_yuvarlanip_100e_tamamlanir()
         Calistir(Sub()
@@ -183,6 +183,9 @@ Public Class IcmalArtanTestleri
                      Kapat(f, "Calismakitap")
                      f = PursantajAc("100", "-20")
                      Assert.Equal({"125", "-25", "0", "0", "100"}, Sutun(f, 3, 2, 3, 4, 5, 7))
+                     Kapat(f, "Calismakitap")
+                     f = PursantajAc("-100", "100")
+                     Assert.Equal({"0", "0", ""}, Sutun(f, 3, 2, 4, 7))
                      Kapat(f, "Calismakitap")
                  End Sub)
     End Sub
