@@ -1,6 +1,8 @@
 Partial Public Class Artan_imalat
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub WordBelgesineDonMenu_Click(sender As Object, e As EventArgs) Handles WordBelgesineDonMenu.Click
         On Error Resume Next
 
@@ -531,10 +533,13 @@ Partial Public Class Artan_imalat
     Private Sub TextBox5_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
 
-        If e.KeyCode = Keys.Delete Then
+        ' The Sil menu's Delete shortcut keeps the key from the text box, so the character is
+        ' removed here. While that item is disabled, the text box gets KeyDown and deletes itself.
+        If e.KeyCode = Keys.Delete And Not silTusuBasildi Then
             TextBox5.Select(TextBox5.SelectionStart, 1)
             TextBox5.SelectedText = ""
         End If
+        silTusuBasildi = False
 
         If e.KeyCode = Keys.Down Then
             AxMSFlexGrid1.Focus()
@@ -559,6 +564,9 @@ Partial Public Class Artan_imalat
 
                 Case Keys.Escape
                     TextBox5.Visible = False
+
+                Case Keys.Delete
+                    silTusuBasildi = True
 
                 Case Keys.Enter
                     ' Moving Row raises LeaveCell, which writes the editor text into the cell

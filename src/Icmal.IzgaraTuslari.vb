@@ -3,6 +3,8 @@ Imports System.Data.SQLite
 Partial Public Class Icmal
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub Toolyardim_Click(sender As Object, e As EventArgs) Handles Toolyardim.Click
         IcindekilerMenu_Click(sender, e)
     End Sub
@@ -435,10 +437,13 @@ Partial Public Class Icmal
 
     Private Sub TextBox5_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
-        If e.KeyCode = Keys.Delete Then
+        ' The Sil menu's Delete shortcut keeps the key from the text box, so the character is
+        ' removed here. While that item is disabled, the text box gets KeyDown and deletes itself.
+        If e.KeyCode = Keys.Delete And Not silTusuBasildi Then
             TextBox5.Select(TextBox5.SelectionStart, 1)
             TextBox5.SelectedText = ""
         End If
+        silTusuBasildi = False
         ' Up and Down hand focus back to the grid so the arrow keys navigate cells again.
         If e.KeyCode = Keys.Down Then
             AxMSFlexGrid1.Focus()

@@ -16,6 +16,8 @@ Partial Public Class Icmal
                 Case Keys.Escape
                     ' Escape only hides the box. The current cell stays where it is.
                     TextBox5.Visible = False
+                Case Keys.Delete
+                    silTusuBasildi = True
                 Case Keys.Enter
                     ' Enter behaves like Down, and both stop at the last row. Up stops at the
                     ' first non-fixed row.

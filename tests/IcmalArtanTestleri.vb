@@ -438,4 +438,48 @@ Public Class IcmalArtanTestleri
                      Kapat(a, "Calisma_Kitap")
                  End Sub)
     End Sub
+
+    ' A key as the program's message loop hands it on: the form's shortcuts first, then the
+    ' control itself, key down and key up.
+    Private Shared Sub TusBas(c As Control, k As Keys)
+        For Each msg In {&H100, &H101}
+            Dim m = Message.Create(c.Handle, msg, New IntPtr(k), IntPtr.Zero)
+            If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Cagir(c, "WndProc", m)
+        Next
+    End Sub
+
+    ' The cell editor opened on a cell with "abcd" typed and the caret after "a"; Delete pressed.
+    Private Shared Function EditordeSil(f As Form, satir As Integer, sutun As Integer) As String
+        Dim g = Izgara(f)
+        g.Row = satir : g.Col = sutun
+        Cagir(g, "OnDoubleClick", EventArgs.Empty)
+        Dim t As TextBox = Uye(f, "TextBox5")
+        t.Text = "abcd" : t.SelectionStart = 1
+        TusBas(t, Keys.Delete)
+        Return t.Text
+    End Function
+
+    ' Delete in the cell editor removes the one character after the caret, also while the Sil menu
+    ' item, whose shortcut it is, stays off after a menu click on a page that turns it off.
+    <Fact>
+    Public Sub Hucre_editorunde_sil_tusu_bir_harf_siler()
+        Calistir(Sub()
+                     Dim f = IcmalAc("I10")
+                     Tikla(f, "Icmalsayfa")
+                     Assert.Equal("acd", EditordeSil(f, 10, 2))
+                     Tikla(f, "Siraliiskalem")
+                     Cagir(f, "MenuStrip1_Click", Uye(f, "MenuStrip1"), EventArgs.Empty)
+                     Tikla(f, "Icmalsayfa")
+                     Assert.Equal("acd", EditordeSil(f, 10, 2))
+                     Kapat(f, "Calismakitap")
+                     Dim a = ArtanAc("45900")
+                     Tikla(a, "Fiyat_tutanagi")
+                     Assert.Equal("acd", EditordeSil(a, 3, 2))
+                     Tikla(a, "Artanimalat_tablo")
+                     Cagir(a, "MenuStrip1_Click", Uye(a, "MenuStrip1"), EventArgs.Empty)
+                     Tikla(a, "Fiyat_tutanagi")
+                     Assert.Equal("acd", EditordeSil(a, 3, 2))
+                     Kapat(a, "Calisma_Kitap")
+                 End Sub)
+    End Sub
 End Class
