@@ -13,8 +13,9 @@ Partial Public Class Birimfiy_teklifhakedis
         ' gives "teklifhakins3". The path has no wildcard, so deleting payment 1 never matches
         ' "teklifhakins12".
         Dim yer As String = hakno11.ToString
-        ' From here every error is skipped, so one failed Kill does not stop the other deletions,
-        ' the record rewrite or the Close call.
+        ' From here every error is skipped, so one failed Kill does not stop the other deletions.
+        ' A failure is shown and ends the deletion before the record rewrite, the swap or the
+        ' Close call, so the same payment can be deleted again.
         On Error Resume Next
         mesaj = MsgBox("!DİKKAT YAPTIĞINIZ " & hakno11.ToString & " NOLU HAKEDİŞ SİLİNECEK, EMİNMİSİNİZ ?", vbQuestion + vbYesNo, "HAKEDİŞ SİLME")
         If mesaj = vbNo Then Exit Sub
@@ -59,6 +60,7 @@ Partial Public Class Birimfiy_teklifhakedis
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" & isinadi & "\birimkapak" & yer, FileAttribute.Normal) <> "" Then Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" & isinadi & "\birimkapak" & yer)
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" & isinadi & "\birimfiyatfark" & yer, FileAttribute.Normal) <> "" Then Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" & isinadi & "\birimfiyatfark" & yer)
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" & isinadi & "\birimarkasayfa" & yer, FileAttribute.Normal) <> "" Then Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" & isinadi & "\birimarkasayfa" & yer)
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "HAKEDİŞ SİLME") : Exit Sub
 
 
             ' The record file is rebuilt in icsonins1.met and swapped in afterwards. Nothing is
@@ -112,6 +114,8 @@ Partial Public Class Birimfiy_teklifhakedis
                 ' Both files must be closed before Kill and Rename can act on them.
                 FileClose(23)
                 FileClose(24)
+                ' A failed read or write keeps the original file.
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "HAKEDİŞ SİLME") : Exit Sub
                 ' Rename fails when the target name exists, so the original is deleted first. If
                 ' this Kill fails, the Rename fails too and the original file stays.
                 Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" & isinadi & "\icsonins.met")
@@ -119,7 +123,8 @@ Partial Public Class Birimfiy_teklifhakedis
 
             End If
         End If
-        ' Set on every Yes path, whether or not the deletions and the rewrite succeeded.
+        ' Set only when the deletions and the rewrite succeeded.
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "HAKEDİŞ SİLME") : Exit Sub
         silhakedis = True
         Close()
     End Sub

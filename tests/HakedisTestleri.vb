@@ -416,6 +416,29 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Birim_fiyat_hakedisi_silinemeyen_dosyada_uyarir_kaydi_korur()
+        Calistir(Sub()
+                     BirimIs("Birim silinemez")
+                     Dim f = BirimIlkHakedis()
+                     f.Close()
+                     f = Ac("Teklifhakedis")
+                     ' another user holds the record file: the deletion stops with the error,
+                     ' the record still names payment 1 and the form stays open to try again
+                     Using kilit As New FileStream(Dosya("icsonins.met"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                         Mesajlar.Clear()
+                         Tikla(f, "HakedisinsilinmesiMenu")
+                     End Using
+                     Assert.Equal(2, Mesajlar.Count)
+                     Assert.Equal({"1", "ARA"}, {Kayit(12), Kayit(14)})
+                     Assert.True(f.Visible)
+                     Tikla(f, "HakedisinsilinmesiMenu")
+                     Assert.False(f.Visible)
+                     Assert.Equal("0", Kayit(12))
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Goturu_son_hakedis_silinince_kayitlar_geri_alinir_mukayese_baslangici_kalir()
         Calistir(Sub()
                      GoturuIs("Götürü sil")
