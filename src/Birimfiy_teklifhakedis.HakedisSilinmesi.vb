@@ -93,7 +93,7 @@ Partial Public Class Birimfiy_teklifhakedis
                         End If
                     ElseIf kayitno = 16 Then
                         ' Record 16 is blanked unless comparison mode is on, mukno is nonzero and
-                        ' the combo box value differs from it. In that case no branch writes it.
+                        ' the combo box value differs from it. In that case it is copied unchanged.
                         ' Val gives 0 for non-numeric text, which never equals a nonzero mukno.
                         If mukayeselimi = False Then
                             FilePut(24, yer, kayitno)
