@@ -25,7 +25,8 @@ Partial Public Class Birimfiy_teklifhakedis
         If Baglantinasil() < 3 Then Exit Sub
 
         ' From here on, a failing statement is passed over, so a save never raises an error to the
-        ' caller.
+        ' caller. A failure while the sheet file is written is reported and ends the save before
+        ' the key file is touched.
         On Error Resume Next
         With AxMSFlexGrid1
             ' Output mode replaces whatever the file held before.
@@ -43,6 +44,11 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz22 = .Clip
             Write(22, panoyaz22)
             FileClose(22)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             hudut = ""
             ' Random mode does not shorten an existing file, so records left from a longer earlier
             ' save would remain after the new ones. Deleting the file first keeps only this save's
@@ -128,6 +134,11 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(25, panoyaz25)
             FileClose(25)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             hudut = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer, FileAttribute.Normal) <> "" Then Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer)
             FileOpen(57, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer, OpenMode.Random, OpenAccess.Write, , 1500)
@@ -194,6 +205,11 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(26, panoyaz25)
             FileClose(26)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             hudut = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer, FileAttribute.Normal) <> "" Then Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer)
             FileOpen(58, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer, OpenMode.Random, OpenAccess.Write, , 1500)
@@ -261,6 +277,7 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(101, panoyaz25)
             FileClose(101)
+            If Err.Number <> 0 Then MsgBox(Err.Description)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -290,6 +307,7 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(102, panoyaz25)
             FileClose(102)
+            If Err.Number <> 0 Then MsgBox(Err.Description)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -319,6 +337,7 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(103, panoyaz25)
             FileClose(103)
+            If Err.Number <> 0 Then MsgBox(Err.Description)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -349,6 +368,7 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(104, panoyaz25)
             FileClose(104)
+            If Err.Number <> 0 Then MsgBox(Err.Description)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -379,6 +399,7 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(99, panoyaz25)
             FileClose(99)
+            If Err.Number <> 0 Then MsgBox(Err.Description)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -408,6 +429,7 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz63 = .Clip
             Write(28, panoyaz63)
             FileClose(28)
+            If Err.Number <> 0 Then MsgBox(Err.Description)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -439,6 +461,11 @@ Partial Public Class Birimfiy_teklifhakedis
             panoyaz25 = .Clip
             Write(30, panoyaz25)
             FileClose(30)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             hudut = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer, FileAttribute.Normal) <> "" Then Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer)
             FileOpen(60, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\ks" & noktali_yer, OpenMode.Random, OpenAccess.Write, , 1500)

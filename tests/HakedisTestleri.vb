@@ -439,6 +439,24 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Birim_fiyat_hakedisi_yazilamayan_sayfayi_uyarir()
+        Calistir(Sub()
+                     BirimIs("Birim yazılamaz")
+                     Dim f = BirimIlkHakedis()
+                     Tikla(f, "Insaatmetrajicmali")
+                     Tikla(f, "Insaat_metraj")
+                     ' another user holds the sheet's file: the save tells so
+                     Using kilit As New FileStream(Dosya("teklifhakins1"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                         Mesajlar.Clear()
+                         Tikla(f, "kaydetMenu")
+                     End Using
+                     Assert.Equal(1, Mesajlar.Count)
+                     f.Close()
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Goturu_son_hakedis_silinince_kayitlar_geri_alinir_mukayese_baslangici_kalir()
         Calistir(Sub()
                      GoturuIs("Götürü sil")
