@@ -193,6 +193,11 @@ Partial Public Class Birimfiy_teklifhakedis
             yazilacak = .Clip
             Write(35, yazilacak)
             FileClose(35)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             Dim Satirsay As Integer
             Dim karakterler As String
             Dim satirno As Integer
@@ -259,6 +264,11 @@ Partial Public Class Birimfiy_teklifhakedis
             yazilacak = .Clip
             Write(36, yazilacak)
             FileClose(36)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                galrotiadosyayolu = galrotiadosya1
+                Exit Sub
+            End If
             Dim Satirsay As Integer
             Dim karakterler As String
             Dim satirno As Integer
@@ -397,6 +407,7 @@ Partial Public Class Birimfiy_teklifhakedis
             yazilacak = .Clip
             Write(100, yazilacak)
             FileClose(100)
+            If Err.Number <> 0 Then MsgBox(Err.Description)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
