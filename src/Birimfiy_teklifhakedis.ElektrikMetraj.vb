@@ -31,8 +31,9 @@ Partial Public Class Birimfiy_teklifhakedis
         ReDim Fonksiyonlar.Geri_Al_Yazi(1), Fonksiyonlar.Geri_Al_Row(1), Fonksiyonlar.Geri_Al_Col(1), Fonksiyonlar.Al_Row(1), Fonksiyonlar.Al_Col(1), Fonksiyonlar.Top_R(1)
         Fonksiyonlar.Geri_Al_Sayac = -1
         Fonksiyonlar.ileri_Sayac = -1
-        ' From here on any runtime error skips to the next statement, so a missing or unreadable
-        ' file leaves the affected grid as it was and the load carries on.
+        ' From here on any runtime error skips to the next statement. A file that exists but can't
+        ' be read is reported and ends the load before the sheet is marked open, so it is not saved
+        ' over.
         On Error Resume Next
         Dim satir As Integer, sonsutun, luzunluk As Byte, okunandeger, okunandeger1, dosyaad, dosyaad1, dosyaad2 As String, sozbedel As Double
         Width = 1060
@@ -159,12 +160,14 @@ Partial Public Class Birimfiy_teklifhakedis
         AxMSFlexGrid2.Cols = 12
 
         If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & dosyaad, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(39, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & dosyaad, OpenMode.Input, OpenAccess.Read)
             ' Each Input overwrites okunandeger, so only the last field read survives; each file
             ' is expected to hold the whole tab-delimited clip in that final field.
-            Do Until EOF(39)
+            Do Until Err.Number <> 0 OrElse EOF(39)
                 Input(39, okunandeger)
             Loop
+            If Err.Number <> 0 Then FileClose(39) : MsgBox("Kayıtlı dosya okunamadı: " & dosyaad, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid2.Col = 1
             AxMSFlexGrid2.Row = 1
             AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
@@ -185,10 +188,12 @@ Partial Public Class Birimfiy_teklifhakedis
 dolusatir1:
         okunandeger = ""
         If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & dosyaad1, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(77, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & dosyaad1, OpenMode.Input, OpenAccess.Read)
-            Do Until EOF(77)
+            Do Until Err.Number <> 0 OrElse EOF(77)
                 Input(77, okunandeger)
             Loop
+            If Err.Number <> 0 Then FileClose(77) : MsgBox("Kayıtlı dosya okunamadı: " & dosyaad1, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
             AxMSFlexGrid2.Col = 1
             ' The second file is pasted directly under the last filled row, or at row 1 when the
@@ -219,10 +224,12 @@ dolusatir2:
         okunandeger = ""
 
         If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & dosyaad2, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(59, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & dosyaad2, OpenMode.Input, OpenAccess.Read)
-            Do Until EOF(59)
+            Do Until Err.Number <> 0 OrElse EOF(59)
                 Input(59, okunandeger)
             Loop
+            If Err.Number <> 0 Then FileClose(59) : MsgBox("Kayıtlı dosya okunamadı: " & dosyaad2, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid4.Col = 1
             AxMSFlexGrid4.Row = 1
             AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
@@ -267,10 +274,12 @@ dolusatir2:
 
         okunandeger = ""
         If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & comboBox1.Text, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(34, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & comboBox1.Text, OpenMode.Input, OpenAccess.Read)
-            Do Until EOF(34)
+            Do Until Err.Number <> 0 OrElse EOF(34)
                 Input(34, okunandeger)
             Loop
+            If Err.Number <> 0 Then FileClose(34) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakelk" & comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid1.Col = 1
             AxMSFlexGrid1.Row = 1
 
@@ -289,10 +298,12 @@ dolusatir2:
             onceki = Val(comboBox1.Text) - 1
 
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & onceki.ToString, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(34, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & "teklifhakelk" & onceki.ToString, OpenMode.Input, OpenAccess.Read)
-                Do Until EOF(34)
+                Do Until Err.Number <> 0 OrElse EOF(34)
                     Input(34, okunandeger)
                 Loop
+                If Err.Number <> 0 Then FileClose(34) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakelk" & onceki.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid1.Col = 1
                 AxMSFlexGrid1.Row = 1
 

@@ -457,6 +457,31 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Birim_fiyat_hakedisi_okunamayan_elektrik_metrajini_uyarir_program_donmaz()
+        Dim f As Form = Nothing
+        Calistir(Sub()
+                     BirimIs("Birim okunamaz")
+                     f = BirimIlkHakedis()
+                     Tikla(f, "Elektrikmetraj")
+                     Tikla(f, "Insaat_metraj")
+                     Mesajlar.Clear()
+                 End Sub)
+        ' another user holds the payment's electrical sheet while it opens
+        Dim bitti As Boolean
+        Using kilit As New FileStream(Dosya("teklifhakelk1"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            bitti = f.BeginInvoke(Sub() Tikla(f, "Elektrikmetraj")).AsyncWaitHandle.WaitOne(30000)
+        End Using
+        Assert.True(bitti, "Elektrikmetraj açılamayan dosyada döngüde kaldı")
+        Calistir(Sub()
+                     Assert.Contains("Kayıtlı dosya okunamadı: teklifhakelk1", Mesajlar)
+                     ' the sheet is not marked open, so no save writes the empty grid over the file
+                     Assert.True(DirectCast(Uye(f, "Elektrikmetraj"), Button).Enabled)
+                     f.Close()
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Goturu_son_hakedis_silinince_kayitlar_geri_alinir_mukayese_baslangici_kalir()
         Calistir(Sub()
                      GoturuIs("Götürü sil")
