@@ -326,12 +326,14 @@ Partial Public Class Birimfiy_teklifhakedis
             AxMSFlexGrid2.Rows = 4300
             AxMSFlexGrid2.Cols = 12
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadi) <> "" Then
+                Err.Clear()
                 FileOpen(1, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadi, OpenMode.Input, OpenAccess.Read)
                 ' Only the last field read is kept. The whole sheet is expected as one field and
                 ' pasted through Clip from row 1, column 1.
-                Do While Not EOF(1)
+                Do While Err.Number = 0 AndAlso Not EOF(1)
                     Input(1, okunanveri)
                 Loop
+                If Err.Number <> 0 Then FileClose(1) : MsgBox("Kayıtlı dosya okunamadı: " & metrajadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid2.Col = 1
                 AxMSFlexGrid2.Row = 1
                 AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
@@ -363,10 +365,12 @@ Partial Public Class Birimfiy_teklifhakedis
             ' directly under the main one.
             AxMSFlexGrid2.Rows = kze + 4300
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadiek1) <> "" Then
+                Err.Clear()
                 FileOpen(69, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadiek1, OpenMode.Input, OpenAccess.Read)
-                Do While Not EOF(69)
+                Do While Err.Number = 0 AndAlso Not EOF(69)
                     Input(69, okunanveri)
                 Loop
+                If Err.Number <> 0 Then FileClose(69) : MsgBox("Kayıtlı dosya okunamadı: " & metrajadiek1, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid2.Col = 1
                 AxMSFlexGrid2.Row = kze + 1
                 AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
@@ -393,10 +397,12 @@ Partial Public Class Birimfiy_teklifhakedis
             ' The same for the second extra sheet, pasted under the first.
             AxMSFlexGrid2.Rows = kze + 4300
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadiek2) <> "" Then
+                Err.Clear()
                 FileOpen(72, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadiek2, OpenMode.Input, OpenAccess.Read)
-                Do While Not EOF(72)
+                Do While Err.Number = 0 AndAlso Not EOF(72)
                     Input(72, okunanveri)
                 Loop
+                If Err.Number <> 0 Then FileClose(72) : MsgBox("Kayıtlı dosya okunamadı: " & metrajadiek2, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid2.Col = 1
                 AxMSFlexGrid2.Row = kze + 1
                 AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
@@ -431,10 +437,12 @@ Partial Public Class Birimfiy_teklifhakedis
             AxMSFlexGrid4.Cols = 9
             okunanveri = ""
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadipur) <> "" Then
+                Err.Clear()
                 FileOpen(111, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metrajadipur, OpenMode.Input, OpenAccess.Read)
-                Do While Not EOF(111)
+                Do While Err.Number = 0 AndAlso Not EOF(111)
                     Input(111, okunanveri)
                 Loop
+                If Err.Number <> 0 Then FileClose(111) : MsgBox("Kayıtlı dosya okunamadı: " & metrajadipur, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid4.Col = 1
                 AxMSFlexGrid4.Row = 1
                 AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
@@ -480,10 +488,12 @@ Partial Public Class Birimfiy_teklifhakedis
             okunanveri = ""
             ' Each payment has its own file, named by number with no extension.
             If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\teklifhakins" & comboBox1.Text) <> "" Then
+                Err.Clear()
                 FileOpen(22, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\teklifhakins" & comboBox1.Text, OpenMode.Input, OpenAccess.Read)
-                Do While Not EOF(22)
+                Do While Err.Number = 0 AndAlso Not EOF(22)
                     Input(22, okunanveri)
                 Loop
+                If Err.Number <> 0 Then FileClose(22) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakins" & comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid1.Col = 1
                 AxMSFlexGrid1.Row = 1
                 ' Pastes columns 1 to 11, leaving the last column out.
@@ -499,10 +509,12 @@ Partial Public Class Birimfiy_teklifhakedis
             If Trim(okunanveri) = "" And Val(comboBox1.Text) > 1 Then
                 Dim onceki As Byte = Val(comboBox1.Text) - 1
                 If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\teklifhakins" & onceki.ToString) <> "" Then
+                    Err.Clear()
                     FileOpen(22, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\teklifhakins" & onceki.ToString, OpenMode.Input, OpenAccess.Read)
-                    Do While Not EOF(22)
+                    Do While Err.Number = 0 AndAlso Not EOF(22)
                         Input(22, okunanveri)
                     Loop
+                    If Err.Number <> 0 Then FileClose(22) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakins" & onceki.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     AxMSFlexGrid1.Col = 1
                     AxMSFlexGrid1.Row = 1
                     AxMSFlexGrid1.ColSel = AxMSFlexGrid1.Cols - 2

@@ -149,14 +149,16 @@ Partial Public Class Birimfiy_teklifhakedis
             .Rows = 4300
             .Cols = 12
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Geciciadet, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(48, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Geciciadet, OpenMode.Input, OpenAccess.Read)
 
                 ' Only the last field read survives in gecici2. It is pasted through Clip starting
                 ' at row 1, column 1, so tabs split columns and line breaks split rows.
-                While Not EOF(48)
+                While Err.Number = 0 AndAlso Not EOF(48)
                     Input(48, gecici2)
 
                 End While
+                If Err.Number <> 0 Then FileClose(48) : MsgBox("Kayıtlı dosya okunamadı: " & Geciciadet, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 .Col = 1
                 .Row = 1
                 .ColSel = .Cols - 1
@@ -189,11 +191,13 @@ Cikisyap:
             .Cols = 9
             gecici2 = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Geciciayir, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(59, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Geciciayir, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(59)
+                While Err.Number = 0 AndAlso Not EOF(59)
                     Input(59, gecici2)
 
                 End While
+                If Err.Number <> 0 Then FileClose(59) : MsgBox("Kayıtlı dosya okunamadı: " & Geciciayir, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 .Col = 1
                 .Row = 1
                 .ColSel = .Cols - 1
@@ -242,11 +246,13 @@ birdahi:
             Next
             gecici2 = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & comboBox1.Text, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(35, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & comboBox1.Text, OpenMode.Input, OpenAccess.Read)
-                While Not EOF(35)
+                While Err.Number = 0 AndAlso Not EOF(35)
                     Input(35, gecici2)
 
                 End While
+                If Err.Number <> 0 Then FileClose(35) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakelkform" & comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid1.Col = 1
                 AxMSFlexGrid1.Row = 1
                 ' Pasting stops at Cols - 2, so column 12 (SATIR) is never filled from the file.
@@ -262,11 +268,13 @@ birdahi:
             If Trim(gecici2) = "" And Val(comboBox1.Text) > 1 Then
                 Dim onceki As Byte = CType(Val(comboBox1.Text) - 1, Byte)
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & onceki.ToString, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(35, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakelkform" & onceki.ToString, OpenMode.Input, OpenAccess.Read)
-                    While Not EOF(35)
+                    While Err.Number = 0 AndAlso Not EOF(35)
                         Input(35, gecici2)
 
                     End While
+                    If Err.Number <> 0 Then FileClose(35) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakelkform" & onceki.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     AxMSFlexGrid1.Col = 1
                     AxMSFlexGrid1.Row = 1
                     AxMSFlexGrid1.ColSel = AxMSFlexGrid1.Cols - 2

@@ -30,7 +30,7 @@ Partial Public Class Birimfiy_teklifhakedis
         ileri_Sayac = -1
 
         ' From here on any runtime error skips to the next statement, so a failed grid call
-        ' leaves the sheet partly filled with no message. A period file that cannot be read is
+        ' leaves the sheet partly filled with no message. A saved file that cannot be read is
         ' reported and the action stops.
         On Error Resume Next
         Me.Width = 1060
@@ -256,11 +256,13 @@ Partial Public Class Birimfiy_teklifhakedis
             .Rows = 1000
             .Cols = 8
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\analizins.met", FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(136, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\analizins.met", OpenMode.Input, OpenAccess.Read)
 
-                Do While Not EOF(136)
+                Do While Err.Number = 0 AndAlso Not EOF(136)
                     Input(136, satir)
                 Loop
+                If Err.Number <> 0 Then FileClose(136) : MsgBox("Kayıtlı dosya okunamadı: analizins.met", MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
                 .Col = 1
                 .Row = 1
@@ -467,11 +469,13 @@ Partial Public Class Birimfiy_teklifhakedis
             .Cols = 12
 
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(10, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajneyi, OpenMode.Input, OpenAccess.Read)
 
-                Do While Not EOF(10)
+                Do While Err.Number = 0 AndAlso Not EOF(10)
                     Input(10, satir)
                 Loop
+                If Err.Number <> 0 Then FileClose(10) : MsgBox("Kayıtlı dosya okunamadı: " & metrajneyi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
                 .Col = 1
                 .Row = 1
@@ -496,11 +500,13 @@ Partial Public Class Birimfiy_teklifhakedis
 
         satir = ""
         If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajekpozneyi, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(75, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajekpozneyi, OpenMode.Input, OpenAccess.Read)
 
-            Do While Not EOF(75)
+            Do While Err.Number = 0 AndAlso Not EOF(75)
                 Input(75, satir)
             Loop
+            If Err.Number <> 0 Then FileClose(75) : MsgBox("Kayıtlı dosya okunamadı: " & metrajekpozneyi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
             With AxMSFlexGrid2
                 .Col = 1
@@ -539,11 +545,13 @@ Partial Public Class Birimfiy_teklifhakedis
             .Cols = 9
 
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajyeknakliyeneyi, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(37, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + metrajyeknakliyeneyi, OpenMode.Input, OpenAccess.Read)
 
-                Do While Not EOF(37)
+                Do While Err.Number = 0 AndAlso Not EOF(37)
                     Input(37, satir)
                 Loop
+                If Err.Number <> 0 Then FileClose(37) : MsgBox("Kayıtlı dosya okunamadı: " & metrajyeknakliyeneyi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
                 .Col = 1
                 .Row = 1
@@ -588,11 +596,13 @@ Partial Public Class Birimfiy_teklifhakedis
         satir = ""
         ' The period sheet is pasted into columns 1 to 11, which leaves column 12 untouched.
         If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + comboBox1.Text, FileAttribute.Normal) <> "" Then
+            Err.Clear()
             FileOpen(30, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + comboBox1.Text, OpenMode.Input, OpenAccess.Read)
 
-            Do While Not EOF(30)
+            Do While Err.Number = 0 AndAlso Not EOF(30)
                 Input(30, satir)
             Loop
+            If Err.Number <> 0 Then FileClose(30) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhaktes" + comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
             With AxMSFlexGrid1
                 .Col = 1
@@ -609,11 +619,13 @@ Partial Public Class Birimfiy_teklifhakedis
             Dim onceki As Byte
             onceki = Val(comboBox1.Text) - 1
             If Dir(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + onceki.ToString, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(30, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\teklifhaktes" + onceki.ToString, OpenMode.Input, OpenAccess.Read)
 
-                Do While Not EOF(30)
+                Do While Err.Number = 0 AndAlso Not EOF(30)
                     Input(30, satir)
                 Loop
+                If Err.Number <> 0 Then FileClose(30) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhaktes" + onceki.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
                 With AxMSFlexGrid1
                     .Col = 1

@@ -27,8 +27,8 @@ Partial Public Class Birimfiy_teklifhakedis
 
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
-        ' From here on a failing statement is skipped and the method carries on, including file
-        ' opens and reads.
+        ' From here on a failing statement is skipped and the method carries on. A saved file that
+        ' can't be opened or read is reported and ends the load before the sheet is marked open.
         On Error Resume Next
         Me.Width = 1060
         panel1.Left = 827
@@ -144,12 +144,14 @@ Partial Public Class Birimfiy_teklifhakedis
         AxMSFlexGrid2.Cols = 12
 
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & okvar) <> "" Then
+            Err.Clear()
             FileOpen(13, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & okvar, OpenMode.Input, OpenAccess.Read)
             ' Input reads one field at a time and only the last one is kept, so the file must hold
             ' the whole grid as a single Clip string of tab-separated cells and CR-separated rows.
             Do
                 Input(13, Satiryaz)
-            Loop Until EOF(13)
+            Loop Until Err.Number <> 0 OrElse EOF(13)
+            If Err.Number <> 0 Then FileClose(13) : MsgBox("Kayıtlı dosya okunamadı: " & okvar, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             ' The Clip is pasted starting at row 1, column 1; column 0 is left as it is.
             AxMSFlexGrid2.Col = 1
             AxMSFlexGrid2.Row = 1
@@ -185,10 +187,12 @@ cikar:
 
 
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & puranasayfa) <> "" Then
+            Err.Clear()
             FileOpen(111, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & puranasayfa, OpenMode.Input, OpenAccess.Read)
-            Do While EOF(111) = False
+            Do While Err.Number = 0 AndAlso EOF(111) = False
                 Input(111, Satiryaz)
             Loop
+            If Err.Number <> 0 Then FileClose(111) : MsgBox("Kayıtlı dosya okunamadı: " & puranasayfa, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid4.Col = 1
             AxMSFlexGrid4.Row = 1
             AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
@@ -234,10 +238,12 @@ devamet:
         Satiryaz = ""
         ' The saved sheet is named after the payment number in comboBox1, such as teklifhakinsfr3.
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsfr" & comboBox1.Text) <> "" Then
+            Err.Clear()
             FileOpen(25, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsfr" & comboBox1.Text, OpenMode.Input, OpenAccess.Read)
-            Do While EOF(25) = False
+            Do While Err.Number = 0 AndAlso EOF(25) = False
                 Input(25, Satiryaz)
             Loop
+            If Err.Number <> 0 Then FileClose(25) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakinsfr" & comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid1.Col = 1
             AxMSFlexGrid1.Row = 1
             ' Cols - 2 stops at column 11, so the saved text never reaches column 12 (SATIR).
@@ -253,10 +259,12 @@ devamet:
         If Trim(Satiryaz) = "" And Val(comboBox1.Text) > 1 Then
             Dim enk_onceki As Byte = Val(comboBox1.Text) - 1
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsfr" & enk_onceki.ToString) <> "" Then
+                Err.Clear()
                 FileOpen(25, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsfr" & enk_onceki.ToString, OpenMode.Input, OpenAccess.Read)
-                Do While EOF(25) = False
+                Do While Err.Number = 0 AndAlso EOF(25) = False
                     Input(25, Satiryaz)
                 Loop
+                If Err.Number <> 0 Then FileClose(25) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakinsfr" & enk_onceki.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid1.Col = 1
                 AxMSFlexGrid1.Row = 1
                 AxMSFlexGrid1.ColSel = AxMSFlexGrid1.Cols - 2
@@ -418,10 +426,12 @@ devamet:
         AxMSFlexGrid2.Cols = 12
 
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & okvar) <> "" Then
+            Err.Clear()
             FileOpen(7, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & okvar, OpenMode.Input, OpenAccess.Read)
-            Do While EOF(7) = False
+            Do While Err.Number = 0 AndAlso EOF(7) = False
                 Input(7, Satiryaz)
             Loop
+            If Err.Number <> 0 Then FileClose(7) : MsgBox("Kayıtlı dosya okunamadı: " & okvar, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid2.Col = 1
             AxMSFlexGrid2.Row = 1
             AxMSFlexGrid2.ColSel = AxMSFlexGrid2.Cols - 1
@@ -451,10 +461,12 @@ cikar:
 
 
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & puranasayfa) <> "" Then
+            Err.Clear()
             FileOpen(111, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & puranasayfa, OpenMode.Input, OpenAccess.Read)
-            Do While EOF(111) = False
+            Do While Err.Number = 0 AndAlso EOF(111) = False
                 Input(111, Satiryaz)
             Loop
+            If Err.Number <> 0 Then FileClose(111) : MsgBox("Kayıtlı dosya okunamadı: " & puranasayfa, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid4.Col = 1
             AxMSFlexGrid4.Row = 1
             AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
@@ -490,10 +502,12 @@ devamet:
         Next satirno
         Satiryaz = ""
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsdm" & comboBox1.Text) <> "" Then
+            Err.Clear()
             FileOpen(26, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsdm" & comboBox1.Text, OpenMode.Input, OpenAccess.Read)
-            Do While EOF(26) = False
+            Do While Err.Number = 0 AndAlso EOF(26) = False
                 Input(26, Satiryaz)
             Loop
+            If Err.Number <> 0 Then FileClose(26) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakinsdm" & comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid1.Col = 1
             AxMSFlexGrid1.Row = 1
             AxMSFlexGrid1.ColSel = AxMSFlexGrid1.Cols - 2
@@ -504,10 +518,12 @@ devamet:
         If Trim(Satiryaz) = "" And Val(comboBox1.Text) > 1 Then
             Dim enk_onceki As Byte = Val(comboBox1.Text) - 1
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsdm" & enk_onceki.ToString) <> "" Then
+                Err.Clear()
                 FileOpen(26, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakinsdm" & enk_onceki.ToString, OpenMode.Input, OpenAccess.Read)
-                Do While EOF(26) = False
+                Do While Err.Number = 0 AndAlso EOF(26) = False
                     Input(26, Satiryaz)
                 Loop
+                If Err.Number <> 0 Then FileClose(26) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakinsdm" & enk_onceki.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid1.Col = 1
                 AxMSFlexGrid1.Row = 1
                 AxMSFlexGrid1.ColSel = AxMSFlexGrid1.Cols - 2

@@ -24,7 +24,7 @@ Partial Public Class Birimfiy_teklifhakedis
         Geri_Al_Sayac = -1
         ileri_Sayac = -1
         ' From here on, any runtime error is skipped and execution continues with the next
-        ' statement, including failed file reads.
+        ' statement. A saved file that can't be opened or read is reported and ends the load.
         On Error Resume Next
         Dim sozbedel As Double
         Me.Width = 1060
@@ -148,6 +148,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 Input(70, satir)
                 If Err.Number <> 0 Then Exit Do
             Loop
+            If Err.Number <> 0 Then FileClose(70) : MsgBox("Kayıtlı dosya okunamadı: " & satir1, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             With AxMSFlexGrid2 'ANALIZ FORMU 
                 .Col = 1
                 .Row = 1
@@ -189,10 +190,12 @@ CIK:
 
 
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & satir2, 0) <> "" Then
+            Err.Clear()
             FileOpen(63, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & satir2, OpenMode.Input, OpenAccess.Read)
-            Do Until EOF(63)
+            Do Until Err.Number <> 0 OrElse EOF(63)
                 Input(63, satir)
             Loop
+            If Err.Number <> 0 Then FileClose(63) : MsgBox("Kayıtlı dosya okunamadı: " & satir2, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             With AxMSFlexGrid4 'ANALIZ FORMU 
                 .Col = 1
                 .Row = 1
@@ -237,10 +240,12 @@ SONRAKI:
 
         satir = ""
         If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\teklifhakrisform" & comboBox1.Text, 0) <> "" Then
+            Err.Clear()
             FileOpen(38, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\teklifhakrisform" & comboBox1.Text, OpenMode.Input, OpenAccess.Read)
-            Do Until EOF(38)
+            Do Until Err.Number <> 0 OrElse EOF(38)
                 Input(38, satir)
             Loop
+            If Err.Number <> 0 Then FileClose(38) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakrisform" & comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             With AxMSFlexGrid1
                 .Col = 1
                 .Row = 1
@@ -257,10 +262,12 @@ SONRAKI:
         If Trim(satir) = "" And Val(comboBox1.Text) > 1 Then
             Dim eksi As Byte = Val(comboBox1.Text) - 1
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\teklifhakrisform" & eksi.ToString, 0) <> "" Then
+                Err.Clear()
                 FileOpen(38, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\teklifhakrisform" & eksi.ToString, OpenMode.Input, OpenAccess.Read)
-                Do Until EOF(38)
+                Do Until Err.Number <> 0 OrElse EOF(38)
                     Input(38, satir)
                 Loop
+                If Err.Number <> 0 Then FileClose(38) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakrisform" & eksi.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 With AxMSFlexGrid1
                     .Col = 1
                     .Row = 1

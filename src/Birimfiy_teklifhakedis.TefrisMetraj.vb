@@ -24,8 +24,8 @@ Partial Public Class Birimfiy_teklifhakedis
         ReDim Geri_Al_Yazi(1), Geri_Al_Row(1), Geri_Al_Col(1), Al_Row(1), Al_Col(1), Top_R(1)
         Geri_Al_Sayac = -1 : ileri_Sayac = -1
 
-        ' From here on, a failing statement is skipped rather than raised, so later steps still
-        ' run when a file read fails.
+        ' From here on, a failing statement is skipped rather than raised. A saved file that
+        ' can't be opened or read is reported and ends the load.
         On Error Resume Next
         Me.Width = 1060
         panel1.Left = 827
@@ -170,6 +170,7 @@ Partial Public Class Birimfiy_teklifhakedis
 
             If Dir(galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + yol1, FileAttribute.Normal) <> "" Then
 
+                Err.Clear()
                 FileOpen(61, galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + yol1, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 
                 Dim dos As String
@@ -177,9 +178,10 @@ Partial Public Class Birimfiy_teklifhakedis
 
                 ' Only the last field read survives, so the file must hold the whole clip text as
                 ' one field.
-                Do Until EOF(61)
+                Do Until Err.Number <> 0 OrElse EOF(61)
                     Input(61, dos)
                 Loop
+                If Err.Number <> 0 Then FileClose(61) : MsgBox("Kayıtlı dosya okunamadı: " & yol1, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
                 .Col = 1 : .Row = 1
                 ' Clip fills only the selected range, so text beyond column 11 or row 4299 is
@@ -203,14 +205,16 @@ sor:
 
             If Dir(galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + yol2, FileAttribute.Normal) <> "" Then
 
+                Err.Clear()
                 FileOpen(82, galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + yol2, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 
                 Dim dos As String
                 dos = ""
 
-                Do Until EOF(82)
+                Do Until Err.Number <> 0 OrElse EOF(82)
                     Input(82, dos)
                 Loop
+                If Err.Number <> 0 Then FileClose(82) : MsgBox("Kayıtlı dosya okunamadı: " & yol2, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
                 ' The second file is appended directly below the last used row of the first.
                 .Col = 1 : .Row = kze + 1
@@ -249,14 +253,16 @@ sor1:
 
         If Dir(galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + sontefri, FileAttribute.Normal) <> "" Then
 
+            Err.Clear()
             FileOpen(63, galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + sontefri, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 
             Dim dos As String
             dos = ""
 
-            Do Until EOF(63)
+            Do Until Err.Number <> 0 OrElse EOF(63)
                 Input(63, dos)
             Loop
+            If Err.Number <> 0 Then FileClose(63) : MsgBox("Kayıtlı dosya okunamadı: " & sontefri, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
             With AxMSFlexGrid4
                 .Col = 1 : .Row = 1
@@ -314,11 +320,13 @@ son:
 
         If Dir(galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + "teklifhakris" + comboBox1.Text, FileAttribute.Normal) <> "" Then
 
+            Err.Clear()
             FileOpen(36, galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" + "teklifhakris" + comboBox1.Text, OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 
-            Do Until EOF(36)
+            Do Until Err.Number <> 0 OrElse EOF(36)
                 Input(36, yol)
             Loop
+            If Err.Number <> 0 Then FileClose(36) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakris" + comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
             With AxMSFlexGrid1
                 .Col = 1 : .Row = 1
@@ -338,11 +346,13 @@ son:
             Dim i As Byte = CByte(Val(comboBox1.Text) - 1)
             If Dir(galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakris" & CStr(i), FileAttribute.Normal) <> "" Then
 
+                Err.Clear()
                 FileOpen(36, galrotiadosyayolu + "\" + "Galrotia Dosyalar" + "\" & DosyaAdlari & "\" & isinadi & "\" & "teklifhakris" & CStr(i), OpenMode.Input, OpenAccess.Read, OpenShare.Default)
 
-                Do Until EOF(36)
+                Do Until Err.Number <> 0 OrElse EOF(36)
                     Input(36, yol)
                 Loop
+                If Err.Number <> 0 Then FileClose(36) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhakris" & CStr(i), MsgBoxStyle.Critical, "Uyarı") : Exit Sub
 
                 With AxMSFlexGrid1
                     .Col = 1 : .Row = 1

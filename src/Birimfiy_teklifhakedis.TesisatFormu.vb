@@ -144,6 +144,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                     Input(29, geciciyaz)
                 Loop
+                If Err.Number <> 0 Then FileClose(29) : MsgBox("Kayıtlı dosya okunamadı: " & dosyadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 ' Clip pastes into the current selection, so the selection must span row 1, column
                 ' 1 to the last row and column before assigning it; text beyond the 4300 rows or
                 ' 12 columns is dropped.
@@ -179,6 +180,7 @@ cik_dongu:
                         If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                         Input(37, geciciyaz)
                     Loop
+                    If Err.Number <> 0 Then FileClose(37) : MsgBox("Kayıtlı dosya okunamadı: " & dosyadimuk, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
                     ' The item file, unlike the other two, goes through Sifre_reg.Sayi_Yazi before
                     ' pasting.
@@ -231,6 +233,7 @@ cik_dongu2:
                     If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                     Input(31, geciciyaz)
                 Loop
+                If Err.Number <> 0 Then FileClose(31) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhaktesform" & comboBox1.Text, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 ' Only columns 1 to 11 are pasted, so column 12 (SATIR) keeps what Saydirmetraj
                 ' writes.
                 .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
@@ -248,6 +251,7 @@ cik_dongu2:
                         If Err.Number <> 0 Then geciciyaz = "" : Exit Do
                         Input(31, geciciyaz)
                     Loop
+                    If Err.Number <> 0 Then FileClose(31) : MsgBox("Kayıtlı dosya okunamadı: " & "teklifhaktesform" & say.ToString, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1
                     .Clip = geciciyaz
                     FileClose(31)
