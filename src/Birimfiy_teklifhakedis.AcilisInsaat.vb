@@ -6,8 +6,8 @@ Partial Public Class Birimfiy_teklifhakedis
 
         Dim okunanveri As String = ""
         mukno = 0
-        ' From here on, a runtime error moves on to the next statement. A missing or unreadable
-        ' record leaves that field at its earlier value.
+        ' From here on, a runtime error moves on to the next statement. A missing record leaves that
+        ' field at its earlier value; a record file that can't be read is reported and ends the load.
         On Error Resume Next
         Sifre_reg.kayitno = 0
         If Ag_baglanti.bilgisayar_sec = "KULLANICI" Then
@@ -22,8 +22,9 @@ Partial Public Class Birimfiy_teklifhakedis
         If Dir(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met") <> "" Then
             ' Settings are fixed-length records of 200 bytes. Only the record numbers handled
             ' below are read; all others are skipped.
+            Err.Clear()
             FileOpen(23, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.Read, OpenShare.Default, 200)
-            Do While Not EOF(23)
+            Do While Err.Number = 0 AndAlso Not EOF(23)
                 ' The counter is raised before each read, so the first read is record 1. It is
                 ' reset to 0 above for that reason.
                 Sifre_reg.kayitno = Sifre_reg.kayitno + 1
@@ -103,6 +104,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 End If
             Loop
             FileClose(23)
+            If Err.Number <> 0 Then MsgBox("Kayıtlı dosya okunamadı: icsonins.met", MsgBoxStyle.Critical, "Uyarı") : Exit Sub
         End If
         ' Contract value before and after the change, each the sum of four records. For example,
         ' 100000 + 20000 + 0 + 5000 = 125000.
