@@ -3,6 +3,8 @@ Imports System.ComponentModel
 Partial Public Class Anahtar_hakedis
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub YaziTipleriMenu_Click(sender As Object, e As EventArgs) Handles YaziTipleriMenu.Click
         On Error Resume Next
         Dim buyutgerekli As Boolean
@@ -360,10 +362,13 @@ Partial Public Class Anahtar_hakedis
 
     Private Sub TextBox5_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
-        If e.KeyCode = Keys.Delete Then
+        ' The Sil menu's Delete shortcut keeps the key from the text box, so the character is
+        ' removed here. While that item is disabled, the text box gets KeyDown and deletes itself.
+        If e.KeyCode = Keys.Delete And Not silTusuBasildi Then
             TextBox5.Select(TextBox5.SelectionStart, 1)
             TextBox5.SelectedText = ""
         End If
+        silTusuBasildi = False
         If e.KeyCode = Keys.Down Then AxMSFlexGrid1.Focus()
         If e.KeyCode = Keys.Up Then AxMSFlexGrid1.Focus()
     End Sub
@@ -377,6 +382,8 @@ Partial Public Class Anahtar_hakedis
             Select Case e.KeyCode
                 Case Keys.Escape
                     TextBox5.Visible = False
+                Case Keys.Delete
+                    silTusuBasildi = True
                 Case Keys.Enter
                     If .Row < .Rows - 1 Then .Row = .Row + 1
                 Case Keys.Down

@@ -6,6 +6,8 @@ Imports AxMSFlexGridLib
 Partial Public Class Birimfiy_teklifhakedis
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     Private Sub AxMSFlexGrid1_DblClick(sender As Object, e As EventArgs) Handles AxMSFlexGrid1.DblClick
         ' On Error Resume Next
         If Not Insaatyesildefter.Enabled Or Not Tesisatyesildefter.Enabled Or Not Elektrikyesildefter.Enabled Or Not Tefrisyesildefter.Enabled Or Not Insaatmetrajicmali.Enabled Or Not Tesisatmetrajicmali.Enabled Or Not Elektrikmetrajicmali.Enabled Or Not Tefrismetrajicmali.Enabled Or Not Revizehesap.Enabled Then Exit Sub
@@ -194,11 +196,13 @@ Partial Public Class Birimfiy_teklifhakedis
 
     Private Sub TextBox5_KeyUp(sender As Object, e As KeyEventArgs) Handles TextBox5.KeyUp
         ' On Error Resume Next
-        If (e.KeyCode = Keys.Delete) Then
-            ' Removes the one character after the caret.
+        If (e.KeyCode = Keys.Delete) And Not silTusuBasildi Then
+            ' Removes the one character after the caret, which the Sil menu's Delete shortcut keeps
+            ' from the text box. While that item is disabled, the text box deletes it itself.
             TextBox5.Select(TextBox5.SelectionStart, 1)
             TextBox5.SelectedText = ""
         End If
+        silTusuBasildi = False
         ' TextBox5_KeyDown has already moved the grid row, and this hands focus back to the grid.
         If e.KeyCode = Keys.Down Then
             AxMSFlexGrid1.Focus()
@@ -221,6 +225,8 @@ Partial Public Class Birimfiy_teklifhakedis
                 Case Keys.Escape
                     ' Only hides the editor. Nothing here writes its text back to the cell.
                     TextBox5.Visible = False
+                Case Keys.Delete
+                    silTusuBasildi = True
                 Case Keys.Return
                     ' Enter and Down stop at the last row.
                     If .Row < .Rows - 1 Then .Row = .Row + 1

@@ -1,6 +1,8 @@
 Partial Public Class Hakedis_kapak
     Inherits System.Windows.Forms.Form
 
+    Private silTusuBasildi As Boolean
+
     ''' <summary>
     ''' Decides whether a key starts in-place editing. The active page is the one whose button is
     ''' disabled. Column 0 of each row holds a numeric edit code, and the code together with the
@@ -170,10 +172,13 @@ Partial Public Class Hakedis_kapak
     End Sub
     Private Sub TextBox5_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles TextBox5.KeyUp
         On Error Resume Next
-        If e.KeyCode = Keys.Delete Then
-            ' Removes the character to the right of the caret.
+        If e.KeyCode = Keys.Delete And Not silTusuBasildi Then
+            ' Removes the character to the right of the caret, which the Sil menu's Delete
+            ' shortcut keeps from the text box. While that item is disabled, the text box gets
+            ' KeyDown and deletes it itself.
             TextBox5.Select(TextBox5.SelectionStart, 1) : TextBox5.SelectedText = ""
         End If
+        silTusuBasildi = False
         If e.KeyCode = Keys.Down Then AxMSFlexGrid1.Focus()
         If e.KeyCode = Keys.Up Then AxMSFlexGrid1.Focus()
     End Sub
@@ -183,6 +188,8 @@ Partial Public Class Hakedis_kapak
             Select Case e.KeyCode
                 Case Keys.Escape
                     TextBox5.Visible = False
+                Case Keys.Delete
+                    silTusuBasildi = True
                 Case Keys.Enter
                     ' On the unit-price back page, Enter on row 24 leaves the selection on that
                     ' row.

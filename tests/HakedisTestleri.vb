@@ -134,6 +134,12 @@ Public Class HakedisTestleri
                      g.Row = 1 : g.Col = 6
                      Cagir(g, "OnKeyDown", New KeyEventArgs(Keys.Down))
                      Assert.Equal({"50", "100"}, {g.TextMatrix(1, 6), g.TextMatrix(2, 6)})
+                     ' Delete in the editor removes one character, also while the Sil item, whose
+                     ' shortcut it is, stays off after a menu click on the ledger
+                     Tikla(f, "Insaatyesildefter")
+                     Cagir(f, "MenuStrip1_Click", Uye(f, "menuStrip1"), EventArgs.Empty)
+                     Tikla(f, "Insaatpursantaj")
+                     Assert.Equal("acd", EditordeSil(f, 1, 6))
                      f.Close()
                      Dim k = Ac("Hakedissayfa")
                      g = Izgara(k)
@@ -142,6 +148,10 @@ Public Class HakedisTestleri
                      g.Row = 3 : g.Col = 2
                      Cagir(g, "OnKeyDown", New KeyEventArgs(Keys.Down))
                      Assert.Equal("100", g.TextMatrix(3, 2))
+                     Tikla(k, "Gotur_hakozet")
+                     Cagir(k, "menuStrip1_Click", Uye(k, "menuStrip1"), EventArgs.Empty)
+                     Tikla(k, "Gotur_Malzmfiyfark")
+                     Assert.Equal("acd", EditordeSil(k, 3, 2))
                      k.Close()
                      Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
                  End Sub)
@@ -198,7 +208,12 @@ Public Class HakedisTestleri
                      ' an item saved without a position number after the concrete item: its
                      ' position record (6) in the key file stays empty, it does not take the concrete's
                      Tikla(f, "Insaatmetrajicmali")
+                     Cagir(f, "menuStrip1_Click", Uye(f, "menuStrip1"), EventArgs.Empty)
                      Tikla(f, "Insaat_metraj")
+                     ' Delete in the editor removes one character, also while the summary's menu
+                     ' click has left the Sil item off
+                     Assert.Equal("acd", EditordeSil(f, 4, 3))
+                     TusBas(Uye(f, "TextBox5"), Keys.Escape)
                      g.TextMatrix(4, 1) = "2" : g.TextMatrix(4, 3) = "Özel iş"
                      Tikla(f, "kaydetMenu")
                      Dim ks = Function(n As Integer) Kayit(n, "ksteklifhakins1", 1500) & ""

@@ -439,26 +439,6 @@ Public Class IcmalArtanTestleri
                  End Sub)
     End Sub
 
-    ' A key as the program's message loop hands it on: the form's shortcuts first, then the
-    ' control itself, key down and key up.
-    Private Shared Sub TusBas(c As Control, k As Keys)
-        For Each msg In {&H100, &H101}
-            Dim m = Message.Create(c.Handle, msg, New IntPtr(k), IntPtr.Zero)
-            If c.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then Cagir(c, "WndProc", m)
-        Next
-    End Sub
-
-    ' The cell editor opened on a cell with "abcd" typed and the caret after "a"; Delete pressed.
-    Private Shared Function EditordeSil(f As Form, satir As Integer, sutun As Integer) As String
-        Dim g = Izgara(f)
-        g.Row = satir : g.Col = sutun
-        Cagir(g, "OnDoubleClick", EventArgs.Empty)
-        Dim t As TextBox = Uye(f, "TextBox5")
-        t.Text = "abcd" : t.SelectionStart = 1
-        TusBas(t, Keys.Delete)
-        Return t.Text
-    End Function
-
     ' Delete in the cell editor removes the one character after the caret, also while the Sil menu
     ' item, whose shortcut it is, stays off after a menu click on a page that turns it off.
     <Fact>
