@@ -27,9 +27,9 @@ Partial Class Insaat_metraj
             If artimiki = True Then artimiki = False : Exit Sub
             artimiki = True
         End If
-        ' Ctrl, Backspace, Shift, Caps Lock, Tab and the Page, End, Home and arrow keys (Page Up
-        ' to Down) never open the editor.
-        If e.keyCode = System.Windows.Forms.Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Or e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Then Exit Sub
+        ' Ctrl, Backspace, Shift, Caps Lock, Tab, the Page, End, Home and arrow keys (Page Up
+        ' to Down) and F1-F24 never open the editor.
+        If e.keyCode = System.Windows.Forms.Keys.ControlKey Or e.keyCode = Keys.Back Or e.keyCode = Keys.ShiftKey Or e.keyCode = Keys.CapsLock Or e.keyCode = Keys.Tab Or (e.keyCode >= Keys.PageUp And e.keyCode <= Keys.Down) Or (e.keyCode >= Keys.F1 And e.keyCode <= Keys.F24) Then Exit Sub
         ' Escape hides every lookup box and save button that floats over the grid.
         If e.keyCode = Keys.Escape Then
             ComboBox1.Visible = False : ComboBox2.Visible = False : ComboBox3.Visible = False : ComboBox4.Visible = False : ComboBox5.Visible = False : ComboBox6.Visible = False

@@ -524,8 +524,10 @@ Public Class InsaatMetrajTestleri
                              IkiKalem(f)
                              Dim g = Izgara(f)
                              g.Row = 1 : g.Col = 3
-                             Cagir(f, "AxMSFlexGrid1_KeyDownEvent", g, New AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent(CShort(Keys.Right)))
-                             Assert.Equal("Kazı", H(f, 1, 3))
+                             For Each tus In {Keys.Right, Keys.F2}
+                                 Cagir(f, "AxMSFlexGrid1_KeyDownEvent", g, New AxMSFlexGridLib.DMSFlexGridEvents_KeyDownEvent(CShort(tus)))
+                                 Assert.Equal("Kazı", H(f, 1, 3))
+                             Next
                          End Sub)
     End Sub
 End Class
