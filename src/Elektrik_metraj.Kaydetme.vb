@@ -294,6 +294,7 @@ Partial Public Class Elektrik_metraj
             ' The old file is read while a new one is written beside it with the suffix "1". Only
             ' after both are closed, and when no step failed, is the old one deleted and the new
             ' one renamed into its place.
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(41, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(42, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -347,7 +348,10 @@ Partial Public Class Elektrik_metraj
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+            Else
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
         End With
         ' The path is reset to galrotiadosya1 after every completed save.
@@ -377,6 +381,7 @@ Partial Public Class Elektrik_metraj
             If bagyokdevam = True Then
                 ' All 50 records of 200 bytes are copied unchanged, except the totals in records 5
                 ' and 13, or record 20 in the comparison view.
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
                 Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
@@ -415,6 +420,7 @@ Partial Public Class Elektrik_metraj
                     Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
                     Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
                 End If
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         galrotiadosyayolu = galrotiadosya1

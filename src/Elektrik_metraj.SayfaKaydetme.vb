@@ -35,6 +35,7 @@ Partial Public Class Elektrik_metraj
             FileClose(59)
 
             If bagyokdevam = True Then
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
                 Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins" & ".met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1" & ".met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
@@ -85,6 +86,7 @@ Partial Public Class Elektrik_metraj
                     Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins" & ".met")
                     Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1" & ".met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                 End If
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         ' Every save method resets the base path to galrotiadosya1, whatever it was on entry.
@@ -186,6 +188,7 @@ Partial Public Class Elektrik_metraj
             ' column 1, column 2 with every space removed (or " " if empty), column 3, and a
             ' reserved fourth slot. For example, "12", "a b", "m", "x" go to records 1 to 4, and
             ' the next row starts at record 5.
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(46, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             FileOpen(47, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
@@ -232,7 +235,10 @@ Partial Public Class Elektrik_metraj
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+            Else
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
             ' The estimate is only ever flagged as outdated here; it is never reset to False.
             If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
@@ -282,6 +288,7 @@ Partial Public Class Elektrik_metraj
             Write(77, .Clip)
             FileClose(77)
             ke = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(80, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             FileOpen(81, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
@@ -328,7 +335,10 @@ Partial Public Class Elektrik_metraj
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2)
+            Else
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyadi2 & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
             ' kesifguncel is only set to True, and only when bagyokdevam is also True.
             If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True

@@ -13,8 +13,8 @@ Partial Public Class Insaat_metraj
         ' Nothing is written unless Baglantinasil() returns 3 or more. This early exit also skips
         ' restoring galrotiadosyayolu at the end.
         If Ag_baglanti.Baglantinasil() < 3 Then Exit Sub
-        ' Errors are never reported; each failing statement is skipped and the save carries on,
-        ' but the old records are only replaced when the new set was written without error.
+        ' Each failing statement is skipped and the save carries on, then a message tells of the
+        ' failure; the old records are only replaced when the new set was written without error.
         On Error Resume Next
         Dim KayitNo As Integer
         With AxMSFlexGrid1
@@ -40,6 +40,7 @@ Partial Public Class Insaat_metraj
             FileClose(69)
 
             KayitNo = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             ' Old records are only read. The new set goes to the "1" file, which replaces the old
             ' file once both are closed.
@@ -99,6 +100,7 @@ Partial Public Class Insaat_metraj
             Else
                 Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             ' Rows removed at the end leave the old file longer than the new one, which also sets
             ' the flag. kesifguncel is set here but never cleared.
             If Kayitliyok And bagyokdevam Then kesifguncel = True
@@ -133,6 +135,7 @@ Partial Public Class Insaat_metraj
             FileClose(72)
 
             KayitNo = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(73, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(74, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -180,6 +183,7 @@ Partial Public Class Insaat_metraj
             Else
                 Kill(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\" & metkesmetraj & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             If Kayitliyok And bagyokdevam Then kesifguncel = True
         End With
         Sifre_reg.galrotiadosyayolu = Sifre_reg.galrotiadosya1
@@ -226,6 +230,7 @@ Partial Public Class Insaat_metraj
                 If Err.Number = 0 Then
                     System.IO.File.Replace(Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins1.met", Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\icsonins.met", Nothing)
                 End If
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             End If
             FileOpen(91, Sifre_reg.galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & Sifre_reg.isinadi & "\mukayeseins.met", OpenMode.Output, OpenAccess.Write, OpenShare.Default, -1)
             .Col = 1

@@ -299,6 +299,7 @@ cik:
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 2 : .RowSel = .Rows - 1 : Write(1, .Clip) : FileClose(1)
 
             Numara = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             ' The old and new record files use 1500-byte records. Each row with a value in column
             ' 1 takes four records: S.No, POZ NO with all spaces removed (a single space when
@@ -357,6 +358,7 @@ cik:
             Else
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi2hemen & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             ' The summaries are marked stale only when bagyokdevam is also set.
             If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
 
@@ -383,6 +385,7 @@ cik:
             Dim Toplamson As Double
             ' The totals file is rewritten only when bagyokdevam is set.
             If bagyokdevam Then
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
                 Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
@@ -434,6 +437,7 @@ cik:
                     Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                     Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                 End If
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
 

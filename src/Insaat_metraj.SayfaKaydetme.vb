@@ -30,6 +30,7 @@ Partial Public Class Insaat_metraj
 
             Dim genelduz As Double
             If bagyokdevam = True Then
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
                 Err.Clear()
                 ' Both files use 200-byte random records. Only records 1 to 50 are rebuilt.
                 FileOpen(23, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 200)
@@ -83,6 +84,7 @@ Partial Public Class Insaat_metraj
                     Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met")
                     Rename(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins1.met", galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\icsonins.met")
                 End If
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         ' Every save ends by resetting the base path to galrotiadosya1, so the next save starts
@@ -194,6 +196,7 @@ Partial Public Class Insaat_metraj
             Write(13, .Clip)
             FileClose(13)
             i = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             ' Records are 1500 bytes, so a longer cell value does not fit in one record.
             FileOpen(8, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
@@ -263,6 +266,7 @@ Partial Public Class Insaat_metraj
             Else
                 Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + ferdenisimi + "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             ' The estimate is flagged out of date only when something changed and bagyokdevam is
             ' set.
             If ferdedegisti = True And bagyokdevam = True Then kesifguncel = True
@@ -296,6 +300,7 @@ Partial Public Class Insaat_metraj
             Write(7, .Clip)
             FileClose(7)
             i = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(9, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu, OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
             FileOpen(10, galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu + "1", OpenMode.Random, OpenAccess.ReadWrite, OpenShare.Default, 1500)
@@ -347,6 +352,7 @@ Partial Public Class Insaat_metraj
             Else
                 Kill(galrotiadosyayolu + "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + demirgonu + "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             If formdegisti = True And bagyokdevam = True Then kesifguncel = True
         End With
         galrotiadosyayolu = galrotiadosya1

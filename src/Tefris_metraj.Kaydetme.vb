@@ -365,6 +365,7 @@ Partial Public Class Tefris_metraj
         ' column 3, and a fourth slot filled from column 11 of this row or of unnumbered rows
         ' after it. The first numbered row uses records 1 to 4, the next 5 to 8.
         Kayitno = 0
+        If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
         FileOpen(62, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         FileOpen(63, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -421,7 +422,10 @@ Partial Public Class Tefris_metraj
         If Err.Number = 0 Then
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris)
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris)
+        Else
+            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & Dosyayris & "1")
         End If
+        If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         ' This flag makes Birimfiyatmukayeseli_Click stop with a warning instead of building the
         ' comparison.
         If Kontrol = True And bagyokdevam = True Then kesifguncel = True
@@ -462,6 +466,7 @@ Partial Public Class Tefris_metraj
         ' freshly summed amount.
         If bagyokdevam = True Then
 
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
@@ -506,6 +511,7 @@ Partial Public Class Tefris_metraj
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End If
         A = Nothing
         galrotiadosyayolu = galrotiadosya1

@@ -14,8 +14,8 @@ Partial Public Class Tefris_metraj
 
 
         ' With On Error Resume Next, a failed open, read, write, delete or rename is skipped and
-        ' the sub carries on, so a partial save raises no error. An old record file is deleted
-        ' only when no step since its files were opened failed.
+        ' the sub carries on, and a failed step is then shown in a message. An old record file is
+        ' deleted only when no step since its files were opened failed.
         On Error Resume Next
         Dim s As Integer, Dosyadi As String
 
@@ -53,6 +53,7 @@ Partial Public Class Tefris_metraj
 
         If bagyokdevam Then
             ' The contents table uses 200-byte records.
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
             FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
@@ -135,6 +136,7 @@ Partial Public Class Tefris_metraj
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met")
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\icsonins.met")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
         End If
 
@@ -315,6 +317,7 @@ Partial Public Class Tefris_metraj
 
         ' Records are 1500 bytes. The new table is built in a file with "1" appended to its name,
         ' and that file then replaces the old one.
+        If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
         FileOpen(68, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         FileOpen(69, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -395,7 +398,10 @@ Partial Public Class Tefris_metraj
         If Err.Number = 0 Then
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad)
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad)
+        Else
+            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Formgeciciad & "1")
         End If
+        If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         ' The estimate is marked changed only if some record differed and bagyokdevam is set.
         If ver And bagyokdevam Then kesifguncel = True
 
@@ -479,6 +485,7 @@ Partial Public Class Tefris_metraj
         Dim Yazdirma, Kayitno As Integer
         Dim Kontrol4 As Integer
         Yazdirma = 0
+        If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         Err.Clear()
         FileOpen(94, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
         FileOpen(95, galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -547,7 +554,10 @@ Partial Public Class Tefris_metraj
         If Err.Number = 0 Then
             Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad)
             Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad)
+        Else
+            Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & Sifre_reg.DosyaAdlari & "\" & isinadi & "\" & Ek1Kesgeciciad & "1")
         End If
+        If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
         If ver And bagyokdevam Then kesifguncel = True
         galrotiadosyayolu = galrotiadosya1

@@ -204,6 +204,7 @@ Partial Public Class Tesisat_metraj
             ' description. The next slot takes the column 11 value. For example, the first
             ' numbered row fills records 1 to 3, its column 11 value goes in record 4, and the
             ' next numbered row starts at 5.
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(11, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(12, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -246,7 +247,10 @@ Partial Public Class Tesisat_metraj
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya)
+            Else
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kesdosya & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             ' This flag is what blocks the comparison view in Birimfiyatmukayeseli_Click.
             If Karsiladeg And bagyokdevam Then kesifguncel = True
         End With
@@ -268,6 +272,7 @@ Partial Public Class Tesisat_metraj
                 Dim tp As Double
                 ' icsonins.met holds 50 records of 200 bytes. Only the total slots are rewritten;
                 ' every other record is copied unchanged.
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
                 Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
@@ -304,6 +309,7 @@ Partial Public Class Tesisat_metraj
                     Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
                     Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\icsonins.met")
                 End If
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         galrotiadosyayolu = galrotiadosya1

@@ -32,6 +32,7 @@ Partial Public Class Tesisat_metraj
             FileClose(37)
             'kesif
             If bagyokdevam = True Then
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
                 Err.Clear()
                 FileOpen(23, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
                 FileOpen(24, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", OpenMode.Random, OpenAccess.ReadWrite, , 200)
@@ -80,6 +81,7 @@ Partial Public Class Tesisat_metraj
                     Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                     Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
                 End If
+                If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         ' Every save that passes the Baglantinasil check ends by restoring galrotiadosyayolu to
@@ -179,6 +181,7 @@ Partial Public Class Tesisat_metraj
             Write(29, .Clip)
             FileClose(29)
             Dim kayitno As Integer = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(27, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             ' The new record file is built under the same name plus "1" and replaces the old file
@@ -234,7 +237,10 @@ Partial Public Class Tesisat_metraj
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+            Else
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             ' The estimate is flagged out of date only when something changed and bagyokdevam is
             ' set. Nothing here ever clears kesifguncel.
             If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
@@ -284,6 +290,7 @@ Partial Public Class Tesisat_metraj
             Write(75, .Clip)
             FileClose(75)
             Dim kayitno As Integer = 0
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             Err.Clear()
             FileOpen(76, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2, OpenMode.Random, OpenAccess.ReadWrite, , 1500)
             FileOpen(77, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", OpenMode.Random, OpenAccess.ReadWrite, , 1500)
@@ -328,7 +335,10 @@ Partial Public Class Tesisat_metraj
             If Err.Number = 0 Then
                 Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
                 Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2)
+            Else
+                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & metdosya2 & "1")
             End If
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
             If Karsiladeg = True And bagyokdevam = True Then kesifguncel = True
         End With
         galrotiadosyayolu = galrotiadosya1

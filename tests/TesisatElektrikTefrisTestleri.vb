@@ -536,4 +536,24 @@ Public Class TesisatElektrikTefrisTestleri
                      End Try
                  End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Kilitli_metraj_dosyasi_kaydedilemedi_uyarisi_verir()
+        HerDalda("kilitli kayıt", Sub(d, f)
+                                      Tikla(f, "Metraj")
+                                      Kalem(f, 1, "1", "15.140.1001", "Boru", "2")
+                                      Tikla(f, "Metrajform")
+                                      ' Another user on the shared folder holds the sheet's text file, then its record file.
+                                      For Each ad In {d.Dosya & ".met", "kes" & d.Dosya & ".met"}
+                                          Tikla(f, "Metraj")
+                                          Gir(f, 1, 4, "3")
+                                          Mesajlar.Clear()
+                                          Using kilit As New FileStream(Dosya(ad), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                                              Tikla(f, "Metrajform")
+                                          End Using
+                                          Assert.Contains(Mesajlar, Function(m) m.StartsWith("Sayfa kaydedilemedi"))
+                                          Assert.False(File.Exists(Dosya("kes" & d.Dosya & ".met1")))
+                                      Next
+                                  End Sub)
+    End Sub
 End Class
