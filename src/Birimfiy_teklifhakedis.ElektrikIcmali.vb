@@ -15,8 +15,8 @@ Partial Public Class Birimfiy_teklifhakedis
         End If
 
         ' From here on, a runtime error skips to the next statement and shows no message. A
-        ' missing cell or failed read leaves the grids partly filled. Errors in Sonkaydet or Agbag
-        ' above still surface.
+        ' missing cell leaves the grids partly filled; a saved file that can't be opened or read
+        ' is reported and ends the load. Errors in Sonkaydet or Agbag above still surface.
         On Error Resume Next
 
         Width = 1306
@@ -163,9 +163,10 @@ Partial Public Class Birimfiy_teklifhakedis
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif, FileAttribute.Normal) <> "" Then
                     ' Each item fills four consecutive 1500-byte records: first field, POZ NO,
                     ' name, quantity. Item 3 reads records 9 to 12.
+                    Err.Clear()
                     FileOpen(78, (galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif), OpenMode.Random, OpenAccess.Read, , 1500)
 
-                    Do While Not EOF(78)
+                    Do While Err.Number = 0 AndAlso Not EOF(78)
                         dsy = dsy + 1
                         kze = kze + 1
                         FileGet(78, okunanyaz1, kze)
@@ -184,6 +185,7 @@ Partial Public Class Birimfiy_teklifhakedis
                         AxMSFlexGrid1.TextMatrix(dsy, 8) = okunanyaz4
 
                     Loop
+                    If Err.Number <> 0 Then FileClose(78) : MsgBox("Kayıtlı dosya okunamadı: " & str_teklif, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     FileClose(78)
                 End If
 
@@ -196,9 +198,10 @@ Partial Public Class Birimfiy_teklifhakedis
                 str_teklif = str_teklif & (Val(comboBox1.Text) - 1).ToString
 
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(78, (galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif), OpenMode.Random, OpenAccess.Read, , 1500)
 
-                    Do While Not EOF(78)
+                    Do While Err.Number = 0 AndAlso Not EOF(78)
                         dsy = dsy + 1
                         kze = kze + 1
                         FileGet(78, okunanyaz1, kze)
@@ -216,6 +219,7 @@ Partial Public Class Birimfiy_teklifhakedis
 
 
                     Loop
+                    If Err.Number <> 0 Then FileClose(78) : MsgBox("Kayıtlı dosya okunamadı: " & str_teklif, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     FileClose(78)
                 End If
 
@@ -240,9 +244,10 @@ satirbulundu:
                 str_teklif = str_teklif & comboBox1.Text
 
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(96, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif, OpenMode.Random, OpenAccess.Read, , 1500)
 
-                    Do While Not EOF(96)
+                    Do While Err.Number = 0 AndAlso Not EOF(96)
                         dsy = dsy + 1
                         kze = kze + 1
                         FileGet(96, okunanyaz1, kze)
@@ -258,6 +263,7 @@ satirbulundu:
                         FileGet(96, okunanyaz4, kze)
                         AxMSFlexGrid1.TextMatrix(dsy, 8) = okunanyaz4
                     Loop
+                    If Err.Number <> 0 Then FileClose(96) : MsgBox("Kayıtlı dosya okunamadı: " & str_teklif, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     FileClose(96)
                 End If
 
@@ -270,9 +276,10 @@ satirbulundu:
                 str_teklif = str_teklif & (Val(comboBox1.Text) - 1).ToString
 
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(96, (galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & str_teklif), OpenMode.Random, OpenAccess.Read, , 1500)
 
-                    Do While Not EOF(96)
+                    Do While Err.Number = 0 AndAlso Not EOF(96)
                         dsy = dsy + 1
                         kze = kze + 1
                         FileGet(96, okunanyaz1, kze)
@@ -289,6 +296,7 @@ satirbulundu:
                         .TextMatrix(dsy, 4) = okunanyaz4
 
                     Loop
+                    If Err.Number <> 0 Then FileClose(96) : MsgBox("Kayıtlı dosya okunamadı: " & str_teklif, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     FileClose(96)
                 End If
             End With
@@ -300,13 +308,15 @@ satirbulundu:
             okunanyaz1 = ""
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & okn, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(59, (galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & okn), OpenMode.Input, OpenAccess.Read)
 
                 ' Each Input overwrites okunanyaz1, so only the last field in the file reaches
                 ' Clip.
-                Do While Not EOF(59)
+                Do While Err.Number = 0 AndAlso Not EOF(59)
                     Input(59, okunanyaz1)
                 Loop
+                If Err.Number <> 0 Then FileClose(59) : MsgBox("Kayıtlı dosya okunamadı: " & okn, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 ' The selection spans rows 1 to 524 and columns 1 to 8, and Clip fills that block
                 ' from the text.
                 AxMSFlexGrid4.Col = 1

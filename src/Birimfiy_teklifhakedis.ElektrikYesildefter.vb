@@ -13,8 +13,9 @@ Partial Public Class Birimfiy_teklifhakedis
             End If
         End If
 
-        ' From here on, any runtime error skips to the next statement, so a missing or short
-        ' record file leaves the grids partly filled instead of stopping.
+        ' From here on, any runtime error skips to the next statement, so a short record file
+        ' leaves the grids partly filled instead of stopping. Past this payment's item file, a
+        ' saved file that can't be opened or read is reported and ends the load.
         On Error Resume Next
         Me.Width = 1060
         panel1.Left = 827
@@ -160,8 +161,9 @@ Partial Public Class Birimfiy_teklifhakedis
             p0 += (Val(comboBox1.Text) - 1R).ToString
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(78, galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-                Do While Not EOF(78)
+                Do While Err.Number = 0 AndAlso Not EOF(78)
 
                     yz += 1
                     kze += 1
@@ -177,6 +179,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(78, mik, kze)
                     AxMSFlexGrid3.TextMatrix(yz, 4) = mik
                 Loop
+                If Err.Number <> 0 Then FileClose(78) : MsgBox("Kayıtlı dosya okunamadı: " & p0, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(78)
             End If
 
@@ -201,8 +204,9 @@ SatirBulundu:
             '*************
             p0 = "ksteklifhakelkform" + comboBox1.Text
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(96, galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-                Do While Not EOF(96)
+                Do While Err.Number = 0 AndAlso Not EOF(96)
                     yz += 1
                     kze += 1
                     FileGet(96, sn, kze)
@@ -217,6 +221,7 @@ SatirBulundu:
                     FileGet(96, mik, kze)
                     AxMSFlexGrid1.TextMatrix(yz, 7) = mik
                 Loop
+                If Err.Number <> 0 Then FileClose(96) : MsgBox("Kayıtlı dosya okunamadı: " & p0, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(96)
 
             End If
@@ -228,8 +233,9 @@ SatirBulundu:
             p0 += (Val(comboBox1.Text) - 1R).ToString
 
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(96, galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + p0, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-                Do While Not EOF(96)
+                Do While Err.Number = 0 AndAlso Not EOF(96)
 
                     yz += 1
                     kze += 1
@@ -245,6 +251,7 @@ SatirBulundu:
                     FileGet(96, mik, kze)
                     AxMSFlexGrid3.TextMatrix(yz, 4) = mik
                 Loop
+                If Err.Number <> 0 Then FileClose(96) : MsgBox("Kayıtlı dosya okunamadı: " & p0, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(96)
             End If
             '******************
@@ -257,12 +264,14 @@ SatirBulundu:
 
             p0 = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + mk, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(59, galrotiadosyayolu & "\Galrotia Dosyalar\" + DosyaAdlari + "\" + isinadi + "\" + mk, OpenMode.Input, OpenAccess.Read, OpenShare.Default, -1)
                 ' Input overwrites p0 with each field it reads, so only the last field in the file
                 ' reaches the grid.
-                Do While Not EOF(59)
+                Do While Err.Number = 0 AndAlso Not EOF(59)
                     Input(59, p0)
                 Loop
+                If Err.Number <> 0 Then FileClose(59) : MsgBox("Kayıtlı dosya okunamadı: " & mk, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid4.Col = 1
                 AxMSFlexGrid4.Row = 1
                 AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1

@@ -10,8 +10,9 @@ Partial Public Class Birimfiy_teklifhakedis
             Agbag()
             If bagyokdevam = False Then Exit Sub
         End If
-        ' From here on, any runtime error is skipped and the next line runs, so a failed file read
-        ' or an out-of-range cell write does not stop the load.
+        ' From here on, any runtime error is skipped and the next line runs, so an out-of-range
+        ' cell write does not stop the load. Past this payment's item file, a saved file that
+        ' can't be opened or read is reported and ends the load.
         On Error Resume Next
         Me.Width = 1060
         panel1.Left = 827
@@ -159,9 +160,10 @@ Partial Public Class Birimfiy_teklifhakedis
         ' ksteklifhakins2.
         ks = ks & (Val(comboBox1.Text) - 1).ToString
         If Not Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & ks) = "" Then
+            Err.Clear()
             FileOpen(55, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" _
                      & isinadi & "\" & ks, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-            Do Until EOF(55)
+            Do Until Err.Number <> 0 OrElse EOF(55)
                 yaz1 = yaz1 + 1
                 kze += 1
                 FileGet(55, pozno, kze)
@@ -178,6 +180,7 @@ Partial Public Class Birimfiy_teklifhakedis
                 FileGet(55, miktar, kze)
                 AxMSFlexGrid3.set_TextMatrix(yaz1, 4, miktar)
             Loop
+            If Err.Number <> 0 Then FileClose(55) : MsgBox("Kayıtlı dosya okunamadı: " & ks, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             FileClose(55)
         End If
         ' This scans upward for the last row with any text, and GoTo leaves both loops. If every
@@ -201,9 +204,10 @@ isimtam:
         ks = "ksteklifhakinsfr"
         ks = ks & comboBox1.Text
         If Not Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & ks) = "" Then
+            Err.Clear()
             FileOpen(57, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" _
                      & isinadi & "\" & ks, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-            Do Until EOF(57)
+            Do Until Err.Number <> 0 OrElse EOF(57)
                 yaz1 = yaz1 + 1
                 kze += 1
                 FileGet(57, pozno, kze)
@@ -218,6 +222,7 @@ isimtam:
                 FileGet(57, miktar, kze)
                 AxMSFlexGrid1.set_TextMatrix(yaz1, 7, miktar)
             Loop
+            If Err.Number <> 0 Then FileClose(57) : MsgBox("Kayıtlı dosya okunamadı: " & ks, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             FileClose(57)
         End If
 
@@ -232,9 +237,10 @@ isimtam:
         ks = "ksteklifhakinsfr"
         ks = ks & (Val(comboBox1.Text) - 1).ToString
         If Not Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & ks) = "" Then
+            Err.Clear()
             FileOpen(57, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" _
                      & isinadi & "\" & ks, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-            Do Until EOF(57)
+            Do Until Err.Number <> 0 OrElse EOF(57)
                 yaz1 = yaz1 + 1
                 kze += 1
                 FileGet(57, pozno, kze)
@@ -249,6 +255,7 @@ isimtam:
                 FileGet(57, miktar, kze)
                 AxMSFlexGrid3.set_TextMatrix(yaz1, 4, miktar)
             Loop
+            If Err.Number <> 0 Then FileClose(57) : MsgBox("Kayıtlı dosya okunamadı: " & ks, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             FileClose(57)
         End If
         ' This scans again, so that dm rows go after the fr rows just appended.
@@ -269,9 +276,10 @@ dmisimtam:
         ks = "ksteklifhakinsdm"
         ks = ks & comboBox1.Text
         If Not Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & ks) = "" Then
+            Err.Clear()
             FileOpen(58, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" _
                      & isinadi & "\" & ks, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-            Do Until EOF(58)
+            Do Until Err.Number <> 0 OrElse EOF(58)
                 yaz1 = yaz1 + 1
                 kze += 1
                 FileGet(58, pozno, kze)
@@ -286,6 +294,7 @@ dmisimtam:
                 FileGet(58, miktar, kze)
                 AxMSFlexGrid1.set_TextMatrix(yaz1, 7, miktar)
             Loop
+            If Err.Number <> 0 Then FileClose(58) : MsgBox("Kayıtlı dosya okunamadı: " & ks, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             FileClose(58)
         End If
 
@@ -299,9 +308,10 @@ dmisimtam:
         ks = "ksteklifhakinsdm"
         ks = ks & (Val(comboBox1.Text) - 1).ToString
         If Not Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & ks) = "" Then
+            Err.Clear()
             FileOpen(58, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" _
                      & isinadi & "\" & ks, OpenMode.Random, OpenAccess.Read, OpenShare.Default, 1500)
-            Do Until EOF(58)
+            Do Until Err.Number <> 0 OrElse EOF(58)
                 yaz1 = yaz1 + 1
                 kze += 1
                 FileGet(58, pozno, kze)
@@ -316,6 +326,7 @@ dmisimtam:
                 FileGet(58, miktar, kze)
                 AxMSFlexGrid3.set_TextMatrix(yaz1, 4, miktar)
             Loop
+            If Err.Number <> 0 Then FileClose(58) : MsgBox("Kayıtlı dosya okunamadı: " & ks, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             FileClose(58)
         End If
         ' Input reads comma-delimited fields. Only the last field read survives the loop. Clip
@@ -326,10 +337,12 @@ dmisimtam:
         AxMSFlexGrid4.Cols = 9
         pozno = ""
         If Not Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purinsbir) = "" Then
+            Err.Clear()
             FileOpen(111, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & purinsbir, OpenMode.Input, OpenAccess.Read)
-            Do Until EOF(111)
+            Do Until Err.Number <> 0 OrElse EOF(111)
                 Input(111, pozno)
             Loop
+            If Err.Number <> 0 Then FileClose(111) : MsgBox("Kayıtlı dosya okunamadı: " & purinsbir, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
             AxMSFlexGrid4.Col = 1
             AxMSFlexGrid4.Row = 1
             AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1

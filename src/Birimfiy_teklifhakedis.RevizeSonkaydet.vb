@@ -13,7 +13,7 @@ Partial Public Class Birimfiy_teklifhakedis
             If Ag_baglanti.bagyokdevam = False Then Exit Sub
         End If
         ' This applies only from here on. A failing step is skipped and the next statement runs,
-        ' so an unreadable file leaves its section blank instead of ending the method.
+        ' but a saved file that can't be opened or read is reported and ends the method.
         On Error Resume Next
         Me.Width = 1306
         panel1.Left = 1073
@@ -134,10 +134,12 @@ Partial Public Class Birimfiy_teklifhakedis
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, FileAttribute.Normal) <> "" Then
                 ' Each section uses its own fixed file number and closes it before the next
                 ' section is read.
+                Err.Clear()
                 FileOpen(101, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, OpenMode.Input, OpenAccess.Read)
-                Do Until EOF(101)
+                Do Until Err.Number <> 0 OrElse EOF(101)
                     Input(101, icmal)
                 Loop
+                If Err.Number <> 0 Then FileClose(101) : MsgBox("Kayıtlı dosya okunamadı: " & imalatadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 .Col = 1
                 .Row = 1
                 .ColSel = .Cols - 1
@@ -150,10 +152,12 @@ Partial Public Class Birimfiy_teklifhakedis
             icmal = ""
             imalatadi = imalatadi & (comboBox1.Text)
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(102, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, OpenMode.Input, OpenAccess.Read)
-                Do Until EOF(102)
+                Do Until Err.Number <> 0 OrElse EOF(102)
                     Input(102, icmal)
                 Loop
+                If Err.Number <> 0 Then FileClose(102) : MsgBox("Kayıtlı dosya okunamadı: " & imalatadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 .Col = 1
                 .Row = 525
                 .ColSel = .Cols - 1
@@ -167,10 +171,12 @@ Partial Public Class Birimfiy_teklifhakedis
             icmal = ""
             imalatadi = imalatadi & (comboBox1.Text)
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(103, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, OpenMode.Input, OpenAccess.Read)
-                Do Until EOF(103)
+                Do Until Err.Number <> 0 OrElse EOF(103)
                     Input(103, icmal)
                 Loop
+                If Err.Number <> 0 Then FileClose(103) : MsgBox("Kayıtlı dosya okunamadı: " & imalatadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 .Col = 1
                 .Row = 1050
                 .ColSel = .Cols - 1
@@ -183,10 +189,12 @@ Partial Public Class Birimfiy_teklifhakedis
             icmal = ""
             imalatadi = imalatadi & (comboBox1.Text)
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(104, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & imalatadi, OpenMode.Input, OpenAccess.Read)
-                Do Until EOF(104)
+                Do Until Err.Number <> 0 OrElse EOF(104)
                     Input(104, icmal)
                 Loop
+                If Err.Number <> 0 Then FileClose(104) : MsgBox("Kayıtlı dosya okunamadı: " & imalatadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 .Col = 1
                 .Row = 1575
                 .ColSel = .Cols - 1
@@ -203,10 +211,12 @@ Partial Public Class Birimfiy_teklifhakedis
                 .Cols = 5
                 icmal = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purinsbir.met", FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(111, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purinsbir.met", OpenMode.Input, OpenAccess.Read)
-                    Do Until EOF(111)
+                    Do Until Err.Number <> 0 OrElse EOF(111)
                         Input(111, icmal)
                     Loop
+                    If Err.Number <> 0 Then FileClose(111) : MsgBox("Kayıtlı dosya okunamadı: purinsbir.met", MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     .Col = 1
                     .Row = 1
                     .ColSel = .Cols - 1
@@ -215,10 +225,12 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileClose(111)
                 End If
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purtesbir.met", FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(37, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purtesbir.met", OpenMode.Input, OpenAccess.Read)
-                    Do Until EOF(37)
+                    Do Until Err.Number <> 0 OrElse EOF(37)
                         Input(37, icmal)
                     Loop
+                    If Err.Number <> 0 Then FileClose(37) : MsgBox("Kayıtlı dosya okunamadı: purtesbir.met", MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     .Col = 1
                     .Row = 525
                     .ColSel = .Cols - 1
@@ -227,10 +239,12 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileClose(37)
                 End If
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelkbir.met", FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(59, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purelkbir.met", OpenMode.Input, OpenAccess.Read)
-                    Do Until EOF(59)
+                    Do Until Err.Number <> 0 OrElse EOF(59)
                         Input(59, icmal)
                     Loop
+                    If Err.Number <> 0 Then FileClose(59) : MsgBox("Kayıtlı dosya okunamadı: purelkbir.met", MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     .Col = 1
                     .Row = 1050
                     .ColSel = .Cols - 1
@@ -239,10 +253,12 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileClose(59)
                 End If
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purrisbir.met", FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(63, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "purrisbir.met", OpenMode.Input, OpenAccess.Read)
-                    Do Until EOF(63)
+                    Do Until Err.Number <> 0 OrElse EOF(63)
                         Input(63, icmal)
                     Loop
+                    If Err.Number <> 0 Then FileClose(63) : MsgBox("Kayıtlı dosya okunamadı: purrisbir.met", MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     .Col = 1
                     .Row = 1575
                     .ColSel = .Cols - 1

@@ -17,8 +17,9 @@ Partial Public Class Birimfiy_teklifhakedis
             End If
         End If
 
-        ' From here on, any runtime error, such as a failing FileOpen, FileGet or grid assignment,
-        ' is skipped and the next statement runs. The calls above still raise errors normally.
+        ' From here on, any runtime error, such as a failing grid assignment, is skipped and the
+        ' next statement runs; a saved file that can't be opened or read is reported and ends the
+        ' load. The calls above still raise errors normally.
         On Error Resume Next
         Width = 1306
         ' The grid spans Left 2 to 2 + 1070 = 1072, so panel1 at 1073 and calis_kitap at 1075 sit
@@ -163,8 +164,9 @@ Partial Public Class Birimfiy_teklifhakedis
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, FileAttribute.Normal) <> "" Then
                 ' File number 97 is closed before the previous-payment file reopens it, and file
                 ' number 98 is handled the same way.
+                Err.Clear()
                 FileOpen(97, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do While Not EOF(97)
+                Do While Err.Number = 0 AndAlso Not EOF(97)
                     toplam += 1
                     kze += 1 'sırtalı no kısmı
                     ' Each grid row takes four consecutive 1500-byte records, so row n reads
@@ -182,6 +184,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(97, icmalMiktarHaki, kze) ' 2 3 4 numara kulaçlar
                     .TextMatrix(toplam, 8) = icmalMiktarHaki ' sonra okunan numaara
                 Loop
+                If Err.Number <> 0 Then FileClose(97) : MsgBox("Kayıtlı dosya okunamadı: " & sozlesme, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(97)
             End If
             icmalHaki = ""
@@ -196,8 +199,9 @@ Partial Public Class Birimfiy_teklifhakedis
             ' ksteklifhakris0.
             sozlesme &= Val(comboBox1.Text) - 1
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(97, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do While Not EOF(97)
+                Do While Err.Number = 0 AndAlso Not EOF(97)
                     toplam += 1
                     kze += 1 'sırtalı no kısmı
                     FileGet(97, icmalHaki, kze) ' 2 3 4 numara kulaçlar
@@ -212,6 +216,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(97, icmalMiktarHaki, kze) ' 2 3 4 numara kulaçlar
                     AxMSFlexGrid3.TextMatrix(toplam, 4) = icmalMiktarHaki ' sonra okunan numaara
                 Loop
+                If Err.Number <> 0 Then FileClose(97) : MsgBox("Kayıtlı dosya okunamadı: " & sozlesme, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(97)
             End If
 
@@ -240,8 +245,9 @@ sonSatirBulundu:
             sozlesme = "ksteklifhakrisform"
             sozlesme &= comboBox1.Text
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(98, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do While Not EOF(98)
+                Do While Err.Number = 0 AndAlso Not EOF(98)
                     toplam += 1
 
                     kze += 1 'sırtalı no kısmı
@@ -260,6 +266,7 @@ sonSatirBulundu:
 
                     .TextMatrix(toplam, 8) = icmalMiktarHaki ' sonra okunan numaara
                 Loop
+                If Err.Number <> 0 Then FileClose(98) : MsgBox("Kayıtlı dosya okunamadı: " & sozlesme, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(98)
             End If
 
@@ -274,8 +281,9 @@ sonSatirBulundu:
             sozlesme = "ksteklifhakrisform"
             sozlesme &= Val(comboBox1.Text) - 1
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(98, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & sozlesme, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do While Not EOF(98)
+                Do While Err.Number = 0 AndAlso Not EOF(98)
                     toplam += 1
 
                     kze += 1 'sırtalı no kısmı
@@ -291,6 +299,7 @@ sonSatirBulundu:
                     FileGet(98, icmalMiktarHaki, kze) ' 2 3 4 numara kulaçlar
                     AxMSFlexGrid3.TextMatrix(toplam, 4) = icmalMiktarHaki ' sonra okunan numaara
                 Loop
+                If Err.Number <> 0 Then FileClose(98) : MsgBox("Kayıtlı dosya okunamadı: " & sozlesme, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(98)
             End If
 
@@ -301,12 +310,14 @@ sonSatirBulundu:
                 .Cols = 9
                 icmalHaki = ""
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & mukayesekal_icmal_adi, FileAttribute.Normal) <> "" Then
+                    Err.Clear()
                     FileOpen(63, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & mukayesekal_icmal_adi, OpenMode.Input, OpenAccess.Read)
-                    Do While Not EOF(63)
+                    Do While Err.Number = 0 AndAlso Not EOF(63)
                         ' Each Input overwrites icmalHaki, so only the last field read from the
                         ' file reaches Sayi_Yazi.
                         Input(63, icmalHaki)
                     Loop
+                    If Err.Number <> 0 Then FileClose(63) : MsgBox("Kayıtlı dosya okunamadı: " & mukayesekal_icmal_adi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     .Col = 1
                     .Row = 1
                     ' Selects rows 1 to 524 and columns 1 to 8, so setting Clip fills that block:

@@ -134,8 +134,9 @@ Partial Public Class Birimfiy_teklifhakedis
                 ' Random-access file with 1500-byte records. Each grid row takes four consecutive
                 ' records (pozno, adi, miktari, bir), so row n reads records 4n-3 to 4n. kze is
                 ' the record number and must start at 0 for every file.
+                Err.Clear()
                 FileOpen(97, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_olayi, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do Until EOF(97)
+                Do Until Err.Number <> 0 OrElse EOF(97)
                     toplama += 1
                     kze += 1
                     FileGet(97, pozno, kze)
@@ -153,6 +154,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(97, bir, kze)
                     .TextMatrix(toplama, 7) = bir
                 Loop
+                If Err.Number <> 0 Then FileClose(97) : MsgBox("Kayıtlı dosya okunamadı: " & dosya_olayi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(97)
             End If
 
@@ -166,8 +168,9 @@ Partial Public Class Birimfiy_teklifhakedis
             ' Previous period's file. If comboBox1 shows "5", this opens "ksteklifhakris4".
             dosya_olayi = dosya_olayi & (Val(comboBox1.Text) - 1).ToString
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_olayi) <> "" Then
+                Err.Clear()
                 FileOpen(97, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_olayi, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do Until EOF(97)
+                Do Until Err.Number <> 0 OrElse EOF(97)
                     toplama += 1
                     kze += 1
                     FileGet(97, pozno, kze)
@@ -185,6 +188,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     AxMSFlexGrid3.TextMatrix(toplama, 4) = bir
 
                 Loop
+                If Err.Number <> 0 Then FileClose(97) : MsgBox("Kayıtlı dosya okunamadı: " & dosya_olayi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(97)
             End If
             Dim birinci As Byte, bulundu As Boolean
@@ -217,8 +221,9 @@ Partial Public Class Birimfiy_teklifhakedis
             dosya_olayi = "ksteklifhakrisform"
             dosya_olayi = dosya_olayi & comboBox1.Text
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_olayi) <> "" Then
+                Err.Clear()
                 FileOpen(98, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_olayi, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do Until EOF(98)
+                Do Until Err.Number <> 0 OrElse EOF(98)
                     toplama += 1
                     kze += 1
                     FileGet(98, pozno, kze)
@@ -235,6 +240,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(98, bir, kze)
                     .TextMatrix(toplama, 7) = bir
                 Loop
+                If Err.Number <> 0 Then FileClose(98) : MsgBox("Kayıtlı dosya okunamadı: " & dosya_olayi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(98)
             End If
 
@@ -249,8 +255,9 @@ Partial Public Class Birimfiy_teklifhakedis
             dosya_olayi = "ksteklifhakrisform"
             dosya_olayi = dosya_olayi & (Val(comboBox1.Text) - 1).ToString
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_olayi) <> "" Then
+                Err.Clear()
                 FileOpen(98, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosya_olayi, OpenMode.Random, OpenAccess.Read, , 1500)
-                Do Until EOF(98)
+                Do Until Err.Number <> 0 OrElse EOF(98)
                     toplama += 1
                     kze += 1
                     FileGet(98, pozno, kze)
@@ -267,6 +274,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(98, bir, kze)
                     AxMSFlexGrid3.TextMatrix(toplama, 4) = bir
                 Loop
+                If Err.Number <> 0 Then FileClose(98) : MsgBox("Kayıtlı dosya okunamadı: " & dosya_olayi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(98)
             End If
 
@@ -280,13 +288,15 @@ Partial Public Class Birimfiy_teklifhakedis
                 '####################KULLANILMIŞ OLAN POZLAR  SAYFANIN SON BAYTINDA TUTULUYOR ############
                 If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kimden) <> "" Then
 
+                    Err.Clear()
                     FileOpen(63, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & kimden, OpenMode.Input, OpenAccess.Read)
                     ' Input reads one delimited field at a time, and only the last field read
                     ' survives the loop.
-                    Do Until (EOF(63))
+                    Do Until Err.Number <> 0 OrElse EOF(63)
                         Input(63, pozno)
 
                     Loop
+                    If Err.Number <> 0 Then FileClose(63) : MsgBox("Kayıtlı dosya okunamadı: " & kimden, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                     AxMSFlexGrid4.Col = 1
                     AxMSFlexGrid4.Row = 1
                     ' The selection spans row 1, column 1 to the last cell. Clip spreads its text

@@ -13,8 +13,8 @@ Partial Public Class Birimfiy_teklifhakedis
             End If
         End If
         ' From here a statement that raises an error is skipped and execution goes on with the
-        ' next one. A missing row, an unreadable record or a failed file call does not stop the
-        ' fill.
+        ' next one. A missing row does not stop the fill. Past this payment's item file, a saved
+        ' file that can't be opened or read is reported and ends the fill.
         On Error Resume Next
         Me.Width = 1060
         panel1.Left = 827
@@ -164,8 +164,9 @@ Partial Public Class Birimfiy_teklifhakedis
             varmi = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, FileAttribute.Normal)
 
             If varmi <> "" Then
+                Err.Clear()
                 FileOpen(60, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, OpenMode.Random, OpenAccess.Read, , 1500)
-                While Not EOF(60)
+                While Err.Number = 0 AndAlso Not EOF(60)
                     sayac += 1
                     kze += 1
                     FileGet(60, pozhak, kze)
@@ -180,6 +181,7 @@ Partial Public Class Birimfiy_teklifhakedis
                     FileGet(60, fiyati, kze)
                     AxMSFlexGrid3.TextMatrix(sayac, 4) = fiyati
                 End While
+                If Err.Number <> 0 Then FileClose(60) : MsgBox("Kayıtlı dosya okunamadı: " & dosyaadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(60)
             End If
             ' Scans upward for the last row with any non-blank cell. If none is found, the loop
@@ -204,8 +206,9 @@ dolu1:
             dosyaadi &= comboBox1.Text
             varmi = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, FileAttribute.Normal)
             If varmi <> "" Then
+                Err.Clear()
                 FileOpen(67, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, OpenMode.Random, OpenAccess.Read, , 1500)
-                While Not EOF(67)
+                While Err.Number = 0 AndAlso Not EOF(67)
                     sayac += 1
                     kze += 1
                     FileGet(67, pozhak, kze)
@@ -220,6 +223,7 @@ dolu1:
                     FileGet(67, fiyati, kze)
                     .TextMatrix(sayac, 7) = fiyati
                 End While
+                If Err.Number <> 0 Then FileClose(67) : MsgBox("Kayıtlı dosya okunamadı: " & dosyaadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(67)
             End If
             pozhak = ""
@@ -234,8 +238,9 @@ dolu1:
             dosyaadi &= CStr(Val(comboBox1.Text) - 1)
             varmi = Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, FileAttribute.Normal)
             If varmi <> "" Then
+                Err.Clear()
                 FileOpen(67, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyaadi, OpenMode.Random, OpenAccess.Read, , 1500)
-                While Not EOF(67)
+                While Err.Number = 0 AndAlso Not EOF(67)
                     sayac += 1
                     kze += 1
                     FileGet(67, pozhak, kze)
@@ -250,6 +255,7 @@ dolu1:
                     FileGet(67, fiyati, kze)
                     AxMSFlexGrid3.TextMatrix(sayac, 4) = fiyati
                 End While
+                If Err.Number <> 0 Then FileClose(67) : MsgBox("Kayıtlı dosya okunamadı: " & dosyaadi, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 FileClose(67)
             End If
 
@@ -258,13 +264,15 @@ dolu1:
             AxMSFlexGrid4.Cols = 9
             pozhak = ""
             If Dir(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyalar, FileAttribute.Normal) <> "" Then
+                Err.Clear()
                 FileOpen(37, galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & dosyalar, OpenMode.Input, OpenAccess.Read)
                 ' Only the last value read stays in pozhak. It is then assigned through Clip to
                 ' the block from row 1, col 1 to the last cell. In that text, tabs separate
                 ' columns and carriage returns separate rows.
-                Do While Not EOF(37)
+                Do While Err.Number = 0 AndAlso Not EOF(37)
                     Input(37, pozhak)
                 Loop
+                If Err.Number <> 0 Then FileClose(37) : MsgBox("Kayıtlı dosya okunamadı: " & dosyalar, MsgBoxStyle.Critical, "Uyarı") : Exit Sub
                 AxMSFlexGrid4.Col = 1
                 AxMSFlexGrid4.Row = 1
                 AxMSFlexGrid4.ColSel = AxMSFlexGrid4.Cols - 1
