@@ -331,9 +331,11 @@ Partial Public Class Birimfiy_teklifhakedis
                 FileClose(23)
                 FileClose(24)
                 ' Both files are closed before the original is deleted and the copy takes its
-                ' name.
-                Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
-                Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                ' name. A failed read or write keeps the original.
+                If Err.Number = 0 Then
+                    Kill(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                    Rename(galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins1.met", galrotiadosyayolu & "\Galrotia Dosyalar\" & DosyaAdlari & "\" & isinadi & "\" & "icsonins.met")
+                End If
             End If
         End If
         ' A disabled button marks the sheet on screen. The chain tests the buttons in this order,
