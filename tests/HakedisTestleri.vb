@@ -497,6 +497,30 @@ Public Class HakedisTestleri
     End Sub
 
     <Fact>
+    Public Sub Birim_fiyat_hakedisi_okunamayan_icmalde_revizeyi_uyarir_program_donmaz()
+        Dim f As Form = Nothing
+        Calistir(Sub()
+                     BirimIs("Birim revize okunamaz")
+                     f = BirimIlkHakedis()
+                     Tikla(f, "Insaatmetrajicmali")
+                     Tikla(f, "Insaat_metraj")
+                     Mesajlar.Clear()
+                 End Sub)
+        ' another user holds the construction summary while the revised prices open
+        Dim bitti As Boolean
+        Using kilit As New FileStream(Dosya("insaatbirimicmal1"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            bitti = f.BeginInvoke(Sub() Tikla(f, "Revizehesap")).AsyncWaitHandle.WaitOne(30000)
+        End Using
+        Assert.True(bitti, "Revizehesap açılamayan dosyada döngüde kaldı")
+        Calistir(Sub()
+                     Assert.Contains("Kayıtlı dosya okunamadı: insaatbirimicmal1", Mesajlar)
+                     Assert.True(DirectCast(Uye(f, "Revizehesap"), Button).Enabled)
+                     f.Close()
+                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Goturu_son_hakedis_silinince_kayitlar_geri_alinir_mukayese_baslangici_kalir()
         Calistir(Sub()
                      GoturuIs("Götürü sil")
