@@ -109,6 +109,7 @@ Partial Public Class Elektrik_metraj
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             Write(43, .Clip)
             FileClose(43)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -130,6 +131,7 @@ Partial Public Class Elektrik_metraj
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             Write(44, .Clip)
             FileClose(44)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -161,6 +163,7 @@ Partial Public Class Elektrik_metraj
             Write(54, .Clip)
 
             FileClose(54)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -263,6 +266,7 @@ Partial Public Class Elektrik_metraj
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             Write(42, .Clip)
             FileClose(42)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub

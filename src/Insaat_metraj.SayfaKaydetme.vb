@@ -112,6 +112,7 @@ Partial Public Class Insaat_metraj
             .RowSel = .Rows - 1
             Write(5, .Clip)
             FileClose(5)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
 
@@ -131,6 +132,7 @@ Partial Public Class Insaat_metraj
             .RowSel = .Rows - 1
             Write(6, .Clip)
             FileClose(6)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
 
@@ -166,6 +168,7 @@ Partial Public Class Insaat_metraj
             .RowSel = .Rows - 1
             Write(21, .Clip)
             FileClose(21)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
 
@@ -375,6 +378,7 @@ Partial Public Class Insaat_metraj
             .RowSel = .Rows - 1
             Write(3, .Clip)
             FileClose(3)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
 

@@ -174,6 +174,7 @@ Partial Public Class Tefris_metraj
 
             Write(65, .Clip)
             FileClose(65)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
 
         End With
@@ -209,6 +210,7 @@ Partial Public Class Tefris_metraj
 
             Write(66, .Clip)
             FileClose(66)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
 
         End With
@@ -261,6 +263,7 @@ Partial Public Class Tefris_metraj
 
             Write(74, .Clip)
             FileClose(74)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
 
         End With
@@ -439,6 +442,7 @@ Partial Public Class Tefris_metraj
 
             Write(79, .Clip)
             FileClose(79)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
 
 
         End With

@@ -104,6 +104,7 @@ Partial Public Class Tesisat_metraj
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             Write(15, .Clip)
             FileClose(15)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -122,6 +123,7 @@ Partial Public Class Tesisat_metraj
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             Write(16, .Clip)
             FileClose(16)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -155,6 +157,7 @@ Partial Public Class Tesisat_metraj
             .Col = 1 : .Row = 0 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             Write(33, .Clip)
             FileClose(33)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub
@@ -261,6 +264,7 @@ Partial Public Class Tesisat_metraj
             .Col = 1 : .Row = 1 : .ColSel = .Cols - 1 : .RowSel = .Rows - 1
             Write(14, .Clip)
             FileClose(14)
+            If Err.Number <> 0 Then MsgBox("Sayfa kaydedilemedi: " & Err.Description, MsgBoxStyle.Exclamation)
         End With
         galrotiadosyayolu = galrotiadosya1
     End Sub

@@ -540,10 +540,16 @@ Public Class TesisatElektrikTefrisTestleri
     <Fact>
     Public Sub Kilitli_metraj_dosyasi_kaydedilemedi_uyarisi_verir()
         HerDalda("kilitli kayıt", Sub(d, f)
-                                      Tikla(f, "Metraj")
+                                      ' Another user holds the descriptions page's file, then the sheet's text file
+                                      ' and its record file.
+                                      Tikla(f, "Tarifler")
+                                      Mesajlar.Clear()
+                                      Using kilit As New FileStream(Dosya("tarif" & d.Dosya & ".met"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
+                                          Tikla(f, "Metraj")
+                                      End Using
+                                      Assert.Contains(Mesajlar, Function(m) m.StartsWith("Sayfa kaydedilemedi"))
                                       Kalem(f, 1, "1", "15.140.1001", "Boru", "2")
                                       Tikla(f, "Metrajform")
-                                      ' Another user on the shared folder holds the sheet's text file, then its record file.
                                       For Each ad In {d.Dosya & ".met", "kes" & d.Dosya & ".met"}
                                           Tikla(f, "Metraj")
                                           Gir(f, 1, 4, "3")
