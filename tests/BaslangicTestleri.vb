@@ -649,7 +649,8 @@ Public Class BaslangicTestleri
                          Dim tablo = If(no Mod 2 <> 0, "Veribankasiinsaat2", "Veribankasiinsaat")
                          Assert.Equal(2L, oku("SELECT COUNT(*) FROM " & tablo & " WHERE Poz_Kitaplik_Sirasi = " & no & " AND Poz_No LIKE 'T" & Ek & "/%'"))
                          Assert.Equal(1700.0, oku("SELECT Poz_Birim_Fiyati FROM " & tablo & " WHERE Poz_No = '" & pozno & "'"))
-                         Assert.Equal(2400.0, oku("SELECT Rayic_Birim_Fiyati FROM Analizler WHERE Poz_No = '" & pozno & "'"))
+                         ' the analysis row goes with its item, under the local number of its book
+                         Assert.Equal(2400.0, oku("SELECT Rayic_Birim_Fiyati FROM " & If(no Mod 2 <> 0, "Analizler2", "Analizler") & " WHERE Poz_No = '" & pozno & "' AND Poz_Kitaplik_Sirasi = " & no))
                          Dim tno = CInt(oku("SELECT Poz_Kitaplik_Sirasi FROM VeriBankasiKitaplaritesisat WHERE Kitaplar = '2024 TESİSAT " & Ek & "'"))
                          Assert.Equal(12.0, oku("SELECT Poz_Montaj_Fiyati FROM " & If(tno Mod 2 <> 0, "Veribankasitesisat2", "Veribankasitesisat") & " WHERE Poz_Kitaplik_Sirasi = " & tno))
                          Assert.Equal(0L, oku("SELECT COUNT(*) FROM VeriBankasiKitaplari WHERE Kitaplar = 'G" & ad & "'"))
