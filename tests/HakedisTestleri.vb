@@ -471,53 +471,39 @@ Public Class HakedisTestleri
                  End Sub)
     End Sub
 
-    <Fact>
-    Public Sub Birim_fiyat_hakedisi_okunamayan_elektrik_metrajini_uyarir_program_donmaz()
+    ' Another user holds a saved file of the first unit-price payment while a page opens: the page
+    ' warns and is not marked open, so no save writes its empty grid over the file, and the
+    ' program does not loop on the file.
+    Private Shared Sub KilitliDosyadaSayfaAcilmaz(isadi As String, onceki As String, kilitli As String, sayfa As String)
         Dim f As Form = Nothing
         Calistir(Sub()
-                     BirimIs("Birim okunamaz")
+                     BirimIs(isadi)
                      f = BirimIlkHakedis()
-                     Tikla(f, "Elektrikmetraj")
+                     Tikla(f, onceki)
                      Tikla(f, "Insaat_metraj")
                      Mesajlar.Clear()
                  End Sub)
-        ' another user holds the payment's electrical sheet while it opens
         Dim bitti As Boolean
-        Using kilit As New FileStream(Dosya("teklifhakelk1"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
-            bitti = f.BeginInvoke(Sub() Tikla(f, "Elektrikmetraj")).AsyncWaitHandle.WaitOne(30000)
+        Using kilit As New FileStream(Dosya(kilitli), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            bitti = f.BeginInvoke(Sub() Tikla(f, sayfa)).AsyncWaitHandle.WaitOne(30000)
         End Using
-        Assert.True(bitti, "Elektrikmetraj açılamayan dosyada döngüde kaldı")
+        Assert.True(bitti, sayfa & " açılamayan dosyada döngüde kaldı")
         Calistir(Sub()
-                     Assert.Contains("Kayıtlı dosya okunamadı: teklifhakelk1", Mesajlar)
-                     ' the sheet is not marked open, so no save writes the empty grid over the file
-                     Assert.True(DirectCast(Uye(f, "Elektrikmetraj"), Button).Enabled)
+                     Assert.Contains("Kayıtlı dosya okunamadı: " & kilitli, Mesajlar)
+                     Assert.True(DirectCast(Uye(f, sayfa), Button).Enabled)
                      f.Close()
                      Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
                  End Sub)
     End Sub
 
     <Fact>
+    Public Sub Birim_fiyat_hakedisi_okunamayan_elektrik_metrajini_uyarir_program_donmaz()
+        KilitliDosyadaSayfaAcilmaz("Birim okunamaz", "Elektrikmetraj", "teklifhakelk1", "Elektrikmetraj")
+    End Sub
+
+    <Fact>
     Public Sub Birim_fiyat_hakedisi_okunamayan_icmalde_revizeyi_uyarir_program_donmaz()
-        Dim f As Form = Nothing
-        Calistir(Sub()
-                     BirimIs("Birim revize okunamaz")
-                     f = BirimIlkHakedis()
-                     Tikla(f, "Insaatmetrajicmali")
-                     Tikla(f, "Insaat_metraj")
-                     Mesajlar.Clear()
-                 End Sub)
-        ' another user holds the construction summary while the revised prices open
-        Dim bitti As Boolean
-        Using kilit As New FileStream(Dosya("insaatbirimicmal1"), FileMode.Open, FileAccess.ReadWrite, FileShare.None)
-            bitti = f.BeginInvoke(Sub() Tikla(f, "Revizehesap")).AsyncWaitHandle.WaitOne(30000)
-        End Using
-        Assert.True(bitti, "Revizehesap açılamayan dosyada döngüde kaldı")
-        Calistir(Sub()
-                     Assert.Contains("Kayıtlı dosya okunamadı: insaatbirimicmal1", Mesajlar)
-                     Assert.True(DirectCast(Uye(f, "Revizehesap"), Button).Enabled)
-                     f.Close()
-                     Global.galrotia.My.MyProject.Forms.Calisma_kitaplari.Hide()
-                 End Sub)
+        KilitliDosyadaSayfaAcilmaz("Birim revize okunamaz", "Insaatmetrajicmali", "insaatbirimicmal1", "Revizehesap")
     End Sub
 
     <Fact>
